@@ -1,0 +1,4 @@
+Partial Class LoanControl
+    Inherits CoreBase.coreCredits
+
+End Class

@@ -1,0 +1,5 @@
+Partial Class LoanControl
+    Inherits CoreBase.coreCredits
+
+    Public WithEvents SaveToolStripButton As ToolStripButton
+End Class

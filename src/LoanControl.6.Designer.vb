@@ -1,0 +1,49 @@
+Partial Class LoanControl
+    Inherits CoreBase.coreCredits
+
+    Friend WithEvents SyviVexImageList As System.Windows.Forms.ImageList
+    Friend WithEvents ContextMenuCuotas As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ContratoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ModificarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RenegociarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NotifcacionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NotificacionDeCobroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DemandaDePagoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IntimacionDePagoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ActosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OposicionATransferenciaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmbargoEjecutivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrestamoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AgregarChequeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConfirmarNotificaciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AnularNotificaciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ApartarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EstadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CuotasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrestadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TérminoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FrecuenciaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PagosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AñoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColecciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeudaEnColecciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComparaciónDeColecciónToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ConfirmarEmbargoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPrestamos As System.Windows.Forms.TabPage
+End Class

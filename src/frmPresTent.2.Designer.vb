@@ -1,0 +1,53 @@
+Partial Class frmPresTent
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabFrame As System.Windows.Forms.TabControl
+    Friend WithEvents TabReHumanos As System.Windows.Forms.TabPage
+    Friend WithEvents TabPrestamos As System.Windows.Forms.TabPage
+    Public WithEvents oRecursosControl As ProBase.RecursosControl
+    Public WithEvents oClientes As CoreBase.clientesControl
+    Friend WithEvents descriptionTip As System.Windows.Forms.ToolTip
+    Friend WithEvents listPromoDir As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PresTentImageList As System.Windows.Forms.ImageList
+    Friend WithEvents presTentMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents EmpresaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents statusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents InformesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TotalAtrasadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MontoPorCobrarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InfoDeCobrosGeneralToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrAutoClose As System.Windows.Forms.Timer
+    Friend WithEvents tmrCloseSplash As System.Windows.Forms.Timer
+    Friend WithEvents ListaDeClientesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripComboBox4 As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents PrestamosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImplementarMorasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReasignarRepToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefReferente As System.Windows.Forms.ColumnHeader
+    Friend WithEvents RefCelular As System.Windows.Forms.ColumnHeader
+    Friend WithEvents PréstamoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents statusProgressBar As System.Windows.Forms.ToolStripProgressBar
+    Public WithEvents statusText As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents EstadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IngresosCobradosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrestamosPorMesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrestamosSaldadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents IngresosGeneralesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManejarSolicitudesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ReasignarSuperiorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CobrosDeOficinaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmpresaDatosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OficinasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmpleadosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpcionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiarUsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiarClaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmPresTent
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TrancarSistemaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AgregarUsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cerrarSesionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DocumentosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SegumientosPendientesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator30 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TabClientes As System.Windows.Forms.TabPage
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CuadrarCajeroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InformeDeCobroDeGrupoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SeguimientosDeGrupoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CrearSolicitudToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MensajesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextosDeVozToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextosDeSMSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextosDeEmailToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MantenimientosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlertasSMSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PresTentToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlanCorrienteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OtrosPlanesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InformeParaCobrosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents infoCobrosComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents CalcularPréstamosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator35 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ActivarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutomatizaciónDeOfficeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CobradosPorEmpleadoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SegDeCarterasComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents AutorizacionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambiarUsuarioToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BorrarUsuarioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Web As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WebDemoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CrearWebToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BorrarWebToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
