@@ -11,15 +11,14 @@ Imports CoreDB.prestamosDS
 
 Partial Public Class LoanControl
     Inherits coreCredits
-    Public PTent As frmPresTent
     Public progLoaded As Boolean
     Public prestamoComenzado As Boolean
-    Public curActoString As String
+    Public curActoString As String = "Préstamo"
     ''' <summary>
     ''' Set by clicking AsignarNotarioToolStrip and cleared after each reassignment attempt.
     ''' </summary>
     Public reasignarMenuClicked As Boolean
-    Private oConfig As Config.curConf
+    Private oConfig As New Config.curConf
 
 
 #Region "CobrosBlock"
@@ -32,17 +31,9 @@ Partial Public Class LoanControl
     ''' <summary>
     ''' While True, combo selection changes never reassign loans.
     ''' </summary>
-    Private fillingLoanList As Boolean
-    Public curPrestamosTable As spPrestamosDataTable
-    Public curPrestamoRow As spPrestamosRow
-    Private apartaciones As apartaciones
+    Private fillingLoanList As Boolean = True
+    Public curPrestamosTable As New spPrestamosDataTable
 
-    Friend WithEvents ListCuotas As System.Windows.Forms.ListView
-    Friend WithEvents ListPrestamos As System.Windows.Forms.ListView
-    Friend WithEvents txtGraciaMoratoria As System.Windows.Forms.TextBox
-    Friend WithEvents AsignarNotarioToolStrip As System.Windows.Forms.ToolStripComboBox
-    Friend WithEvents cmdAnotaciones As System.Windows.Forms.Button
-    Friend WithEvents cmdCobros As System.Windows.Forms.Button
 
 
     Friend Sub cobrar()

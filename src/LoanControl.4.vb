@@ -17,17 +17,14 @@ Imports System.Data.SqlClient
 Imports System.Globalization
 Imports System.Windows.Forms
 Partial Public Class LoanControl : Inherits coreCredits
-    Private progLoaded As Boolean = False
     Private curClienteGarantiasTable As New CoreDB.prestamosDS.spGarantiasDataTable
     Private reTerm As Boolean = True
     Private curGaranteGarantiasTable As New CoreDB.prestamosDS.spGarantiasDataTable
     Private updateTerms As Boolean = False
-    Private prestamoComenzado As Boolean = False
     Private prestamosLoaded As Boolean = False
     Private isGaranteSelected As Boolean = False
     Private maxRecords As Long = 0
     Private curDisplayIndex As Long = 0
-    Private curActoString As String = "Préstamo"
     Private DisplayIndex As Long = 0
     Private interesFijo As Boolean = True
     Private previousItemIndex As Integer = -1
@@ -37,9 +34,7 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private otrosParametros() As String = {"Nombres", "Apellidos", "Nombre Completo", "Préstamo", "Fecha De Nacimiento", "Alias/Apodo", "Número de " & curConf.curConsumidor, "Placa", "Número de Recibo", "Final de Recibo"}
     Private IDIndicesLimit As Integer = 0
     Private isPrestamosMenuShown As Boolean = False
-    Private reasignarMenuClicked As Boolean = False
     Private updatingBoxes As Boolean = False
-    Private oConfig As New curConf
     Private curTipoDeImpuesto As tipoDeImpuesto = tipoDeImpuesto.Porcentual
     Private porcentajeImpuestos As Decimal = 0
     Private ImpuestosMontoMinimo As Decimal = 0
@@ -47,10 +42,7 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private autoSolicitud As Boolean = False
     Private autoSolicitudNumber As Long = 0
     Private editandoPrestamo As Boolean = False
-    Private prestamoParaCobrosCargado As Boolean = False
-    Private fillingLoanList As Boolean = True
     Private showPrestamosTotals As Boolean = False
-    Private curPrestamosTable As New CoreDB.prestamosDS.spPrestamosDataTable
     Private storedPrestamoTable As New CoreDB.prestamosDS.spPrestamosDataTable
     Private refilterTable As Boolean = True
     Private varfilterTwo As Integer = 0

@@ -390,12 +390,12 @@ Partial Public Class frmLogin
                     reciboNuevo = Nothing
                     reciboViejo = Me.oDataBase.spCuotasRow.Recibo
                     lblStatus.Text = "Revisando cuotaID " & Me.oDataBase.spCuotasRow.CuotaID & " R " & reciboViejo
-                    refreshing()
+                    refrheshing(Me.Text)
 
                     If CDec(Me.oDataBase.spRecibosTA.spRecibosCuotaIDMonto(Me.oDataBase.spCuotasRow.CuotaID, reciboViejo, EmpresaGrupoID.PrestamosEvrifen, Me.oDataBase.spCuotasRow.PrestamoID, 1, SolicitudConceptoID.Cuota, EstadoPagoID.Saldado)) > Me.oDataBase.spCuotasRow.Monto Then
 
                         lblStatus.Text = "Procesando cuotaID " & Me.oDataBase.spCuotasRow.CuotaID & " R " & reciboViejo
-                        refreshing()
+                        refrheshing(Me.Text)
 
 
 
@@ -445,14 +445,14 @@ Partial Public Class frmLogin
                 End If
 
                 btnProgressBar.Value += 1
-                refreshing()
+                refrheshing(Me.Text)
             Next
 
             Me.oDataBase.spRecibosTA.Update(Me.oDataBase.spRecibosTable)
             Me.oDataBase.spCuotasTA.Update(Me.oDataBase.spCuotasTable)
 
             btnProgressBar.Value += 10
-            refreshing()
+            refrheshing(Me.Text)
 
 
             monedas = 0
@@ -460,7 +460,7 @@ Partial Public Class frmLogin
             For Each Me.oDataBase.spPrestamosRow In Me.oDataBase.spPrestamosTable
 
                 lblStatus.Text = "Revisando Préstamo " & Me.oDataBase.spPrestamosRow.PrestamoID
-                refreshing()
+                refrheshing(Me.Text)
 
                 sumaCuotas = 0 : sumaRecibos = 0 : curRecibos = "|" : countCuotas = 0
                 sumaCuotas = Me.oDataBase.spCuotasTA.spCuotasMontoPrestamoIDEstado(Me.oDataBase.spPrestamosRow.PrestamoID, EstadoPagoID.Saldado)
@@ -482,7 +482,7 @@ Partial Public Class frmLogin
                             If countCuotas <= monedas Then
                                 countCuotas += 1
                                 lblStatus.Text = "Revisando Préstamo " & Me.oDataBase.spPrestamosRow.PrestamoID & " R=" & Me.oDataBase.spRecibosRow.Recibo & " C " & countCuotas
-                                refreshing()
+                                refrheshing(Me.Text)
                                 Me.oDataBase.spCuotasTable = Me.oDataBase.spCuotasTA.spCuota(Me.oDataBase.spRecibosRow.PrestamoID, countCuotas)
                                 If Me.oDataBase.spCuotasTable.Count > 0 Then
                                     Me.oDataBase.spCuotasRow = Me.oDataBase.spCuotasTable.Item(0)
@@ -491,7 +491,7 @@ Partial Public Class frmLogin
                                     Me.oDataBase.spCuotasTA.spUpdateCuotaRecibo(Me.oDataBase.spRecibosRow.Fecha, EstadoPagoID.Saldado, Me.oDataBase.spRecibosRow.Recibo, Me.oDataBase.spRecibosRow.PrestamoID, countCuotas)
                                 Else
                                     lblStatus.Text = "Saltando Préstamo " & Me.oDataBase.spPrestamosRow.PrestamoID & " R=" & Me.oDataBase.spRecibosRow.Recibo & " C " & countCuotas
-                                    refreshing()
+                                    refrheshing(Me.Text)
                                 End If
                             End If
                         End If
@@ -499,7 +499,7 @@ Partial Public Class frmLogin
                 End If
 
                 btnProgressBar.Value += 1
-                refreshing()
+                refrheshing(Me.Text)
 
             Next
 

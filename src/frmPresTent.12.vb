@@ -14,7 +14,6 @@ Imports Respaldos
 Partial Public Class frmPresTent
     Inherits Form
 
-    Private Property oDataBase As DataBase
 
 
     ''' <summary>

@@ -26,9 +26,9 @@ Partial Public Class frmPresTent
     ''' These delegate types take no arguments and return nothing, so any method bound to one must
     ''' match that shape.
     ''' </summary>
-    Private Delegate Sub updateMaxloansEventHandler()
+    Public Delegate Sub updateMaxloansEventHandler()
 
-    Private Delegate Sub checkSoporteEventHandler()
-    Private Delegate Sub showCompartirEventHandler()
+    Public Delegate Sub checkSoporteEventHandler()
+    Public Delegate Sub showCompartirEventHandler()
 
 End Class

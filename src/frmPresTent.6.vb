@@ -443,7 +443,7 @@ Partial Public Class frmPresTent
         End Try
     End Sub
 
-    Sub updateStatus(prestamoID As String) Handles oSeguimientos.actualizarEstatus
+    Sub updateStatus(prestamoID As String)
         Try
             Dim frmCalen As CoreBase.frmCalendar
             Dim frmIngresoMonto As CoreBase.frmInput

@@ -10,7 +10,6 @@ Imports coreTypes
 Partial Public Class frmPresTent
     Inherits System.Windows.Forms.Form
 
-    Private Property oDataBase As CoreDB.DataBase
 
 #Region "Switch to functions"
 

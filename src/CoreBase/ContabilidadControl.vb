@@ -1,0 +1,10 @@
+Namespace Global.CoreBase
+    Public Class ContabilidadControl
+        Inherits System.Windows.Forms.UserControl
+        Public Property curEmpleadoID As Object
+        Public Property oLoans As Object
+        Public Property programLoaded As Object
+        Public Property pTent As Object
+    End Class
+
+End Namespace

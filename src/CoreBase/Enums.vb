@@ -1,0 +1,6 @@
+Namespace Global.CoreBase
+    Public Enum TipoDePeriodo
+        Abonos
+    End Enum
+
+End Namespace

@@ -1,0 +1,27 @@
+Namespace Global.CoreBase
+    Public Class clientesControl
+        Inherits System.Windows.Forms.UserControl
+        Friend WithEvents cbxCarteraPredeterminada As New ComboBox
+        Public Property clienteCargado As Object
+        Public Property clienteToolStrip As Object
+        Public Property curClienteRow As Object
+        Public Function descargarCliente(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property enableClienteDelete As Object
+        Public Function loadIDBoxes(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function nuevoCliente(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property oLoans As Object
+        Public Property PTent As Object
+        Public Function reloadIDTypeBox(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C8")
+        End Function
+        Public Property TabCliente As Object
+        Public Property TabClientes As Object
+    End Class
+
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Global.CoreBase
+    Public Class frmAutoOffice
+        Inherits System.Windows.Forms.Form
+        Public Event officeNotUpdated()
+        Public Event officeUpdated()
+    End Class
+
+End Namespace

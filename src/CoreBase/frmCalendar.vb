@@ -1,0 +1,13 @@
+Namespace Global.CoreBase
+    Public Class frmCalendar
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("L3")
+        End Sub
+        Public Property operacionCancelada As Object
+        Public Property setHasta As Object
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace Global.CoreBase
+    Public Class frmEmailInput
+        Inherits System.Windows.Forms.Form
+        Friend WithEvents txtEmail As New TextBox
+    End Class
+
+End Namespace

@@ -1,0 +1,11 @@
+Namespace Global.CoreBase
+    Public Class frmEmailPotentials
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("A5")
+        End Sub
+    End Class
+
+End Namespace

@@ -1,0 +1,11 @@
+Namespace Global.CoreBase
+    Public Class frmEmailRecipient
+        Inherits System.Windows.Forms.Form
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property operacionCancelada As Object
+        Friend WithEvents txtEmail As New TextBox
+    End Class
+
+End Namespace

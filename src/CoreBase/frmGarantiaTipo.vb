@@ -1,0 +1,14 @@
+Namespace Global.CoreBase
+    Public Class frmGarantiaTipo
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("H9")
+        End Sub
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+    End Class
+
+End Namespace

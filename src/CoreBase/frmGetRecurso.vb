@@ -1,0 +1,13 @@
+Namespace Global.CoreBase
+    Public Class frmGetRecurso
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("L31")
+        End Sub
+        Public Property estaElRecursoElegido As Object
+        Public Property oRecursoRow As Object
+    End Class
+
+End Namespace

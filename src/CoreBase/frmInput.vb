@@ -1,0 +1,12 @@
+Namespace Global.CoreBase
+    Public Class frmInput
+        Inherits System.Windows.Forms.Form
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Friend WithEvents lblMonto As New Label
+        Public Property operacioCancelada As Object
+        Friend WithEvents txtMonto As New TextBox
+    End Class
+
+End Namespace

@@ -1,0 +1,19 @@
+Namespace Global.CoreBase
+    Public Class frmItemList
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("S16")
+        End Sub
+        Public Property curClienteRow As Object
+        Public Property curClienteTable As Object
+        Public Property curEmpleadoRow As Object
+        Public Property individualID As Object
+        Public Property individualName As Object
+        Public Property loadTableItems As Object
+        Public Property operacionCancelada As Object
+        Public Property SelectedItem As Object
+    End Class
+
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Global.CoreBase
+    Public Class frmSeguro
+        Inherits System.Windows.Forms.Form
+    End Class
+
+End Namespace

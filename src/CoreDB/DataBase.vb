@@ -1,0 +1,110 @@
+Namespace Global.CoreDB
+    Public Class DataBase
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("S2")
+        End Sub
+        Public Function activationAPI(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function activationExtensionCapacidad(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function activationSoporteEquipos(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function activationSoporteWebAPI(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function addCuotaAlterada(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function authenticatable(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property authenticateMember As Object
+        Public Function cargarConfiguracion(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S9")
+        End Function
+        Public Property confirmarCredenciales As Object
+        Public Function confirmarEmpresa(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property coreDataCopy As Object
+        Public Function crearEmpresa(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S5")
+        End Function
+        Public Property curConection As Object
+        Public Property curInstalationID As Object
+        Public Property curPresTentConection As Object
+        Public Property dbConnect As Object
+        Public Property downloadParametro As Object
+        Public Property envolver As Object
+        Public Function exportarConfiguracion(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S9")
+        End Function
+        Public Event hideSplash()
+        Public Property oConfig As Object
+        Public Property oData As Object
+        Public Event OnNuevaEmpresaError()
+        Public Function prepareDataBase(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S5")
+        End Function
+        Public Property presTentConnect As Object
+        Public Property presTentDBConnect As Object
+        Public Function proActivation(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("A3")
+        End Function
+        Public Function proActivationHospedaje(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("A8")
+        End Function
+        Public Function proActivationMovil(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("A9")
+        End Function
+        Public Function proActivationRespaldos(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function proActivationSoporte(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function processIndex(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L12")
+        End Function
+        Public Function reconnectRemoteServer(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Function recuperarClave(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S11")
+        End Function
+        Public Function recuperarCredenciales(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S11")
+        End Function
+        Public Property registrarEmpresa As Object
+        Public Event regMessage(msg As String, acreditada As Boolean)
+        Public Property retrieveDataBase As Object
+        Public Property retrieveInstalacionID As Object
+        Public Property retrievePresTentConString As Object
+        Public Property spAbonosTA As Object
+        Public Property spCostosLegalesTA As Object
+        Public Property spCuotasAlteradasTA As Object
+        Public spCuotasRow As Object
+        Public Property spCuotasTA As Object
+        Public Property spCuotasTable As Object
+        Public Property spInstalacionRow As Object
+        Public Property spMorasTA As Object
+        Public Property spParametrosTA As Object
+        Public spPrestamosRow As Object
+        Public Property spPrestamosTA As Object
+        Public Property spPrestamosTable As Object
+        Public spRecibosRow As Object
+        Public Property spRecibosTA As Object
+        Public Property spRecibosTable As Object
+        Public Property spSegurosPagosTA As Object
+        Public Event updateProgress(ByVal progreso As Integer)
+        Public Function updateSeguimientos(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("W8")
+        End Function
+    End Class
+
+End Namespace

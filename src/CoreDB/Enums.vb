@@ -1,0 +1,6 @@
+Namespace Global.CoreDB
+    Public Enum coreData
+        Ninguno
+    End Enum
+
+End Namespace

@@ -1,0 +1,12 @@
+Namespace Global.CoreDB
+    Public Class PresTentDS
+        Inherits System.Data.DataSet
+        Public Class spDebugRow
+            Inherits System.Data.DataRow
+            Friend Sub New(rb As System.Data.DataRowBuilder)
+                MyBase.New(rb)
+            End Sub
+        End Class
+    End Class
+
+End Namespace

@@ -1,0 +1,14 @@
+Namespace Global.Debug
+    Public Module debugg
+        Public Property debugg As Object
+        Public Function debugLog(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property enableDebugging As Object
+        Public Function handleMessage(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property repName As Object
+    End Module
+
+End Namespace

@@ -1,0 +1,15 @@
+Namespace Global.PresTion
+    Public Class frmPresTion
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("M7")
+        End Sub
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Event sendMessage(ByVal msg As String)
+    End Class
+
+End Namespace

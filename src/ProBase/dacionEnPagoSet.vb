@@ -1,0 +1,5 @@
+Namespace Global.ProBase
+    Public Class dacionEnPagoSet
+    End Class
+
+End Namespace

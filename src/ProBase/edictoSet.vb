@@ -1,0 +1,5 @@
+Namespace Global.ProBase
+    Public Class edictoSet
+    End Class
+
+End Namespace

@@ -1,0 +1,5 @@
+Namespace Global.ProBase
+    Public Class embargoSet
+    End Class
+
+End Namespace

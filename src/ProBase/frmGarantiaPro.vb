@@ -1,0 +1,15 @@
+Namespace Global.ProBase
+    Public Class frmGarantiaPro
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("C5")
+        End Sub
+        Public Property curGarantiasTable As Object
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,15 @@
+Namespace Global.ProBase
+    Public Class frmSolicitudes
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("L12")
+        End Sub
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property succesfulSelection As Object
+    End Class
+
+End Namespace

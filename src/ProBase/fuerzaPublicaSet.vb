@@ -1,0 +1,5 @@
+Namespace Global.ProBase
+    Public Class fuerzaPublicaSet
+    End Class
+
+End Namespace

@@ -1,0 +1,5 @@
+Namespace Global.ProBase
+    Public Class subastaSet
+    End Class
+
+End Namespace

@@ -1,0 +1,14 @@
+Namespace Global.Respaldos
+    Public Class frmRestore
+        Inherits System.Windows.Forms.Form
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("S7")
+        End Sub
+        Public Sub restoreBackup()
+            Throw New NotImplementedException("S1")
+        End Sub
+    End Class
+
+End Namespace

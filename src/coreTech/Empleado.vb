@@ -1,0 +1,16 @@
+Namespace Global.coreTech
+    Public Class Empleado
+        Public Sub New()
+        End Sub
+        Public Sub New(ParamArray args() As Object)
+            Throw New NotImplementedException("L14")
+        End Sub
+        Public Property cargo As Object
+        Public Function destroy(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S1")
+        End Function
+        Public Property EmpleadoID As Object
+        Public Property empleadoRow As Object
+    End Class
+
+End Namespace

@@ -1,0 +1,3 @@
+Partial Public Class frmManejarCredentials
+    Public Property debugg As Object
+End Class

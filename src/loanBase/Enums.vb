@@ -1,0 +1,6 @@
+Namespace Global.loanBase
+    Public Enum cLoan
+        Ninguno
+    End Enum
+
+End Namespace

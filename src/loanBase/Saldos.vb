@@ -1,0 +1,5 @@
+Namespace Global.loanBase
+    Public Class Saldos
+    End Class
+
+End Namespace

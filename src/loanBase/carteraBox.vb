@@ -1,0 +1,5 @@
+Namespace Global.loanBase
+    Public Class carteraBox
+    End Class
+
+End Namespace
