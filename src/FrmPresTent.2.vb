@@ -38,11 +38,11 @@ Partial Public Class frmPresTent
     Private progLoaded As Boolean = False
     Private paraGerente As Boolean = False
 
-    Private creatingInforme As Boolean = False
+    Friend creatingInforme As Boolean = False
     Private managingNotifications As Boolean = False
     Private GuardarNotificacion As Boolean = True
 
-    Private operationsRead As Boolean = False
+    Friend operationsRead As Boolean = False
     Private cobrandoReporte As Boolean = False
 
     Private directorLoaded As Boolean = False

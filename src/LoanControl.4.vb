@@ -34,11 +34,11 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private otrosParametros() As String = {"Nombres", "Apellidos", "Nombre Completo", "Préstamo", "Fecha De Nacimiento", "Alias/Apodo", "Número de " & curConf.curConsumidor, "Placa", "Número de Recibo", "Final de Recibo"}
     Private IDIndicesLimit As Integer = 0
     Private isPrestamosMenuShown As Boolean = False
-    Private updatingBoxes As Boolean = False
+    Friend updatingBoxes As Boolean = False
     Private curTipoDeImpuesto As tipoDeImpuesto = tipoDeImpuesto.Porcentual
     Private porcentajeImpuestos As Decimal = 0
     Private ImpuestosMontoMinimo As Decimal = 0
-    Private continuarPrestamo As Boolean = False
+    Friend continuarPrestamo As Boolean = False
     Private autoSolicitud As Boolean = False
     Private autoSolicitudNumber As Long = 0
     Private editandoPrestamo As Boolean = False
@@ -50,11 +50,11 @@ Partial Public Class LoanControl : Inherits coreCredits
     ''' These start as zero-length arrays, not Nothing, so loops and Length checks work before any
     ''' view is added.
     ''' </summary>
-    Private oCuotaViews() As cuotasView = New cuotasView(-1) {}
-    Private curCuotaView As cuotasView = Nothing
-    Private oMorasViews() As cuotasView = New cuotasView(-1) {}
-    Private curMorasView As cuotasView = Nothing
-    Private curSegurosView As cuotasView = Nothing
+    Friend oCuotaViews() As cuotasView = New cuotasView(-1) {}
+    Friend curCuotaView As cuotasView = Nothing
+    Friend oMorasViews() As cuotasView = New cuotasView(-1) {}
+    Friend curMorasView As cuotasView = Nothing
+    Friend curSegurosView As cuotasView = Nothing
     Private isCodigoManual As Boolean = False
 
 #Region "Befor Prestamo Opening"

@@ -577,7 +577,7 @@ Partial Public Class LoanControl
 
     Private Sub BalanceCorrienteToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BalanceCorrienteToolStripMenuItem.Click
         Try
-            Me.PTent.balanceCorriente()
+            Me.PTent.balanceCorriente(False)
         Catch ex As Exception
             Debug.debugg.debugLog(ex)
         End Try

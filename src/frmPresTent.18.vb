@@ -34,7 +34,7 @@ Partial Public Class frmPresTent
                     Select Case curPresTentType
                         Case Is = presTenT.Puntual
                             Shell("Explorer.exe https://prestamos.example/ComprarPresTentOferta.aspx", vbNormalFocus)
-                        Case Is = talteNo.Estandar
+                        Case Is = coreTypes.talteNo.Estandar
                             Shell("Explorer.exe https://prestamos.example/ComprarTalteNoOferta.aspx", vbNormalFocus)
                         Case Is = prestertiva.Estandar
                             Shell("Explorer.exe https://prestamos.example/ComprarPresterativaOferta.aspx", vbNormalFocus)

@@ -318,7 +318,7 @@ Partial Public Class frmPresTent
             ' Bad input returns the fixed date 1 January 1950 rather than throwing, so callers
             ' must treat that date as "not entered".
             If inDate.Length <> 10 Then
-                statusText.Text = "Favor de entrar la fecha en este formato: dd/mm/aaaa por ejemplo ==>" & Format(oLoans.currentDate, "dd/MM/yyyy") & " para la fecha de hoy."
+                statusText.Text = "Favor de entrar la fecha en este formato: dd/mm/aaaa por ejemplo ==>" & Strings.Format(oLoans.currentDate, "dd/MM/yyyy") & " para la fecha de hoy."
                 If curConf.developingMachine Then debugg.handleMessage(inDate & " 10", "readDate", curConf.developingMachine, curConf.developingMachine)
                 Return Date.Parse("01/01/1950")
             End If
@@ -328,7 +328,7 @@ Partial Public Class frmPresTent
             If Date.TryParse(inDate.Substring(3, 2) & "/" & inDate.Substring(0, 2) & "/" & inDate.Substring(6, 4), oDate) Then
                 Return oDate
             Else
-                statusText.Text = "Favor de entrar la fecha en este formato: dd/mm/aaaa por ejemplo ==>" & Format(oLoans.currentDate, "dd/MM/yyyy") & " para la fecha de hoy."
+                statusText.Text = "Favor de entrar la fecha en este formato: dd/mm/aaaa por ejemplo ==>" & Strings.Format(oLoans.currentDate, "dd/MM/yyyy") & " para la fecha de hoy."
                 If curConf.developingMachine Then debugg.handleMessage(inDate & " Didn't parse.", "readDate", curConf.developingMachine, curConf.developingMachine)
                 Return Date.Parse("01/01/1950")
             End If

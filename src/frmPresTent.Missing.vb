@@ -28,9 +28,9 @@ Partial Public Class frmPresTent
     Public Function handleMessage(ParamArray args() As Object) As Object
         Throw New NotImplementedException("S1")
     End Function
-    Public Function ImplementarAutorizaciones(ParamArray args() As Object) As Object
+    Public Sub ImplementarAutorizaciones()
         Throw New NotImplementedException("S14")
-    End Function
+    End Sub
     Public Sub impuestoLabels()
         Throw New NotImplementedException("M1")
     End Sub

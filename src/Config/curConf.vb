@@ -11,11 +11,11 @@ Namespace Global.Config
         Public Shared Property closeUpdate As Object
         Public Shared Property costoEmbargo As Object
         Public Shared Property curConsumidor As Object
-        Public Property curConsumidores As Object
+        Public Shared Property curConsumidores As Object
         Public Property curEmpleadoCargo As Object
         Public Property curEmpleadoID As Object
         Public Property curEmpleadoOficinaID As Object
-        Public Property curMoneda As Object
+        Public Property curMoneda As String
         Public Property curMonedaNacional As Object
         Public Property curPais As Object
         Public Property curPresTentCon As Object
@@ -53,7 +53,7 @@ Namespace Global.Config
         Public Shared Property InstallationSystem As Object
         Public Shared Property installedDate As Object
         Public Property InteresPredeterminado As Object
-        Public Property isCurDataBaseLocal As Object
+        Public Shared Property isCurDataBaseLocal As Object
         Public Shared Property isServer As Object
         Public Property itemsArray As Object
         Public Shared Property listCuotaAbonado As Object

@@ -86,6 +86,10 @@ Namespace Global.CoreBase
         Public Function updatePrestamoIDDisplay(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L19")
         End Function
+        Public Enum Columns
+            CuotaPrestatoID
+            CuotasNumeroRecibo
+        End Enum
     End Class
 
 End Namespace

@@ -7,6 +7,7 @@ Namespace Global.CoreBase
         Public Property costoCuotaID As Object
         Public Property cuotaAbono As Object
         Public Property cuotaDescuento As Object
+        Public Property cuotaEstado As Object
         Public Property cuotaID As Object
         Public Property cuotaNumero As Object
         Public Property DescuentosMoratorios As Object

@@ -18,6 +18,33 @@ Namespace Global.CoreDB
             End Sub
             Public Property Grupo As Object
         End Class
+        Public Class spPagosViewDataTable
+            Inherits System.Data.TypedTableBase(Of spPagosViewRow)
+            Public Function Item(ParamArray args() As Object) As Object
+                Throw New NotImplementedException("S1")
+            End Function
+        End Class
+        Public Class spPagosViewRow
+            Inherits System.Data.DataRow
+            Friend Sub New(rb As System.Data.DataRowBuilder)
+                MyBase.New(rb)
+            End Sub
+            Public Property Descuento As Object
+            Public Property Estado As Object
+            Public Property Fecha As Object
+            Public Property FechaSaldada As Object
+            Public Property IsDescuentoNull As Object
+            Public Property IsFechaSaldadaNull As Object
+            Public Property IsReciboNull As Object
+            Public Property Monto As Object
+            Public Property Numero As Object
+            Public Property PagoID As Object
+            Public Property PrestamoID As Object
+            Public Property Principal As Object
+            Public Property Recibo As Object
+            Public Property Tipo As Object
+            Public Property TipoDeCuota As Object
+        End Class
         Public Class spPrestamosDataTable
             Inherits System.Data.TypedTableBase(Of spPrestamosRow)
             Public Function AddspPrestamosRow(ParamArray args() As Object) As Object
@@ -78,7 +105,7 @@ Namespace Global.CoreDB
             Public Property IsTipoDeCargoNull As Object
             Public Property IsultimoPagoNull As Object
             Public Property modoDePrestamo As Object
-            Public Property Moneda As Object
+            Public Property Moneda As String
             Public Property MontoAprobado As Object
             Public Property MontoCobrado As Object
             Public Property MontoEstimadoAlTermino As Object

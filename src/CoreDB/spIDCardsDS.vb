@@ -1,7 +1,12 @@
 Namespace Global.CoreDB
     Public Class spIDCardsDS
         Inherits System.Data.DataSet
-        Public Property TiposClientes As Object
+        Public Enum TiposClientes
+            Consumidor
+        End Enum
+        Public Enum TiposDeIDCards
+            UnoSolo
+        End Enum
     End Class
 
 End Namespace

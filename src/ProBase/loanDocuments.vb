@@ -1,5 +1,6 @@
 Namespace Global.ProBase
     Public Class loanDocuments
+        Inherits Global.CoreDB.coreData
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)
@@ -67,7 +68,7 @@ Namespace Global.ProBase
         Public Function desactivarPendientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
-        Public Function descargarDigitalCopia(ParamArray args() As Object) As Object
+        Public Function descargarDigitalCopia(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing) As Object
             Throw New NotImplementedException("L36")
         End Function
         Public Property descontarMoras As Object
@@ -180,7 +181,7 @@ Namespace Global.ProBase
         Public Function formularioDeSolicitud(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C9")
         End Function
-        Public Function guardarAnotaciones(ParamArray args() As Object) As Object
+        Public Function guardarAnotaciones(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing, Optional a7 As Object = Nothing, Optional a8 As Object = Nothing, Optional a9 As Object = Nothing, Optional a10 As Object = Nothing, Optional a11 As Object = Nothing, Optional a12 As Object = Nothing) As Object
             Throw New NotImplementedException("L31")
         End Function
         Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
@@ -228,7 +229,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L31")
         End Function
         Public Property oLoans As Object
-        Public Property oNotificaciones As Object
+        Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
         Public Property oSaldos As Object
         Public Property ponerEnColeccion As Object
@@ -429,9 +430,9 @@ Namespace Global.ProBase
         Public Property spImpuestoPrestamosTable As Object
         Public Property spInstalacionRow As Object
         Public Property spLLamadasTA As Object
-        Public Property spPagosViewRow As Object
+        Public Property spPagosViewRow As Global.CoreDB.prestamosDS.spPagosViewRow
         Public Property spPagosViewTA As Object
-        Public Property spPagosViewTable As Object
+        Public Property spPagosViewTable As Global.CoreDB.prestamosDS.spPagosViewDataTable
         Public Property spParametrosTA As Object
         Public Property spParametrosTable As Object
         Public spPrestamosRow As Object

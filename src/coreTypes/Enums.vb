@@ -307,13 +307,6 @@ Namespace Global.coreTypes
         yes
     End Enum
 
-    Public Enum coreEnumerations
-        activo
-        empleado
-        entidadStatus
-        entidadTipo
-    End Enum
-
     Public Enum empleadoEstado
         activo
     End Enum
@@ -369,6 +362,10 @@ Namespace Global.coreTypes
     Public Enum estadoDeSolicitud
         aprobada
         pendiente
+    End Enum
+
+    Public Enum etapaDePrestamo
+        cartera
     End Enum
 
     Public Enum fechaDeDesembolsos
@@ -466,6 +463,10 @@ Namespace Global.coreTypes
         newSOlicitudes
     End Enum
 
+    Public Enum talteNo
+        Estandar
+    End Enum
+
     Public Enum tipoDeCarteras
         Carteras
     End Enum
@@ -519,6 +520,12 @@ Namespace Global.coreTypes
         Prestamo
         PrestamoAprobado
         seguimiento
+    End Enum
+
+    Public Enum version
+        presTENT
+        presTENTEficiente
+        TalteNo
     End Enum
 
     Public Enum webEstado

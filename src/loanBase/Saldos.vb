@@ -1,5 +1,6 @@
 Namespace Global.loanBase
     Public Class Saldos
+        Inherits System.Data.DataSet
     End Class
 
 End Namespace

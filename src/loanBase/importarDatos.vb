@@ -18,7 +18,9 @@ Namespace Global.loanBase
         Public Sub ImportarEmpleados()
             Throw New NotImplementedException("X1")
         End Sub
-        Public Property ImportarGarantias As Object
+        Public Sub ImportarGarantias()
+            Throw New NotImplementedException("X5")
+        End Sub
         Public Sub ImportarMoras()
             Throw New NotImplementedException("X3")
         End Sub

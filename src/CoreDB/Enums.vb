@@ -1,6 +1,0 @@
-Namespace Global.CoreDB
-    Public Enum coreData
-        Ninguno
-    End Enum
-
-End Namespace

@@ -1,0 +1,6 @@
+Namespace Global.CoreDB
+    Public Class coreData
+        Public Property spClientesTA As Object
+    End Class
+
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Global.coreTech
+    Public Class Sucursal
+        Public Property SucursalID As Object
+    End Class
+
+End Namespace
