@@ -15,6 +15,7 @@ Namespace Global.Config
         Public Property curEmpleadoCargo As Object
         Public Property curEmpleadoID As Object
         Public Property curEmpleadoOficinaID As Object
+        Public Property curLocalInstance As Object
         Public Property curMoneda As String
         Public Property curMonedaNacional As Object
         Public Property curPais As Object
@@ -22,6 +23,7 @@ Namespace Global.Config
         Public Shared Property curPresTentType As Object
         Public Property curSucursalPais As Object
         Public Property curUsuario As Object
+        Public Property dataBase As Object
         Public Shared Property dateFormat As Object
         Public Property dbConnect As Object
         Public Property decimalPlaces As Object
@@ -48,8 +50,10 @@ Namespace Global.Config
         Public Shared Property FrecuenciaDePagoIndex As Object
         Public Shared Property getCultureInfo As Object
         Public Shared Property getMonedaFromCultureInfo As Object
+        Public Property hostingServer As Object
         Public Shared Property IncurrimientoIndex As Object
         Public Shared Property initialDecimalPlaces As Object
+        Public Property InstalacionID As Object
         Public Shared Property InstallationSystem As Object
         Public Shared Property installedDate As Object
         Public Property InteresPredeterminado As Object

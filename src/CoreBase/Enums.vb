@@ -3,4 +3,8 @@ Namespace Global.CoreBase
         Abonos
     End Enum
 
+    Public Enum prestertiva
+        Estandar
+    End Enum
+
 End Namespace

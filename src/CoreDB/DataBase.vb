@@ -45,7 +45,7 @@ Namespace Global.CoreDB
             Throw New NotImplementedException("S9")
         End Function
         Public Event hideSplash()
-        Public Property oConfig As Object
+        Public Property oConfig As Global.Config.curConf
         Public Property oData As Object
         Public Event OnNuevaEmpresaError()
         Public Function prepareDataBase(ParamArray args() As Object) As Object

@@ -40,7 +40,7 @@ Namespace Global.CoreDB
             Public Property Numero As Object
             Public Property PagoID As Object
             Public Property PrestamoID As Object
-            Public Property Principal As Object
+            Public Shared Property Principal As Object
             Public Property Recibo As Object
             Public Property Tipo As Object
             Public Property TipoDeCuota As Object

@@ -1,6 +1,6 @@
 Namespace Global.Debug
     Public Module debugg
-        Public Property debugg As Object
+        Public Property codigoDeAfiliado As Object
         Public Function debugLog(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S1")
         End Function
@@ -9,6 +9,7 @@ Namespace Global.Debug
             Throw New NotImplementedException("S1")
         End Function
         Public Property repName As Object
+        Public Property repWhatsApp As Object
     End Module
 
 End Namespace

@@ -228,7 +228,7 @@ Namespace Global.ProBase
         Public Function modificarEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
-        Public Property oLoans As Object
+        Public Property oLoans As Global.loanBase.loanManager
         Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
         Public Property oSaldos As Object

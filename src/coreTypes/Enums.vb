@@ -1,17 +1,53 @@
 Namespace Global.coreTypes
+    Public Enum CargoID
+        Notario
+        TesigoACarta
+    End Enum
+
     Public Enum Destinatario
         CoDeudor
         Deudor
     End Enum
 
     Public Enum DigitalFilesTypes
+        Aprovacion
+        CartaAprobacion
+        Contrato
+        Cuota
+        DIgitalCopiaDeRecibo
         DigitalPhotoDoc1
+        DocumentoGarantia
+        FotoGarantia
+        otros
+        POA
+        Recibo
+        Solicitud
+        spCobrosBlob
     End Enum
 
     Public Enum DocumentMode
         app
         Reserved
         Template
+    End Enum
+
+    Public Enum EmpresaGrupoID
+        PrestamosEvrifen
+    End Enum
+
+    Public Enum Entidades
+        Cliente
+        Clientes
+        Prestamos
+        Solicitudes
+    End Enum
+
+    Public Enum EntidadesTabla
+        Clientes
+    End Enum
+
+    Public Enum EstadoCobroID
+        Legitimo
     End Enum
 
     Public Enum EstadoDeGarantia
@@ -22,6 +58,40 @@ Namespace Global.coreTypes
         Subastada
     End Enum
 
+    Public Enum EstadoDeRegistro
+        Eliminado
+    End Enum
+
+    Public Enum EstadoDeSucursal
+        Activo
+        Operativa
+    End Enum
+
+    Public Enum EstadoPagoID
+        Saldado
+    End Enum
+
+    Public Enum Etapa
+        Aprobado
+        Desembolsado
+        enLegal
+        enRestructuracion
+        Entregado
+        Pagado
+        Vencido
+    End Enum
+
+    Public Enum Etapas
+        Aprobada
+        Desembolsada
+        Refinanciada
+    End Enum
+
+    Public Enum FTipoDeCuotas
+        PagoACostosIDs
+        PagoACuotaIDs
+    End Enum
+
     Public Enum FrecuenciaDePagos
         Anual
         Bimensual
@@ -29,6 +99,7 @@ Namespace Global.coreTypes
         Catorcenal
         Decenal
         Diariamente
+        Interdiario
         Mensual
         Mensualidades
         Quincenal
@@ -41,15 +112,36 @@ Namespace Global.coreTypes
 
     Public Enum Funciones
         accesoControlEmpleados_empleadoDatosBorrar
+        activacionUsuario
+        activatingProgram
+        AgregarRecurso
         balance_corriente
+        BuscarPrestamos
+        COBROS
+        confirmarPrestamo
+        CoreSupervisarConfirmarNotificaciones
+        EditarOtrosIngresos
         FundsManage
+        INSERCION_NUMERO_DE_FACTURA
+        LegalCobros
+        PERDONAR_MORA_NORMALES
+        PrestacioNes
         ReceiptsManage
+        reestructurar
+        rpcPrestamos
+        Soporte
+        systemOptions
+        tasasDeGanancia
         Utilities_RegistrarDispositivoMobile
         verBalanceMoratorioUno
     End Enum
 
     Public Enum GarantiaCondicion
         Excelente
+    End Enum
+
+    Public Enum IDCardsTipo
+        NacionalcedulaFisica
     End Enum
 
     Public Enum Incurrimiento
@@ -95,8 +187,17 @@ Namespace Global.coreTypes
         varia_y_plazo_fijo
     End Enum
 
+    Public Enum IndexType
+        creditoID
+    End Enum
+
     Public Enum IndexesID
+        Apoderados
+        contactoEmail
+        llamadas
         Loans_Solicitudes
+        ReciboEmpresa
+        Solicitud
         Solicitud_AUTO
         solicitudes
     End Enum
@@ -138,22 +239,97 @@ Namespace Global.coreTypes
         vencidosYNoVencidos
     End Enum
 
+    Public Enum ParamTypes
+        AskForEachPayment
+    End Enum
+
     Public Enum Parametros
+        ActoPersonalizado1
+        ActoPersonalizado2
+        ActoPersonalizado3
+        ActoPersonalizado4
+        ActoPersonalizado5
+        AUTO_SOLICITUD_ENABLED
         CalcularIntereses_Feriados
         CambiarAAlquilerDinero
+        CantidadDePrestamosActivosPorCliente
+        carpeta_de_respaldo_windows
+        cerosEnDecimales
+        clasificacionDePrestamos
+        codigoCuentaBanco
+        CodigoPrestamos
+        confirmPLoan
+        ContratoPersonalizado1
+        ContratoPersonalizado2
+        ContratoPersonalizado3
+        CostoEmbargo
         CostoEnDesembolsoConImpuestoIncluido
+        CreacionAutomaticaNumeroDeSolicitud
+        cuentaSMS
+        cuotaInicialMuestraProximavigencia
         CuotaParcialCalculoAutomatico
+        dateFormat
+        DebitarCuentaAlEmitirPréstamo
+        decimales
+        DecimalPlaces
+        DocumentoPersonalizado1
+        DocumentoPersonalizado2
+        DocumentoPersonalizado3
+        ElegirGarantePorCliente
+        ElegirGarantesPorCliente
+        embargo
+        EmpresaID
+        enviarInfoResumidaAlCrearPrestamo
+        estilo_de_impotes_en_linea
+        fecha_de_soporte
+        FechaDeDesembolsos
+        GaranteAutomaticoParaNumeroDeSolicitud
         GenerarDiasInteresParcialCuota
+        idEmpresa
         ImprimirSinRecogerCheque
+        InstalacionID
+        InstallationID
+        IVA
+        LaEmpresaClave
+        LaEmpresaEmail
+        LaEmpresaServer
+        licencia_de_sistema
+        LineaDeImportesEstiloContable
+        ListCuotaACapital
+        ListCuotaACobrado
+        ListCuotaAIntereses
+        MensajeSuiteCreditosCapital
+        moneda
+        MonedaNacional
         MontoMinimoParaImpuestos
+        noAplica
+        NombreDeEmpresa
         NumeracionAutomaticaSolicitudes
+        OficialDeCreditoEmail
+        OpcionDeFechaDeDesembolsoDePrestamo
+        OpcionesEnLinea
+        OtraMonedaDecimalPlaces
+        OtraMonedaPaisDefault
+        Pais
+        ParameterFolderForLocalBackup
+        PorcentageImpuesto
+        porcentageMoratorio
         PorcientoImpuesto_IVA_ITBIS
         PorcientoMoratorioPredet
+        ProveedorReportesCrediticios
         RedondearMeses
+        registrarEmailsPorDefecto
+        ServidorConDemo
         TasaPromedioPonderadoContable
+        TipoDeGestionDePrestamoPorGrupos
         TipoDeGestionDePrestamos
         TipoDeImpuesto
         tituloImpuesto
+        Web
+    End Enum
+
+    Public Enum PrestamoTipoID
+        PrestamosDelCliente
     End Enum
 
     Public Enum ProcessDiasFeriados
@@ -184,6 +360,19 @@ Namespace Global.coreTypes
         Operaciones
         Supervisor
         Testigo
+    End Enum
+
+    Public Enum RecursoRolTabla
+        Administrador
+        Banquero
+    End Enum
+
+    Public Enum SolicitudConceptoID
+        Cuota
+    End Enum
+
+    Public Enum SolicitudStatus
+        Suspendido
     End Enum
 
     Public Enum TipoDeActo
@@ -232,8 +421,43 @@ Namespace Global.coreTypes
         seguro
     End Enum
 
+    Public Enum TipoDeCobroID
+        Cuota
+    End Enum
+
     Public Enum TipoDeCuenta
+        Corriente
+        Indefinido
         Normal
+    End Enum
+
+    Public Enum TipoDeCuota
+        Costos
+        Pagos
+    End Enum
+
+    Public Enum TipoDeEstado
+        PagoActivo
+        PagoSaldado
+    End Enum
+
+    Public Enum TipoDeIncurrimiento
+        gastosBasico
+        gastosRedusidos
+        graciaSoloSobreElNotasPrincipal
+        graciaSoloSobreElPrincipal
+        PeriodoDeGracia
+        PeriodoDeGraciaExecional
+        PeriodoDeGraciaRedusido
+    End Enum
+
+    Public Enum TipoDeLlamadoFacturas
+        Cotizacion
+        Facturaciones
+    End Enum
+
+    Public Enum TipodeBusquedaDeGarantia
+        Productos
     End Enum
 
     Public Enum apartaciones
@@ -307,8 +531,28 @@ Namespace Global.coreTypes
         yes
     End Enum
 
+    Public Enum aprobacionEtapas
+        Completada
+        None
+    End Enum
+
+    Public Enum claseDeRecibo
+        cuotasCobradas
+        nuevoRecibo
+    End Enum
+
+    Public Enum criterioDeApartacion
+        CostosLegales
+    End Enum
+
     Public Enum empleadoEstado
         activo
+        Operativo
+        Testigos
+    End Enum
+
+    Public Enum enumCCD
+        saldadoAdministrativo
     End Enum
 
     Public Enum estadoDePrestamo
@@ -364,8 +608,31 @@ Namespace Global.coreTypes
         pendiente
     End Enum
 
+    Public Enum estadoPrestamo
+        Pendiente_de_aprobacion
+        Rechazado_por_el_Director
+        Solicitud_Pendiente
+        Solicitud_Rechazada
+    End Enum
+
+    Public Enum estados
+        Adelantada
+        Cancelado
+        Inhabilitado
+    End Enum
+
     Public Enum etapaDePrestamo
+        Activo
+        Cancelado
         cartera
+        Cerrado
+        CerradoPagado
+        Cálculo
+        Inactivo
+        Interrumpida
+        Legal
+        NoEstaActivo
+        Saldado
     End Enum
 
     Public Enum fechaDeDesembolsos
@@ -389,11 +656,28 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum loadingOption
+        addUserForm
         Cliente
         Clientes
+        empleadoList
+        empleados
+        Individuales
+        loanOfficers
         ModoConClientes
         NameIDDirIdentIDLimitado
         NotariosAuthorized
+    End Enum
+
+    Public Enum loanStages
+        CapDesem
+        CapitalizadoCancelado
+        ConInvestigador
+        Pagare
+        solPagare
+    End Enum
+
+    Public Enum modoDeCreacioDeEmpresa
+        Reinstalacion
     End Enum
 
     Public Enum modoDePrestamo
@@ -426,6 +710,10 @@ Namespace Global.coreTypes
         UsoRegular
     End Enum
 
+    Public Enum parameterID
+        fixingSucID_Collection
+    End Enum
+
     Public Enum presTentType
         ContabilidadDeNegocio
         credisoftPro
@@ -442,6 +730,7 @@ Namespace Global.coreTypes
         Presterativa
         Prestren
         ProidR
+        Puntual
         talteNo
     End Enum
 
@@ -452,6 +741,8 @@ Namespace Global.coreTypes
     Public Enum reportesDeCobros
         general
         PorSucursal
+        sinReporte
+        Todos
     End Enum
 
     Public Enum spCuotasRow
@@ -467,22 +758,54 @@ Namespace Global.coreTypes
         Estandar
     End Enum
 
+    Public Enum templateFiles
+        CarteraConDesglose
+        Estado_de_Préstamos
+        Estado_de_Préstamos_Email
+        Estado_de_Préstamos_Whatsapp
+        rptDesglosedeSaldos
+        rptestadodecuentacliente
+        state1
+        state2
+        state3
+        state4
+    End Enum
+
     Public Enum tipoDeCarteras
+        cartera
         Carteras
     End Enum
 
     Public Enum tipoDeCostosDeTramites
         AlCapital
+        Estimado_Desembolso
+        USarCargo_Desembolso
+    End Enum
+
+    Public Enum tipoDeCuotas
+        PagoACostosIDs
+        PagoACuota
+        PagoADeducidosIDs
+        PagoAMora
     End Enum
 
     Public Enum tipoDeDocumento
         Advertencia
+        AdvertenciaLegal
         Alerta
         AlertaNotificacion
+        ConsentimientoPDF
+        Contrato
         DacionEnPagoNotarial
+        Demanda
+        descripcionMoratoria
+        EmbargoEjecutivo
         fijacionDeEdicto
         fuerzaPublica
+        Intimación
+        NotificacionDeCobro
         NotificaciónDeEpoca
+        OposiciónATransferencia
         subasta
     End Enum
 
@@ -505,12 +828,34 @@ Namespace Global.coreTypes
         tipoDeSeguro
     End Enum
 
+    Public Enum tipoDeInformes
+        ente
+        InformeDiarioDeCobros
+        Nomina
+    End Enum
+
     Public Enum tipoDeItinerario
+        Completo
         Impuestos
+        Simple
+    End Enum
+
+    Public Enum tipoDePerfil
+        Cliente
+        Garante
+        Prestamo
+        Producto
+        Solicitud
     End Enum
 
     Public Enum tipoDePrestamo
         Ninguno
+    End Enum
+
+    Public Enum tipoDeRestructuracion
+        Refinanciación
+        Refinanciamiento
+        Revolver
     End Enum
 
     Public Enum tipoDeSeguimientos
@@ -520,6 +865,12 @@ Namespace Global.coreTypes
         Prestamo
         PrestamoAprobado
         seguimiento
+    End Enum
+
+    Public Enum tipoTelefonico
+        Casa
+        Celular
+        Trabajo
     End Enum
 
     Public Enum version

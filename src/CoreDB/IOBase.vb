@@ -1,0 +1,6 @@
+Namespace Global.CoreDB
+    Public Module IOBase
+        Public Property templateDir As Object
+    End Module
+
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Global.coreTypes
+    Public Class Garantia
+        Public Enum Estado
+            Disponible
+        End Enum
+    End Class
+
+End Namespace

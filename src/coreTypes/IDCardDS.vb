@@ -1,0 +1,9 @@
+Namespace Global.coreTypes
+    Public Class IDCardDS
+        Inherits System.Data.DataSet
+        Public Enum idCardStates
+            Principal
+        End Enum
+    End Class
+
+End Namespace

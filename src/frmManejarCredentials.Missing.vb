@@ -1,3 +1,0 @@
-Partial Public Class frmManejarCredentials
-    Public Property debugg As Object
-End Class
