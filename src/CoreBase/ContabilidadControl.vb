@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class ContabilidadControl
+    Partial Public Class ContabilidadControl
         Inherits System.Windows.Forms.UserControl
         Public Property curEmpleadoID As Object
         Public Property oLoans As Object

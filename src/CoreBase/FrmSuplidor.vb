@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class FrmSuplidor
+    Partial Public Class FrmSuplidor
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class InicioControl
+    Partial Public Class InicioControl
         Inherits System.Windows.Forms.UserControl
         Public Property bntGestionarPrestamo As Object
         Friend WithEvents btnAdministrarMoras As New Button

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class ParametrosParaInformesDeCobros
+    Partial Public Class ParametrosParaInformesDeCobros
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

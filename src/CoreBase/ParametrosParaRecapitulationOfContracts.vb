@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class ParametrosParaRecapitulationOfContracts
+    Partial Public Class ParametrosParaRecapitulationOfContracts
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class clientesControl
+    Partial Public Class clientesControl
         Inherits System.Windows.Forms.UserControl
         Friend WithEvents cbxCarteraPredeterminada As New ComboBox
         Public Property clienteCargado As Object

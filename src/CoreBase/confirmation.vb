@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class confirmation
+    Partial Public Class confirmation
         Public Property isConfirmed As Object
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class coreCredits
+    Partial Public Class coreCredits
         Inherits System.Windows.Forms.UserControl
         Public Function calculatePorcionesMoratorias(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class cuotasView
+    Partial Public Class cuotasView
         Public Property abonoACosto As Object
         Public Property abonoASeguros As Object
         Public Property abonoMoratorio As Object

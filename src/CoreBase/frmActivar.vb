@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmActivar
+    Partial Public Class frmActivar
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAddAddress
+    Partial Public Class frmAddAddress
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

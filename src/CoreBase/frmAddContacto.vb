@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAddContacto
+    Partial Public Class frmAddContacto
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAddEmail
+    Partial Public Class frmAddEmail
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAddJob
+    Partial Public Class frmAddJob
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAgregarMoras
+    Partial Public Class frmAgregarMoras
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

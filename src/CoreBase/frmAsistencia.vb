@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAsistencia
+    Partial Public Class frmAsistencia
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

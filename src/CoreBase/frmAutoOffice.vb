@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAutoOffice
+    Partial Public Class frmAutoOffice
         Inherits System.Windows.Forms.Form
         Public Event officeNotUpdated()
         Public Event officeUpdated()

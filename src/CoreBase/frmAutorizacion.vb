@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmAutorizacion
+    Partial Public Class frmAutorizacion
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCalendar
+    Partial Public Class frmCalendar
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCoDeudores
+    Partial Public Class frmCoDeudores
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCobros
+    Partial Public Class frmCobros
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

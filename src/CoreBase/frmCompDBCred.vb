@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCompDBCred
+    Partial Public Class frmCompDBCred
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmConfirmDatos
+    Partial Public Class frmConfirmDatos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

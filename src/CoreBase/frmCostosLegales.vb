@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCostosLegales
+    Partial Public Class frmCostosLegales
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

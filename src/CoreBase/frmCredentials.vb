@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmCredentials
+    Partial Public Class frmCredentials
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDacion
+    Partial Public Class frmDacion
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDescInput
+    Partial Public Class frmDescInput
         Inherits System.Windows.Forms.Form
         Friend WithEvents lblDescripcion As New Label
         Friend WithEvents txtInput As New TextBox

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDesgloseDeFacturas
+    Partial Public Class frmDesgloseDeFacturas
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

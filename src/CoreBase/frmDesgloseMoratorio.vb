@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDesgloseMoratorio
+    Partial Public Class frmDesgloseMoratorio
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

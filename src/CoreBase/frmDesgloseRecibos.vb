@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDesgloseRecibos
+    Partial Public Class frmDesgloseRecibos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDiasFeriados
+    Partial Public Class frmDiasFeriados
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmDistContactos
+    Partial Public Class frmDistContactos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

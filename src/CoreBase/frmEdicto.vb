@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEdicto
+    Partial Public Class frmEdicto
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

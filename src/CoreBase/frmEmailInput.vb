@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEmailInput
+    Partial Public Class frmEmailInput
         Inherits System.Windows.Forms.Form
         Friend WithEvents txtEmail As New TextBox
     End Class

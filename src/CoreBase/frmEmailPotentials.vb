@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEmailPotentials
+    Partial Public Class frmEmailPotentials
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEmailRecipient
+    Partial Public Class frmEmailRecipient
         Inherits System.Windows.Forms.Form
         Public Function destroy(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S1")

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEmbargo
+    Partial Public Class frmEmbargo
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

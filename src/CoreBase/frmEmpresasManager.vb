@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEmpresasManager
+    Partial Public Class frmEmpresasManager
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEnableDebug
+    Partial Public Class frmEnableDebug
         Inherits System.Windows.Forms.Form
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEnviarSMS
+    Partial Public Class frmEnviarSMS
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

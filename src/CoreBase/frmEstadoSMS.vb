@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmEstadoSMS
+    Partial Public Class frmEstadoSMS
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmFacturacion
+    Partial Public Class frmFacturacion
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmFuerzaPublica
+    Partial Public Class frmFuerzaPublica
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

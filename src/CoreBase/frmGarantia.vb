@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmGarantia
+    Partial Public Class frmGarantia
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

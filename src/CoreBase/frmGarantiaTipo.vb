@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmGarantiaTipo
+    Partial Public Class frmGarantiaTipo
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmGetRecurso
+    Partial Public Class frmGetRecurso
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

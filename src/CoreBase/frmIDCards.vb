@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmIDCards
+    Partial Public Class frmIDCards
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmIDFormat
+    Partial Public Class frmIDFormat
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmInteresVariable
+    Partial Public Class frmInteresVariable
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

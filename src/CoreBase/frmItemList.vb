@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmItemList
+    Partial Public Class frmItemList
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

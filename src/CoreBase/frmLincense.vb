@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmLincense
+    Partial Public Class frmLincense
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

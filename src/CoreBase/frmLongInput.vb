@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmLongInput
+    Partial Public Class frmLongInput
         Inherits System.Windows.Forms.Form
         Friend WithEvents lblMonto As New Label
         Public Property operacioCancelada As Object

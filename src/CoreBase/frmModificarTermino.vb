@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmModificarTermino
+    Partial Public Class frmModificarTermino
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

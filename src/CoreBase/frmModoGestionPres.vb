@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmModoGestionPres
+    Partial Public Class frmModoGestionPres
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmMonedaCambios
+    Partial Public Class frmMonedaCambios
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmOtrosIngresos
+    Partial Public Class frmOtrosIngresos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

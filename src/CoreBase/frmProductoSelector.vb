@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmProductoSelector
+    Partial Public Class frmProductoSelector
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmReferencias
+    Partial Public Class frmReferencias
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

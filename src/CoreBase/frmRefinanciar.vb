@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmRefinanciar
+    Partial Public Class frmRefinanciar
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

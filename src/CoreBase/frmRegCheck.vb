@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmRegCheck
+    Partial Public Class frmRegCheck
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSaldos
+    Partial Public Class frmSaldos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSeguro
+    Partial Public Class frmSeguro
         Inherits System.Windows.Forms.Form
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSize
+    Partial Public Class frmSize
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSolicitud
+    Partial Public Class frmSolicitud
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSoporteInfo
+    Partial Public Class frmSoporteInfo
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmSubasta
+    Partial Public Class frmSubasta
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

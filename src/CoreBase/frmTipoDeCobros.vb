@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmTipoDeCobros
+    Partial Public Class frmTipoDeCobros
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

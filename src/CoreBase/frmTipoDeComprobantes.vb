@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmTipoDeComprobantes
+    Partial Public Class frmTipoDeComprobantes
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmTipoDeCostos
+    Partial Public Class frmTipoDeCostos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmTipoDePrestamos
+    Partial Public Class frmTipoDePrestamos
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmTipoDeUnidades
+    Partial Public Class frmTipoDeUnidades
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmWebPage
+    Partial Public Class frmWebPage
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class frmWebSolicitudes
+    Partial Public Class frmWebSolicitudes
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

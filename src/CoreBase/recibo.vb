@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class recibo
+    Partial Public Class recibo
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

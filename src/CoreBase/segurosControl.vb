@@ -1,5 +1,5 @@
 Namespace Global.CoreBase
-    Public Class segurosControl
+    Partial Public Class segurosControl
         Inherits System.Windows.Forms.UserControl
         Public Property oLoansSeguros As Object
         Public Property oPTent As Object

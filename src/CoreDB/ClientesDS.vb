@@ -1,7 +1,7 @@
 Namespace Global.CoreDB
-    Public Class ClientesDS
+    Partial Public Class ClientesDS
         Inherits System.Data.DataSet
-        Public Class spClientesRow
+        Partial Public Class spClientesRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)

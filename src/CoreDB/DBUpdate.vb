@@ -1,5 +1,5 @@
 Namespace Global.CoreDB
-    Public Class DBUpdate
+    Partial Public Class DBUpdate
         Public Function copyAdapters(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S2")
         End Function

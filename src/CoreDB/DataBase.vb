@@ -1,10 +1,5 @@
 Namespace Global.CoreDB
-    Public Class DataBase
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("S2")
-        End Sub
+    Partial Public Class DataBase
         Public Function activationAPI(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S1")
         End Function

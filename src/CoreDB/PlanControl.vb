@@ -1,5 +1,5 @@
 Namespace Global.CoreDB
-    Public Class PlanControl
+    Partial Public Class PlanControl
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,7 +1,7 @@
 Namespace Global.CoreDB
-    Public Class PresTentDS
+    Partial Public Class PresTentDS
         Inherits System.Data.DataSet
-        Public Class spDebugRow
+        Partial Public Class spDebugRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)

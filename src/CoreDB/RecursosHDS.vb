@@ -1,16 +1,16 @@
 Namespace Global.CoreDB
-    Public Class RecursosHDS
+    Partial Public Class RecursosHDS
         Inherits System.Data.DataSet
-        Public Class spApoderadosRow
+        Partial Public Class spApoderadosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
             End Sub
         End Class
-        Public Class spEmpleadosDataTable
+        Partial Public Class spEmpleadosDataTable
             Inherits System.Data.TypedTableBase(Of spEmpleadosRow)
         End Class
-        Public Class spEmpleadosRow
+        Partial Public Class spEmpleadosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)

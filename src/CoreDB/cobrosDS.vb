@@ -1,19 +1,19 @@
 Namespace Global.CoreDB
-    Public Class cobrosDS
+    Partial Public Class cobrosDS
         Inherits System.Data.DataSet
-        Public Class spAbonosDataTable
+        Partial Public Class spAbonosDataTable
             Inherits System.Data.TypedTableBase(Of spAbonosRow)
         End Class
-        Public Class spAbonosRow
+        Partial Public Class spAbonosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
             End Sub
         End Class
-        Public Class spRecibosDataTable
+        Partial Public Class spRecibosDataTable
             Inherits System.Data.TypedTableBase(Of spRecibosRow)
         End Class
-        Public Class spRecibosRow
+        Partial Public Class spRecibosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)

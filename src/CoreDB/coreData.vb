@@ -1,5 +1,5 @@
 Namespace Global.CoreDB
-    Public Class coreData
+    Partial Public Class coreData
         Public Property spClientesTA As Object
     End Class
 

@@ -1,30 +1,30 @@
 Namespace Global.CoreDB
-    Public Class prestamosDS
+    Partial Public Class prestamosDS
         Inherits System.Data.DataSet
-        Public Class spGarantiasDataTable
+        Partial Public Class spGarantiasDataTable
             Inherits System.Data.TypedTableBase(Of spGarantiasRow)
             Public Property FindByGarantiaID As Object
         End Class
-        Public Class spGarantiasRow
+        Partial Public Class spGarantiasRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
             End Sub
         End Class
-        Public Class spGruposRow
+        Partial Public Class spGruposRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
             End Sub
             Public Property Grupo As Object
         End Class
-        Public Class spPagosViewDataTable
+        Partial Public Class spPagosViewDataTable
             Inherits System.Data.TypedTableBase(Of spPagosViewRow)
             Public Function Item(ParamArray args() As Object) As Object
                 Throw New NotImplementedException("S1")
             End Function
         End Class
-        Public Class spPagosViewRow
+        Partial Public Class spPagosViewRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
@@ -45,7 +45,7 @@ Namespace Global.CoreDB
             Public Property Tipo As Object
             Public Property TipoDeCuota As Object
         End Class
-        Public Class spPrestamosDataTable
+        Partial Public Class spPrestamosDataTable
             Inherits System.Data.TypedTableBase(Of spPrestamosRow)
             Public Function AddspPrestamosRow(ParamArray args() As Object) As Object
                 Throw New NotImplementedException("S1")
@@ -57,7 +57,7 @@ Namespace Global.CoreDB
                 Throw New NotImplementedException("S1")
             End Function
         End Class
-        Public Class spPrestamosRow
+        Partial Public Class spPrestamosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
@@ -132,7 +132,7 @@ Namespace Global.CoreDB
             Public Property TipoDePrestamo As Object
             Public Property ultimoPago As Object
         End Class
-        Public Class spSolicitudesRow
+        Partial Public Class spSolicitudesRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)
@@ -148,10 +148,10 @@ Namespace Global.CoreDB
             Public Property SometidoPorEmpleadoID As Object
             Public Property TipoDePrestamo As Object
         End Class
-        Public Class spTiposDePrestamosDataTable
+        Partial Public Class spTiposDePrestamosDataTable
             Inherits System.Data.TypedTableBase(Of spTiposDePrestamosRow)
         End Class
-        Public Class spTiposDePrestamosRow
+        Partial Public Class spTiposDePrestamosRow
             Inherits System.Data.DataRow
             Friend Sub New(rb As System.Data.DataRowBuilder)
                 MyBase.New(rb)

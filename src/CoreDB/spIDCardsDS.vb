@@ -1,5 +1,5 @@
 Namespace Global.CoreDB
-    Public Class spIDCardsDS
+    Partial Public Class spIDCardsDS
         Inherits System.Data.DataSet
         Public Enum TiposClientes
             Consumidor

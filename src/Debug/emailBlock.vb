@@ -1,5 +1,5 @@
 Namespace Global.Debug
-    Public Class emailBlock
+    Partial Public Class emailBlock
         Public Property body As Object
         Public Property displaymessage As Object
         Public Property empresa As Object

@@ -1,5 +1,5 @@
 Namespace Global.Debug
-    Public Class frmACerca
+    Partial Public Class frmACerca
         Inherits System.Windows.Forms.Form
         Friend WithEvents lblDBName As New Label
         Public Property logoPictureBox As Object

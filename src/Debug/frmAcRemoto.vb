@@ -1,5 +1,5 @@
 Namespace Global.Debug
-    Public Class frmAcRemoto
+    Partial Public Class frmAcRemoto
         Inherits System.Windows.Forms.Form
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.DocPortes
-    Public Class Seguimientos
+    Partial Public Class Seguimientos
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.Documentos
-    Public Class frmDocuments
+    Partial Public Class frmDocuments
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.PresTion
-    Public Class frmPresTion
+    Partial Public Class frmPresTion
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

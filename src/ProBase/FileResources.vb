@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class FileResources
+    Partial Public Class FileResources
         Public Shared Property Clientes As Byte()
         Public Shared Property Costos As Byte()
         Public Shared Property Cuotas As Byte()

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class Notificaciones
+    Partial Public Class Notificaciones
         Public Function anularNotificacion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S1")
         End Function

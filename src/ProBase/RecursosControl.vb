@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class RecursosControl
+    Partial Public Class RecursosControl
         Inherits System.Windows.Forms.UserControl
         Public Property AutorizacionesToolStripMenuItem As Object
         Public Property CargoToolStripMenuItem As Object

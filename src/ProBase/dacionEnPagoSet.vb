@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class dacionEnPagoSet
+    Partial Public Class dacionEnPagoSet
     End Class
 
 End Namespace

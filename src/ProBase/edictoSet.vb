@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class edictoSet
+    Partial Public Class edictoSet
     End Class
 
 End Namespace

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class embargoSet
+    Partial Public Class embargoSet
     End Class
 
 End Namespace

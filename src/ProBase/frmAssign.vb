@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmAssign
+    Partial Public Class frmAssign
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmCambioCredentials
+    Partial Public Class frmCambioCredentials
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

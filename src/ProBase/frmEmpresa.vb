@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmEmpresa
+    Partial Public Class frmEmpresa
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

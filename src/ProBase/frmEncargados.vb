@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmEncargados
+    Partial Public Class frmEncargados
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

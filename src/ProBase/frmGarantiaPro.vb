@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmGarantiaPro
+    Partial Public Class frmGarantiaPro
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

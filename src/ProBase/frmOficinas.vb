@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmOficinas
+    Partial Public Class frmOficinas
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmSolicitudes
+    Partial Public Class frmSolicitudes
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class frmSwitchLogin
+    Partial Public Class frmSwitchLogin
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class fuerzaPublicaSet
+    Partial Public Class fuerzaPublicaSet
     End Class
 
 End Namespace

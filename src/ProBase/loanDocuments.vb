@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class loanDocuments
+    Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.ProBase
-    Public Class subastaSet
+    Partial Public Class subastaSet
     End Class
 
 End Namespace

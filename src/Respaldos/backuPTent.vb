@@ -1,5 +1,5 @@
 Namespace Global.Respaldos
-    Public Class backuPTent
+    Partial Public Class backuPTent
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.Respaldos
-    Public Class frmRestore
+    Partial Public Class frmRestore
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub

@@ -1,5 +1,5 @@
 Namespace Global.coreTech
-    Public Class Empleado
+    Partial Public Class Empleado
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.coreTech
-    Public Class Sucursal
+    Partial Public Class Sucursal
         Public Property SucursalID As Object
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.coreTech
-    Public Class TipoDePrestamos
+    Partial Public Class TipoDePrestamos
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.coreTypes
-    Public Class Garantia
+    Partial Public Class Garantia
         Public Enum Estado
             Disponible
         End Enum

@@ -1,5 +1,5 @@
 Namespace Global.coreTypes
-    Public Class IDCardDS
+    Partial Public Class IDCardDS
         Inherits System.Data.DataSet
         Public Enum idCardStates
             Principal

@@ -1,5 +1,5 @@
 Namespace Global.coreTypes
-    Public Class credentias
+    Partial Public Class credentias
         Public Property clave As Object
         Public Property EmpleadoID As Object
         Public Property mRecursoRol As Object

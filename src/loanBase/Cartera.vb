@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class Cartera
+    Partial Public Class Cartera
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

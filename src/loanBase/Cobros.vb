@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class Cobros
+    Partial Public Class Cobros
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class Saldos
+    Partial Public Class Saldos
         Inherits System.Data.DataSet
     End Class
 

@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class carteraBox
+    Partial Public Class carteraBox
     End Class
 
 End Namespace

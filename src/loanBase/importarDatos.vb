@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class importarDatos
+    Partial Public Class importarDatos
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)

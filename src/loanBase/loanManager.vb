@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class loanManager
+    Partial Public Class loanManager
         Public Function calcularSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function

@@ -1,5 +1,5 @@
 Namespace Global.loanBase
-    Public Class unContrato
+    Partial Public Class unContrato
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)
