@@ -4,9 +4,11 @@ Partial Public Class frmPresTent
         Throw New NotImplementedException("M1")
     End Sub
     Public Property closefinconTray As Object
-    Public Property extractID As Object
+    Public Function extractID(ParamArray args() As Object) As Object
+        Throw New NotImplementedException("L14")
+    End Function
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("S1")
+        Throw New NotImplementedException("A9")
     End Function
     Public Sub ImplementarAutorizaciones()
         Throw New NotImplementedException("S14")

@@ -7,7 +7,7 @@ Namespace Global.CoreBase
         End Sub
         Public Property Owner As Object
         Public Function ShowDialog(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
     End Class
 

@@ -6,14 +6,14 @@ Namespace Global.CoreBase
         Public Property clienteToolStrip As Object
         Public Property curClienteRow As Object
         Public Function descargarCliente(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C1")
         End Function
         Public Property enableClienteDelete As Object
         Public Function loadIDBoxes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C1")
         End Function
         Public Function nuevoCliente(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C1")
         End Function
         Public Property oLoans As Object
         Public Property PTent As Object

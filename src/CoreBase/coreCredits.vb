@@ -10,18 +10,20 @@ Namespace Global.CoreBase
         Public Event completedTermsCalculation()
         Public Property curContract As Object
         Public Function daysinMonth(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L15")
         End Function
         Public Property fechaInicial As Object
         Public Property formaDePagos As Object
         Public Function increaseQuincena(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L15")
         End Function
         Public Event Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Public Function marcarFormasDePagos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L17")
         End Function
-        Public Property oCoreCredit As Object
+        Public Function oCoreCredit(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L27")
+        End Function
         Public Property oIncurrimientos As Object
         Public Property oLoans As Object
         Public Function recalcularLosPagos(ParamArray args() As Object) As Object
@@ -29,7 +31,7 @@ Namespace Global.CoreBase
         End Function
         Public Property redondearMesesA30Dias As Object
         Public Function startDate(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L15")
         End Function
         Public Function updatePrestamoIDDisplay(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L19")

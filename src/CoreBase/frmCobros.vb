@@ -8,7 +8,7 @@ Namespace Global.CoreBase
         End Sub
         Public Property confirmarCobros As Object
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Public Property enableDescuentos As Object
         Friend WithEvents lnkReciboTipo As New LinkLabel

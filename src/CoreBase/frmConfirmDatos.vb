@@ -4,7 +4,7 @@ Namespace Global.CoreBase
         Public Sub New()
         End Sub
         Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("M1")
         End Sub
         Friend WithEvents chkConfirmarSiempre As New CheckBox
         Public Property itemListView As Object

@@ -2,7 +2,7 @@ Namespace Global.CoreBase
     Partial Public Class frmEmailRecipient
         Inherits System.Windows.Forms.Form
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Public Property operacionCancelada As Object
         Friend WithEvents txtEmail As New TextBox

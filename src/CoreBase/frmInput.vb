@@ -2,7 +2,7 @@ Namespace Global.CoreBase
     Partial Public Class frmInput
         Inherits System.Windows.Forms.Form
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Friend WithEvents lblMonto As New Label
         Public Property operacioCancelada As Object

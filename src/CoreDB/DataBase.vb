@@ -1,30 +1,34 @@
 Namespace Global.CoreDB
     Partial Public Class DataBase
         Public Function activationAPI(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A3")
         End Function
         Public Function activationExtensionCapacidad(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("M6")
         End Function
         Public Function activationSoporteEquipos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A3")
         End Function
         Public Function activationSoporteWebAPI(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("M6")
         End Function
         Public Function addCuotaAlterada(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("B7")
         End Function
         Public Function authenticatable(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A3")
         End Function
-        Public Property authenticateMember As Object
+        Public Function authenticateMember(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S3")
+        End Function
         Public Function cargarConfiguracion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S9")
         End Function
-        Public Property confirmarCredenciales As Object
+        Public Function confirmarCredenciales(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S14")
+        End Function
         Public Function confirmarEmpresa(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R1")
         End Function
         Public Property coreDataCopy As Object
         Public Function crearEmpresa(ParamArray args() As Object) As Object
@@ -35,7 +39,9 @@ Namespace Global.CoreDB
         Public Property curPresTentConection As Object
         Public Property dbConnect As Object
         Public Property downloadParametro As Object
-        Public Property envolver As Object
+        Public Function envolver(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("A1")
+        End Function
         Public Function exportarConfiguracion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S9")
         End Function
@@ -58,16 +64,16 @@ Namespace Global.CoreDB
             Throw New NotImplementedException("A9")
         End Function
         Public Function proActivationRespaldos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A7")
         End Function
         Public Function proActivationSoporte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("M6")
         End Function
         Public Function processIndex(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L12")
         End Function
         Public Function reconnectRemoteServer(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A5")
         End Function
         Public Function recuperarClave(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S11")
@@ -75,9 +81,13 @@ Namespace Global.CoreDB
         Public Function recuperarCredenciales(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S11")
         End Function
-        Public Property registrarEmpresa As Object
+        Public Function registrarEmpresa(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("A4")
+        End Function
         Public Event regMessage(msg As String, acreditada As Boolean)
-        Public Property retrieveDataBase As Object
+        Public Function retrieveDataBase(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("Y7")
+        End Function
         Public Property retrieveInstalacionID As Object
         Public Property retrievePresTentConString As Object
         Public Property spAbonosTA As Object

@@ -3,7 +3,9 @@ Namespace Global.CoreDB
         Inherits System.Data.DataSet
         Partial Public Class spGarantiasDataTable
             Inherits System.Data.TypedTableBase(Of spGarantiasRow)
-            Public Property FindByGarantiaID As Object
+            Public Function FindByGarantiaID(ParamArray args() As Object) As Object
+                Throw New NotImplementedException("L15")
+            End Function
         End Class
         Partial Public Class spGarantiasRow
             Inherits System.Data.DataRow
@@ -21,7 +23,7 @@ Namespace Global.CoreDB
         Partial Public Class spPagosViewDataTable
             Inherits System.Data.TypedTableBase(Of spPagosViewRow)
             Public Function Item(ParamArray args() As Object) As Object
-                Throw New NotImplementedException("S1")
+                Throw New NotImplementedException("P1")
             End Function
         End Class
         Partial Public Class spPagosViewRow
@@ -48,13 +50,15 @@ Namespace Global.CoreDB
         Partial Public Class spPrestamosDataTable
             Inherits System.Data.TypedTableBase(Of spPrestamosRow)
             Public Function AddspPrestamosRow(ParamArray args() As Object) As Object
-                Throw New NotImplementedException("S1")
+                Throw New NotImplementedException("L26")
             End Function
             Public Property FindByPrestamoID As Object
-            Public Property Item As Object
+            Public Function Item(ParamArray args() As Object) As Object
+                Throw New NotImplementedException("P1")
+            End Function
             Public Property NewspPrestamosRow As Object
             Public Function RemovespPrestamosRow(ParamArray args() As Object) As Object
-                Throw New NotImplementedException("S1")
+                Throw New NotImplementedException("L26")
             End Function
         End Class
         Partial Public Class spPrestamosRow

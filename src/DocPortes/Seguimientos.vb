@@ -8,10 +8,10 @@ Namespace Global.DocPortes
         Public Event actualizarEstatus(ByVal valor As Integer, ByVal mensaje As String)
         Public Property curPrestamoTable As Object
         Public Function procesarSeguimientos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("W8")
         End Function
         Public Sub procesarSeguimientosSeleccion()
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("W8")
         End Sub
         Public Sub procesarSeguimientosWhatsApp()
             Throw New NotImplementedException("W9")

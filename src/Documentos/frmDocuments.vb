@@ -7,7 +7,7 @@ Namespace Global.Documentos
             Throw New NotImplementedException("R20")
         End Sub
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
     End Class
 

@@ -7,7 +7,7 @@ Namespace Global.PresTion
             Throw New NotImplementedException("M7")
         End Sub
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Public Event sendMessage(ByVal msg As String)
     End Class

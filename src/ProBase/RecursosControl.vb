@@ -6,7 +6,7 @@ Namespace Global.ProBase
         Public Property EncargadoToolStripMenuItem As Object
         Public Property EstadoToolStripMenuItem As Object
         Public Function nuevoRecurso(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H6")
         End Function
         Public Property OficinaToolStripMenuItem As Object
         Public Property oLoans As Object

@@ -7,7 +7,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("S16")
         End Sub
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Friend WithEvents lblCurUser As New Label
         Friend WithEvents lblNombre As New Label

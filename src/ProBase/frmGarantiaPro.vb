@@ -8,7 +8,7 @@ Namespace Global.ProBase
         End Sub
         Public Property curGarantiasTable As Object
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
     End Class
 

@@ -7,7 +7,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L12")
         End Sub
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Public Property succesfulSelection As Object
     End Class

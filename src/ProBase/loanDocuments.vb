@@ -7,7 +7,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("M1")
         End Sub
         Public Function actualizarCuota(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L9")
         End Function
         Public Function actualizarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L26")
@@ -18,12 +18,18 @@ Namespace Global.ProBase
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
         End Function
-        Public Property anularMora As Object
-        Public Property buscarCliente As Object
+        Public Function anularMora(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("P8")
+        End Function
+        Public Function buscarCliente(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L3")
+        End Function
         Public Function calcularInteres(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L32")
         End Function
-        Public Property calcularSaldo As Object
+        Public Function calcularSaldo(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L9")
+        End Function
         Public Function cambiarWebPage(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W2")
         End Function
@@ -31,7 +37,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L36")
         End Function
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L36")
         End Function
         Public Function cargarTransaccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
@@ -43,7 +49,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L8")
         End Function
         Public Function confirmarEmbargo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L35")
         End Function
         Public Property coreDataCopy As Object
         Public Function costosLegales(ParamArray args() As Object) As Object
@@ -71,40 +77,44 @@ Namespace Global.ProBase
         Public Function descargarDigitalCopia(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing) As Object
             Throw New NotImplementedException("L36")
         End Function
-        Public Property descontarMoras As Object
-        Public Property descuentosEnMoras As Object
+        Public Function descontarMoras(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("P10")
+        End Function
+        Public Function descuentosEnMoras(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("P10")
+        End Function
         Public Function DesgloseDeCambioDeMonedaEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R9")
         End Function
         Public Function DesgloseDeCambioDeMonedaGeneral(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R9")
         End Function
         Public Function DesgloseDeCambioDeMonedaSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R9")
         End Function
         Public Function DesgloseDeCobros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosAnulados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosenPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosExcel(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosPorCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R5")
         End Function
         Public Function DesgloseDeCobrosporEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosporEmpleadoPorPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCobrosPorPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function DesgloseDeCostos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R11")
@@ -113,37 +123,37 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosActivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosActivosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosActivosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosGestionados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosSaldados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosSaldadosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosSaldadosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDePrestamosSucursalTodos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseDeTodosPrestamosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function DesgloseEnExcel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R5")
@@ -153,7 +163,7 @@ Namespace Global.ProBase
         End Function
         Public Property downloadParametro As Object
         Public Sub DownloadProgress()
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A11")
         End Sub
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
@@ -174,9 +184,13 @@ Namespace Global.ProBase
         Public Function enviarImageEnWhatsApp(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
         End Function
-        Public Property esRefinanciable As Object
+        Public Function esRefinanciable(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L5")
+        End Function
         Public Property estaAutorizado As Object
-        Public Property excluirDiasFestivos As Object
+        Public Function excluirDiasFestivos(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L28")
+        End Function
         Public Property filePath As Object
         Public Function formularioDeSolicitud(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C9")
@@ -185,7 +199,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L31")
         End Function
         Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("W10")
         End Function
         Public Function indiceDeEficienciaReport(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R13")
@@ -209,7 +223,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R1")
         End Function
         Public Function IngresosCobradosporEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R1")
         End Function
         Public Function IngresosGanados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R1")
@@ -232,7 +246,9 @@ Namespace Global.ProBase
         Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
         Public Property oSaldos As Object
-        Public Property ponerEnColeccion As Object
+        Public Function ponerEnColeccion(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L31")
+        End Function
         Public Function prepareEmail(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W3")
         End Function
@@ -246,7 +262,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L5")
         End Function
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L10")
         End Function
         Public Function procesarDesgloseSaldosEnPrestamos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R17")
@@ -275,22 +291,26 @@ Namespace Global.ProBase
         Public Function RectificarPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
-        Public Property refecharCuotas As Object
-        Public Property refilter As Object
+        Public Function refecharCuotas(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L28")
+        End Function
+        Public Function refilter(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L2")
+        End Function
         Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L10")
         End Function
         Public Function relacionDePerfiles(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R7")
         End Function
         Public Function relacionDePerfilesGarantias(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H10")
         End Function
         Public Function relacionDePerfilesyCapital(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A5")
         End Function
         Public Function releaseIndexID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L15")
         End Function
         Public Function renderFill(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L2")
@@ -302,22 +322,22 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R10")
         End Function
         Public Function reporteDesgloseAcumulados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R6")
         End Function
         Public Function reporteDesgloseBalancesAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("L23")
         End Function
         Public Function reporteDesgloseGarantiasCorrientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R7")
         End Function
         Public Function reporteDesgloseIngresosAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R4")
         End Function
         Public Function reporteDesglosePrestamosAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R3")
         End Function
         Public Function ReporteDesgloseProyectado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R6")
         End Function
         Public Function reporteDesgloseSaldosCorrientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R6")
@@ -332,28 +352,28 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R10")
         End Function
         Public Function ReporteFiscalSAR(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R8")
         End Function
         Public Function ReporteFiscalTrimestral(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R8")
         End Function
         Public Function reporteQPLayoutSistemaNominas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R8")
         End Function
         Public Function reporteRelacionValoresDeCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R7")
         End Function
         Public Function ReporteSaldosCorrientesHasta(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R6")
         End Function
         Public Function ReportesContabilidadImpresionDeCatalogoDeCuentas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R10")
         End Function
         Public Function ReportesContabilidadImpresionDeEntradas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R10")
         End Function
         Public Function ReportesDeEntradasScript(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("R10")
         End Function
         Public Function reporteTrimestralPR(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R8")
@@ -361,34 +381,62 @@ Namespace Global.ProBase
         Public Function resumenDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Property retrieveCliente As Object
-        Public Property retrieveDireccionPais As Object
-        Public Property retrieveEmpeladosPorSucursal As Object
-        Public Property retrieveEmpleado As Object
+        Public Function retrieveCliente(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C1")
+        End Function
+        Public Function retrieveDireccionPais(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function retrieveEmpeladosPorSucursal(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L14")
+        End Function
+        Public Function retrieveEmpleado(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("S16")
+        End Function
         Public Property retrieveEmpleadoRow As Object
-        Public Property retrieveEmpleados As Object
-        Public Property retrieveEncargados As Object
+        Public Function retrieveEmpleados(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L14")
+        End Function
+        Public Function retrieveEncargados(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L1")
+        End Function
         Public Property retrieveIDFormats As Object
-        Public Property retrieveOficinas As Object
+        Public Function retrieveOficinas(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L11")
+        End Function
         Public Property retrievePrestamoRow As Object
-        Public Property retrieveSucursales As Object
-        Public Property retrieveSucursalTeam As Object
-        Public Property retrieveteam As Object
-        Public Property retrieveTel As Object
-        Public Property retrieveWhatsAPPphoneNumber As Object
+        Public Function retrieveSucursales(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L1")
+        End Function
+        Public Function retrieveSucursalTeam(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L4")
+        End Function
+        Public Function retrieveteam(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L1")
+        End Function
+        Public Function retrieveTel(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L9")
+        End Function
+        Public Function retrieveWhatsAPPphoneNumber(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("W10")
+        End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
         End Function
-        Public Property saldarPrestamoEstado As Object
-        Public Property saltarFecha As Object
+        Public Function saldarPrestamoEstado(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L31")
+        End Function
+        Public Function saltarFecha(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L28")
+        End Function
         Public Function saveInMemory(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A1")
         End Function
         Public Function selectDoc(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L33")
         End Function
         Public Function servNitorConnect(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A9")
         End Function
         Public Property spAbonosRow As Object
         Public Property spAbonosTA As Object
@@ -396,7 +444,9 @@ Namespace Global.ProBase
         Public Property spApoderadoRow As Object
         Public Property spApoderadosTA As Object
         Public Property spApoderadosTable As Object
-        Public Property spClienteIDCount As Object
+        Public Function spClienteIDCount(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C2")
+        End Function
         Public Property spClientesTA As Object
         Public Property spCostosLegalesRow As Object
         Public Property spCostosLegalesTA As Object
@@ -455,7 +505,7 @@ Namespace Global.ProBase
         Public Property spTiposDePrestamosTA As Object
         Public Property spTiposDePrestamosTable As Object
         Public Function startProgressWindows(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("A11")
         End Function
         Public Event updatePrestamosItem(PrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable)
         Public Function visitarPagina(ParamArray args() As Object) As Object

@@ -6,7 +6,7 @@ Namespace Global.Respaldos
             Throw New NotImplementedException("B1")
         End Sub
         Public Sub backupDatabase()
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("B1")
         End Sub
         Public Event statusMessage(msg As String)
     End Class

@@ -7,7 +7,7 @@ Namespace Global.Respaldos
             Throw New NotImplementedException("S7")
         End Sub
         Public Sub restoreBackup()
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("B3")
         End Sub
     End Class
 

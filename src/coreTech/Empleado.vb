@@ -7,7 +7,7 @@ Namespace Global.coreTech
         End Sub
         Public Property cargo As Object
         Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("C6")
         End Function
         Public Property EmpleadoID As Object
         Public Property empleadoRow As Object

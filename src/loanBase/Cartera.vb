@@ -6,21 +6,23 @@ Namespace Global.loanBase
             Throw New NotImplementedException("L1")
         End Sub
         Public Function addToCartera(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H11")
         End Function
         Public Function crearCartera(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H11")
         End Function
         Public Function removeCartera(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H11")
         End Function
         Public Function removeFromCartera(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H11")
         End Function
         Public Function removeFromCarteras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("H11")
         End Function
-        Public Property retrieveCarteras As Object
+        Public Function retrieveCarteras(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L1")
+        End Function
     End Class
 
 End Namespace

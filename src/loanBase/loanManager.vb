@@ -7,13 +7,15 @@ Namespace Global.loanBase
             Throw New NotImplementedException("S2")
         End Function
         Public Function coreDataCopy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S1")
+            Throw New NotImplementedException("M1")
         End Function
         Public Property currentDate As Object
         Public Property dbConnect As Object
         Public Property oConfig As Object
         Public Property oSaldos As Object
-        Public Property proximoFechaCobrable As Object
+        Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L15")
+        End Function
         Public Function restablecerPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P11")
         End Function

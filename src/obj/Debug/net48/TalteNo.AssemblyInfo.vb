@@ -15,7 +15,7 @@ Imports System.Reflection
 <Assembly: System.Reflection.AssemblyCompanyAttribute("TalteNo"),  _
  Assembly: System.Reflection.AssemblyConfigurationAttribute("Debug"),  _
  Assembly: System.Reflection.AssemblyFileVersionAttribute("1.0.0.0"),  _
- Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0+338c825f2adcfc76236acb19700821bfe5b16010"),  _
+ Assembly: System.Reflection.AssemblyInformationalVersionAttribute("1.0.0"),  _
  Assembly: System.Reflection.AssemblyProductAttribute("TalteNo"),  _
  Assembly: System.Reflection.AssemblyTitleAttribute("TalteNo"),  _
  Assembly: System.Reflection.AssemblyVersionAttribute("1.0.0.0")> 
