@@ -21,7 +21,6 @@ Namespace Global.CoreBase
         Friend WithEvents btnSeguros As New Button
         Friend WithEvents btnTipoDeCargos As New Button
         Friend WithEvents btnTiposDeCobros As New Button
-        Public Event GotFocus(sender As Object, e As EventArgs)
         Friend WithEvents lblAdministrarMoras As New Label
         Friend WithEvents lblCompraMonedas As New Label
         Friend WithEvents lblCuentasAportes As New Label
@@ -41,8 +40,6 @@ Namespace Global.CoreBase
         Friend WithEvents lblTipoDeCargos As New Label
         Friend WithEvents lblTiposDeCobros As New Label
         Friend WithEvents lnkGestionarPrestamo As New LinkLabel
-        Public Event Load(sender As Object, e As EventArgs)
-        Public Event LostFocus(sender As Object, e As EventArgs)
         Public Property oConfig As Object
         Public Property oLoans As Object
         Public Property pTent As Object

@@ -17,7 +17,6 @@ Namespace Global.CoreBase
         Public Function increaseQuincena(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function
-        Public Event Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Public Function marcarFormasDePagos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L17")
         End Function

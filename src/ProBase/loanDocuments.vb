@@ -447,7 +447,6 @@ Namespace Global.ProBase
         Public Function spClienteIDCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C2")
         End Function
-        Public Property spClientesTA As Object
         Public Property spCostosLegalesRow As Object
         Public Property spCostosLegalesTA As Object
         Public Property spCostosLegalesTable As Object
