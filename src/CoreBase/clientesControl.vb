@@ -4,7 +4,7 @@ Namespace Global.CoreBase
         Friend WithEvents cbxCarteraPredeterminada As New ComboBox
         Public Property clienteCargado As Object
         Public Property clienteToolStrip As Object
-        Public Property curClienteRow As Object
+        Public Property curClienteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Function descargarCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
         End Function

@@ -7,7 +7,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("L31")
         End Sub
         Public Property estaElRecursoElegido As Object
-        Public Property oRecursoRow As Object
+        Public Property oRecursoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
     End Class
 
 End Namespace

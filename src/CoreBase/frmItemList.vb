@@ -6,9 +6,9 @@ Namespace Global.CoreBase
         Public Sub New(ParamArray args() As Object)
             Throw New NotImplementedException("S16")
         End Sub
-        Public Property curClienteRow As Object
-        Public Property curClienteTable As Object
-        Public Property curEmpleadoRow As Object
+        Public Property curClienteRow As Global.CoreDB.ClientesDS.spClientesRow
+        Public Property curClienteTable As Global.CoreDB.ClientesDS.spClientesDataTable
+        Public Property curEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Property individualID As Object
         Public Property individualName As Object
         Public Property loadTableItems As Object

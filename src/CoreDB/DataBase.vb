@@ -90,22 +90,22 @@ Namespace Global.CoreDB
         End Function
         Public Property retrieveInstalacionID As Object
         Public Property retrievePresTentConString As Object
-        Public Property spAbonosTA As Object
-        Public Property spCostosLegalesTA As Object
-        Public Property spCuotasAlteradasTA As Object
-        Public spCuotasRow As Object
-        Public Property spCuotasTA As Object
-        Public Property spCuotasTable As Object
-        Public Property spInstalacionRow As Object
-        Public Property spMorasTA As Object
-        Public Property spParametrosTA As Object
-        Public spPrestamosRow As Object
-        Public Property spPrestamosTA As Object
-        Public Property spPrestamosTable As Object
-        Public spRecibosRow As Object
-        Public Property spRecibosTA As Object
-        Public Property spRecibosTable As Object
-        Public Property spSegurosPagosTA As Object
+        Public Property spAbonosTA As Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
+        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spCuotasAlteradasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasAlteradasTableAdapter
+        Public spCuotasRow As Global.CoreDB.prestamosDS.spCuotasRow
+        Public Property spCuotasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
+        Public Property spCuotasTable As Global.CoreDB.prestamosDS.spCuotasDataTable
+        Public Property spInstalacionRow As Global.CoreDB.PresTentDS.spInstalacionRow
+        Public Property spMorasTA As Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
+        Public Property spParametrosTA As Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
+        Public spPrestamosRow As Global.CoreDB.prestamosDS.spPrestamosRow
+        Public Property spPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
+        Public Property spPrestamosTable As Global.CoreDB.prestamosDS.spPrestamosDataTable
+        Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
+        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spSegurosPagosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Event updateProgress(ByVal progreso As Integer)
         Public Function updateSeguimientos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W8")

@@ -1,6 +1,6 @@
 Namespace Global.CoreDB
     Partial Public Class coreData
-        Public Property spClientesTA As Object
+        Public Property spClientesTA As Global.CoreDB.ClientesDSTableAdapters.spClientesTableAdapter
     End Class
 
 End Namespace

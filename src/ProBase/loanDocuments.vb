@@ -393,7 +393,7 @@ Namespace Global.ProBase
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function
-        Public Property retrieveEmpleadoRow As Object
+        Public Property retrieveEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Function retrieveEmpleados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L14")
         End Function
@@ -404,7 +404,7 @@ Namespace Global.ProBase
         Public Function retrieveOficinas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
         End Function
-        Public Property retrievePrestamoRow As Object
+        Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveSucursales(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L1")
         End Function
@@ -438,71 +438,71 @@ Namespace Global.ProBase
         Public Function servNitorConnect(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")
         End Function
-        Public Property spAbonosRow As Object
-        Public Property spAbonosTA As Object
-        Public Property spAbonosTable As Object
-        Public Property spApoderadoRow As Object
-        Public Property spApoderadosTA As Object
-        Public Property spApoderadosTable As Object
+        Public Property spAbonosRow As Global.CoreDB.cobrosDS.spAbonosRow
+        Public Property spAbonosTA As Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
+        Public Property spAbonosTable As Global.CoreDB.cobrosDS.spAbonosDataTable
+        Public Property spApoderadoRow As Global.CoreDB.RecursosHDS.spApoderadosRow
+        Public Property spApoderadosTA As Global.CoreDB.RecursosHDSTableAdapters.spApoderadosTableAdapter
+        Public Property spApoderadosTable As Global.CoreDB.RecursosHDS.spApoderadosDataTable
         Public Function spClienteIDCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C2")
         End Function
-        Public Property spCostosLegalesRow As Object
-        Public Property spCostosLegalesTA As Object
-        Public Property spCostosLegalesTable As Object
-        Public Property spCredentialTA As Object
-        Public Property spCuotaListViewRow As Object
-        Public Property spCuotasListViewTA As Object
-        Public Property spCuotasListViewTAble As Object
-        Public spCuotasRow As Object
-        Public Property spCuotasTA As Object
-        Public Property spCuotasTable As Object
-        Public Property spDBLicenceRow As Object
-        Public Property spDBLicenceTA As Object
-        Public Property spDBLicenceTable As Object
-        Public Property spDBTransTA As Object
-        Public Property spDireccionesTable As Object
-        Public Property spEmailRow As Object
-        Public Property spEmailTA As Object
-        Public Property spEmailTable As Object
-        Public spEmpleadosRow As Object
-        Public Property spEmpleadosTA As Object
-        Public Property spEmpleoTable As Object
-        Public spGarantiasRow As Object
-        Public Property spGarantiasTA As Object
-        Public Property spGarantiasTipoTA As Object
-        Public Property spGruposTA As Object
-        Public Property spIDCardRow As Object
-        Public Property spIDCardsTA As Object
-        Public Property spImpuestoPrestamoRow As Object
-        Public Property spImpuestoPrestamosTA As Object
-        Public Property spImpuestoPrestamosTable As Object
-        Public Property spInstalacionRow As Object
-        Public Property spLLamadasTA As Object
+        Public Property spCostosLegalesRow As Global.CoreDB.prestamosDS.spCostosLegalesRow
+        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spCostosLegalesTable As Global.CoreDB.prestamosDS.spCostosLegalesDataTable
+        Public Property spCredentialTA As Global.CoreDB.RecursosHDSTableAdapters.spCredentialTableAdapter
+        Public Property spCuotaListViewRow As Global.CoreDB.prestamosDS.spCuotasListViewRow
+        Public Property spCuotasListViewTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasListViewTableAdapter
+        Public Property spCuotasListViewTAble As Global.CoreDB.prestamosDS.spCuotasListViewDataTable
+        Public spCuotasRow As Global.CoreDB.prestamosDS.spCuotasRow
+        Public Property spCuotasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
+        Public Property spCuotasTable As Global.CoreDB.prestamosDS.spCuotasDataTable
+        Public Property spDBLicenceRow As Global.CoreDB.PresTentDS.spDBLicenceRow
+        Public Property spDBLicenceTA As Global.CoreDB.PresTentDSTableAdapters.spDBLicenceTableAdapter
+        Public Property spDBLicenceTable As Global.CoreDB.PresTentDS.spDBLicenceDataTable
+        Public Property spDBTransTA As Global.CoreDB.PresTentDSTableAdapters.spDBTransTableAdapter
+        Public Property spDireccionesTable As Global.CoreDB.ClientesDS.spDireccionesDataTable
+        Public Property spEmailRow As Global.CoreDB.ClientesDS.spEmailRow
+        Public Property spEmailTA As Global.CoreDB.ClientesDSTableAdapters.spEmailTableAdapter
+        Public Property spEmailTable As Global.CoreDB.ClientesDS.spEmailDataTable
+        Public spEmpleadosRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
+        Public Property spEmpleadosTA As Global.CoreDB.RecursosHDSTableAdapters.spEmpleadosTableAdapter
+        Public Property spEmpleoTable As Global.CoreDB.ClientesDS.spEmpleoDataTable
+        Public spGarantiasRow As Global.CoreDB.prestamosDS.spGarantiasRow
+        Public Property spGarantiasTA As Global.CoreDB.prestamosDSTableAdapters.spGarantiasTableAdapter
+        Public Property spGarantiasTipoTA As Global.CoreDB.prestamosDSTableAdapters.spGarantiasTipoTableAdapter
+        Public Property spGruposTA As Global.CoreDB.prestamosDSTableAdapters.spGruposTableAdapter
+        Public Property spIDCardRow As Global.CoreDB.ClientesDS.spIDCardsRow
+        Public Property spIDCardsTA As Global.CoreDB.ClientesDSTableAdapters.spIDCardsTableAdapter
+        Public Property spImpuestoPrestamoRow As Global.CoreDB.prestamosDS.spImpuestoPrestamosRow
+        Public Property spImpuestoPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spImpuestoPrestamosTableAdapter
+        Public Property spImpuestoPrestamosTable As Global.CoreDB.prestamosDS.spImpuestoPrestamosDataTable
+        Public Property spInstalacionRow As Global.CoreDB.PresTentDS.spInstalacionRow
+        Public Property spLLamadasTA As Global.CoreDB.ClientesDSTableAdapters.spLLamadasTableAdapter
         Public Property spPagosViewRow As Global.CoreDB.prestamosDS.spPagosViewRow
-        Public Property spPagosViewTA As Object
+        Public Property spPagosViewTA As Global.CoreDB.prestamosDSTableAdapters.spPagosViewTableAdapter
         Public Property spPagosViewTable As Global.CoreDB.prestamosDS.spPagosViewDataTable
-        Public Property spParametrosTA As Object
-        Public Property spParametrosTable As Object
-        Public spPrestamosRow As Object
-        Public Property spPrestamosTA As Object
-        Public Property spPrestamosTable As Object
-        Public spRecibosRow As Object
-        Public Property spRecibosTA As Object
-        Public Property spRecibosTable As Object
-        Public Property spReferenciaTable As Object
-        Public Property spSegurosRow As Object
-        Public Property spSegurosTA As Object
-        Public Property spSegurosTable As Object
-        Public Property spSolicitudesRow As Object
-        Public Property spSolicitudesTA As Object
-        Public Property spSolicitudesTable As Object
-        Public Property spTelefoniaTable As Object
-        Public Property spTipoDeCobroRow As Object
-        Public Property spTipoDeCostosTA As Object
-        Public spTiposDePrestamoRow As Object
-        Public Property spTiposDePrestamosTA As Object
-        Public Property spTiposDePrestamosTable As Object
+        Public Property spParametrosTA As Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
+        Public Property spParametrosTable As Global.CoreDB.PresTentDS.spParametrosDataTable
+        Public spPrestamosRow As Global.CoreDB.prestamosDS.spPrestamosRow
+        Public Property spPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
+        Public Property spPrestamosTable As Global.CoreDB.prestamosDS.spPrestamosDataTable
+        Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
+        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spReferenciaTable As Global.CoreDB.ClientesDS.spReferenciaDataTable
+        Public Property spSegurosRow As Global.CoreDB.prestamosDS.spSegurosRow
+        Public Property spSegurosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosTableAdapter
+        Public Property spSegurosTable As Global.CoreDB.prestamosDS.spSegurosDataTable
+        Public Property spSolicitudesRow As Global.CoreDB.prestamosDS.spSolicitudesRow
+        Public Property spSolicitudesTA As Global.CoreDB.prestamosDSTableAdapters.spSolicitudesTableAdapter
+        Public Property spSolicitudesTable As Global.CoreDB.prestamosDS.spSolicitudesDataTable
+        Public Property spTelefoniaTable As Global.CoreDB.ClientesDS.spTelefoniaDataTable
+        Public Property spTipoDeCobroRow As Global.CoreDB.cobrosDS.spTipoDeCobroRow
+        Public Property spTipoDeCostosTA As Global.CoreDB.prestamosDSTableAdapters.spTipoDeCostosTableAdapter
+        Public spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
+        Public Property spTiposDePrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
+        Public Property spTiposDePrestamosTable As Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
         Public Function startProgressWindows(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A11")
         End Function

@@ -10,7 +10,7 @@ Namespace Global.coreTech
             Throw New NotImplementedException("C6")
         End Function
         Public Property EmpleadoID As Object
-        Public Property empleadoRow As Object
+        Public Property empleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
     End Class
 
 End Namespace

@@ -745,10 +745,6 @@ Namespace Global.coreTypes
         Todos
     End Enum
 
-    Public Enum spCuotasRow
-        Ninguno
-    End Enum
-
     Public Enum startSolicitudMode
         confirmacionDeNotificacion
         newSOlicitudes

@@ -19,14 +19,14 @@ Namespace Global.loanBase
         Public Function restablecerPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P11")
         End Function
-        Public Property spCostosLegalesTA As Object
-        Public Property spImpuestosTA As Object
-        Public Property spMorasTA As Object
-        Public spRecibosRow As Object
-        Public Property spRecibosTA As Object
-        Public Property spRecibosTable As Object
-        Public Property spSegurosPagosTA As Object
-        Public Property spTiposDePrestamoRow As Object
+        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spImpuestosTA As Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
+        Public Property spMorasTA As Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
+        Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
+        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spSegurosPagosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
+        Public Property spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
         Public Enum DescuentosMoratorios
             descuentoMoratorioMaximo
             hayMorasPendientes

@@ -1,0 +1,14 @@
+Namespace Global.CoreDB.prestamosDSTableAdapters
+    Partial Public Class spCostosLegalesTableAdapter
+        Public Function spCostoLegalID(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L9")
+        End Function
+        Public Function spCostosPrestamoIDEstadoCount(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L9")
+        End Function
+        Public Function spUpdateCargosRecibos(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("B7")
+        End Function
+    End Class
+
+End Namespace

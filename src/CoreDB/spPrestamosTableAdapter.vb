@@ -1,0 +1,48 @@
+Namespace Global.CoreDB.prestamosDSTableAdapters
+    Partial Public Class spPrestamosTableAdapter
+        Public Function spOficinaIDPrestamoID(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("B7")
+        End Function
+        Public Function spPrestamoClienteID(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("B7")
+        End Function
+        Public Function spPrestamosAgrupados(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("R14")
+        End Function
+        Public Function spPrestamosClienteIDEtapasMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M3")
+        End Function
+        Public Property spPrestamosCount As Object
+        Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C6")
+        End Function
+        Public Function spPrestamosCountGaranteIDEtapas(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C6")
+        End Function
+        Public Function spPrestamosEnLegalAbogadoIDMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function spPrestamosEtapas(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("B7")
+        End Function
+        Public Function spPrestamosEtapasDirectorIDMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function spPrestamosEtapasEjecutivoIDMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function spPrestamosEtapasEmpleadoIDMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function spPrestamosEtapasMoneda(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("M1")
+        End Function
+        Public Function spUpdatePrestamoTipo(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L24")
+        End Function
+        Public Function Update(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("C6")
+        End Function
+    End Class
+
+End Namespace
