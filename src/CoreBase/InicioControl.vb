@@ -40,8 +40,8 @@ Namespace Global.CoreBase
         Friend WithEvents lblTipoDeCargos As New Label
         Friend WithEvents lblTiposDeCobros As New Label
         Friend WithEvents lnkGestionarPrestamo As New LinkLabel
-        Public Property oConfig As Object
-        Public Property oLoans As Object
+        Public Property oConfig As Global.Config.curConf
+        Public Property oLoans As Global.loanBase.loanManager
         Public Property pTent As Object
         Friend WithEvents tmrArrowAlert As New Timer
     End Class

@@ -15,8 +15,8 @@ Namespace Global.CoreBase
         Public Function nuevoCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
         End Function
-        Public Property oLoans As Object
-        Public Property PTent As Object
+        Public Property oLoans As Global.ProBase.loanDocuments
+        Public Property PTent As Global.TalteNo.frmPresTent
         Public Function reloadIDTypeBox(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C8")
         End Function

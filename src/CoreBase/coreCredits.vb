@@ -8,7 +8,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("L11")
         End Function
         Public Event completedTermsCalculation()
-        Public Property curContract As Object
+        Public Property curContract As Global.loanBase.unContrato
         Public Function daysinMonth(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function
@@ -24,7 +24,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("L27")
         End Function
         Public Property oIncurrimientos As Object
-        Public Property oLoans As Object
+        Public Property oLoans As Global.loanBase.loanManager
         Public Function recalcularLosPagos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function

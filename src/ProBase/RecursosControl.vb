@@ -9,9 +9,9 @@ Namespace Global.ProBase
             Throw New NotImplementedException("H6")
         End Function
         Public Property OficinaToolStripMenuItem As Object
-        Public Property oLoans As Object
+        Public Property oLoans As Global.loanBase.loanManager
         Public Property passedOfficeID As Object
-        Public Property PTent As Object
+        Public Property PTent As Global.TalteNo.frmPresTent
         Public Property referenteCel As Object
         Public Property referenteNombre As Object
         Public Property referenteTel As Object

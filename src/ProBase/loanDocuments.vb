@@ -65,7 +65,7 @@ Namespace Global.ProBase
             Throw New NotImplementedException("H1")
         End Function
         Public Property curPrestamoID As Object
-        Public Property currentDate As Object
+        Public Property currentDate As Date
         Public Property currentTime As Object
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
@@ -245,7 +245,7 @@ Namespace Global.ProBase
         Public Property oLoans As Global.loanBase.loanManager
         Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
-        Public Property oSaldos As Object
+        Public Property oSaldos As Global.loanBase.Saldos
         Public Function ponerEnColeccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
