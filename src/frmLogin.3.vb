@@ -420,13 +420,13 @@ Partial Public Class frmLogin
             oModoDeUso.ShowDialog()
 
             Select Case curModoDeUso
-                Case modoDeUsos.pruebaLimitada
+                Case modoDeUsos.pruebaLimitada, modoDeUsos.demo
                     curConf.isServer = True
                     curConf.demoSystem = True
                     curConf.demoInstalado = True
                     MsgBox(curConf.curPresTentType.ToString + " va a ser reiniciado.  Favor abrirlo de nuevo para ingresar.")
                     Me.Close()
-                Case modoDeUsos.UsoRegular
+                Case modoDeUsos.UsoRegular, modoDeUsos.demo_licencia_gratis, modoDeUsos.servidor, modoDeUsos.hospedaje
                     curConf.isServer = True
                     curConf.demoSystem = False
                     curConf.demoInstalado = False
@@ -448,13 +448,13 @@ Partial Public Class frmLogin
                     curConf.demoSystem = False
                     curConf.demoInstalado = False
                     crearEmpresa()
-                Case modoDeUsos.CargarCuentaDeArchivo
+                Case modoDeUsos.CargarCuentaDeArchivo, modoDeUsos.CargarEmpresa
                     CargarConexion()
                     MsgBox(curConf.curPresTentType.ToString + " va a ser reiniciado.  Favor abrirlo de nuevo para ingresar.")
                     Me.Close()
-                Case modoDeUsos.ExportarCuenta
+                Case modoDeUsos.ExportarCuenta, modoDeUsos.ExtraerConfiguracion
                     ExportarConexion()
-                Case modoDeUsos.cargarEmpresas
+                Case modoDeUsos.cargarEmpresas, modoDeUsos.AgregarEmpresa
                     Dim cargadorDeEmpresas As New frmEmpresasManager(oDataBase, oDataBase.oConfig)
                     cargadorDeEmpresas.ShowDialog()
                     curSelectedCorp = cargadorDeEmpresas.lastCorpSelected
@@ -462,7 +462,7 @@ Partial Public Class frmLogin
                     ' so that the connections load for that company.
                     curConf.softwareRegRoot = curSelectedCorp
                     loadConnections()
-                Case modoDeUsos.salir : Me.Close()
+                Case modoDeUsos.salir, modoDeUsos.respaldo : Me.Close()
             End Select
         Catch ex As Exception
             If curConf.developingMachine Then

@@ -854,6 +854,33 @@ Namespace Global.Config
             End Set
         End Property
 
+        Public Property puertoDB As Integer
+            Get
+                Return leer("puertoDB", 5432)
+            End Get
+            Set(value As Integer)
+                guardar("puertoDB", value)
+            End Set
+        End Property
+
+        Public Property usuarioDB As String
+            Get
+                Return leer("usuarioDB", "postgres")
+            End Get
+            Set(value As String)
+                guardar("usuarioDB", value)
+            End Set
+        End Property
+
+        Public Property claveDB As String
+            Get
+                Return leer("claveDB", "")
+            End Get
+            Set(value As String)
+                guardar("claveDB", value)
+            End Set
+        End Property
+
         Public curUsuario As String
         Public curEmpleadoCargo As RecursoRol
         Public curEmpleadoID As Integer

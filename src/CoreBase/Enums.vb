@@ -1,10 +1,10 @@
 Namespace Global.CoreBase
     Public Enum TipoDePeriodo
-        Abonos
+        Abonos = 0
     End Enum
 
     Public Enum prestertiva
-        Estandar
+        Estandar = 0
     End Enum
 
 End Namespace

@@ -7,7 +7,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("S16")
         End Sub
         Public Property curClienteRow As Global.CoreDB.ClientesDS.spClientesRow
-        Public Property curClienteTable As Global.CoreDB.ClientesDS.spClientesDataTable
+        Public Property curClienteTable As New Global.CoreDB.ClientesDS.spClientesDataTable
         Public Property curEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Property individualID As Object
         Public Property individualName As Object

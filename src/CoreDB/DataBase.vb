@@ -18,27 +18,13 @@ Namespace Global.CoreDB
         Public Function authenticatable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A3")
         End Function
-        Public Function authenticateMember(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S3")
-        End Function
         Public Function cargarConfiguracion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S9")
-        End Function
-        Public Function confirmarCredenciales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S14")
         End Function
         Public Function confirmarEmpresa(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R1")
         End Function
-        Public Property coreDataCopy As Object
-        Public Function crearEmpresa(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S5")
-        End Function
-        Public Property curConection As Object
         Public Property curInstalationID As Object
-        Public Property curPresTentConection As Object
-        Public Property dbConnect As Object
-        Public Property downloadParametro As Object
         Public Function envolver(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A1")
         End Function
@@ -46,12 +32,7 @@ Namespace Global.CoreDB
             Throw New NotImplementedException("S9")
         End Function
         Public Event hideSplash()
-        Public Property oConfig As Global.Config.curConf
-        Public Property oData As Object
         Public Event OnNuevaEmpresaError()
-        Public Function prepareDataBase(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S5")
-        End Function
         Public Property presTentConnect As Object
         Public Property presTentDBConnect As Object
         Public Function proActivation(ParamArray args() As Object) As Object
@@ -85,27 +66,24 @@ Namespace Global.CoreDB
             Throw New NotImplementedException("A4")
         End Function
         Public Event regMessage(msg As String, acreditada As Boolean)
-        Public Function retrieveDataBase(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("Y7")
-        End Function
         Public Property retrieveInstalacionID As Object
         Public Property retrievePresTentConString As Object
-        Public Property spAbonosTA As Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
-        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
-        Public Property spCuotasAlteradasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasAlteradasTableAdapter
+        Public Property spAbonosTA As New Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
+        Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spCuotasAlteradasTA As New Global.CoreDB.prestamosDSTableAdapters.spCuotasAlteradasTableAdapter
         Public spCuotasRow As Global.CoreDB.prestamosDS.spCuotasRow
-        Public Property spCuotasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
-        Public Property spCuotasTable As Global.CoreDB.prestamosDS.spCuotasDataTable
+        Public Property spCuotasTA As New Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
+        Public Property spCuotasTable As New Global.CoreDB.prestamosDS.spCuotasDataTable
         Public Property spInstalacionRow As Global.CoreDB.PresTentDS.spInstalacionRow
-        Public Property spMorasTA As Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
-        Public Property spParametrosTA As Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
+        Public Property spMorasTA As New Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
+        Public Property spParametrosTA As New Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
         Public spPrestamosRow As Global.CoreDB.prestamosDS.spPrestamosRow
-        Public Property spPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
-        Public Property spPrestamosTable As Global.CoreDB.prestamosDS.spPrestamosDataTable
+        Public Property spPrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
+        Public Property spPrestamosTable As New Global.CoreDB.prestamosDS.spPrestamosDataTable
         Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
-        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
-        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
-        Public Property spSegurosPagosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
+        Public Property spRecibosTA As New Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spSegurosPagosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Event updateProgress(ByVal progreso As Integer)
         Public Function updateSeguimientos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W8")

@@ -2,10 +2,10 @@ Namespace Global.CoreDB
     Partial Public Class spIDCardsDS
         Inherits System.Data.DataSet
         Public Enum TiposClientes
-            Consumidor
+            Consumidor = 0
         End Enum
         Public Enum TiposDeIDCards
-            UnoSolo
+            UnoSolo = 0
         End Enum
     End Class
 

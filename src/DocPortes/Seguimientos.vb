@@ -6,7 +6,7 @@ Namespace Global.DocPortes
             Throw New NotImplementedException("W8")
         End Sub
         Public Event actualizarEstatus(ByVal valor As Integer, ByVal mensaje As String)
-        Public Property curPrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable
+        Public Property curPrestamoTable As New Global.CoreDB.prestamosDS.spPrestamosDataTable
         Public Function procesarSeguimientos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W8")
         End Function

@@ -6,7 +6,7 @@ Namespace Global.ProBase
         Public Sub New(ParamArray args() As Object)
             Throw New NotImplementedException("C5")
         End Sub
-        Public Property curGarantiasTable As Global.CoreDB.prestamosDS.spGarantiasDataTable
+        Public Property curGarantiasTable As New Global.CoreDB.prestamosDS.spGarantiasDataTable
         Public Function destroy(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function

@@ -439,70 +439,70 @@ Namespace Global.ProBase
             Throw New NotImplementedException("A9")
         End Function
         Public Property spAbonosRow As Global.CoreDB.cobrosDS.spAbonosRow
-        Public Property spAbonosTA As Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
-        Public Property spAbonosTable As Global.CoreDB.cobrosDS.spAbonosDataTable
+        Public Property spAbonosTA As New Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
+        Public Property spAbonosTable As New Global.CoreDB.cobrosDS.spAbonosDataTable
         Public Property spApoderadoRow As Global.CoreDB.RecursosHDS.spApoderadosRow
-        Public Property spApoderadosTA As Global.CoreDB.RecursosHDSTableAdapters.spApoderadosTableAdapter
-        Public Property spApoderadosTable As Global.CoreDB.RecursosHDS.spApoderadosDataTable
+        Public Property spApoderadosTA As New Global.CoreDB.RecursosHDSTableAdapters.spApoderadosTableAdapter
+        Public Property spApoderadosTable As New Global.CoreDB.RecursosHDS.spApoderadosDataTable
         Public Function spClienteIDCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C2")
         End Function
         Public Property spCostosLegalesRow As Global.CoreDB.prestamosDS.spCostosLegalesRow
-        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
-        Public Property spCostosLegalesTable As Global.CoreDB.prestamosDS.spCostosLegalesDataTable
-        Public Property spCredentialTA As Global.CoreDB.RecursosHDSTableAdapters.spCredentialTableAdapter
+        Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spCostosLegalesTable As New Global.CoreDB.prestamosDS.spCostosLegalesDataTable
+        Public Property spCredentialTA As New Global.CoreDB.RecursosHDSTableAdapters.spCredentialTableAdapter
         Public Property spCuotaListViewRow As Global.CoreDB.prestamosDS.spCuotasListViewRow
-        Public Property spCuotasListViewTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasListViewTableAdapter
-        Public Property spCuotasListViewTAble As Global.CoreDB.prestamosDS.spCuotasListViewDataTable
+        Public Property spCuotasListViewTA As New Global.CoreDB.prestamosDSTableAdapters.spCuotasListViewTableAdapter
+        Public Property spCuotasListViewTAble As New Global.CoreDB.prestamosDS.spCuotasListViewDataTable
         Public spCuotasRow As Global.CoreDB.prestamosDS.spCuotasRow
-        Public Property spCuotasTA As Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
-        Public Property spCuotasTable As Global.CoreDB.prestamosDS.spCuotasDataTable
+        Public Property spCuotasTA As New Global.CoreDB.prestamosDSTableAdapters.spCuotasTableAdapter
+        Public Property spCuotasTable As New Global.CoreDB.prestamosDS.spCuotasDataTable
         Public Property spDBLicenceRow As Global.CoreDB.PresTentDS.spDBLicenceRow
-        Public Property spDBLicenceTA As Global.CoreDB.PresTentDSTableAdapters.spDBLicenceTableAdapter
-        Public Property spDBLicenceTable As Global.CoreDB.PresTentDS.spDBLicenceDataTable
-        Public Property spDBTransTA As Global.CoreDB.PresTentDSTableAdapters.spDBTransTableAdapter
-        Public Property spDireccionesTable As Global.CoreDB.ClientesDS.spDireccionesDataTable
+        Public Property spDBLicenceTA As New Global.CoreDB.PresTentDSTableAdapters.spDBLicenceTableAdapter
+        Public Property spDBLicenceTable As New Global.CoreDB.PresTentDS.spDBLicenceDataTable
+        Public Property spDBTransTA As New Global.CoreDB.PresTentDSTableAdapters.spDBTransTableAdapter
+        Public Property spDireccionesTable As New Global.CoreDB.ClientesDS.spDireccionesDataTable
         Public Property spEmailRow As Global.CoreDB.ClientesDS.spEmailRow
-        Public Property spEmailTA As Global.CoreDB.ClientesDSTableAdapters.spEmailTableAdapter
-        Public Property spEmailTable As Global.CoreDB.ClientesDS.spEmailDataTable
+        Public Property spEmailTA As New Global.CoreDB.ClientesDSTableAdapters.spEmailTableAdapter
+        Public Property spEmailTable As New Global.CoreDB.ClientesDS.spEmailDataTable
         Public spEmpleadosRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
-        Public Property spEmpleadosTA As Global.CoreDB.RecursosHDSTableAdapters.spEmpleadosTableAdapter
-        Public Property spEmpleoTable As Global.CoreDB.ClientesDS.spEmpleoDataTable
+        Public Property spEmpleadosTA As New Global.CoreDB.RecursosHDSTableAdapters.spEmpleadosTableAdapter
+        Public Property spEmpleoTable As New Global.CoreDB.ClientesDS.spEmpleoDataTable
         Public spGarantiasRow As Global.CoreDB.prestamosDS.spGarantiasRow
-        Public Property spGarantiasTA As Global.CoreDB.prestamosDSTableAdapters.spGarantiasTableAdapter
-        Public Property spGarantiasTipoTA As Global.CoreDB.prestamosDSTableAdapters.spGarantiasTipoTableAdapter
-        Public Property spGruposTA As Global.CoreDB.prestamosDSTableAdapters.spGruposTableAdapter
+        Public Property spGarantiasTA As New Global.CoreDB.prestamosDSTableAdapters.spGarantiasTableAdapter
+        Public Property spGarantiasTipoTA As New Global.CoreDB.prestamosDSTableAdapters.spGarantiasTipoTableAdapter
+        Public Property spGruposTA As New Global.CoreDB.prestamosDSTableAdapters.spGruposTableAdapter
         Public Property spIDCardRow As Global.CoreDB.ClientesDS.spIDCardsRow
-        Public Property spIDCardsTA As Global.CoreDB.ClientesDSTableAdapters.spIDCardsTableAdapter
+        Public Property spIDCardsTA As New Global.CoreDB.ClientesDSTableAdapters.spIDCardsTableAdapter
         Public Property spImpuestoPrestamoRow As Global.CoreDB.prestamosDS.spImpuestoPrestamosRow
-        Public Property spImpuestoPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spImpuestoPrestamosTableAdapter
-        Public Property spImpuestoPrestamosTable As Global.CoreDB.prestamosDS.spImpuestoPrestamosDataTable
+        Public Property spImpuestoPrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spImpuestoPrestamosTableAdapter
+        Public Property spImpuestoPrestamosTable As New Global.CoreDB.prestamosDS.spImpuestoPrestamosDataTable
         Public Property spInstalacionRow As Global.CoreDB.PresTentDS.spInstalacionRow
-        Public Property spLLamadasTA As Global.CoreDB.ClientesDSTableAdapters.spLLamadasTableAdapter
+        Public Property spLLamadasTA As New Global.CoreDB.ClientesDSTableAdapters.spLLamadasTableAdapter
         Public Property spPagosViewRow As Global.CoreDB.prestamosDS.spPagosViewRow
-        Public Property spPagosViewTA As Global.CoreDB.prestamosDSTableAdapters.spPagosViewTableAdapter
-        Public Property spPagosViewTable As Global.CoreDB.prestamosDS.spPagosViewDataTable
-        Public Property spParametrosTA As Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
-        Public Property spParametrosTable As Global.CoreDB.PresTentDS.spParametrosDataTable
+        Public Property spPagosViewTA As New Global.CoreDB.prestamosDSTableAdapters.spPagosViewTableAdapter
+        Public Property spPagosViewTable As New Global.CoreDB.prestamosDS.spPagosViewDataTable
+        Public Property spParametrosTA As New Global.CoreDB.PresTentDSTableAdapters.spParametrosTableAdapter
+        Public Property spParametrosTable As New Global.CoreDB.PresTentDS.spParametrosDataTable
         Public spPrestamosRow As Global.CoreDB.prestamosDS.spPrestamosRow
-        Public Property spPrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
-        Public Property spPrestamosTable As Global.CoreDB.prestamosDS.spPrestamosDataTable
+        Public Property spPrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spPrestamosTableAdapter
+        Public Property spPrestamosTable As New Global.CoreDB.prestamosDS.spPrestamosDataTable
         Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
-        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
-        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
-        Public Property spReferenciaTable As Global.CoreDB.ClientesDS.spReferenciaDataTable
+        Public Property spRecibosTA As New Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spReferenciaTable As New Global.CoreDB.ClientesDS.spReferenciaDataTable
         Public Property spSegurosRow As Global.CoreDB.prestamosDS.spSegurosRow
-        Public Property spSegurosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosTableAdapter
-        Public Property spSegurosTable As Global.CoreDB.prestamosDS.spSegurosDataTable
+        Public Property spSegurosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosTableAdapter
+        Public Property spSegurosTable As New Global.CoreDB.prestamosDS.spSegurosDataTable
         Public Property spSolicitudesRow As Global.CoreDB.prestamosDS.spSolicitudesRow
-        Public Property spSolicitudesTA As Global.CoreDB.prestamosDSTableAdapters.spSolicitudesTableAdapter
-        Public Property spSolicitudesTable As Global.CoreDB.prestamosDS.spSolicitudesDataTable
-        Public Property spTelefoniaTable As Global.CoreDB.ClientesDS.spTelefoniaDataTable
+        Public Property spSolicitudesTA As New Global.CoreDB.prestamosDSTableAdapters.spSolicitudesTableAdapter
+        Public Property spSolicitudesTable As New Global.CoreDB.prestamosDS.spSolicitudesDataTable
+        Public Property spTelefoniaTable As New Global.CoreDB.ClientesDS.spTelefoniaDataTable
         Public Property spTipoDeCobroRow As Global.CoreDB.cobrosDS.spTipoDeCobroRow
-        Public Property spTipoDeCostosTA As Global.CoreDB.prestamosDSTableAdapters.spTipoDeCostosTableAdapter
+        Public Property spTipoDeCostosTA As New Global.CoreDB.prestamosDSTableAdapters.spTipoDeCostosTableAdapter
         Public spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
-        Public Property spTiposDePrestamosTA As Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
-        Public Property spTiposDePrestamosTable As Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
+        Public Property spTiposDePrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
+        Public Property spTiposDePrestamosTable As New Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
         Public Function startProgressWindows(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A11")
         End Function

@@ -1,847 +1,847 @@
 Namespace Global.coreTypes
     Public Enum CargoID
-        Notario
-        TesigoACarta
+        Notario = 0
+        TesigoACarta = 1
     End Enum
 
     Public Enum Destinatario
-        CoDeudor
-        Deudor
+        CoDeudor = 0
+        Deudor = 1
     End Enum
 
     Public Enum DigitalFilesTypes
-        Aprovacion
-        CartaAprobacion
-        Contrato
-        Cuota
-        DIgitalCopiaDeRecibo
-        DigitalPhotoDoc1
-        DocumentoGarantia
-        FotoGarantia
-        otros
-        POA
-        Recibo
-        Solicitud
-        spCobrosBlob
+        Aprovacion = 0
+        CartaAprobacion = 1
+        Contrato = 2
+        Cuota = 3
+        DIgitalCopiaDeRecibo = 4
+        DigitalPhotoDoc1 = 5
+        DocumentoGarantia = 6
+        FotoGarantia = 7
+        otros = 8
+        POA = 9
+        Recibo = 10
+        Solicitud = 11
+        spCobrosBlob = 12
     End Enum
 
     Public Enum DocumentMode
-        app
-        Reserved
-        Template
+        app = 0
+        Reserved = 1
+        Template = 2
     End Enum
 
     Public Enum EmpresaGrupoID
-        PrestamosEvrifen
+        PrestamosEvrifen = 0
     End Enum
 
     Public Enum Entidades
-        Cliente
-        Clientes
-        Prestamos
-        Solicitudes
+        Cliente = 0
+        Clientes = 1
+        Prestamos = 2
+        Solicitudes = 3
     End Enum
 
     Public Enum EntidadesTabla
-        Clientes
+        Clientes = 0
     End Enum
 
     Public Enum EstadoCobroID
-        Legitimo
+        Legitimo = 0
     End Enum
 
     Public Enum EstadoDeGarantia
-        Activa
-        Embargada
-        en_Garantia
-        Inactiva
-        Subastada
+        Activa = 0
+        Embargada = 1
+        en_Garantia = 2
+        Inactiva = 3
+        Subastada = 4
     End Enum
 
     Public Enum EstadoDeRegistro
-        Eliminado
+        Eliminado = 0
     End Enum
 
     Public Enum EstadoDeSucursal
-        Activo
-        Operativa
+        Activo = 0
+        Operativa = 1
     End Enum
 
     Public Enum EstadoPagoID
-        Saldado
+        Saldado = 0
     End Enum
 
     Public Enum Etapa
-        Aprobado
-        Desembolsado
-        enLegal
-        enRestructuracion
-        Entregado
-        Pagado
-        Vencido
+        Aprobado = 0
+        Desembolsado = 1
+        enLegal = 2
+        enRestructuracion = 3
+        Entregado = 4
+        Pagado = 5
+        Vencido = 6
     End Enum
 
     Public Enum Etapas
-        Aprobada
-        Desembolsada
-        Refinanciada
+        Aprobada = 0
+        Desembolsada = 1
+        Refinanciada = 2
     End Enum
 
     Public Enum FTipoDeCuotas
-        PagoACostosIDs
-        PagoACuotaIDs
+        PagoACostosIDs = 0
+        PagoACuotaIDs = 1
     End Enum
 
     Public Enum FrecuenciaDePagos
-        Anual
-        Bimensual
-        CadaDosDias
-        Catorcenal
-        Decenal
-        Diariamente
-        Interdiario
-        Mensual
-        Mensualidades
-        Quincenal
-        Quincenas
-        semanal
-        Semanalmente
-        Semestrales
-        Trimestrales
+        Anual = 0
+        Bimensual = 1
+        CadaDosDias = 2
+        Catorcenal = 3
+        Decenal = 4
+        Diariamente = 5
+        Interdiario = 6
+        Mensual = 7
+        Mensualidades = 8
+        Quincenal = 9
+        Quincenas = 10
+        semanal = 11
+        Semanalmente = 12
+        Semestrales = 13
+        Trimestrales = 14
     End Enum
 
     Public Enum Funciones
-        accesoControlEmpleados_empleadoDatosBorrar
-        activacionUsuario
-        activatingProgram
-        AgregarRecurso
-        balance_corriente
-        BuscarPrestamos
-        COBROS
-        confirmarPrestamo
-        CoreSupervisarConfirmarNotificaciones
-        EditarOtrosIngresos
-        FundsManage
-        INSERCION_NUMERO_DE_FACTURA
-        LegalCobros
-        PERDONAR_MORA_NORMALES
-        PrestacioNes
-        ReceiptsManage
-        reestructurar
-        rpcPrestamos
-        Soporte
-        systemOptions
-        tasasDeGanancia
-        Utilities_RegistrarDispositivoMobile
-        verBalanceMoratorioUno
+        accesoControlEmpleados_empleadoDatosBorrar = 0
+        activacionUsuario = 1
+        activatingProgram = 2
+        AgregarRecurso = 3
+        balance_corriente = 4
+        BuscarPrestamos = 5
+        COBROS = 6
+        confirmarPrestamo = 7
+        CoreSupervisarConfirmarNotificaciones = 8
+        EditarOtrosIngresos = 9
+        FundsManage = 10
+        INSERCION_NUMERO_DE_FACTURA = 11
+        LegalCobros = 12
+        PERDONAR_MORA_NORMALES = 13
+        PrestacioNes = 14
+        ReceiptsManage = 15
+        reestructurar = 16
+        rpcPrestamos = 17
+        Soporte = 18
+        systemOptions = 19
+        tasasDeGanancia = 20
+        Utilities_RegistrarDispositivoMobile = 21
+        verBalanceMoratorioUno = 22
     End Enum
 
     Public Enum GarantiaCondicion
-        Excelente
+        Excelente = 0
     End Enum
 
     Public Enum IDCardsTipo
-        NacionalcedulaFisica
+        NacionalcedulaFisica = 0
     End Enum
 
     Public Enum Incurrimiento
-        Acuerdo
-        Alquiler
-        AMORTIZADO
-        AmortizadoComp
-        Arrendamiento
-        CapitalAlTernino
-        CAPITALPENDIENTE
-        CAPITALSINTERMINO
-        CapitaMontoAcumuladoAlPrincipal
-        ClienteIdeal
-        FN_Flat_Front_Balance
-        FRANCESA
-        INSOLUTOCAPIGINTDECR
-        IntercambieSuFavor
-        InteresAtrazado
-        InteresCLargo
-        InteresCP
-        InteresSuscripcion
-        LINEAL
-        MontoTotalACapital
-        Personalizado
-        PrimerCuotaAFuturo
-        SaldoInsoluto
-        SinTermino
-        SOLOINTERES
-        SUBSCRIPCIÓN
+        Acuerdo = 0
+        Alquiler = 1
+        AMORTIZADO = 2
+        AmortizadoComp = 3
+        Arrendamiento = 4
+        CapitalAlTernino = 5
+        CAPITALPENDIENTE = 6
+        CAPITALSINTERMINO = 7
+        CapitaMontoAcumuladoAlPrincipal = 8
+        ClienteIdeal = 9
+        FN_Flat_Front_Balance = 10
+        FRANCESA = 11
+        INSOLUTOCAPIGINTDECR = 12
+        IntercambieSuFavor = 13
+        InteresAtrazado = 14
+        InteresCLargo = 15
+        InteresCP = 16
+        InteresSuscripcion = 17
+        LINEAL = 18
+        MontoTotalACapital = 19
+        Personalizado = 20
+        PrimerCuotaAFuturo = 21
+        SaldoInsoluto = 22
+        SinTermino = 23
+        SOLOINTERES = 24
+        SUBSCRIPCIÓN = 25
     End Enum
 
     Public Enum IncurrimientoDePago
-        Amortizacion_Plazos
-        amortizacionAdelantada
-        CantidadDeAbonado
-        FransAmericana
-        Interes_Global
-        interesSimple_con_plazo_fijo
-        Ninguno
-        onza_oro
-        Pagos_Diferidos
-        positivo
-        varia_y_plazo_fijo
+        Amortizacion_Plazos = 0
+        amortizacionAdelantada = 1
+        CantidadDeAbonado = 2
+        FransAmericana = 3
+        Interes_Global = 4
+        interesSimple_con_plazo_fijo = 5
+        Ninguno = 6
+        onza_oro = 7
+        Pagos_Diferidos = 8
+        positivo = 9
+        varia_y_plazo_fijo = 10
     End Enum
 
     Public Enum IndexType
-        creditoID
+        creditoID = 0
     End Enum
 
     Public Enum IndexesID
-        Apoderados
-        contactoEmail
-        llamadas
-        Loans_Solicitudes
-        ReciboEmpresa
-        Solicitud
-        Solicitud_AUTO
-        solicitudes
+        Apoderados = 0
+        contactoEmail = 1
+        llamadas = 2
+        Loans_Solicitudes = 3
+        ReciboEmpresa = 4
+        Solicitud = 5
+        Solicitud_AUTO = 6
+        solicitudes = 7
     End Enum
 
     Public Enum LLamadas
-        Casa
-        Celular
-        Trabajo
+        Casa = 0
+        Celular = 1
+        Trabajo = 2
     End Enum
 
     Public Enum OpcionesEnLineaDeImportes
-        atrasadoMayor90Dias
-        Atraso90dias
-        Automatico
-        capitalGastosAdmon
-        capitalSeguroGastos90dias
-        corrienteYvencido
-        detallado
-        ingresoEgresosYOthers
-        LimitadoAlServicio
-        PrestadoCorrienteVencido
-        prestadoEnLinea
-        PrestadoPendienteAtrasado90PromedioCp180
-        PrestadoVencidoAtrasado90Cobrado
-        PrestadoVencidoCapital90Costos90Seguros90Cobrado
-        PrestadoVencidoCapitalCostosVencidosCobrado
-        PrestadoVencidoCobrado
-        PromedioConAtrasoPorCapital
-        Reporte
-        SoloVencido
-        tituloDescripcionBreve
-        tituloDescripcionDetallada
-        Todo
-        Todo4Data
-        totalConCorriente
-        totalconVencido
-        totalConVencidoYCorriente
-        vencidos3y6meses
-        vencidosYNoVencidos
+        atrasadoMayor90Dias = 0
+        Atraso90dias = 1
+        Automatico = 2
+        capitalGastosAdmon = 3
+        capitalSeguroGastos90dias = 4
+        corrienteYvencido = 5
+        detallado = 6
+        ingresoEgresosYOthers = 7
+        LimitadoAlServicio = 8
+        PrestadoCorrienteVencido = 9
+        prestadoEnLinea = 10
+        PrestadoPendienteAtrasado90PromedioCp180 = 11
+        PrestadoVencidoAtrasado90Cobrado = 12
+        PrestadoVencidoCapital90Costos90Seguros90Cobrado = 13
+        PrestadoVencidoCapitalCostosVencidosCobrado = 14
+        PrestadoVencidoCobrado = 15
+        PromedioConAtrasoPorCapital = 16
+        Reporte = 17
+        SoloVencido = 18
+        tituloDescripcionBreve = 19
+        tituloDescripcionDetallada = 20
+        Todo = 21
+        Todo4Data = 22
+        totalConCorriente = 23
+        totalconVencido = 24
+        totalConVencidoYCorriente = 25
+        vencidos3y6meses = 26
+        vencidosYNoVencidos = 27
     End Enum
 
     Public Enum ParamTypes
-        AskForEachPayment
+        AskForEachPayment = 0
     End Enum
 
     Public Enum Parametros
-        ActoPersonalizado1
-        ActoPersonalizado2
-        ActoPersonalizado3
-        ActoPersonalizado4
-        ActoPersonalizado5
-        AUTO_SOLICITUD_ENABLED
-        CalcularIntereses_Feriados
-        CambiarAAlquilerDinero
-        CantidadDePrestamosActivosPorCliente
-        carpeta_de_respaldo_windows
-        cerosEnDecimales
-        clasificacionDePrestamos
-        codigoCuentaBanco
-        CodigoPrestamos
-        confirmPLoan
-        ContratoPersonalizado1
-        ContratoPersonalizado2
-        ContratoPersonalizado3
-        CostoEmbargo
-        CostoEnDesembolsoConImpuestoIncluido
-        CreacionAutomaticaNumeroDeSolicitud
-        cuentaSMS
-        cuotaInicialMuestraProximavigencia
-        CuotaParcialCalculoAutomatico
-        dateFormat
-        DebitarCuentaAlEmitirPréstamo
-        decimales
-        DecimalPlaces
-        DocumentoPersonalizado1
-        DocumentoPersonalizado2
-        DocumentoPersonalizado3
-        ElegirGarantePorCliente
-        ElegirGarantesPorCliente
-        embargo
-        EmpresaID
-        enviarInfoResumidaAlCrearPrestamo
-        estilo_de_impotes_en_linea
-        fecha_de_soporte
-        FechaDeDesembolsos
-        GaranteAutomaticoParaNumeroDeSolicitud
-        GenerarDiasInteresParcialCuota
-        idEmpresa
-        ImprimirSinRecogerCheque
-        InstalacionID
-        InstallationID
-        IVA
-        LaEmpresaClave
-        LaEmpresaEmail
-        LaEmpresaServer
-        licencia_de_sistema
-        LineaDeImportesEstiloContable
-        ListCuotaACapital
-        ListCuotaACobrado
-        ListCuotaAIntereses
-        MensajeSuiteCreditosCapital
-        moneda
-        MonedaNacional
-        MontoMinimoParaImpuestos
-        noAplica
-        NombreDeEmpresa
-        NumeracionAutomaticaSolicitudes
-        OficialDeCreditoEmail
-        OpcionDeFechaDeDesembolsoDePrestamo
-        OpcionesEnLinea
-        OtraMonedaDecimalPlaces
-        OtraMonedaPaisDefault
-        Pais
-        ParameterFolderForLocalBackup
-        PorcentageImpuesto
-        porcentageMoratorio
-        PorcientoImpuesto_IVA_ITBIS
-        PorcientoMoratorioPredet
-        ProveedorReportesCrediticios
-        RedondearMeses
-        registrarEmailsPorDefecto
-        ServidorConDemo
-        TasaPromedioPonderadoContable
-        TipoDeGestionDePrestamoPorGrupos
-        TipoDeGestionDePrestamos
-        TipoDeImpuesto
-        tituloImpuesto
-        Web
+        InstalacionID = 1
+        NombreDeEmpresa = 3
+        Pais = 13
+        ListCuotaACapital = 24
+        ListCuotaAIntereses = 26
+        ListCuotaACobrado = 27
+        CantidadDePrestamosActivosPorCliente = 39
+        ActoPersonalizado1 = 100
+        ActoPersonalizado2 = 101
+        ActoPersonalizado3 = 102
+        ActoPersonalizado4 = 103
+        ActoPersonalizado5 = 104
+        AUTO_SOLICITUD_ENABLED = 105
+        CalcularIntereses_Feriados = 106
+        CambiarAAlquilerDinero = 107
+        carpeta_de_respaldo_windows = 109
+        cerosEnDecimales = 110
+        clasificacionDePrestamos = 111
+        codigoCuentaBanco = 112
+        CodigoPrestamos = 113
+        confirmPLoan = 114
+        ContratoPersonalizado1 = 115
+        ContratoPersonalizado2 = 116
+        ContratoPersonalizado3 = 117
+        CostoEmbargo = 118
+        CostoEnDesembolsoConImpuestoIncluido = 119
+        CreacionAutomaticaNumeroDeSolicitud = 120
+        cuentaSMS = 121
+        cuotaInicialMuestraProximavigencia = 122
+        CuotaParcialCalculoAutomatico = 123
+        dateFormat = 124
+        DebitarCuentaAlEmitirPréstamo = 125
+        decimales = 126
+        DecimalPlaces = 127
+        DocumentoPersonalizado1 = 128
+        DocumentoPersonalizado2 = 129
+        DocumentoPersonalizado3 = 130
+        ElegirGarantePorCliente = 131
+        ElegirGarantesPorCliente = 132
+        embargo = 133
+        EmpresaID = 134
+        enviarInfoResumidaAlCrearPrestamo = 135
+        estilo_de_impotes_en_linea = 136
+        fecha_de_soporte = 137
+        FechaDeDesembolsos = 138
+        GaranteAutomaticoParaNumeroDeSolicitud = 139
+        GenerarDiasInteresParcialCuota = 140
+        idEmpresa = 141
+        ImprimirSinRecogerCheque = 142
+        InstallationID = 144
+        IVA = 145
+        LaEmpresaClave = 146
+        LaEmpresaEmail = 147
+        LaEmpresaServer = 148
+        licencia_de_sistema = 149
+        LineaDeImportesEstiloContable = 150
+        MensajeSuiteCreditosCapital = 154
+        moneda = 155
+        MonedaNacional = 156
+        MontoMinimoParaImpuestos = 157
+        noAplica = 158
+        NumeracionAutomaticaSolicitudes = 160
+        OficialDeCreditoEmail = 161
+        OpcionDeFechaDeDesembolsoDePrestamo = 162
+        OpcionesEnLinea = 163
+        OtraMonedaDecimalPlaces = 164
+        OtraMonedaPaisDefault = 165
+        ParameterFolderForLocalBackup = 167
+        PorcentageImpuesto = 168
+        porcentageMoratorio = 169
+        PorcientoImpuesto_IVA_ITBIS = 170
+        PorcientoMoratorioPredet = 171
+        ProveedorReportesCrediticios = 172
+        RedondearMeses = 173
+        registrarEmailsPorDefecto = 174
+        ServidorConDemo = 175
+        TasaPromedioPonderadoContable = 176
+        TipoDeGestionDePrestamoPorGrupos = 177
+        TipoDeGestionDePrestamos = 178
+        TipoDeImpuesto = 179
+        tituloImpuesto = 180
+        Web = 181
     End Enum
 
     Public Enum PrestamoTipoID
-        PrestamosDelCliente
+        PrestamosDelCliente = 0
     End Enum
 
     Public Enum ProcessDiasFeriados
-        Procensar
+        Procensar = 0
     End Enum
 
     Public Enum RecursoRol
-        Abogado
-        admin
-        Administrador
-        Alguacil
-        ControlInterno
-        Director
-        Ejecutivo
-        Ejecutivo_de_cuentas
-        Empleado
-        fail
-        Gerente
-        gerente_de_sucursal
-        Gestor
-        JefeOperaciones
-        Legal
-        Ninguno
-        NoAutorizado
-        noRol
-        Notario
-        Oficinista
-        Operaciones
-        Supervisor
-        Testigo
+        Abogado = 0
+        admin = 1
+        Administrador = 2
+        Alguacil = 3
+        ControlInterno = 4
+        Director = 5
+        Ejecutivo = 6
+        Ejecutivo_de_cuentas = 7
+        Empleado = 8
+        fail = 9
+        Gerente = 10
+        gerente_de_sucursal = 11
+        Gestor = 12
+        JefeOperaciones = 13
+        Legal = 14
+        Ninguno = 15
+        NoAutorizado = 16
+        noRol = 17
+        Notario = 18
+        Oficinista = 19
+        Operaciones = 20
+        Supervisor = 21
+        Testigo = 22
     End Enum
 
     Public Enum RecursoRolTabla
-        Administrador
-        Banquero
+        Administrador = 0
+        Banquero = 1
     End Enum
 
     Public Enum SolicitudConceptoID
-        Cuota
+        Cuota = 0
     End Enum
 
     Public Enum SolicitudStatus
-        Suspendido
+        Suspendido = 0
     End Enum
 
     Public Enum TipoDeActo
-        ActoHipotecario
-        ActoNotarial
-        ActoPersonalizadoCinco
-        ActoPersonalizadoCuatro
-        ActoPersonalizadoDos
-        ActoPersonalizadoTres
-        ActoPersonalizadoUno
-        CartaDeRecuperación
-        CartaDeRuta
-        ConsentimientoSimple
-        ContratoDeAlquiler
-        ContratoDePrestamo
-        ContratoPersonalizadoDos
-        ContratoPersonalizadoTres
-        ContratoPersonalizadoUno
-        ContratoPrendario
-        DocumentoPersonalizadoUno
-        EntregaVoluntaria
-        PagareNotarial
-        PagaréSimple
-        PagaréSimpleCapital
-        Venta
+        ActoHipotecario = 0
+        ActoNotarial = 1
+        ActoPersonalizadoCinco = 2
+        ActoPersonalizadoCuatro = 3
+        ActoPersonalizadoDos = 4
+        ActoPersonalizadoTres = 5
+        ActoPersonalizadoUno = 6
+        CartaDeRecuperación = 7
+        CartaDeRuta = 8
+        ConsentimientoSimple = 9
+        ContratoDeAlquiler = 10
+        ContratoDePrestamo = 11
+        ContratoPersonalizadoDos = 12
+        ContratoPersonalizadoTres = 13
+        ContratoPersonalizadoUno = 14
+        ContratoPrendario = 15
+        DocumentoPersonalizadoUno = 16
+        EntregaVoluntaria = 17
+        PagareNotarial = 18
+        PagaréSimple = 19
+        PagaréSimpleCapital = 20
+        Venta = 21
     End Enum
 
     Public Enum TipoDeCobro
-        AbonoProximaCuota
-        Apartado
-        CostoLegal
-        CoutaSinAmortizacion
-        cuota
-        DescuentoMensual
-        DescuentoQuincenal
-        DescuentoSemanal
-        Gastos
-        GastosDeCobranza
-        Mora
-        Ninguna
-        pagoACuota
-        PagoAMora
-        pagoASeguro
-        PagosAImpuestosACuotas
-        PrimerAbono
-        seguro
+        AbonoProximaCuota = 0
+        Apartado = 1
+        CostoLegal = 2
+        CoutaSinAmortizacion = 3
+        cuota = 4
+        DescuentoMensual = 5
+        DescuentoQuincenal = 6
+        DescuentoSemanal = 7
+        Gastos = 8
+        GastosDeCobranza = 9
+        Mora = 10
+        Ninguna = 11
+        pagoACuota = 12
+        PagoAMora = 13
+        pagoASeguro = 14
+        PagosAImpuestosACuotas = 15
+        PrimerAbono = 16
+        seguro = 17
     End Enum
 
     Public Enum TipoDeCobroID
-        Cuota
+        Cuota = 0
     End Enum
 
     Public Enum TipoDeCuenta
-        Corriente
-        Indefinido
-        Normal
+        Corriente = 0
+        Indefinido = 1
+        Normal = 2
     End Enum
 
     Public Enum TipoDeCuota
-        Costos
-        Pagos
+        Costos = 0
+        Pagos = 1
     End Enum
 
     Public Enum TipoDeEstado
-        PagoActivo
-        PagoSaldado
+        PagoActivo = 0
+        PagoSaldado = 1
     End Enum
 
     Public Enum TipoDeIncurrimiento
-        gastosBasico
-        gastosRedusidos
-        graciaSoloSobreElNotasPrincipal
-        graciaSoloSobreElPrincipal
-        PeriodoDeGracia
-        PeriodoDeGraciaExecional
-        PeriodoDeGraciaRedusido
+        gastosBasico = 0
+        gastosRedusidos = 1
+        graciaSoloSobreElNotasPrincipal = 2
+        graciaSoloSobreElPrincipal = 3
+        PeriodoDeGracia = 4
+        PeriodoDeGraciaExecional = 5
+        PeriodoDeGraciaRedusido = 6
     End Enum
 
     Public Enum TipoDeLlamadoFacturas
-        Cotizacion
-        Facturaciones
+        Cotizacion = 0
+        Facturaciones = 1
     End Enum
 
     Public Enum TipodeBusquedaDeGarantia
-        Productos
+        Productos = 0
     End Enum
 
     Public Enum apartaciones
-        activos
-        anulados
-        Apartadas
-        añoDePago
-        AñoVencido
-        centeredClientePrestamos
-        Cliente
-        clienteID
-        Clientes
-        confirmados
-        conGarante
-        Corrientes
-        CorrientesYaSaldados
-        CostoLegal_mayor
-        cuotas
-        cuotas_mayor_que
-        cuotas_menor_que
-        cuotasPagadas
-        Datos_del_grupo
-        enColeccion
-        enLegal
-        enTérmino
-        estado
-        etapa
-        etapaDePrestamo
-        fechaDeAprobación
-        fechaDeCancelación
-        fechaDeDesembolso
-        FechaIncurrimiento
-        frecuencia
-        garanteNombre
-        Grupos
-        mes
-        mesDePago
-        mesVencido
-        monto
-        montoPrestado
-        Ninguna
-        oficina
-        pagos
-        pendientes
-        pendientesDeCobro_mayor
-        pendientesDeCobro_menor
-        pendientesDeGarantia_mayor
-        pendientesDeGarantia_menor
-        PorcentajeDeCobro
-        porCobrar
-        porEstado
-        porIncobrables_menor
-        prestado
-        Prestamos
-        prestamos_castigados
-        prestamos_corrientes
-        prestamos_incobrables
-        prestamos_incurrimiento
-        PrestamosDiarios
-        PrestamosSinCancelar
-        Proximas
-        RepPrestamoPrestamos
-        specificPrestamo
-        termino
-        terminoDePago
-        tipoDePrestamo
-        Todas
-        Todos
-        vencidos
-        VisiblesEnPrestamos
-        yes
+        activos = 0
+        anulados = 1
+        Apartadas = 2
+        añoDePago = 3
+        AñoVencido = 4
+        centeredClientePrestamos = 5
+        Cliente = 6
+        clienteID = 7
+        Clientes = 8
+        confirmados = 9
+        conGarante = 10
+        Corrientes = 11
+        CorrientesYaSaldados = 12
+        CostoLegal_mayor = 13
+        cuotas = 14
+        cuotas_mayor_que = 15
+        cuotas_menor_que = 16
+        cuotasPagadas = 17
+        Datos_del_grupo = 18
+        enColeccion = 19
+        enLegal = 20
+        enTérmino = 21
+        estado = 22
+        etapa = 23
+        etapaDePrestamo = 24
+        fechaDeAprobación = 25
+        fechaDeCancelación = 26
+        fechaDeDesembolso = 27
+        FechaIncurrimiento = 28
+        frecuencia = 29
+        garanteNombre = 30
+        Grupos = 31
+        mes = 32
+        mesDePago = 33
+        mesVencido = 34
+        monto = 35
+        montoPrestado = 36
+        Ninguna = 37
+        oficina = 38
+        pagos = 39
+        pendientes = 40
+        pendientesDeCobro_mayor = 41
+        pendientesDeCobro_menor = 42
+        pendientesDeGarantia_mayor = 43
+        pendientesDeGarantia_menor = 44
+        PorcentajeDeCobro = 45
+        porCobrar = 46
+        porEstado = 47
+        porIncobrables_menor = 48
+        prestado = 49
+        Prestamos = 50
+        prestamos_castigados = 51
+        prestamos_corrientes = 52
+        prestamos_incobrables = 53
+        prestamos_incurrimiento = 54
+        PrestamosDiarios = 55
+        PrestamosSinCancelar = 56
+        Proximas = 57
+        RepPrestamoPrestamos = 58
+        specificPrestamo = 59
+        termino = 60
+        terminoDePago = 61
+        tipoDePrestamo = 62
+        Todas = 63
+        Todos = 64
+        vencidos = 65
+        VisiblesEnPrestamos = 66
+        yes = 67
     End Enum
 
     Public Enum aprobacionEtapas
-        Completada
-        None
+        Completada = 0
+        None = 1
     End Enum
 
     Public Enum claseDeRecibo
-        cuotasCobradas
-        nuevoRecibo
+        cuotasCobradas = 0
+        nuevoRecibo = 1
     End Enum
 
     Public Enum criterioDeApartacion
-        CostosLegales
+        CostosLegales = 0
     End Enum
 
     Public Enum empleadoEstado
-        activo
-        Operativo
-        Testigos
+        activo = 0
+        Operativo = 1
+        Testigos = 2
     End Enum
 
     Public Enum enumCCD
-        saldadoAdministrativo
+        saldadoAdministrativo = 0
     End Enum
 
     Public Enum estadoDePrestamo
-        AdvertenciaAnulada
-        AdvertenciaEnCurso
-        Advertido
-        AdvertidoSaldado
-        Anulado
-        Aprobado
-        Atrasado
-        Cancelado
-        Cerrado_por_dación_en_pago
-        Cumpliendo
-        Declinado
-        DemandaAnulada
-        Demandado
-        DemandadoSaldado
-        DemandaEnCurso
-        Desembolsado
-        Embargado
-        EmbargoEnCurso
-        enEdicto
-        enSubasta
-        Incumpliendo
-        Indefinido
-        IntimacionEnCurso
-        IntimaciónAnulada
-        Intimado
-        IntimadoSaldado
-        NotificaciónAnulada
-        NotificaciónenCurso
-        Notificado
-        NotificadoSaldado
-        permanentementeSaldadoEmbargo
-        PrestamoPorDesembolsar
-        Refinanciado
-        Refinanciamiento
-        Renegociado
-        RenegociarManualmente
-        Renovado
-        RetiradoPerdido
-        RetiradoPerdiendo
-        RetiradoPorBancaRota
-        Saldado
-        SaldadoPrematuramente
-        SaldoConAtrasos
-        Solicitado
-        SolicitudDePrestamo
+        AdvertenciaAnulada = 0
+        AdvertenciaEnCurso = 1
+        Advertido = 2
+        AdvertidoSaldado = 3
+        Anulado = 4
+        Aprobado = 5
+        Atrasado = 6
+        Cancelado = 7
+        Cerrado_por_dación_en_pago = 8
+        Cumpliendo = 9
+        Declinado = 10
+        DemandaAnulada = 11
+        Demandado = 12
+        DemandadoSaldado = 13
+        DemandaEnCurso = 14
+        Desembolsado = 15
+        Embargado = 16
+        EmbargoEnCurso = 17
+        enEdicto = 18
+        enSubasta = 19
+        Incumpliendo = 20
+        Indefinido = 21
+        IntimacionEnCurso = 22
+        IntimaciónAnulada = 23
+        Intimado = 24
+        IntimadoSaldado = 25
+        NotificaciónAnulada = 26
+        NotificaciónenCurso = 27
+        Notificado = 28
+        NotificadoSaldado = 29
+        permanentementeSaldadoEmbargo = 30
+        PrestamoPorDesembolsar = 31
+        Refinanciado = 32
+        Refinanciamiento = 33
+        Renegociado = 34
+        RenegociarManualmente = 35
+        Renovado = 36
+        RetiradoPerdido = 37
+        RetiradoPerdiendo = 38
+        RetiradoPorBancaRota = 39
+        Saldado = 40
+        SaldadoPrematuramente = 41
+        SaldoConAtrasos = 42
+        Solicitado = 43
+        SolicitudDePrestamo = 44
     End Enum
 
     Public Enum estadoDeSolicitud
-        aprobada
-        pendiente
+        aprobada = 0
+        pendiente = 1
     End Enum
 
     Public Enum estadoPrestamo
-        Pendiente_de_aprobacion
-        Rechazado_por_el_Director
-        Solicitud_Pendiente
-        Solicitud_Rechazada
+        Pendiente_de_aprobacion = 0
+        Rechazado_por_el_Director = 1
+        Solicitud_Pendiente = 2
+        Solicitud_Rechazada = 3
     End Enum
 
     Public Enum estados
-        Adelantada
-        Cancelado
-        Inhabilitado
+        Adelantada = 0
+        Cancelado = 1
+        Inhabilitado = 2
     End Enum
 
     Public Enum etapaDePrestamo
-        Activo
-        Cancelado
-        cartera
-        Cerrado
-        CerradoPagado
-        Cálculo
-        Inactivo
-        Interrumpida
-        Legal
-        NoEstaActivo
-        Saldado
+        Activo = 0
+        Cancelado = 1
+        cartera = 2
+        Cerrado = 3
+        CerradoPagado = 4
+        Cálculo = 5
+        Inactivo = 6
+        Interrumpida = 7
+        Legal = 8
+        NoEstaActivo = 9
+        Saldado = 10
     End Enum
 
     Public Enum fechaDeDesembolsos
-        FechaActual
-        fechaHoy
-        FechaOperacion
-        frmSelect
-        primeroDeCadaMes
+        FechaActual = 0
+        fechaHoy = 1
+        FechaOperacion = 2
+        frmSelect = 3
+        primeroDeCadaMes = 4
     End Enum
 
     Public Enum gestionDePrestamos
-        individual
-        porColectivos
-        solicitudes_desactivadas
-        solicitudes_requeridas
+        individual = 0
+        porColectivos = 1
+        solicitudes_desactivadas = 2
+        solicitudes_requeridas = 3
     End Enum
 
     Public Enum globalEnumerators
-        enumRecursoRoles
-        rEstadoSuspendido
+        enumRecursoRoles = 0
+        rEstadoSuspendido = 1
     End Enum
 
     Public Enum loadingOption
-        addUserForm
-        Cliente
-        Clientes
-        empleadoList
-        empleados
-        Individuales
-        loanOfficers
-        ModoConClientes
-        NameIDDirIdentIDLimitado
-        NotariosAuthorized
+        addUserForm = 0
+        Cliente = 1
+        Clientes = 2
+        empleadoList = 3
+        empleados = 4
+        Individuales = 5
+        loanOfficers = 6
+        ModoConClientes = 7
+        NameIDDirIdentIDLimitado = 8
+        NotariosAuthorized = 9
     End Enum
 
     Public Enum loanStages
-        CapDesem
-        CapitalizadoCancelado
-        ConInvestigador
-        Pagare
-        solPagare
+        CapDesem = 0
+        CapitalizadoCancelado = 1
+        ConInvestigador = 2
+        Pagare = 3
+        solPagare = 4
     End Enum
 
     Public Enum modoDeCreacioDeEmpresa
-        Reinstalacion
+        Reinstalacion = 0
     End Enum
 
     Public Enum modoDePrestamo
-        AbonoAPrestamo
-        EnGrupo
-        PorReferido
-        Renovación
-        Reversa
-        Solidario
+        AbonoAPrestamo = 0
+        EnGrupo = 1
+        PorReferido = 2
+        Renovación = 3
+        Reversa = 4
+        Solidario = 5
     End Enum
 
     Public Enum modoDeUsos
-        AgregarEmpresa
-        bodasEstudiantil
-        CargarCuentaDeArchivo
-        CargarEmpresa
-        cargarEmpresas
-        demo
-        demo_licencia_gratis
-        encitiendaNomina
-        ExportarCuenta
-        ExtraerConfiguracion
-        hospedaje
-        MonoUsuario
-        ND
-        pruebaLimitada
-        respaldo
-        salir
-        servidor
-        UsoRegular
+        AgregarEmpresa = 0
+        bodasEstudiantil = 1
+        CargarCuentaDeArchivo = 2
+        CargarEmpresa = 3
+        cargarEmpresas = 4
+        demo = 5
+        demo_licencia_gratis = 6
+        encitiendaNomina = 7
+        ExportarCuenta = 8
+        ExtraerConfiguracion = 9
+        hospedaje = 10
+        MonoUsuario = 11
+        ND = 12
+        pruebaLimitada = 13
+        respaldo = 14
+        salir = 15
+        servidor = 16
+        UsoRegular = 17
     End Enum
 
     Public Enum parameterID
-        fixingSucID_Collection
+        fixingSucID_Collection = 0
     End Enum
 
     Public Enum presTentType
-        ContabilidadDeNegocio
-        credisoftPro
-        finsofPro
-        presBetaVersion
-        presForwardingSystem
-        Prestamento
-        PrestamentoPRO
-        prestamypro
-        Prestedito
-        prestemobilidad
-        prestempoPRo
-        PresTent
-        Presterativa
-        Prestren
-        ProidR
-        Puntual
-        talteNo
+        ContabilidadDeNegocio = 0
+        credisoftPro = 1
+        finsofPro = 2
+        presBetaVersion = 3
+        presForwardingSystem = 4
+        Prestamento = 5
+        PrestamentoPRO = 6
+        prestamypro = 7
+        Prestedito = 8
+        prestemobilidad = 9
+        prestempoPRo = 10
+        PresTent = 11
+        Presterativa = 12
+        Prestren = 13
+        ProidR = 14
+        Puntual = 15
+        talteNo = 16
     End Enum
 
     Public Enum prestamosModoEnum
-        Monto
+        Monto = 0
     End Enum
 
     Public Enum reportesDeCobros
-        general
-        PorSucursal
-        sinReporte
-        Todos
+        general = 0
+        PorSucursal = 1
+        sinReporte = 2
+        Todos = 3
     End Enum
 
     Public Enum startSolicitudMode
-        confirmacionDeNotificacion
-        newSOlicitudes
+        confirmacionDeNotificacion = 0
+        newSOlicitudes = 1
     End Enum
 
     Public Enum talteNo
-        Estandar
+        Estandar = 0
     End Enum
 
     Public Enum templateFiles
-        CarteraConDesglose
-        Estado_de_Préstamos
-        Estado_de_Préstamos_Email
-        Estado_de_Préstamos_Whatsapp
-        rptDesglosedeSaldos
-        rptestadodecuentacliente
-        state1
-        state2
-        state3
-        state4
+        CarteraConDesglose = 0
+        Estado_de_Préstamos = 1
+        Estado_de_Préstamos_Email = 2
+        Estado_de_Préstamos_Whatsapp = 3
+        rptDesglosedeSaldos = 4
+        rptestadodecuentacliente = 5
+        state1 = 6
+        state2 = 7
+        state3 = 8
+        state4 = 9
     End Enum
 
     Public Enum tipoDeCarteras
-        cartera
-        Carteras
+        cartera = 0
+        Carteras = 1
     End Enum
 
     Public Enum tipoDeCostosDeTramites
-        AlCapital
-        Estimado_Desembolso
-        USarCargo_Desembolso
+        AlCapital = 0
+        Estimado_Desembolso = 1
+        USarCargo_Desembolso = 2
     End Enum
 
     Public Enum tipoDeCuotas
-        PagoACostosIDs
-        PagoACuota
-        PagoADeducidosIDs
-        PagoAMora
+        PagoACostosIDs = 0
+        PagoACuota = 1
+        PagoADeducidosIDs = 2
+        PagoAMora = 3
     End Enum
 
     Public Enum tipoDeDocumento
-        Advertencia
-        AdvertenciaLegal
-        Alerta
-        AlertaNotificacion
-        ConsentimientoPDF
-        Contrato
-        DacionEnPagoNotarial
-        Demanda
-        descripcionMoratoria
-        EmbargoEjecutivo
-        fijacionDeEdicto
-        fuerzaPublica
-        Intimación
-        NotificacionDeCobro
-        NotificaciónDeEpoca
-        OposiciónATransferencia
-        subasta
+        Advertencia = 0
+        AdvertenciaLegal = 1
+        Alerta = 2
+        AlertaNotificacion = 3
+        ConsentimientoPDF = 4
+        Contrato = 5
+        DacionEnPagoNotarial = 6
+        Demanda = 7
+        descripcionMoratoria = 8
+        EmbargoEjecutivo = 9
+        fijacionDeEdicto = 10
+        fuerzaPublica = 11
+        Intimación = 12
+        NotificacionDeCobro = 13
+        NotificaciónDeEpoca = 14
+        OposiciónATransferencia = 15
+        subasta = 16
     End Enum
 
     Public Enum tipoDeGestion
-        abrir
-        EdiciónDePrestamo
-        Editar
-        PrestamoNuevo
-        RevisionDePrestamo
-        SolicitudACrédito
+        abrir = 0
+        EdiciónDePrestamo = 1
+        Editar = 2
+        PrestamoNuevo = 3
+        RevisionDePrestamo = 4
+        SolicitudACrédito = 5
     End Enum
 
     Public Enum tipoDeImpuesto
-        Porcentual
-        SobreIntereseMensual
-        SobreIntereseMensualYCapital
-        SobreIntereseMensualYCapitalLimpio
-        SobreInteresGanado
-        tipoDeMora
-        tipoDeSeguro
+        Porcentual = 0
+        SobreIntereseMensual = 1
+        SobreIntereseMensualYCapital = 2
+        SobreIntereseMensualYCapitalLimpio = 3
+        SobreInteresGanado = 4
+        tipoDeMora = 5
+        tipoDeSeguro = 6
     End Enum
 
     Public Enum tipoDeInformes
-        ente
-        InformeDiarioDeCobros
-        Nomina
+        ente = 0
+        InformeDiarioDeCobros = 1
+        Nomina = 2
     End Enum
 
     Public Enum tipoDeItinerario
-        Completo
-        Impuestos
-        Simple
+        Completo = 0
+        Impuestos = 1
+        Simple = 2
     End Enum
 
     Public Enum tipoDePerfil
-        Cliente
-        Garante
-        Prestamo
-        Producto
-        Solicitud
+        Cliente = 0
+        Garante = 1
+        Prestamo = 2
+        Producto = 3
+        Solicitud = 4
     End Enum
 
     Public Enum tipoDePrestamo
@@ -849,30 +849,30 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum tipoDeRestructuracion
-        Refinanciación
-        Refinanciamiento
-        Revolver
+        Refinanciación = 0
+        Refinanciamiento = 1
+        Revolver = 2
     End Enum
 
     Public Enum tipoDeSeguimientos
-        General
-        manual
-        Ninguno
-        Prestamo
-        PrestamoAprobado
-        seguimiento
+        General = 0
+        manual = 1
+        Ninguno = 2
+        Prestamo = 3
+        PrestamoAprobado = 4
+        seguimiento = 5
     End Enum
 
     Public Enum tipoTelefonico
-        Casa
-        Celular
-        Trabajo
+        Casa = 0
+        Celular = 1
+        Trabajo = 2
     End Enum
 
     Public Enum version
-        presTENT
-        presTENTEficiente
-        TalteNo
+        presTENT = 0
+        presTENTEficiente = 1
+        TalteNo = 2
     End Enum
 
     Public Enum webEstado

@@ -1,7 +1,7 @@
 Namespace Global.coreTypes
     Partial Public Class Garantia
         Public Enum Estado
-            Disponible
+            Disponible = 0
         End Enum
     End Class
 

@@ -2,7 +2,7 @@ Namespace Global.coreTypes
     Partial Public Class IDCardDS
         Inherits System.Data.DataSet
         Public Enum idCardStates
-            Principal
+            Principal = 0
         End Enum
     End Class
 

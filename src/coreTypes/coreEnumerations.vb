@@ -4,10 +4,10 @@ Namespace Global.coreTypes
             Ninguno
         End Enum
         Public Enum entidadStatus
-            activo
+            activo = 0
         End Enum
         Public Enum entidadTipo
-            empleado
+            empleado = 0
         End Enum
     End Module
 

@@ -25,18 +25,18 @@ Namespace Global.loanBase
         Public Function restablecerPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P11")
         End Function
-        Public Property spCostosLegalesTA As Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
-        Public Property spImpuestosTA As Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
-        Public Property spMorasTA As Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
+        Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
+        Public Property spImpuestosTA As New Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
+        Public Property spMorasTA As New Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
         Public spRecibosRow As Global.CoreDB.cobrosDS.spRecibosRow
-        Public Property spRecibosTA As Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
-        Public Property spRecibosTable As Global.CoreDB.cobrosDS.spRecibosDataTable
-        Public Property spSegurosPagosTA As Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
+        Public Property spRecibosTA As New Global.CoreDB.cobrosDSTableAdapters.spRecibosTableAdapter
+        Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
+        Public Property spSegurosPagosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Property spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
         Public Enum DescuentosMoratorios
-            descuentoMoratorioMaximo
-            hayMorasPendientes
-            pagoMoratorioMinimo
+            descuentoMoratorioMaximo = 0
+            hayMorasPendientes = 1
+            pagoMoratorioMinimo = 2
         End Enum
     End Class
 

@@ -1,0 +1,56 @@
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>Starts the tests' own PostgreSQL cluster and points the configuration at it.</summary>
+Public Class BaseDeDatosFixture
+    Public Const Puerto As Integer = 55432
+
+    Public Sub New()
+        Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../scripts/db-start"))
+        Dim proceso As Process = Process.Start(New ProcessStartInfo("bash", """" & script & """ /tmp/talteno-tests/pg " & Puerto) With {.UseShellExecute = False})
+        proceso.WaitForExit()
+        If proceso.ExitCode <> 0 Then Throw New InvalidOperationException("scripts/db-start falló")
+        Dim configuracion As New Config.curConf
+        configuracion.puertoDB = Puerto
+    End Sub
+
+    ''' <summary>Creates a company as the first-run wizard does and returns its database object.</summary>
+    Public Function crearEmpresa(codigo As String) As DataBase
+        Dim db As New DataBase("CLAVE", True)
+        db.prepareDataBase(codigo, "Empresa " & codigo, "Calle 1", "1-01-00000-1", "Ana", "Pérez", "8095550000", "8295550000",
+                           RecursoRol.Administrador, "ana@example.com", "admin", "secreto", "Santo Domingo", "República Dominicana",
+                           "Distrito Nacional", "Cédula", "cédula de identidad", "001-0000000-1", Nothing, "República Dominicana", Nothing, False)
+        db.crearEmpresa()
+        Return db
+    End Function
+End Class
+
+<CollectionDefinition("BaseDeDatos")>
+Public Class BaseDeDatosCollection
+    Implements ICollectionFixture(Of BaseDeDatosFixture)
+End Class
+
+''' <summary>S5/S8 and S3: a new company can be signed into with the credential it was created with.</summary>
+<Collection("BaseDeDatos")>
+Public Class EmpresaTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    <Fact>
+    Public Sub LaEmpresaCreadaAceptaSuAdministradorYRechazaOtraClave()
+        Dim db As DataBase = fixture.crearEmpresa("PRUEBA1")
+
+        Dim conectada As New DataBase("CLAVE")
+        Assert.Equal("talteno_prueba1", conectada.oConfig.dataBase)
+        Assert.NotNull(conectada.oConfig.InstalacionID)
+        Dim valida = conectada.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        Assert.Equal(RecursoRol.Administrador, valida.mRecursoRol)
+        Assert.True(valida.EmpleadoID > 0)
+        Dim invalida = conectada.authenticateMember(New credentias With {.usuario = "admin", .clave = "otra"})
+        Assert.Equal(RecursoRol.fail, invalida.mRecursoRol)
+        Assert.Equal("Empresa PRUEBA1", conectada.downloadParametro(Parametros.NombreDeEmpresa, "Nombre de Empresa"))
+    End Sub
+End Class
