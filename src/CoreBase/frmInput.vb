@@ -5,7 +5,6 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("C6")
         End Function
         Friend WithEvents lblMonto As New Label
-        Public Property operacioCancelada As Object
         Friend WithEvents txtMonto As New TextBox
     End Class
 

@@ -2,7 +2,6 @@ Namespace Global.CoreBase
     Partial Public Class frmLongInput
         Inherits System.Windows.Forms.Form
         Friend WithEvents lblMonto As New Label
-        Public Property operacioCancelada As Object
         Friend WithEvents txtPais As New TextBox
     End Class
 
