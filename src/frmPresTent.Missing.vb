@@ -10,9 +10,6 @@ Partial Public Class frmPresTent
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
         Throw New NotImplementedException("A9")
     End Function
-    Public Sub ImplementarAutorizaciones()
-        Throw New NotImplementedException("S14")
-    End Sub
     Public Sub impuestoLabels()
         Throw New NotImplementedException("M1")
     End Sub
@@ -27,8 +24,5 @@ Partial Public Class frmPresTent
     Public Property presentationID As Object
     Public Function retrieveLongDescription(ParamArray args() As Object) As Object
         Throw New NotImplementedException("L9")
-    End Function
-    Public Function topTitle(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("S14")
     End Function
 End Class

@@ -1,7 +1,7 @@
 Namespace Global.CoreBase
     Partial Public Class InicioControl
         Inherits System.Windows.Forms.UserControl
-        Public Property bntGestionarPrestamo As Object
+        Friend WithEvents bntGestionarPrestamo As New Button
         Friend WithEvents btnAdministrarMoras As New Button
         Friend WithEvents btnCompraMonedas As New Button
         Friend WithEvents btnContabilidad As New Button

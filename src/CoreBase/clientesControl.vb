@@ -3,7 +3,7 @@ Namespace Global.CoreBase
         Inherits System.Windows.Forms.UserControl
         Friend WithEvents cbxCarteraPredeterminada As New ComboBox
         Public Property clienteCargado As Object
-        Public Property clienteToolStrip As Object
+        Friend WithEvents clienteToolStrip As New ToolStrip
         Public Property curClienteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Function descargarCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
@@ -20,8 +20,8 @@ Namespace Global.CoreBase
         Public Function reloadIDTypeBox(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C8")
         End Function
-        Public Property TabCliente As Object
-        Public Property TabClientes As Object
+        Friend WithEvents TabCliente As New TabPage
+        Friend WithEvents TabClientes As New TabControl
     End Class
 
 End Namespace

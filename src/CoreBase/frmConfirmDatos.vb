@@ -7,7 +7,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("M1")
         End Sub
         Friend WithEvents chkConfirmarSiempre As New CheckBox
-        Public Property itemListView As Object
+        Friend WithEvents itemListView As New ListView
         Public Event resetConfirmacion(cambio As Boolean)
     End Class
 

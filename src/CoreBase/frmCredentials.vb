@@ -6,7 +6,7 @@ Namespace Global.CoreBase
         Public Sub New(ParamArray args() As Object)
             Throw New NotImplementedException("S16")
         End Sub
-        Public Property addUserBox As Object
+        Friend WithEvents addUserBox As New GroupBox
         Public Property empleadoCargo As Object
         Public Property EmpleadoID As Object
     End Class

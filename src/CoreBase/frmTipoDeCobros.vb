@@ -6,7 +6,7 @@ Namespace Global.CoreBase
         Public Sub New(ParamArray args() As Object)
             Throw New NotImplementedException("L20")
         End Sub
-        Public Property editGroupBx As Object
+        Friend WithEvents editGroupBx As New GroupBox
         Friend WithEvents lnkCargarTodos As New LinkLabel
         Public Property tipoSeleccionado As Object
     End Class

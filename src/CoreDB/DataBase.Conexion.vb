@@ -115,9 +115,7 @@ Namespace Global.CoreDB
                 accesoDatos.ejecutar("CREATE DATABASE """ & nombreBase & """ ENCODING 'UTF8'")
                 RaiseEvent updateProgress(30)
                 accesoDatos.cadenaDeConexion = cadenaPara(oConfig, nombreBase)
-                Using esquema As New IO.StreamReader(GetType(DataBase).Assembly.GetManifestResourceStream("TalteNo.Esquema.sql"))
-                    accesoDatos.ejecutar(esquema.ReadToEnd)
-                End Using
+                accesoDatos.ejecutar(esquema)
                 RaiseEvent updateProgress(60)
                 Dim oficinaID As Integer = CInt(accesoDatos.escalar("INSERT INTO oficinas (Nombre, Direccion, Ciudad, Provincia, Pais, Telefono) VALUES (@p0, @p1, @p2, @p3, @p4, @p5) RETURNING OficinaID",
                                                                     "Principal", d(2), d(12), d(14), d(13), d(6)))
@@ -143,6 +141,15 @@ Namespace Global.CoreDB
                 Throw
             End Try
         End Sub
+
+        ''' <summary>The SQL that creates the company tables (the Esquema.sql resource).</summary>
+        Friend Shared ReadOnly Property esquema As String
+            Get
+                Using lector As New IO.StreamReader(GetType(DataBase).Assembly.GetManifestResourceStream("TalteNo.Esquema.sql"))
+                    Return lector.ReadToEnd
+                End Using
+            End Get
+        End Property
 
         ''' <summary>The credential with its role and employee; the role is fail when user or password do not match.</summary>
         Public Function authenticateMember(ByVal credencial As credentias) As credentias
@@ -176,5 +183,9 @@ Namespace Global.CoreDB
             If predeterminado Is Nothing OrElse TypeOf predeterminado Is String Then Return valor
             Return Convert.ChangeType(valor, predeterminado.GetType())
         End Function
+
+        Friend Shared Sub guardarParametro(ByVal parametro As Integer, ByVal valor As Object)
+            accesoDatos.ejecutar("INSERT INTO parametros (ParametroID, Valor) VALUES (@p0, @p1) ON CONFLICT (ParametroID) DO UPDATE SET Valor = EXCLUDED.Valor", parametro, Convert.ToString(valor))
+        End Sub
     End Class
 End Namespace

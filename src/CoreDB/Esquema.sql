@@ -1,13 +1,14 @@
--- Schema of a company database. DataBase.crearEmpresa runs it on a new, empty database.
+-- Schema of a company database. DataBase.crearEmpresa runs it on a new, empty database, and
+-- DBUpdate.updateDBVersion runs it again on an existing one: every statement may run twice.
 -- Column names follow the typed rows' properties (PostgreSQL folds them to lower case and
 -- DataTable.Fill matches them without regard to case).
 
-CREATE TABLE parametros (
+CREATE TABLE IF NOT EXISTS parametros (
     ParametroID integer PRIMARY KEY,
     Valor text
 );
 
-CREATE TABLE oficinas (
+CREATE TABLE IF NOT EXISTS oficinas (
     OficinaID serial PRIMARY KEY,
     Nombre text NOT NULL,
     Direccion text,
@@ -18,7 +19,7 @@ CREATE TABLE oficinas (
     Estado integer NOT NULL DEFAULT 0
 );
 
-CREATE TABLE empleados (
+CREATE TABLE IF NOT EXISTS empleados (
     EmpleadoID serial PRIMARY KEY,
     Nombres text NOT NULL,
     Apellidos text,
@@ -32,7 +33,7 @@ CREATE TABLE empleados (
     Estado integer NOT NULL DEFAULT 0
 );
 
-CREATE TABLE credenciales (
+CREATE TABLE IF NOT EXISTS credenciales (
     Usuario text PRIMARY KEY,
     Clave text NOT NULL,
     EmpleadoID integer NOT NULL REFERENCES empleados,
@@ -40,9 +41,17 @@ CREATE TABLE credenciales (
     Email text
 );
 
-CREATE TABLE instalacion (
+CREATE TABLE IF NOT EXISTS instalacion (
     InstalacionID integer PRIMARY KEY,
     Empresa text NOT NULL,
     curPlan integer NOT NULL DEFAULT 0,
     Fecha timestamp NOT NULL DEFAULT now()
+);
+
+-- Functions (coreTypes.Funciones) that each role (coreTypes.RecursoRol) may use besides the
+-- administrator, who may use them all.
+CREATE TABLE IF NOT EXISTS autorizaciones (
+    Funcion integer NOT NULL,
+    Cargo integer NOT NULL,
+    PRIMARY KEY (Funcion, Cargo)
 );

@@ -1,11 +1,5 @@
 Namespace Global.CoreDB
     Partial Public Class PlanControl
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("S16")
-        End Sub
-        Public Property checkCurrentLicencia As Object
         Public Function checkLicencia(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A1")
         End Function
@@ -16,8 +10,6 @@ Namespace Global.CoreDB
             Throw New NotImplementedException("S16")
         End Function
         Public Property curLicenciaDeSistema As Object
-        Public Property getMaxLoans As Object
-        Public Property licenciaCorriente As Object
         Public Event suspender()
         Public Event terminate(msg As String)
     End Class

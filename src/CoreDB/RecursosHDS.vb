@@ -61,7 +61,7 @@ Namespace Global.CoreDB
             Inherits System.Data.TypedTableBase(Of spEmpleadosRow)
             Public Sub New()
                 TableName = "spEmpleados"
-                For Each columna As String In {"Apellidos", "Cargo", "EmpleadoID", "Nombres"}
+                For Each columna As String In {"Apellidos", "Cargo", "EmpleadoID", "Nombres", "OficinaID"}
                     Columns.Add(columna, GetType(Object))
                 Next
             End Sub
@@ -126,6 +126,14 @@ Namespace Global.CoreDB
                 End Get
                 Set(value As Object)
                     Me("Nombres") = value
+                End Set
+            End Property
+            Public Property OficinaID As Object
+                Get
+                    Return Me("OficinaID")
+                End Get
+                Set(value As Object)
+                    Me("OficinaID") = value
                 End Set
             End Property
         End Class

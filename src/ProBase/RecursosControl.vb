@@ -1,14 +1,14 @@
 Namespace Global.ProBase
     Partial Public Class RecursosControl
         Inherits System.Windows.Forms.UserControl
-        Public Property AutorizacionesToolStripMenuItem As Object
-        Public Property CargoToolStripMenuItem As Object
-        Public Property EncargadoToolStripMenuItem As Object
-        Public Property EstadoToolStripMenuItem As Object
+        Friend WithEvents AutorizacionesToolStripMenuItem As New ToolStripMenuItem
+        Friend WithEvents CargoToolStripMenuItem As New ToolStripMenuItem
+        Friend WithEvents EncargadoToolStripMenuItem As New ToolStripMenuItem
+        Friend WithEvents EstadoToolStripMenuItem As New ToolStripMenuItem
         Public Function nuevoRecurso(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H6")
         End Function
-        Public Property OficinaToolStripMenuItem As Object
+        Friend WithEvents OficinaToolStripMenuItem As New ToolStripMenuItem
         Public Property oLoans As Global.loanBase.loanManager
         Public Property passedOfficeID As Object
         Public Property PTent As Global.TalteNo.frmPresTent
@@ -16,8 +16,8 @@ Namespace Global.ProBase
         Public Property referenteNombre As Object
         Public Property referenteTel As Object
         Public Property referenteTelefono As Object
-        Public Property TabManejarRecursos As Object
-        Public Property TabRecursos As Object
+        Friend WithEvents TabManejarRecursos As New TabPage
+        Friend WithEvents TabRecursos As New TabControl
     End Class
 
 End Namespace

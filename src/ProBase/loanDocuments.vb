@@ -1,11 +1,6 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("M1")
-        End Sub
         Public Function actualizarCuota(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
@@ -45,9 +40,6 @@ Namespace Global.ProBase
         Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
-        Public Function changeParametro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L8")
-        End Function
         Public Function confirmarEmbargo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L35")
         End Function
@@ -65,8 +57,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("H1")
         End Function
         Public Property curPrestamoID As Object
-        Public Property currentDate As Date
-        Public Property currentTime As Object
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
@@ -161,7 +151,6 @@ Namespace Global.ProBase
         Public Function detallesDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Property downloadParametro As Object
         Public Sub DownloadProgress()
             Throw New NotImplementedException("A11")
         End Sub
@@ -187,7 +176,6 @@ Namespace Global.ProBase
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
-        Public Property estaAutorizado As Object
         Public Function excluirDiasFestivos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
@@ -384,16 +372,12 @@ Namespace Global.ProBase
         Public Function retrieveCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
         End Function
-        Public Function retrieveDireccionPais(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Function retrieveEmpeladosPorSucursal(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L14")
         End Function
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function
-        Public Property retrieveEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Function retrieveEmpleados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L14")
         End Function

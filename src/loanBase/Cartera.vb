@@ -1,10 +1,5 @@
 Namespace Global.loanBase
     Partial Public Class Cartera
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("L1")
-        End Sub
         Public Function addToCartera(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H11")
         End Function

@@ -3,20 +3,13 @@ Namespace Global.loanBase
         Public Function calcularSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function changeParametro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L8")
-        End Function
         Public Function copyAdapters(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S2")
         End Function
         Public Function coreDataCopy(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M1")
         End Function
-        Public Property currentDate As Date
         Public Property dbConnect As Object
-        Public Function downloadParametro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Property oConfig As Global.Config.curConf
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
