@@ -1,8 +1,5 @@
 Partial Public Class frmPresTent
     Public Property cerosEnDecimales As Object
-    Public Sub checkActualizaciones()
-        Throw New NotImplementedException("M1")
-    End Sub
     Public Property closefinconTray As Object
     Public Function extractID(ParamArray args() As Object) As Object
         Throw New NotImplementedException("L14")
@@ -10,9 +7,6 @@ Partial Public Class frmPresTent
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
         Throw New NotImplementedException("A9")
     End Function
-    Public Sub impuestoLabels()
-        Throw New NotImplementedException("M1")
-    End Sub
     Public Sub k()
         Throw New NotImplementedException("B6")
     End Sub

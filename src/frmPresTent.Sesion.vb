@@ -91,6 +91,39 @@ Partial Public Class frmPresTent
         End Try
     End Sub
 
+    ''' <summary>Names the tax columns and the tax box of the loan screen after the company's tax (IVA, ITBIS…).</summary>
+    Public Sub impuestoLabels()
+        Try
+            Dim titulo As String = oLoans.downloadParametro(Parametros.tituloImpuesto, "IVA")
+            ManageLoan.listCuotaImpuesto.Text = titulo
+            ManageLoan.listCuotaNuevaImpuesto.Text = titulo
+            ManageLoan.chkIVA.Text = titulo
+        Catch ex As Exception
+            debugLog(ex, curConf.displayMessages)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Asks the maker's update service (curConf.servidorDeServicios) for the newest patch number.
+    ''' A newer patch is downloaded by actualizarConParche when asked from the menu or accepted;
+    ''' asked from the menu, an up-to-date program says so.
+    ''' </summary>
+    Public Sub checkActualizaciones()
+        Try
+            Dim versionActual As Short = CShort(Application.ProductVersion.Replace(".", ""))
+            Dim ultima As Short = CShort(New Net.WebClient().DownloadString(curConf.servidorDeServicios & "actualizaciones/version").Trim)
+            If ultima > versionActual Then
+                If actualizacionManual OrElse MsgBox("Existe una nueva versión de " & curConf.curPresTentType.ToString & ".  ¿Desea actualizar ahora?", MsgBoxStyle.YesNo, "Actualización") = MsgBoxResult.Yes Then
+                    actualizarConParche(ultima)
+                End If
+            ElseIf actualizacionManual Then
+                debugg.handleMessage(curConf.curPresTentType.ToString & " tiene la versión más reciente.")
+            End If
+        Catch ex As Exception
+            debugLog(ex, actualizacionManual)
+        End Try
+    End Sub
+
     Private Shared Sub habilitar(ByVal autorizado As Boolean, ByVal ParamArray elementos() As Object)
         For Each elemento As Object In elementos
             If TypeOf elemento Is Control Then

@@ -773,6 +773,15 @@ Namespace Global.Config
             End Set
         End Property
 
+        Public Shared Property servidorDeServicios As String
+            Get
+                Return leer("servidorDeServicios", "http://127.0.0.1:8765/")
+            End Get
+            Set(value As String)
+                guardar("servidorDeServicios", value)
+            End Set
+        End Property
+
         Public Shared Property SQLServerRemoteLocation As String
             Get
                 Return leer("SQLServerRemoteLocation", "")
@@ -854,6 +863,15 @@ Namespace Global.Config
             End Set
         End Property
 
+        Public Property curPais As String
+            Get
+                Return leer("curPais", "")
+            End Get
+            Set(value As String)
+                guardar("curPais", value)
+            End Set
+        End Property
+
         Public Property puertoDB As Integer
             Get
                 Return leer("puertoDB", 5432)
@@ -885,7 +903,6 @@ Namespace Global.Config
         Public curEmpleadoCargo As RecursoRol
         Public curEmpleadoID As Integer
         Public curEmpleadoOficinaID As Integer
-        Public curPais As String
         Public curMoneda As String = CultureInfo.CurrentCulture.Name
         Public curMonedaNacional As String = CultureInfo.CurrentCulture.Name
         Public curSucursalPais As String
