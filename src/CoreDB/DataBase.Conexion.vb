@@ -153,8 +153,12 @@ Namespace Global.CoreDB
 
         ''' <summary>The credential with its role and employee; the role is fail when user or password do not match.</summary>
         Public Function authenticateMember(ByVal credencial As credentias) As credentias
-            Dim resultado As New credentias With {.usuario = credencial.usuario, .clave = credencial.clave, .mRecursoRol = RecursoRol.fail}
-            Dim tabla As DataTable = accesoDatos.llenar(New DataTable, "SELECT EmpleadoID, Rol FROM credenciales WHERE Usuario = @p0 AND Clave = @p1", credencial.usuario, credencial.clave)
+            Return credencialDe(credencial.usuario, credencial.clave)
+        End Function
+
+        Public Shared Function credencialDe(ByVal usuario As String, ByVal clave As String) As credentias
+            Dim resultado As New credentias With {.usuario = usuario, .clave = clave, .mRecursoRol = RecursoRol.fail}
+            Dim tabla As DataTable = accesoDatos.llenar(New DataTable, "SELECT EmpleadoID, Rol FROM credenciales WHERE Usuario = @p0 AND Clave = @p1", usuario, clave)
             If tabla.Rows.Count = 1 Then
                 resultado.EmpleadoID = CInt(tabla.Rows(0)("EmpleadoID"))
                 resultado.mRecursoRol = CType(CInt(tabla.Rows(0)("Rol")), RecursoRol)
