@@ -13,7 +13,8 @@ Partial Public Class frmLogin
         nextSplash.Refresh()
     End Sub
 
+    ''' <summary>Saves the connection file of the configured company for other PCs.</summary>
     Private Sub ExportarConexion()
-        Throw New NotImplementedException("S9")
+        oDataBase.exportarConfiguracion()
     End Sub
 End Class

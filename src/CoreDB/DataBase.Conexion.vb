@@ -142,6 +142,42 @@ Namespace Global.CoreDB
             End Try
         End Sub
 
+        ''' <summary>
+        ''' The connection file (.ptkcfg) that lets another PC work with this company: one
+        ''' "name=value" line per setting. Seen from another PC, a local server is this machine.
+        ''' </summary>
+        Public Function textoDeConfiguracion() As String
+            Dim servidor As String = If(String.IsNullOrEmpty(oConfig.hostingServer), Net.Dns.GetHostName, oConfig.hostingServer)
+            Return String.Join(vbCrLf, {"servidor=" & servidor, "puerto=" & oConfig.puertoDB, "baseDeDatos=" & oConfig.dataBase,
+                                        "usuario=" & oConfig.usuarioDB, "clave=" & oConfig.claveDB, "instalacion=" & oConfig.InstalacionID})
+        End Function
+
+        ''' <summary>Takes the company connection from the text of a connection file.</summary>
+        Public Sub cargarConfiguracion(ByVal texto As String)
+            Dim valores As New Dictionary(Of String, String)
+            For Each linea As String In texto.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                Dim i As Integer = linea.IndexOf("="c)
+                If i > 0 Then valores(linea.Substring(0, i).Trim) = linea.Substring(i + 1).Trim
+            Next
+            If Not valores.ContainsKey("baseDeDatos") OrElse Not valores.ContainsKey("instalacion") Then Throw New Exception("El archivo no es un archivo de conexión válido.")
+            oConfig.hostingServer = valores("servidor")
+            oConfig.puertoDB = CInt(valores("puerto"))
+            oConfig.usuarioDB = valores("usuario")
+            oConfig.claveDB = valores("clave")
+            oConfig.dataBase = valores("baseDeDatos")
+            oConfig.InstalacionID = valores("instalacion")
+            oConfig.isCurDataBaseLocal = False
+            conectar()
+        End Sub
+
+        ''' <summary>Saves the connection file where the user chooses.</summary>
+        Public Sub exportarConfiguracion()
+            Using dialogo As New SaveFileDialog With {.Title = "Exportar archivo de conexión", .DefaultExt = "ptkcfg",
+                                                     .Filter = Application.ProductName & " Configuración de empresa|*.ptkcfg", .FileName = oConfig.dataBase & ".ptkcfg"}
+                If dialogo.ShowDialog = DialogResult.OK Then IO.File.WriteAllText(dialogo.FileName, textoDeConfiguracion())
+            End Using
+        End Sub
+
         ''' <summary>The SQL that creates the company tables (the Esquema.sql resource).</summary>
         Friend Shared ReadOnly Property esquema As String
             Get

@@ -18,18 +18,12 @@ Namespace Global.CoreDB
         Public Function authenticatable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A3")
         End Function
-        Public Function cargarConfiguracion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S9")
-        End Function
         Public Function confirmarEmpresa(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R1")
         End Function
         Public Property curInstalationID As Object
         Public Function envolver(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A1")
-        End Function
-        Public Function exportarConfiguracion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S9")
         End Function
         Public Event hideSplash()
         Public Event OnNuevaEmpresaError()

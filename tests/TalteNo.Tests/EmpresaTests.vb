@@ -54,3 +54,31 @@ Public Class EmpresaTests
         Assert.Equal("Empresa PRUEBA1", conectada.downloadParametro(Parametros.NombreDeEmpresa, "Nombre de Empresa"))
     End Sub
 End Class
+
+''' <summary>S9: the connection file carries the company to another PC's configuration.</summary>
+<Collection("BaseDeDatos")>
+Public Class ArchivoDeConexionTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    <Fact>
+    Public Sub OtraPCEntraConElArchivoExportadoYRechazaUnArchivoAjeno()
+        Dim origen As DataBase = fixture.crearEmpresa("PRUEBA3")
+        origen.oConfig.hostingServer = "127.0.0.1"
+        Dim texto As String = origen.textoDeConfiguracion()
+        Try
+            Config.curConf.softwareRegRoot = "OtraPC" & Guid.NewGuid.ToString("N")
+            Dim destino As New DataBase("CLAVE", False)
+            Assert.Throws(Of Exception)(Sub() destino.cargarConfiguracion("servidor=x"))
+            Assert.Equal("", destino.oConfig.dataBase)
+            destino.cargarConfiguracion(texto)
+            Assert.Equal("talteno_prueba3", New Config.curConf().dataBase)
+            Assert.Equal(RecursoRol.Administrador, New DataBase("CLAVE").authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"}).mRecursoRol)
+        Finally
+            Config.curConf.softwareRegRoot = ""
+        End Try
+    End Sub
+End Class
