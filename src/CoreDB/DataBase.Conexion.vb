@@ -122,6 +122,10 @@ Namespace Global.CoreDB
                 Dim empleadoID As Integer = CInt(accesoDatos.escalar("INSERT INTO empleados (Nombres, Apellidos, Cargo, OficinaID, Email, Telefono, Celular, TipoDeIdentificacion, Identificacion) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8) RETURNING EmpleadoID",
                                                                      d(4), d(5), d(8), oficinaID, d(9), d(6), d(7), d(15), d(17)))
                 accesoDatos.ejecutar("INSERT INTO credenciales (Usuario, Clave, EmpleadoID, Rol, Email) VALUES (@p0, @p1, @p2, @p3, @p4)", d(10), d(11), empleadoID, d(8), d(9))
+                For Each tipo As String In {"Préstamo Personal", "Préstamo Comercial", "Préstamo Hipotecario", "Préstamo de Vehículo"}
+                    accesoDatos.ejecutar("INSERT INTO tipos_de_prestamos (Nombre) VALUES (@p0)", tipo)
+                Next
+                accesoDatos.ejecutar("INSERT INTO formatos_de_id (Nombre, Descripcion) VALUES (@p0, @p1)", d(15), d(16))
                 Dim instalacionID As Integer = New Random().Next(1001, Integer.MaxValue)
                 accesoDatos.ejecutar("INSERT INTO instalacion (InstalacionID, Empresa) VALUES (@p0, @p1)", instalacionID, d(1))
                 Dim valoresIniciales As New Dictionary(Of Integer, Object) From {

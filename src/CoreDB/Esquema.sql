@@ -55,3 +55,84 @@ CREATE TABLE IF NOT EXISTS autorizaciones (
     Cargo integer NOT NULL,
     PRIMARY KEY (Funcion, Cargo)
 );
+
+CREATE TABLE IF NOT EXISTS tipos_de_prestamos (
+    TipoDePrestamoID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Estado integer NOT NULL DEFAULT 0
+);
+
+-- Loan portfolios (carteras) and the loans placed in them.
+CREATE TABLE IF NOT EXISTS carteras (
+    CarteraID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Tipo integer NOT NULL DEFAULT 0
+);
+
+-- Identification documents that loans can be searched by.
+CREATE TABLE IF NOT EXISTS formatos_de_id (
+    IDFormatID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Descripcion text
+);
+
+CREATE TABLE IF NOT EXISTS prestamos (
+    PrestamoID text PRIMARY KEY,
+    ClienteID integer,
+    GaranteID integer,
+    PrestamoGID integer,
+    SolicitudID integer,
+    OficinaID integer,
+    EmpleadoID integer,
+    EjecutivoID integer,
+    DirectorID integer,
+    EmitidoPorEID integer,
+    NotarioID integer,
+    AlguacilID integer,
+    FirmaLegalID integer,
+    TestigoUnoID integer,
+    TestigoDosID integer,
+    TipoDePrestamo integer,
+    TipoDeActo integer,
+    TipoDeCargo integer,
+    modoDePrestamo integer,
+    Estado integer NOT NULL DEFAULT 0,
+    EstadoModificado timestamp,
+    Etapa integer NOT NULL DEFAULT 0,
+    Fecha timestamp,
+    FechaInicioDeIncurrimiento timestamp,
+    FechaTermino timestamp,
+    FechaSaldado timestamp,
+    ultimoPago timestamp,
+    FrecuenciaDePagos integer,
+    FrecuenciaMoratoria integer,
+    Incurrimiento integer,
+    CantidadDeCuotas integer,
+    Termino numeric,
+    Interes numeric,
+    montoInteresMensual numeric,
+    PorcentajeMoratorio numeric,
+    PorcionMoratoriaPorCuota numeric,
+    perdonMoratorioTermino numeric,
+    Moneda text,
+    MontoAprobado numeric,
+    MontoPrestamo numeric,
+    MontoPorPagos numeric,
+    MontoCobrado numeric,
+    MontoVencido numeric,
+    MontoEstimadoAlTermino numeric,
+    BalanceCorriente numeric,
+    CapitalCobrado numeric,
+    GananciaCobrada numeric,
+    GananciaIncurrida numeric,
+    MorasCobradas numeric,
+    SegurosCobrados numeric,
+    CostosLegalesCobrados numeric,
+    CostosDeCierre numeric,
+    CheckNumber text,
+    desembolsoTrans text,
+    Placa text,
+    PrestamoRelacionado text,
+    enProid boolean,
+    excluirDiasFestivos boolean
+);

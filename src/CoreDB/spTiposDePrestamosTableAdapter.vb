@@ -6,7 +6,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spTipoDePrestamoRow(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L12")
         End Function
-        Public Property spTiposDePrestamos As Object
     End Class
 
 End Namespace

@@ -26,6 +26,72 @@ Namespace Global.ProBase
             Return If(empleados.Count = 0, Nothing, empleados(0))
         End Function
 
+        ''' <summary>The offices an employee works with: every office for the administrator and directors, otherwise their own.</summary>
+        Public Function retrieveSucursales(ByVal empleadoID As Integer, ByVal cargo As coreTypes.RecursoRol) As coreTech.Sucursal()
+            Dim oficinas As DataTable
+            If cargo = coreTypes.RecursoRol.Administrador OrElse cargo = coreTypes.RecursoRol.Director Then
+                oficinas = accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre FROM oficinas WHERE Estado = 0 ORDER BY OficinaID")
+            Else
+                oficinas = accesoDatos.llenar(New DataTable, "SELECT o.OficinaID, o.Nombre FROM oficinas o JOIN empleados e ON e.OficinaID = o.OficinaID WHERE e.EmpleadoID = @p0", empleadoID)
+            End If
+            Return (From fila As DataRow In oficinas.Rows Select New coreTech.Sucursal(CInt(fila("OficinaID")), CStr(fila("Nombre")))).ToArray
+        End Function
+
+        ''' <summary>The active employees of an office.</summary>
+        Public Function retrieveSucursalTeam(ByVal sucursalID As Integer) As coreTech.Empleado()
+            Return empleados("SELECT * FROM empleados WHERE OficinaID = @p0 AND Estado = 0 ORDER BY Nombres", "No hay empleados en la sucursal", sucursalID)
+        End Function
+
+        ''' <summary>The managers (administrators, directors and managers) of an office.</summary>
+        Public Function retrieveEncargados(ByVal oficinaID As Integer) As coreTech.Empleado()
+            Return empleados("SELECT * FROM empleados WHERE OficinaID = @p0 AND Estado = 0 AND Cargo IN (@p1, @p2, @p3, @p4) ORDER BY Nombres", "No hay encargados",
+                             oficinaID, coreTypes.RecursoRol.Administrador, coreTypes.RecursoRol.Director, coreTypes.RecursoRol.Gerente, coreTypes.RecursoRol.gerente_de_sucursal)
+        End Function
+
+        ''' <summary>The employees in a state.</summary>
+        Public Function retrieveEmpleados(ByVal estado As coreTypes.empleadoEstado) As coreTech.Empleado()
+            Return empleados("SELECT * FROM empleados WHERE Estado = @p0 ORDER BY Nombres", "No hay empleados", estado)
+        End Function
+
+        ''' <summary>The employees in a state with any of the roles given; noRol fills unused role slots.</summary>
+        Public Function retrieveteam(ByVal estado As coreTypes.empleadoEstado, ByVal ParamArray cargos() As coreTypes.RecursoRol) As coreTech.Empleado()
+            Dim lista As String = String.Join(", ", cargos.Select(Function(c, i) "@p" & (i + 1)))
+            Dim valores As New List(Of Object) From {estado}
+            valores.AddRange(cargos.Cast(Of Object))
+            Return empleados("SELECT * FROM empleados WHERE Estado = @p0 AND Cargo IN (" & lista & ") ORDER BY Nombres",
+                             "No hay " & cargos(0).ToString.ToLower & "s", valores.ToArray)
+        End Function
+
+        ''' <summary>The employees a query returns; when there are none, one placeholder with the message.</summary>
+        Private Function empleados(ByVal sql As String, ByVal mensaje As String, ByVal ParamArray valores() As Object) As coreTech.Empleado()
+            Dim tabla As RecursosHDS.spEmpleadosDataTable = accesoDatos.llenar(New RecursosHDS.spEmpleadosDataTable, sql, valores)
+            If tabla.Count = 0 Then Return {New coreTech.Empleado(mensaje)}
+            Return (From fila As RecursosHDS.spEmpleadosRow In tabla Select New coreTech.Empleado(fila)).ToArray
+        End Function
+
+        ''' <summary>The identification documents loans can be searched by.</summary>
+        Public Function retrieveIDFormats() As String()
+            Dim tabla As DataTable = accesoDatos.llenar(New DataTable, "SELECT Nombre FROM formatos_de_id ORDER BY IDFormatID")
+            Return (From fila As DataRow In tabla.Rows Select CStr(fila("Nombre"))).ToArray
+        End Function
+
+        ''' <summary>
+        ''' The loans a list shows. Without a filter (apartaciones.activos) these are the active loans
+        ''' the signed-in role may see: all for the administrator and directors, otherwise those the
+        ''' employee manages. The counters are for the supervisors' group summary and start at zero.
+        ''' </summary>
+        Public Function refilter(ByVal tabla As prestamosDS.spPrestamosDataTable, ByVal filtro As Object, ByVal tipo As coreTypes.apartaciones, Optional ByVal filtroDos As Object = 0,
+                                 Optional ByRef prestamosCount As Integer = 0, Optional ByRef alDiaCount As Integer = 0, Optional ByRef promedioDias As Decimal = 0, Optional ByRef dias As Integer = 0) As prestamosDS.spPrestamosDataTable
+            prestamosCount = 0 : alDiaCount = 0 : promedioDias = 0 : dias = 0
+            If tipo <> coreTypes.apartaciones.activos Then Throw New NotImplementedException("L6")
+            Dim cargo As coreTypes.RecursoRol = PTent.oConfig.curEmpleadoCargo
+            If cargo = coreTypes.RecursoRol.Administrador OrElse cargo = coreTypes.RecursoRol.Director Then
+                Return accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE Etapa = @p0 ORDER BY Fecha", coreTypes.etapaDePrestamo.Activo)
+            End If
+            Return accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE Etapa = @p0 AND (EmpleadoID = @p1 OR EjecutivoID = @p1) ORDER BY Fecha",
+                                      coreTypes.etapaDePrestamo.Activo, PTent.oConfig.curEmpleadoID)
+        End Function
+
         ''' <summary>The country in the address of an office.</summary>
         Public Function retrieveDireccionPais(ByVal oficinaID As Integer, ByVal entidad As Integer, ByVal tipoDeDireccion As Integer) As String
             Return CStr(accesoDatos.escalar("SELECT Pais FROM oficinas WHERE OficinaID = @p0", oficinaID))

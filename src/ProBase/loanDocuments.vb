@@ -282,9 +282,6 @@ Namespace Global.ProBase
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Function refilter(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L2")
-        End Function
         Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
@@ -378,26 +375,10 @@ Namespace Global.ProBase
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function
-        Public Function retrieveEmpleados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L14")
-        End Function
-        Public Function retrieveEncargados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L1")
-        End Function
-        Public Property retrieveIDFormats As Object
         Public Function retrieveOficinas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
         End Function
         Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
-        Public Function retrieveSucursales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L1")
-        End Function
-        Public Function retrieveSucursalTeam(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L4")
-        End Function
-        Public Function retrieveteam(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L1")
-        End Function
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function

@@ -6,5 +6,11 @@ Namespace Global.loanBase
         Public Sub New(ByVal oLoans As loanManager)
             Me.oLoans = oLoans
         End Sub
+
+        ''' <summary>The portfolios of a kind, by name.</summary>
+        Public Function retrieveCarteras(ByVal tipo As coreTypes.tipoDeCarteras) As carteraBox()
+            Dim tabla As DataTable = CoreDB.accesoDatos.llenar(New DataTable, "SELECT CarteraID, Nombre FROM carteras WHERE Tipo = @p0 ORDER BY Nombre", tipo)
+            Return (From fila As DataRow In tabla.Rows Select New carteraBox(CInt(fila("CarteraID")), CStr(fila("Nombre")))).ToArray
+        End Function
     End Class
 End Namespace

@@ -15,9 +15,6 @@ Namespace Global.loanBase
         Public Function removeFromCarteras(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H11")
         End Function
-        Public Function retrieveCarteras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L1")
-        End Function
     End Class
 
 End Namespace
