@@ -1,0 +1,51 @@
+Imports System.Reflection
+
+''' <summary>S2/S3: the login window follows the company state and refuses a wrong password.</summary>
+<Collection("BaseDeDatos")>
+Public Class LoginTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    Private Shared Sub llamar(objeto As Object, metodo As String, ParamArray argumentos() As Object)
+        objeto.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(objeto, If(argumentos.Length = 0, Nothing, argumentos))
+    End Sub
+
+    <Fact>
+    Public Sub SinEmpresaSoloPrepararYConEmpresaEntrar()
+        Try
+            Config.curConf.softwareRegRoot = "SinEmpresa" & Guid.NewGuid.ToString("N")
+            Dim sinEmpresa As New frmLogin
+            llamar(sinEmpresa, "frmLogin_Load", Nothing, EventArgs.Empty)
+            Assert.False(sinEmpresa.cmdEntrar.Enabled)
+            Assert.True(sinEmpresa.cmdPreparar.Enabled)
+        Finally
+            Config.curConf.softwareRegRoot = ""
+        End Try
+        fixture.crearEmpresa("PRUEBA5")
+        Dim conEmpresa As New frmLogin
+        llamar(conEmpresa, "frmLogin_Load", Nothing, EventArgs.Empty)
+        Assert.True(conEmpresa.cmdEntrar.Enabled)
+        Assert.False(conEmpresa.cmdPreparar.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub UnaClaveEquivocadaSeRechazaYElLoginSigueDisponible()
+        fixture.crearEmpresa("PRUEBA6")
+        Using mensajes As New Mensajes
+            Dim login As New frmLogin
+            llamar(login, "authenticate")
+            Assert.Contains(mensajes.Textos, Function(t) t.StartsWith("Debe entrar credenciales"))
+
+            login.txtUserName.Text = "admin"
+            login.txtPassWord.Text = "mala"
+            llamar(login, "authenticate")
+            Assert.Contains(mensajes.Textos, Function(t) t.StartsWith("Revise su usuario o clave"))
+            Assert.True(login.cmdEntrar.Enabled)
+            Assert.True(login.credencialBox.Enabled)
+            Assert.Null(login.PTent)
+        End Using
+    End Sub
+End Class
