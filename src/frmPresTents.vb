@@ -463,12 +463,12 @@ Partial Public Class frmPresTent
 
 #Region "Update Status"
     ''' <summary>
-    ''' Runs on every actualizarEstatus event from oSeguimientos. Once valor reaches Maximum the bar
+    ''' Runs on every actualizarEstatus event from oSeguimientos and updateProgress event from oLoans. Once valor reaches Maximum the bar
     ''' is hidden instead of set, because a ToolStripProgressBar throws ArgumentOutOfRangeException
     ''' for a Value above Maximum. For example, with 40 rows a valor of 40 or more hides the bar,
     ''' and 39 still draws it.
     ''' </summary>
-    Private Sub updateStatus(ByVal valor As Integer, ByVal mensaje As String) Handles oSeguimientos.actualizarEstatus
+    Private Sub updateStatus(ByVal valor As Integer, ByVal mensaje As String) Handles oSeguimientos.actualizarEstatus, oLoans.updateProgress
         Try
             statusText.Text = mensaje
             If statusProgressBar.Maximum <= valor Then

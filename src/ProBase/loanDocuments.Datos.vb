@@ -3,6 +3,8 @@ Imports CoreDB
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Public ReadOnly PTent As TalteNo.frmPresTent
+        ''' <summary>Progress of a long task: how far it is (against the status bar's maximum) and what it is doing.</summary>
+        Public Event updateProgress(ByVal valor As Integer, ByVal mensaje As String)
 
         Public Sub New(ByVal presTent As TalteNo.frmPresTent)
             Me.PTent = presTent
