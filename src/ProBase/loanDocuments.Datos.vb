@@ -39,6 +39,16 @@ Namespace Global.ProBase
             Return (From fila As DataRow In oficinas.Rows Select New coreTech.Sucursal(CInt(fila("OficinaID")), CStr(fila("Nombre")))).ToArray
         End Function
 
+        ''' <summary>The offices in a state (active and operating are the same state).</summary>
+        Public Function retrieveOficinas(ByVal estado As coreTypes.EstadoDeSucursal) As coreTech.Sucursal()
+            Dim oficinas As DataTable = accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre FROM oficinas WHERE Estado = @p0 ORDER BY OficinaID", estado)
+            Return (From fila As DataRow In oficinas.Rows Select New coreTech.Sucursal(CInt(fila("OficinaID")), CStr(fila("Nombre")))).ToArray
+        End Function
+
+        Public Function retrieveEmpeladosPorSucursal(ByVal sucursalID As Integer) As coreTech.Empleado()
+            Return retrieveSucursalTeam(sucursalID)
+        End Function
+
         ''' <summary>The active employees of an office.</summary>
         Public Function retrieveSucursalTeam(ByVal sucursalID As Integer) As coreTech.Empleado()
             Return empleados("SELECT * FROM empleados WHERE OficinaID = @p0 AND Estado = 0 ORDER BY Nombres", "No hay empleados en la sucursal", sucursalID)

@@ -369,14 +369,8 @@ Namespace Global.ProBase
         Public Function retrieveCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
         End Function
-        Public Function retrieveEmpeladosPorSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L14")
-        End Function
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
-        End Function
-        Public Function retrieveOficinas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L11")
         End Function
         Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object

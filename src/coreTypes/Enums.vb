@@ -64,7 +64,7 @@ Namespace Global.coreTypes
 
     Public Enum EstadoDeSucursal
         Activo = 0
-        Operativa = 1
+        Operativa = 0
     End Enum
 
     Public Enum EstadoPagoID
