@@ -737,12 +737,30 @@ Namespace Global.Config
             End Set
         End Property
 
+        Public Shared Property puertoSMTP As Integer
+            Get
+                Return leer("puertoSMTP", 25)
+            End Get
+            Set(value As Integer)
+                guardar("puertoSMTP", value)
+            End Set
+        End Property
+
         Public Shared Property rCont As Boolean
             Get
                 Return leer("rCont", False)
             End Get
             Set(value As Boolean)
                 guardar("rCont", value)
+            End Set
+        End Property
+
+        Public Shared Property remitenteSMTP As String
+            Get
+                Return leer("remitenteSMTP", "talteno@localhost")
+            End Get
+            Set(value As String)
+                guardar("remitenteSMTP", value)
             End Set
         End Property
 
@@ -779,6 +797,15 @@ Namespace Global.Config
             End Get
             Set(value As String)
                 guardar("servidorDeServicios", value)
+            End Set
+        End Property
+
+        Public Shared Property servidorSMTP As String
+            Get
+                Return leer("servidorSMTP", "127.0.0.1")
+            End Get
+            Set(value As String)
+                guardar("servidorSMTP", value)
             End Set
         End Property
 

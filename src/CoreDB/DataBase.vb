@@ -28,7 +28,6 @@ Namespace Global.CoreDB
         Public Event hideSplash()
         Public Event OnNuevaEmpresaError()
         Public Property presTentConnect As Object
-        Public Property presTentDBConnect As Object
         Public Function proActivation(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A3")
         End Function
@@ -50,18 +49,11 @@ Namespace Global.CoreDB
         Public Function reconnectRemoteServer(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A5")
         End Function
-        Public Function recuperarClave(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S11")
-        End Function
-        Public Function recuperarCredenciales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S11")
-        End Function
         Public Function registrarEmpresa(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A4")
         End Function
         Public Event regMessage(msg As String, acreditada As Boolean)
         Public Property retrieveInstalacionID As Object
-        Public Property retrievePresTentConString As Object
         Public Property spAbonosTA As New Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spCuotasAlteradasTA As New Global.CoreDB.prestamosDSTableAdapters.spCuotasAlteradasTableAdapter
