@@ -2,38 +2,16 @@ Namespace Global.CoreDB
     Partial Public Class PresTentDS
         Inherits System.Data.DataSet
         Partial Public Class spDBLicenceDataTable
-            Inherits System.Data.TypedTableBase(Of spDBLicenceRow)
+            Inherits Global.CoreDB.tablaTipada(Of spDBLicenceRow)
             Public Sub New()
-                TableName = "spDBLicence"
-                For Each columna As String In {"DBLicenceID", "DBNameID", "Estado", "FechaExpiracion", "FechaInicial", "mobAuth"}
-                    Columns.Add(columna, GetType(Object))
-                Next
+                MyBase.New("spDBLicence", {"DBLicenceID", "DBNameID", "Estado", "FechaExpiracion", "FechaInicial", "mobAuth"})
             End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spDBLicenceRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spDBLicenceRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spDBLicenceRow
-                Get
-                    Return CType(Rows(index), spDBLicenceRow)
-                End Get
-            End Property
-            Public Function NewspDBLicenceRow() As spDBLicenceRow
-                Return CType(NewRow(), spDBLicenceRow)
-            End Function
             Public Sub AddspDBLicenceRow(row As spDBLicenceRow)
                 Rows.Add(row)
             End Sub
-            Public Sub RemovespDBLicenceRow(row As spDBLicenceRow)
-                Rows.Remove(row)
-            End Sub
+            Public Function NewspDBLicenceRow() As spDBLicenceRow
+                Return CType(NewRow(), spDBLicenceRow)
+            End Function
         End Class
         Partial Public Class spDBLicenceRow
             Inherits System.Data.DataRow
@@ -96,37 +74,9 @@ Namespace Global.CoreDB
             End Sub
         End Class
         Partial Public Class spInstalacionDataTable
-            Inherits System.Data.TypedTableBase(Of spInstalacionRow)
+            Inherits Global.CoreDB.tablaTipada(Of spInstalacionRow)
             Public Sub New()
-                TableName = "spInstalacion"
-                For Each columna As String In {"curPlan"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spInstalacionRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spInstalacionRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spInstalacionRow
-                Get
-                    Return CType(Rows(index), spInstalacionRow)
-                End Get
-            End Property
-            Public Function NewspInstalacionRow() As spInstalacionRow
-                Return CType(NewRow(), spInstalacionRow)
-            End Function
-            Public Sub AddspInstalacionRow(row As spInstalacionRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespInstalacionRow(row As spInstalacionRow)
-                Rows.Remove(row)
+                MyBase.New("spInstalacion", {"curPlan"})
             End Sub
         End Class
         Partial Public Class spInstalacionRow
@@ -144,34 +94,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spParametrosDataTable
-            Inherits System.Data.TypedTableBase(Of spParametrosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spParametrosRow)
             Public Sub New()
-                TableName = "spParametros"
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spParametrosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spParametrosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spParametrosRow
-                Get
-                    Return CType(Rows(index), spParametrosRow)
-                End Get
-            End Property
-            Public Function NewspParametrosRow() As spParametrosRow
-                Return CType(NewRow(), spParametrosRow)
-            End Function
-            Public Sub AddspParametrosRow(row As spParametrosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespParametrosRow(row As spParametrosRow)
-                Rows.Remove(row)
+                MyBase.New("spParametros", {})
             End Sub
         End Class
         Partial Public Class spParametrosRow

@@ -2,37 +2,9 @@ Namespace Global.CoreDB
     Partial Public Class RecursosHDS
         Inherits System.Data.DataSet
         Partial Public Class spApoderadosDataTable
-            Inherits System.Data.TypedTableBase(Of spApoderadosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spApoderadosRow)
             Public Sub New()
-                TableName = "spApoderados"
-                For Each columna As String In {"EmpleadoID", "OficinaID"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spApoderadosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spApoderadosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spApoderadosRow
-                Get
-                    Return CType(Rows(index), spApoderadosRow)
-                End Get
-            End Property
-            Public Function NewspApoderadosRow() As spApoderadosRow
-                Return CType(NewRow(), spApoderadosRow)
-            End Function
-            Public Sub AddspApoderadosRow(row As spApoderadosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespApoderadosRow(row As spApoderadosRow)
-                Rows.Remove(row)
+                MyBase.New("spApoderados", {"EmpleadoID", "OficinaID"})
             End Sub
         End Class
         Partial Public Class spApoderadosRow
@@ -58,37 +30,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spEmpleadosDataTable
-            Inherits System.Data.TypedTableBase(Of spEmpleadosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spEmpleadosRow)
             Public Sub New()
-                TableName = "spEmpleados"
-                For Each columna As String In {"Apellidos", "Cargo", "EmpleadoID", "Nombres", "OficinaID"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spEmpleadosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spEmpleadosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spEmpleadosRow
-                Get
-                    Return CType(Rows(index), spEmpleadosRow)
-                End Get
-            End Property
-            Public Function NewspEmpleadosRow() As spEmpleadosRow
-                Return CType(NewRow(), spEmpleadosRow)
-            End Function
-            Public Sub AddspEmpleadosRow(row As spEmpleadosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespEmpleadosRow(row As spEmpleadosRow)
-                Rows.Remove(row)
+                MyBase.New("spEmpleados", {"Apellidos", "Cargo", "EmpleadoID", "Nombres", "OficinaID"})
             End Sub
         End Class
         Partial Public Class spEmpleadosRow

@@ -2,37 +2,9 @@ Namespace Global.CoreDB
     Partial Public Class cobrosDS
         Inherits System.Data.DataSet
         Partial Public Class spAbonosDataTable
-            Inherits System.Data.TypedTableBase(Of spAbonosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spAbonosRow)
             Public Sub New()
-                TableName = "spAbonos"
-                For Each columna As String In {"Abono", "CuotaID", "Estado", "FechaTransaccion", "Recibo", "TipoDeAbono"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spAbonosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spAbonosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spAbonosRow
-                Get
-                    Return CType(Rows(index), spAbonosRow)
-                End Get
-            End Property
-            Public Function NewspAbonosRow() As spAbonosRow
-                Return CType(NewRow(), spAbonosRow)
-            End Function
-            Public Sub AddspAbonosRow(row As spAbonosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespAbonosRow(row As spAbonosRow)
-                Rows.Remove(row)
+                MyBase.New("spAbonos", {"Abono", "CuotaID", "Estado", "FechaTransaccion", "Recibo", "TipoDeAbono"})
             End Sub
         End Class
         Partial Public Class spAbonosRow
@@ -90,38 +62,16 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spRecibosDataTable
-            Inherits System.Data.TypedTableBase(Of spRecibosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spRecibosRow)
             Public Sub New()
-                TableName = "spRecibos"
-                For Each columna As String In {"CobradoPorEID", "CuotaID", "CuotaNumero", "EmpleadoID", "Estado", "Fecha", "FechaRegistrado", "FormaDeCobro", "Ingreso", "Monto", "NominaID", "OficinaID", "PrestamoID", "Recibo", "TipoDeCobro"}
-                    Columns.Add(columna, GetType(Object))
-                Next
+                MyBase.New("spRecibos", {"CobradoPorEID", "CuotaID", "CuotaNumero", "EmpleadoID", "Estado", "Fecha", "FechaRegistrado", "FormaDeCobro", "Ingreso", "Monto", "NominaID", "OficinaID", "PrestamoID", "Recibo", "TipoDeCobro"})
             End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spRecibosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spRecibosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spRecibosRow
-                Get
-                    Return CType(Rows(index), spRecibosRow)
-                End Get
-            End Property
-            Public Function NewspRecibosRow() As spRecibosRow
-                Return CType(NewRow(), spRecibosRow)
-            End Function
             Public Sub AddspRecibosRow(row As spRecibosRow)
                 Rows.Add(row)
             End Sub
-            Public Sub RemovespRecibosRow(row As spRecibosRow)
-                Rows.Remove(row)
-            End Sub
+            Public Function NewspRecibosRow() As spRecibosRow
+                Return CType(NewRow(), spRecibosRow)
+            End Function
         End Class
         Partial Public Class spRecibosRow
             Inherits System.Data.DataRow
@@ -245,37 +195,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spTipoDeCobroDataTable
-            Inherits System.Data.TypedTableBase(Of spTipoDeCobroRow)
+            Inherits Global.CoreDB.tablaTipada(Of spTipoDeCobroRow)
             Public Sub New()
-                TableName = "spTipoDeCobro"
-                For Each columna As String In {"anotarTransaccion", "TipoDeCobro", "TipoDeCobroID"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spTipoDeCobroRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spTipoDeCobroRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spTipoDeCobroRow
-                Get
-                    Return CType(Rows(index), spTipoDeCobroRow)
-                End Get
-            End Property
-            Public Function NewspTipoDeCobroRow() As spTipoDeCobroRow
-                Return CType(NewRow(), spTipoDeCobroRow)
-            End Function
-            Public Sub AddspTipoDeCobroRow(row As spTipoDeCobroRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespTipoDeCobroRow(row As spTipoDeCobroRow)
-                Rows.Remove(row)
+                MyBase.New("spTipoDeCobro", {"anotarTransaccion", "TipoDeCobro", "TipoDeCobroID"})
             End Sub
         End Class
         Partial Public Class spTipoDeCobroRow

@@ -2,43 +2,12 @@ Namespace Global.CoreDB
     Partial Public Class prestamosDS
         Inherits System.Data.DataSet
         Partial Public Class spCostosLegalesDataTable
-            Inherits System.Data.TypedTableBase(Of spCostosLegalesRow)
+            Inherits Global.CoreDB.tablaTipada(Of spCostosLegalesRow)
             Public Sub New()
-                TableName = "spCostosLegales"
-                For Each columna As String In {"Costo", "CostosLegalesID", "PrestamoID", "TipoDeCosto"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spCostosLegalesRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spCostosLegalesRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spCostosLegalesRow
-                Get
-                    Return CType(Rows(index), spCostosLegalesRow)
-                End Get
-            End Property
-            Public Function NewspCostosLegalesRow() As spCostosLegalesRow
-                Return CType(NewRow(), spCostosLegalesRow)
-            End Function
-            Public Sub AddspCostosLegalesRow(row As spCostosLegalesRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespCostosLegalesRow(row As spCostosLegalesRow)
-                Rows.Remove(row)
+                MyBase.New("spCostosLegales", {"Costo", "CostosLegalesID", "PrestamoID", "TipoDeCosto"})
             End Sub
             Public Function FindByCostosLegalesID(valor As Object) As spCostosLegalesRow
-                For Each fila As spCostosLegalesRow In Me
-                    If Not fila.IsNull("CostosLegalesID") AndAlso fila("CostosLegalesID").Equals(Convert.ChangeType(valor, fila("CostosLegalesID").GetType())) Then Return fila
-                Next
-                Return Nothing
+                Return buscar("CostosLegalesID", valor)
             End Function
         End Class
         Partial Public Class spCostosLegalesRow
@@ -72,68 +41,15 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spCuotasDataTable
-            Inherits System.Data.TypedTableBase(Of spCuotasRow)
+            Inherits Global.CoreDB.tablaTipada(Of spCuotasRow)
             Public Sub New()
-                TableName = "spCuotas"
-                For Each columna As String In {"CuotaID", "Estado", "Fecha", "FechaInicio", "FechaSaldada", "modo", "Monto", "Numero", "PrestamoID", "Principal", "Recibo"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spCuotasRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spCuotasRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spCuotasRow
-                Get
-                    Return CType(Rows(index), spCuotasRow)
-                End Get
-            End Property
-            Public Function NewspCuotasRow() As spCuotasRow
-                Return CType(NewRow(), spCuotasRow)
-            End Function
-            Public Sub AddspCuotasRow(row As spCuotasRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespCuotasRow(row As spCuotasRow)
-                Rows.Remove(row)
+                MyBase.New("spCuotas", {"CuotaID", "Estado", "Fecha", "FechaInicio", "FechaSaldada", "modo", "Monto", "Numero", "PrestamoID", "Principal", "Recibo"})
             End Sub
         End Class
         Partial Public Class spCuotasListViewDataTable
-            Inherits System.Data.TypedTableBase(Of spCuotasListViewRow)
+            Inherits Global.CoreDB.tablaTipada(Of spCuotasListViewRow)
             Public Sub New()
-                TableName = "spCuotasListView"
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spCuotasListViewRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spCuotasListViewRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spCuotasListViewRow
-                Get
-                    Return CType(Rows(index), spCuotasListViewRow)
-                End Get
-            End Property
-            Public Function NewspCuotasListViewRow() As spCuotasListViewRow
-                Return CType(NewRow(), spCuotasListViewRow)
-            End Function
-            Public Sub AddspCuotasListViewRow(row As spCuotasListViewRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespCuotasListViewRow(row As spCuotasListViewRow)
-                Rows.Remove(row)
+                MyBase.New("spCuotasListView", {})
             End Sub
         End Class
         Partial Public Class spCuotasListViewRow
@@ -240,43 +156,12 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spGarantiasDataTable
-            Inherits System.Data.TypedTableBase(Of spGarantiasRow)
+            Inherits Global.CoreDB.tablaTipada(Of spGarantiasRow)
             Public Sub New()
-                TableName = "spGarantias"
-                For Each columna As String In {"Articulo", "Cantidad", "Condicion", "Descripcion", "Estado", "GarantiaID", "Marca", "Modelo", "Serie", "Tipo", "ValorUnidad"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spGarantiasRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spGarantiasRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spGarantiasRow
-                Get
-                    Return CType(Rows(index), spGarantiasRow)
-                End Get
-            End Property
-            Public Function NewspGarantiasRow() As spGarantiasRow
-                Return CType(NewRow(), spGarantiasRow)
-            End Function
-            Public Sub AddspGarantiasRow(row As spGarantiasRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespGarantiasRow(row As spGarantiasRow)
-                Rows.Remove(row)
+                MyBase.New("spGarantias", {"Articulo", "Cantidad", "Condicion", "Descripcion", "Estado", "GarantiaID", "Marca", "Modelo", "Serie", "Tipo", "ValorUnidad"})
             End Sub
             Public Function FindByGarantiaID(valor As Object) As spGarantiasRow
-                For Each fila As spGarantiasRow In Me
-                    If Not fila.IsNull("GarantiaID") AndAlso fila("GarantiaID").Equals(Convert.ChangeType(valor, fila("GarantiaID").GetType())) Then Return fila
-                Next
-                Return Nothing
+                Return buscar("GarantiaID", valor)
             End Function
         End Class
         Partial Public Class spGarantiasRow
@@ -403,37 +288,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spImpuestoPrestamosDataTable
-            Inherits System.Data.TypedTableBase(Of spImpuestoPrestamosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spImpuestoPrestamosRow)
             Public Sub New()
-                TableName = "spImpuestoPrestamos"
-                For Each columna As String In {"ImpuestoPorcentaje", "MontoMinimo", "TipoDeImpuesto"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spImpuestoPrestamosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spImpuestoPrestamosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spImpuestoPrestamosRow
-                Get
-                    Return CType(Rows(index), spImpuestoPrestamosRow)
-                End Get
-            End Property
-            Public Function NewspImpuestoPrestamosRow() As spImpuestoPrestamosRow
-                Return CType(NewRow(), spImpuestoPrestamosRow)
-            End Function
-            Public Sub AddspImpuestoPrestamosRow(row As spImpuestoPrestamosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespImpuestoPrestamosRow(row As spImpuestoPrestamosRow)
-                Rows.Remove(row)
+                MyBase.New("spImpuestoPrestamos", {"ImpuestoPorcentaje", "MontoMinimo", "TipoDeImpuesto"})
             End Sub
         End Class
         Partial Public Class spImpuestoPrestamosRow
@@ -467,37 +324,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spPagosViewDataTable
-            Inherits System.Data.TypedTableBase(Of spPagosViewRow)
+            Inherits Global.CoreDB.tablaTipada(Of spPagosViewRow)
             Public Sub New()
-                TableName = "spPagosView"
-                For Each columna As String In {"Descuento", "Estado", "Fecha", "FechaSaldada", "Monto", "Numero", "PagoID", "PrestamoID", "Principal", "Recibo", "Tipo", "TipoDeCuota"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spPagosViewRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spPagosViewRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spPagosViewRow
-                Get
-                    Return CType(Rows(index), spPagosViewRow)
-                End Get
-            End Property
-            Public Function NewspPagosViewRow() As spPagosViewRow
-                Return CType(NewRow(), spPagosViewRow)
-            End Function
-            Public Sub AddspPagosViewRow(row As spPagosViewRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespPagosViewRow(row As spPagosViewRow)
-                Rows.Remove(row)
+                MyBase.New("spPagosView", {"Descuento", "Estado", "Fecha", "FechaSaldada", "Monto", "Numero", "PagoID", "PrestamoID", "Principal", "Recibo", "Tipo", "TipoDeCuota"})
             End Sub
         End Class
         Partial Public Class spPagosViewRow
@@ -612,44 +441,22 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spPrestamosDataTable
-            Inherits System.Data.TypedTableBase(Of spPrestamosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spPrestamosRow)
             Public Sub New()
-                TableName = "spPrestamos"
-                For Each columna As String In {"AlguacilID", "BalanceCorriente", "CantidadDeCuotas", "CapitalCobrado", "CheckNumber", "ClienteID", "CostosDeCierre", "CostosLegalesCobrados", "desembolsoTrans", "DirectorID", "EjecutivoID", "EmitidoPorEID", "EmpleadoID", "enProid", "Estado", "EstadoModificado", "Etapa", "excluirDiasFestivos", "Fecha", "FechaInicioDeIncurrimiento", "FechaSaldado", "FechaTermino", "FirmaLegalID", "FrecuenciaDePagos", "FrecuenciaMoratoria", "GananciaCobrada", "GananciaIncurrida", "GaranteID", "Incurrimiento", "Interes", "modoDePrestamo", "Moneda", "MontoAprobado", "MontoCobrado", "MontoEstimadoAlTermino", "montoInteresMensual", "MontoPorPagos", "MontoPrestamo", "MontoVencido", "MorasCobradas", "NotarioID", "OficinaID", "perdonMoratorioTermino", "Placa", "PorcentajeMoratorio", "PorcionMoratoriaPorCuota", "PrestamoGID", "PrestamoID", "PrestamoRelacionado", "SegurosCobrados", "SolicitudID", "Termino", "TestigoDosID", "TestigoUnoID", "TipoDeActo", "TipoDeCargo", "TipoDePrestamo", "ultimoPago"}
-                    Columns.Add(columna, GetType(Object))
-                Next
+                MyBase.New("spPrestamos", {"AlguacilID", "BalanceCorriente", "CantidadDeCuotas", "CapitalCobrado", "CheckNumber", "ClienteID", "CostosDeCierre", "CostosLegalesCobrados", "desembolsoTrans", "DirectorID", "EjecutivoID", "EmitidoPorEID", "EmpleadoID", "enProid", "Estado", "EstadoModificado", "Etapa", "excluirDiasFestivos", "Fecha", "FechaInicioDeIncurrimiento", "FechaSaldado", "FechaTermino", "FirmaLegalID", "FrecuenciaDePagos", "FrecuenciaMoratoria", "GananciaCobrada", "GananciaIncurrida", "GaranteID", "Incurrimiento", "Interes", "modoDePrestamo", "Moneda", "MontoAprobado", "MontoCobrado", "MontoEstimadoAlTermino", "montoInteresMensual", "MontoPorPagos", "MontoPrestamo", "MontoVencido", "MorasCobradas", "NotarioID", "OficinaID", "perdonMoratorioTermino", "Placa", "PorcentajeMoratorio", "PorcionMoratoriaPorCuota", "PrestamoGID", "PrestamoID", "PrestamoRelacionado", "SegurosCobrados", "SolicitudID", "Termino", "TestigoDosID", "TestigoUnoID", "TipoDeActo", "TipoDeCargo", "TipoDePrestamo", "ultimoPago"})
             End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spPrestamosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spPrestamosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spPrestamosRow
-                Get
-                    Return CType(Rows(index), spPrestamosRow)
-                End Get
-            End Property
-            Public Function NewspPrestamosRow() As spPrestamosRow
-                Return CType(NewRow(), spPrestamosRow)
-            End Function
             Public Sub AddspPrestamosRow(row As spPrestamosRow)
                 Rows.Add(row)
             End Sub
+            Public Function FindByPrestamoID(valor As Object) As spPrestamosRow
+                Return buscar("PrestamoID", valor)
+            End Function
+            Public Function NewspPrestamosRow() As spPrestamosRow
+                Return CType(NewRow(), spPrestamosRow)
+            End Function
             Public Sub RemovespPrestamosRow(row As spPrestamosRow)
                 Rows.Remove(row)
             End Sub
-            Public Function FindByPrestamoID(valor As Object) As spPrestamosRow
-                For Each fila As spPrestamosRow In Me
-                    If Not fila.IsNull("PrestamoID") AndAlso fila("PrestamoID").Equals(Convert.ChangeType(valor, fila("PrestamoID").GetType())) Then Return fila
-                Next
-                Return Nothing
-            End Function
         End Class
         Partial Public Class spPrestamosRow
             Inherits System.Data.DataRow
@@ -1167,37 +974,9 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spSegurosDataTable
-            Inherits System.Data.TypedTableBase(Of spSegurosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spSegurosRow)
             Public Sub New()
-                TableName = "spSeguros"
-                For Each columna As String In {"MontoCosto"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spSegurosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spSegurosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spSegurosRow
-                Get
-                    Return CType(Rows(index), spSegurosRow)
-                End Get
-            End Property
-            Public Function NewspSegurosRow() As spSegurosRow
-                Return CType(NewRow(), spSegurosRow)
-            End Function
-            Public Sub AddspSegurosRow(row As spSegurosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespSegurosRow(row As spSegurosRow)
-                Rows.Remove(row)
+                MyBase.New("spSeguros", {"MontoCosto"})
             End Sub
         End Class
         Partial Public Class spSegurosRow
@@ -1215,38 +994,13 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spSolicitudesDataTable
-            Inherits System.Data.TypedTableBase(Of spSolicitudesRow)
+            Inherits Global.CoreDB.tablaTipada(Of spSolicitudesRow)
             Public Sub New()
-                TableName = "spSolicitudes"
-                For Each columna As String In {"AprobadoPorEmpleadoID", "clienteID", "Estatus", "Fecha", "FechaProcesada", "Monto", "SolicitudCliente", "SolicitudGarante", "SolicitudID", "SometidoPorEmpleadoID", "TipoDePrestamo", "Transaccion"}
-                    Columns.Add(columna, GetType(Object))
-                Next
+                MyBase.New("spSolicitudes", {"AprobadoPorEmpleadoID", "clienteID", "Estatus", "Fecha", "FechaProcesada", "Monto", "SolicitudCliente", "SolicitudGarante", "SolicitudID", "SometidoPorEmpleadoID", "TipoDePrestamo", "Transaccion"})
             End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spSolicitudesRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spSolicitudesRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spSolicitudesRow
-                Get
-                    Return CType(Rows(index), spSolicitudesRow)
-                End Get
-            End Property
             Public Function NewspSolicitudesRow() As spSolicitudesRow
                 Return CType(NewRow(), spSolicitudesRow)
             End Function
-            Public Sub AddspSolicitudesRow(row As spSolicitudesRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespSolicitudesRow(row As spSolicitudesRow)
-                Rows.Remove(row)
-            End Sub
         End Class
         Partial Public Class spSolicitudesRow
             Inherits System.Data.DataRow
@@ -1349,43 +1103,12 @@ Namespace Global.CoreDB
             End Property
         End Class
         Partial Public Class spTiposDePrestamosDataTable
-            Inherits System.Data.TypedTableBase(Of spTiposDePrestamosRow)
+            Inherits Global.CoreDB.tablaTipada(Of spTiposDePrestamosRow)
             Public Sub New()
-                TableName = "spTiposDePrestamos"
-                For Each columna As String In {"TipoDePrestamoID"}
-                    Columns.Add(columna, GetType(Object))
-                Next
-            End Sub
-            Protected Overrides Function NewRowFromBuilder(builder As System.Data.DataRowBuilder) As System.Data.DataRow
-                Return New spTiposDePrestamosRow(builder)
-            End Function
-            Protected Overrides Function GetRowType() As System.Type
-                Return GetType(spTiposDePrestamosRow)
-            End Function
-            Public ReadOnly Property Count As Integer
-                Get
-                    Return Rows.Count
-                End Get
-            End Property
-            Default Public ReadOnly Property Item(index As Integer) As spTiposDePrestamosRow
-                Get
-                    Return CType(Rows(index), spTiposDePrestamosRow)
-                End Get
-            End Property
-            Public Function NewspTiposDePrestamosRow() As spTiposDePrestamosRow
-                Return CType(NewRow(), spTiposDePrestamosRow)
-            End Function
-            Public Sub AddspTiposDePrestamosRow(row As spTiposDePrestamosRow)
-                Rows.Add(row)
-            End Sub
-            Public Sub RemovespTiposDePrestamosRow(row As spTiposDePrestamosRow)
-                Rows.Remove(row)
+                MyBase.New("spTiposDePrestamos", {"TipoDePrestamoID"})
             End Sub
             Public Function FindByTipoDePrestamoID(valor As Object) As spTiposDePrestamosRow
-                For Each fila As spTiposDePrestamosRow In Me
-                    If Not fila.IsNull("TipoDePrestamoID") AndAlso fila("TipoDePrestamoID").Equals(Convert.ChangeType(valor, fila("TipoDePrestamoID").GetType())) Then Return fila
-                Next
-                Return Nothing
+                Return buscar("TipoDePrestamoID", valor)
             End Function
         End Class
         Partial Public Class spTiposDePrestamosRow
