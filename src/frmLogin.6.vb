@@ -72,7 +72,7 @@ Partial Public Class frmLogin
             newLoanManager = New loanManager
             newLoanManager.dbConnect = Me.oDataBase.dbConnect
             newLoanManager.copyAdapters(Me.oDataBase.coreDataCopy)
-            oFrmAsistencia = New frmAsistencia(newLoanManager, PTent.nombreEmpresa, " ")
+            oFrmAsistencia = New frmAsistencia(newLoanManager, oDataBase.downloadParametro(Parametros.NombreDeEmpresa, ""), " ")
             oFrmAsistencia.Owner = Me
             oFrmAsistencia.Show()
 
@@ -307,7 +307,7 @@ Partial Public Class frmLogin
                 newLoanManager = New loanManager
                 newLoanManager.dbConnect = Me.oDataBase.dbConnect
                 newLoanManager.copyAdapters(Me.oDataBase.coreDataCopy)
-                oFrmAsistencia = New frmAsistencia(newLoanManager, PTent.nombreEmpresa, " ")
+                oFrmAsistencia = New frmAsistencia(newLoanManager, oDataBase.downloadParametro(Parametros.NombreDeEmpresa, ""), " ")
                 oFrmAsistencia.checkSupport()
 
                 If oFrmAsistencia.clienteAlDia Then

@@ -2,6 +2,14 @@ Imports CoreDB
 
 Namespace Global.loanBase
     Partial Public Class loanManager
+        ''' <summary>Connection string of the company database.</summary>
+        Public dbConnect As String
+        Private datos As CoreDB.coreData
+
+        Public Sub copyAdapters(ByVal datos As CoreDB.coreData)
+            Me.datos = datos
+        End Sub
+
         Public ReadOnly Property currentDate As Date
             Get
                 Return Date.Today

@@ -1,0 +1,89 @@
+#!/usr/bin/env python3
+"""Stand-in for the maker's web services (updates, support, hosting, licences), Python standard
+library only. It keeps what it is sent in DATOS/servicios.json and serves it back:
+
+  GET  /actualizaciones/version   newest patch number among DATOS/parches/SistemaParche<N>.exe (0 when none)
+  GET  /soporte/<instalacion>     days of technical support left for an installation (0 when none recorded)
+  PUT  /soporte/<instalacion>     records the days of support (body: the number)
+  POST /soporte/peticiones        stores a support request (body: its text); answers its number
+  GET  /hospedaje/<instalacion>   days of data hosting left (0 when none recorded)
+  PUT  /hospedaje/<instalacion>   records the days of hosting (body: the number)
+  POST /licencias/...             licences and activations: always refused (403)
+
+  python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
+"""
+import argparse, json, os, re, threading
+from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
+
+parser = argparse.ArgumentParser()
+parser.add_argument('--puerto', type=int, default=8765)
+parser.add_argument('--datos', default=os.path.join(os.path.dirname(os.path.abspath(__file__)), 'datos'))
+args = parser.parse_args()
+os.makedirs(os.path.join(args.datos, 'parches'), exist_ok=True)
+archivo = os.path.join(args.datos, 'servicios.json')
+candado = threading.Lock()
+
+
+def leer():
+    if not os.path.exists(archivo):
+        return {'soporte': {}, 'hospedaje': {}, 'peticiones': []}
+    with open(archivo, encoding='utf-8') as f:
+        return json.load(f)
+
+
+def guardar(datos):
+    with open(archivo, 'w', encoding='utf-8') as f:
+        json.dump(datos, f, ensure_ascii=False, indent=1)
+
+
+class Servicios(BaseHTTPRequestHandler):
+    def responder(self, codigo, texto):
+        cuerpo = str(texto).encode('utf-8')
+        self.send_response(codigo)
+        self.send_header('Content-Type', 'text/plain; charset=utf-8')
+        self.send_header('Content-Length', str(len(cuerpo)))
+        self.end_headers()
+        self.wfile.write(cuerpo)
+
+    def cuerpo(self):
+        return self.rfile.read(int(self.headers.get('Content-Length', 0))).decode('utf-8')
+
+    def do_GET(self):
+        if self.path == '/actualizaciones/version':
+            numeros = [int(m.group(1)) for n in os.listdir(os.path.join(args.datos, 'parches'))
+                       for m in [re.fullmatch(r'SistemaParche(\d+)\.exe', n)] if m]
+            return self.responder(200, max(numeros, default=0))
+        m = re.fullmatch(r'/(soporte|hospedaje)/(\w+)', self.path)
+        if m:
+            with candado:
+                return self.responder(200, leer()[m.group(1)].get(m.group(2), 0))
+        self.responder(404, 'no existe')
+
+    def do_PUT(self):
+        m = re.fullmatch(r'/(soporte|hospedaje)/(\w+)', self.path)
+        if not m:
+            return self.responder(404, 'no existe')
+        dias = int(self.cuerpo())
+        with candado:
+            datos = leer()
+            datos[m.group(1)][m.group(2)] = dias
+            guardar(datos)
+        self.responder(200, dias)
+
+    def do_POST(self):
+        if self.path.startswith('/licencias/'):
+            return self.responder(403, 'Licencia rechazada')
+        if self.path == '/soporte/peticiones':
+            texto = self.cuerpo()
+            with candado:
+                datos = leer()
+                datos['peticiones'].append(texto)
+                guardar(datos)
+                return self.responder(201, len(datos['peticiones']))
+        self.responder(404, 'no existe')
+
+    def log_message(self, *a):
+        pass
+
+
+ThreadingHTTPServer(('127.0.0.1', args.puerto), Servicios).serve_forever()

@@ -1,0 +1,38 @@
+Imports System.Net
+Imports System.Reflection
+
+''' <summary>Y3/A1: support time and support requests go through the maker's services (the stand-in in stubs/).</summary>
+<Collection("BaseDeDatos")>
+Public Class SoporteTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    <Fact>
+    Public Sub ElSoporteSigueLoRegistradoYLaPeticionQuedaGuardada()
+        fixture.crearEmpresa("PRUEBA8")
+        Dim datos As String = IO.Path.Combine(IO.Path.GetTempPath, "talteno-servicios-" & Guid.NewGuid.ToString("N"))
+        Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
+        Dim servicios As Process = Process.Start(New ProcessStartInfo("python3", """" & script & """ --puerto 18765 --datos " & datos) With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(1500)
+            Config.curConf.servidorDeServicios = "http://127.0.0.1:18765/"
+            Dim asistencia As New CoreBase.frmAsistencia(New loanBase.loanManager, "Empresa PRUEBA8", "no imprime")
+            asistencia.checkSupport()
+            Assert.False(asistencia.clienteAlDia)
+            Call New WebClient().UploadString("http://127.0.0.1:18765/soporte/" & New Config.curConf().InstalacionID, "PUT", "30")
+            asistencia.checkSupport()
+            Assert.True(asistencia.clienteAlDia)
+
+            Using mensajes As New Mensajes
+                asistencia.GetType().GetMethod("cmdEnviar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(asistencia, {Nothing, EventArgs.Empty})
+                Assert.Contains(mensajes.Textos, Function(t) t.Contains("número 1"))
+            End Using
+            Assert.Contains("no imprime", IO.File.ReadAllText(IO.Path.Combine(datos, "servicios.json")))
+        Finally
+            servicios.Kill()
+        End Try
+    End Sub
+End Class
