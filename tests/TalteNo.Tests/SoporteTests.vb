@@ -1,7 +1,10 @@
 Imports System.Net
 Imports System.Reflection
 
-''' <summary>Y3/A1: support time and support requests go through the maker's services (the stand-in in stubs/).</summary>
+''' <summary>
+''' Y3/A1/A3: support time and support requests go through the maker's services (the stand-in in
+''' stubs/), and a licence the service refuses is not kept.
+''' </summary>
 <Collection("BaseDeDatos")>
 Public Class SoporteTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -31,6 +34,17 @@ Public Class SoporteTests
                 Assert.Contains(mensajes.Textos, Function(t) t.Contains("número 1"))
             End Using
             Assert.Contains("no imprime", IO.File.ReadAllText(IO.Path.Combine(datos, "servicios.json")))
+
+            Dim licencia As New CoreBase.frmLincense(fixture.crearEmpresa("PRUEBA9"), New coreTypes.credentias, Nothing)
+            Config.curConf.PresTentReg = ""
+            licencia.txtLicencia.Text = "AAAAA-BBBBB-CCCCC-DDDDD-EEEEE"
+            licencia.txtUsuario.Text = "admin"
+            licencia.txtClave.Text = "secreto"
+            Using mensajes As New Mensajes
+                licencia.GetType().GetMethod("cmdActivar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(licencia, {Nothing, EventArgs.Empty})
+                Assert.Contains("La licencia no fue aceptada.", mensajes.Textos)
+            End Using
+            Assert.Equal("", Config.curConf.PresTentReg)
         Finally
             servicios.Kill()
         End Try
