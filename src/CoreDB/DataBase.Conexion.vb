@@ -128,6 +128,8 @@ Namespace Global.CoreDB
                 accesoDatos.ejecutar("INSERT INTO formatos_de_id (Nombre, Descripcion) VALUES (@p0, @p1)", d(15), d(16))
                 Dim instalacionID As Integer = New Random().Next(1001, Integer.MaxValue)
                 accesoDatos.ejecutar("INSERT INTO instalacion (InstalacionID, Empresa) VALUES (@p0, @p1)", instalacionID, d(1))
+                ' 4, 6 and 9 to 12 are the parameter numbers the login's company-data check reads:
+                ' manager, product, company, e-mail, city and telephone.
                 Dim valoresIniciales As New Dictionary(Of Integer, Object) From {
                     {Parametros.InstalacionID, instalacionID}, {Parametros.NombreDeEmpresa, d(1)}, {4, d(4)}, {6, Application.ProductName},
                     {9, d(1)}, {10, d(9)}, {11, d(12)}, {12, d(6)}, {Parametros.Pais, d(13)}, {Parametros.LaEmpresaEmail, d(9)},
