@@ -7,8 +7,7 @@ Namespace Global.CoreDB
 
         ''' <summary>The maintenance database's connection string, in the form SqlConnection also reads.</summary>
         Public Function retrievePresTentConString() As String
-            Dim servidor As String = If(String.IsNullOrEmpty(oConfig.hostingServer), "127.0.0.1", oConfig.hostingServer)
-            Return String.Format("Server={0};Database=postgres;User ID={1};Password={2}", servidor, oConfig.usuarioDB, oConfig.claveDB)
+            Return String.Format("Server={0};Database=postgres;User ID={1};Password={2}", servidorDe(oConfig), oConfig.usuarioDB, oConfig.claveDB)
         End Function
 
         ''' <summary>Sends a user's password to the e-mail recorded for that user.</summary>

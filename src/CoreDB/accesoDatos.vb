@@ -9,14 +9,15 @@ Namespace Global.CoreDB
         ''' <summary>Connection string of the company database in use.</summary>
         Public cadenaDeConexion As String
 
-        ''' <summary>
-        ''' Connection string for a database on the configured server: hostingServer when set,
-        ''' otherwise this machine.
-        ''' </summary>
+        ''' <summary>The configured data server: hostingServer when set, otherwise this machine.</summary>
+        Public Function servidorDe(ByVal configuracion As Config.curConf) As String
+            Return If(String.IsNullOrEmpty(configuracion.hostingServer), "127.0.0.1", configuracion.hostingServer)
+        End Function
+
+        ''' <summary>Connection string for a database on the configured server.</summary>
         Public Function cadenaPara(ByVal configuracion As Config.curConf, ByVal baseDeDatos As String) As String
-            Dim servidor As String = If(String.IsNullOrEmpty(configuracion.hostingServer), "127.0.0.1", configuracion.hostingServer)
             Return String.Format("Server={0};Port={1};Database={2};User ID={3};Password={4}",
-                                 servidor, configuracion.puertoDB, baseDeDatos, configuracion.usuarioDB, configuracion.claveDB)
+                                 servidorDe(configuracion), configuracion.puertoDB, baseDeDatos, configuracion.usuarioDB, configuracion.claveDB)
         End Function
 
         Private Function comando(ByVal cn As NpgsqlConnection, ByVal sql As String, ByVal valores() As Object) As NpgsqlCommand

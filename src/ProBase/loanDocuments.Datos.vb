@@ -30,18 +30,17 @@ Namespace Global.ProBase
 
         ''' <summary>The offices an employee works with: every office for the administrator and directors, otherwise their own.</summary>
         Public Function retrieveSucursales(ByVal empleadoID As Integer, ByVal cargo As coreTypes.RecursoRol) As coreTech.Sucursal()
-            Dim oficinas As DataTable
-            If cargo = coreTypes.RecursoRol.Administrador OrElse cargo = coreTypes.RecursoRol.Director Then
-                oficinas = accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre FROM oficinas WHERE Estado = 0 ORDER BY OficinaID")
-            Else
-                oficinas = accesoDatos.llenar(New DataTable, "SELECT o.OficinaID, o.Nombre FROM oficinas o JOIN empleados e ON e.OficinaID = o.OficinaID WHERE e.EmpleadoID = @p0", empleadoID)
-            End If
-            Return (From fila As DataRow In oficinas.Rows Select New coreTech.Sucursal(CInt(fila("OficinaID")), CStr(fila("Nombre")))).ToArray
+            If cargo = coreTypes.RecursoRol.Administrador OrElse cargo = coreTypes.RecursoRol.Director Then Return retrieveOficinas(coreTypes.EstadoDeSucursal.Activo)
+            Return sucursales("SELECT o.OficinaID, o.Nombre FROM oficinas o JOIN empleados e ON e.OficinaID = o.OficinaID WHERE e.EmpleadoID = @p0", empleadoID)
         End Function
 
         ''' <summary>The offices in a state (active and operating are the same state).</summary>
         Public Function retrieveOficinas(ByVal estado As coreTypes.EstadoDeSucursal) As coreTech.Sucursal()
-            Dim oficinas As DataTable = accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre FROM oficinas WHERE Estado = @p0 ORDER BY OficinaID", estado)
+            Return sucursales("SELECT OficinaID, Nombre FROM oficinas WHERE Estado = @p0 ORDER BY OficinaID", estado)
+        End Function
+
+        Private Function sucursales(ByVal sql As String, ByVal ParamArray valores() As Object) As coreTech.Sucursal()
+            Dim oficinas As DataTable = accesoDatos.llenar(New DataTable, sql, valores)
             Return (From fila As DataRow In oficinas.Rows Select New coreTech.Sucursal(CInt(fila("OficinaID")), CStr(fila("Nombre")))).ToArray
         End Function
 
