@@ -80,6 +80,7 @@ Partial Public Class frmLogin
                     Shell(Application.StartupPath + "\DocLoader.exe", AppWinStyle.NormalFocus, False)
                 End If
 
+                RaiseEvent updateInfo()
                 showSplash()
                 showPresTent()
             End If

@@ -321,7 +321,7 @@ Partial Public Class frmLogin
                     Catch ex2 As Exception
 
                     End Try
-                    wClient.BaseAddress = "ftp://ftp.vendor.example/"
+                    wClient.BaseAddress = curConf.servidorFTP
                     wClient.Credentials = New NetworkCredential("<FTP_USER>", "<FTP_PASSWORD>")
                     wClient.DownloadFile("SistemaParche.exe", curConf.EvrifenParcheDir & "\SistemaParche.exe")
                     Shell("Explorer.exe """ & curConf.EvrifenParcheDir & """", AppWinStyle.NormalFocus)

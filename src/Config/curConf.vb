@@ -800,6 +800,16 @@ Namespace Global.Config
             End Set
         End Property
 
+        ''' <summary>FTP server the patch is downloaded from.</summary>
+        Public Shared Property servidorFTP As String
+            Get
+                Return leer("servidorFTP", "ftp://ftp.vendor.example/")
+            End Get
+            Set(value As String)
+                guardar("servidorFTP", value)
+            End Set
+        End Property
+
         Public Shared Property servidorSMTP As String
             Get
                 Return leer("servidorSMTP", "127.0.0.1")

@@ -35,6 +35,23 @@ Public Class SoporteTests
             End Using
             Assert.Contains("no imprime", IO.File.ReadAllText(IO.Path.Combine(datos, "servicios.json")))
 
+            ' A11: with support up to date, the login's patch item downloads the patch from the FTP server.
+            Dim publicado As String = IO.Directory.CreateDirectory(IO.Path.Combine(datos, "ftp")).FullName
+            IO.File.WriteAllText(IO.Path.Combine(publicado, "SistemaParche.exe"), "parche 2")
+            Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 18721 -d " & publicado & " -u <FTP_USER> -P <FTP_PASSWORD>") With {.UseShellExecute = False})
+            Try
+                Threading.Thread.Sleep(1500)
+                Config.curConf.servidorFTP = "ftp://127.0.0.1:18721/"
+                Config.curConf.EvrifenParcheDir = IO.Path.Combine(datos, "Parche")
+                Using mensajes As New Mensajes
+                    Dim login As New frmLogin
+                    login.GetType().GetMethod("ActualizarConParcheToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(login, {Nothing, EventArgs.Empty})
+                End Using
+                Assert.Equal("parche 2", IO.File.ReadAllText(IO.Path.Combine(datos, "Parche", "SistemaParche.exe")))
+            Finally
+                ftp.Kill()
+            End Try
+
             Dim licencia As New CoreBase.frmLincense(fixture.crearEmpresa("PRUEBA9"), New coreTypes.credentias, Nothing)
             Config.curConf.PresTentReg = ""
             licencia.txtLicencia.Text = "AAAAA-BBBBB-CCCCC-DDDDD-EEEEE"

@@ -1,0 +1,8 @@
+Namespace Global.CoreDB.PresTentDSTableAdapters
+    Partial Public Class spParametrosTableAdapter
+        ''' <summary>The value of one company parameter, empty when it was never stored.</summary>
+        Public Function spParametroID(ByVal parametroID As Integer) As String
+            Return Convert.ToString(accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", parametroID))
+        End Function
+    End Class
+End Namespace
