@@ -136,3 +136,11 @@ CREATE TABLE IF NOT EXISTS prestamos (
     enProid boolean,
     excluirDiasFestivos boolean
 );
+
+-- Clients (the Clientes tab adds the columns its jobs need here).
+CREATE TABLE IF NOT EXISTS clientes (
+    ClienteID serial PRIMARY KEY,
+    Nombres text NOT NULL,
+    Apellidos text NOT NULL DEFAULT '',
+    Estado integer NOT NULL DEFAULT 0
+);
