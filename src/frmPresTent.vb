@@ -18,7 +18,7 @@ Partial Public Class frmPresTent
     Inherits System.Windows.Forms.Form
 
     Public oConfig As Config.curConf
-    Public aContract As unContrato
+    Public aContract As New unContrato
     Public curEmpleadoRow As coreTech.Empleado
     ''' <summary>
     ''' Array fields start as Nothing, not as an empty array. Test for Nothing before reading Length

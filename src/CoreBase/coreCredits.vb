@@ -8,7 +8,7 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("L11")
         End Function
         Public Event completedTermsCalculation()
-        Public Property curContract As Global.loanBase.unContrato
+        Public Property curContract As New Global.loanBase.unContrato
         Public Function daysinMonth(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function

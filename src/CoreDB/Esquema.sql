@@ -144,3 +144,25 @@ CREATE TABLE IF NOT EXISTS clientes (
     Apellidos text NOT NULL DEFAULT '',
     Estado integer NOT NULL DEFAULT 0
 );
+
+-- Loan installments (Préstamos). Estado: 1 = paid (estados.Cancelado); pending otherwise.
+CREATE TABLE IF NOT EXISTS cuotas (
+    CuotaID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Numero integer NOT NULL,
+    FechaInicio timestamp,
+    Fecha timestamp NOT NULL,
+    FechaSaldada timestamp,
+    Monto numeric NOT NULL DEFAULT 0,
+    Principal numeric NOT NULL DEFAULT 0,
+    Descuento numeric,
+    Estado integer NOT NULL DEFAULT 0,
+    Recibo text,
+    modo integer
+);
+
+-- What is charged on a loan, one row per charge; TipoDeCuota 4 = TipoDeCobro.cuota.
+CREATE OR REPLACE VIEW pagos_view AS
+    SELECT CuotaID AS PagoID, PrestamoID, Numero, Monto, Principal, Descuento, Fecha, FechaSaldada, Estado, Recibo,
+           0 AS Tipo, 4 AS TipoDeCuota
+    FROM cuotas;

@@ -86,23 +86,6 @@ Namespace Global.ProBase
             Return (From fila As DataRow In tabla.Rows Select CStr(fila("Nombre"))).ToArray
         End Function
 
-        ''' <summary>
-        ''' The loans a list shows. Without a filter (apartaciones.activos) these are the active loans
-        ''' the signed-in role may see: all for the administrator and directors, otherwise those the
-        ''' employee manages. The counters are for the supervisors' group summary and start at zero.
-        ''' </summary>
-        Public Function refilter(ByVal tabla As prestamosDS.spPrestamosDataTable, ByVal filtro As Object, ByVal tipo As coreTypes.apartaciones, Optional ByVal filtroDos As Object = 0,
-                                 Optional ByRef prestamosCount As Integer = 0, Optional ByRef alDiaCount As Integer = 0, Optional ByRef promedioDias As Decimal = 0, Optional ByRef dias As Integer = 0) As prestamosDS.spPrestamosDataTable
-            prestamosCount = 0 : alDiaCount = 0 : promedioDias = 0 : dias = 0
-            If tipo <> coreTypes.apartaciones.activos Then Throw New NotImplementedException("L6")
-            Dim cargo As coreTypes.RecursoRol = PTent.oConfig.curEmpleadoCargo
-            If cargo = coreTypes.RecursoRol.Administrador OrElse cargo = coreTypes.RecursoRol.Director Then
-                Return accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE Etapa = @p0 ORDER BY Fecha", coreTypes.etapaDePrestamo.Activo)
-            End If
-            Return accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE Etapa = @p0 AND (EmpleadoID = @p1 OR EjecutivoID = @p1) ORDER BY Fecha",
-                                      coreTypes.etapaDePrestamo.Activo, PTent.oConfig.curEmpleadoID)
-        End Function
-
         ''' <summary>The country in the address of an office.</summary>
         Public Function retrieveDireccionPais(ByVal oficinaID As Integer, ByVal entidad As Integer, ByVal tipoDeDireccion As Integer) As String
             Return CStr(accesoDatos.escalar("SELECT Pais FROM oficinas WHERE OficinaID = @p0", oficinaID))

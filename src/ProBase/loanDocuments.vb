@@ -1,9 +1,6 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Function actualizarCuota(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function actualizarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L26")
         End Function
@@ -296,9 +293,6 @@ Namespace Global.ProBase
         End Function
         Public Function releaseIndexID(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
-        End Function
-        Public Function renderFill(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L2")
         End Function
         Public Function ReporteDeCarteraHasta(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R8")

@@ -1,10 +1,5 @@
 Namespace Global.loanBase
     Partial Public Class unContrato
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("L11")
-        End Sub
         Public Property capitalEnAlquiler As Object
         Public Property ClienteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Property costosDeTramites As Object

@@ -1,0 +1,154 @@
+Imports CoreDB
+Imports coreTypes
+
+Namespace Global.ProBase
+    Partial Public Class loanDocuments
+        ''' <summary>The loan column each kind of list compares with the filter value.</summary>
+        Private Shared ReadOnly columnaDeApartacion As New Dictionary(Of apartaciones, String) From {
+            {apartaciones.estado, "Estado"}, {apartaciones.porEstado, "Estado"}, {apartaciones.VisiblesEnPrestamos, "Estado"},
+            {apartaciones.etapa, "Etapa"}, {apartaciones.etapaDePrestamo, "Etapa"}, {apartaciones.CorrientesYaSaldados, "Etapa"},
+            {apartaciones.Cliente, "ClienteID"}, {apartaciones.clienteID, "ClienteID"}, {apartaciones.Clientes, "ClienteID"},
+            {apartaciones.centeredClientePrestamos, "ClienteID"}, {apartaciones.yes, "ClienteID"},
+            {apartaciones.frecuencia, "FrecuenciaDePagos"}, {apartaciones.PrestamosDiarios, "FrecuenciaDePagos"},
+            {apartaciones.monto, "MontoAprobado"}, {apartaciones.pagos, "MontoPorPagos"}, {apartaciones.termino, "Termino"},
+            {apartaciones.terminoDePago, "Termino"}, {apartaciones.cuotas, "CantidadDeCuotas"},
+            {apartaciones.FechaIncurrimiento, "Incurrimiento"}, {apartaciones.tipoDePrestamo, "TipoDePrestamo"},
+            {apartaciones.oficina, "OficinaID"}, {apartaciones.Proximas, "OficinaID"}, {apartaciones.RepPrestamoPrestamos, "EmpleadoID"}}
+
+        ''' <summary>The amount filters: the column and how it compares with the amount asked for.</summary>
+        Private Shared ReadOnly comparacionDeApartacion As New Dictionary(Of apartaciones, String) From {
+            {apartaciones.porIncobrables_menor, "MontoPrestamo <"}, {apartaciones.CostoLegal_mayor, "MontoPrestamo >"},
+            {apartaciones.pendientesDeCobro_menor, "BalanceCorriente <"}, {apartaciones.pendientesDeCobro_mayor, "BalanceCorriente >"},
+            {apartaciones.pendientesDeGarantia_menor, "MontoVencido <"}, {apartaciones.pendientesDeGarantia_mayor, "MontoVencido >"},
+            {apartaciones.prestado, "MontoPrestamo >="}}
+
+        ''' <summary>
+        ''' The loans a list shows, by the kind of list and its filter value: without a filter
+        ''' (apartaciones.activos) the active loans. The signed-in role sees all loans as
+        ''' administrator or director, otherwise those the employee manages. A specific search keeps
+        ''' the table it was given. The counters are for the supervisors' group summary.
+        ''' </summary>
+        Public Function refilter(ByVal tabla As prestamosDS.spPrestamosDataTable, ByVal filtro As Object, ByVal tipo As apartaciones, Optional ByVal filtroDos As Object = 0,
+                                 Optional ByRef prestamosCount As Integer = 0, Optional ByRef alDiaCount As Integer = 0, Optional ByRef promedioDias As Decimal = 0, Optional ByRef dias As Integer = 0) As prestamosDS.spPrestamosDataTable
+            Dim condicion As String
+            Dim valores As New List(Of Object)
+            If tipo = apartaciones.specificPrestamo Then
+                condicion = "PrestamoID = ANY(@p0)"
+                valores.Add((From fila In tabla Select CStr(fila.PrestamoID)).ToArray)
+            ElseIf columnaDeApartacion.ContainsKey(tipo) Then
+                condicion = columnaDeApartacion(tipo) & " = @p0"
+                valores.Add(Convert.ToDecimal(filtro))
+            ElseIf comparacionDeApartacion.ContainsKey(tipo) Then
+                condicion = "COALESCE(" & comparacionDeApartacion(tipo).Replace(" ", ", 0) ") & " @p0"
+                valores.Add(Convert.ToDecimal(filtro))
+            Else
+                Select Case tipo
+                    Case apartaciones.fechaDeDesembolso, apartaciones.fechaDeAprobación
+                        condicion = "Fecha >= @p0 AND Fecha < @p1"
+                        valores.AddRange({CDate(filtro).Date, CDate(filtroDos).Date.AddDays(1)})
+                    Case apartaciones.fechaDeCancelación
+                        condicion = "FechaSaldado >= @p0 AND FechaSaldado < @p1"
+                        valores.AddRange({CDate(filtro).Date, CDate(filtroDos).Date.AddDays(1)})
+                    Case apartaciones.enColeccion, apartaciones.enLegal
+                        condicion = "Etapa = @p0"
+                        valores.Add(etapaDePrestamo.Legal)
+                    Case apartaciones.conGarante
+                        condicion = "GaranteID IS NOT NULL"
+                    Case apartaciones.porCobrar
+                        condicion = "Etapa = @p0 AND COALESCE(MontoCobrado, 0) = 0"
+                        valores.Add(etapaDePrestamo.Activo)
+                    Case apartaciones.Todas, apartaciones.Todos
+                        condicion = "TRUE"
+                    Case Else
+                        condicion = "Etapa = @p0"
+                        valores.Add(etapaDePrestamo.Activo)
+                End Select
+            End If
+            Dim cargo As RecursoRol = PTent.oConfig.curEmpleadoCargo
+            If cargo <> RecursoRol.Administrador AndAlso cargo <> RecursoRol.Director Then
+                condicion &= " AND (EmpleadoID = @p" & valores.Count & " OR EjecutivoID = @p" & valores.Count & ")"
+                valores.Add(PTent.oConfig.curEmpleadoID)
+            End If
+            Dim prestamos As prestamosDS.spPrestamosDataTable = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE " & condicion & " ORDER BY Fecha, PrestamoID", valores.ToArray)
+            prestamosCount = prestamos.Count
+            alDiaCount = (From fila In prestamos Where fila.IsNull("MontoVencido") OrElse fila.MontoVencido = 0).Count
+            promedioDias = 0 : dias = 0
+            Return prestamos
+        End Function
+
+        ''' <summary>
+        ''' Lists the loans as icons named by their code (overdue ones in red, settled ones grey) and
+        ''' adds up the figures of the totals line from their installments: lent, pending, collected,
+        ''' current, overdue (and over 90 and 180 days), pending capital and the overdue shares.
+        ''' </summary>
+        Public Sub renderFill(ByVal lista As ListView, ByVal tabla As prestamosDS.spPrestamosDataTable, ByRef alDia As Integer, ByRef vencidos As Integer, ByRef saldados As Integer,
+                              ByRef moras As Decimal, ByRef totalPendiente As Decimal, ByRef saldo As Decimal, ByRef cobrado As Decimal, ByRef recordcount As Integer,
+                              ByRef gastosPagados As Decimal, ByRef totalCorriente As Decimal, ByRef atrasado As Decimal, ByRef atrasado90 As Decimal, ByRef cargosAlDia As Decimal,
+                              ByRef capitalAtrasado90 As Decimal, ByRef capitalAtrasado180 As Decimal, ByRef gastosPendiente As Decimal, ByRef capitalPendiente As Decimal,
+                              ByRef porcentaje90 As Decimal, ByRef porcentaje180 As Decimal, ByVal columna As ColumnHeader,
+                              ByRef curCapitalAtrasado90 As Decimal, ByRef curCapitalAtrasado180 As Decimal, ByRef curCapitalPendiente As Decimal)
+            Dim hoy As Date = currentDate
+            Dim cuotas As DataTable = accesoDatos.llenar(New DataTable,
+                "SELECT PrestamoID, " &
+                "SUM(CASE WHEN Estado <> @p1 THEN Monto ELSE 0 END) AS pendiente, " &
+                "SUM(CASE WHEN Estado <> @p1 THEN Principal ELSE 0 END) AS capitalPendiente, " &
+                "SUM(CASE WHEN Estado = @p1 THEN Monto ELSE 0 END) AS cobrado, " &
+                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p2 THEN Monto ELSE 0 END) AS atrasado, " &
+                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p3 THEN Monto ELSE 0 END) AS atrasado90, " &
+                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p3 THEN Principal ELSE 0 END) AS capital90, " &
+                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p4 THEN Principal ELSE 0 END) AS capital180 " &
+                "FROM cuotas WHERE PrestamoID = ANY(@p0) GROUP BY PrestamoID",
+                (From fila In tabla Select CStr(fila.PrestamoID)).ToArray, estados.Cancelado, hoy, hoy.AddDays(-90), hoy.AddDays(-180))
+            lista.BeginUpdate()
+            For Each prestamo As prestamosDS.spPrestamosRow In tabla
+                Dim sumas As DataRow = cuotas.Rows.Cast(Of DataRow).FirstOrDefault(Function(f) CStr(f("PrestamoID")) = CStr(prestamo.PrestamoID))
+                Dim cifra = Function(nombre As String) If(sumas Is Nothing, 0D, Convert.ToDecimal(sumas(nombre)))
+                Dim item As ListViewItem = lista.Items.Add(CStr(prestamo.PrestamoID))
+                If cifra("pendiente") = 0 AndAlso sumas IsNot Nothing Then
+                    saldados += 1
+                    item.ForeColor = Color.Gray
+                ElseIf cifra("atrasado") > 0 Then
+                    vencidos += 1
+                    item.ForeColor = Color.Red
+                Else
+                    alDia += 1
+                End If
+                recordcount += 1
+                saldo += If(prestamo.IsNull("MontoPrestamo"), 0D, CDec(prestamo.MontoPrestamo))
+                moras += If(prestamo.IsNull("MorasCobradas"), 0D, CDec(prestamo.MorasCobradas))
+                totalPendiente += cifra("pendiente")
+                cobrado += cifra("cobrado")
+                totalCorriente += cifra("pendiente") - cifra("atrasado")
+                atrasado += cifra("atrasado")
+                atrasado90 += cifra("atrasado90")
+                capitalAtrasado90 += cifra("capital90")
+                capitalAtrasado180 += cifra("capital180")
+                capitalPendiente += cifra("capitalPendiente")
+            Next
+            lista.EndUpdate()
+            curCapitalPendiente = capitalPendiente
+            curCapitalAtrasado90 = capitalAtrasado90
+            curCapitalAtrasado180 = capitalAtrasado180
+            If capitalPendiente > 0 Then
+                porcentaje90 = capitalAtrasado90 / capitalPendiente * 100
+                porcentaje180 = capitalAtrasado180 / capitalPendiente * 100
+            End If
+        End Sub
+
+        ''' <summary>Brings a loan's balance up to a date: what is pending, what is overdue and what was collected.</summary>
+        Public Sub actualizarCuota(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date)
+            Dim sumas As DataTable = accesoDatos.llenar(New DataTable,
+                "SELECT COALESCE(SUM(CASE WHEN Estado <> @p1 THEN Monto END), 0) AS pendiente, " &
+                "COALESCE(SUM(CASE WHEN Estado <> @p1 AND Fecha < @p2 THEN Monto END), 0) AS vencido, " &
+                "COALESCE(SUM(CASE WHEN Estado = @p1 THEN Monto END), 0) AS cobrado, " &
+                "COALESCE(SUM(CASE WHEN Estado = @p1 THEN Principal END), 0) AS capitalCobrado FROM cuotas WHERE PrestamoID = @p0",
+                CStr(prestamo.PrestamoID), estados.Cancelado, fecha)
+            prestamo.BalanceCorriente = sumas.Rows(0)("pendiente")
+            prestamo.MontoVencido = sumas.Rows(0)("vencido")
+            prestamo.MontoCobrado = sumas.Rows(0)("cobrado")
+            prestamo.CapitalCobrado = sumas.Rows(0)("capitalCobrado")
+            accesoDatos.ejecutar("UPDATE prestamos SET BalanceCorriente = @p1, MontoVencido = @p2, MontoCobrado = @p3, CapitalCobrado = @p4 WHERE PrestamoID = @p0",
+                                 CStr(prestamo.PrestamoID), prestamo.BalanceCorriente, prestamo.MontoVencido, prestamo.MontoCobrado, prestamo.CapitalCobrado)
+        End Sub
+    End Class
+End Namespace

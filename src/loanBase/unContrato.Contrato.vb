@@ -1,0 +1,23 @@
+Namespace Global.loanBase
+    Partial Public Class unContrato
+        ''' <summary>A contract not started yet: a blank loan row that the loan screen's menus fill.</summary>
+        Public Sub New()
+            PrestamoRow = New CoreDB.prestamosDS.spPrestamosDataTable().NewspPrestamosRow()
+        End Sub
+
+        ''' <summary>A new contract on the company's data.</summary>
+        Public Sub New(ByVal datos As CoreDB.coreData)
+            Me.New()
+            oCoreData = datos
+        End Sub
+
+        ''' <summary>The contract of a stored loan, with the two employees who sign it as witnesses.</summary>
+        Public Sub New(ByVal datos As CoreDB.coreData, ByVal prestamo As CoreDB.prestamosDS.spPrestamosRow,
+                       ByVal primerTestigo As CoreDB.RecursosHDS.spEmpleadosRow, ByVal segundoTestigo As CoreDB.RecursosHDS.spEmpleadosRow)
+            oCoreData = datos
+            PrestamoRow = prestamo
+            curPrimerTestigo = primerTestigo
+            curSegundoTestigo = segundoTestigo
+        End Sub
+    End Class
+End Namespace
