@@ -16,7 +16,4 @@ Partial Public Class frmPresTent
     Public Property oFrmRegistro As Object
     Public Property optRutasControlArmar As Object
     Public Property presentationID As Object
-    Public Function retrieveLongDescription(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("L9")
-    End Function
 End Class

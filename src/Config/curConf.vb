@@ -992,8 +992,7 @@ Namespace Global.Config
             Dim encontrada As String = Nothing
             For Each cultura As CultureInfo In CultureInfo.GetCultures(CultureTypes.SpecificCultures)
                 Dim region As New RegionInfo(cultura.Name)
-                If String.Equals(region.NativeName, pais, StringComparison.OrdinalIgnoreCase) OrElse
-                   String.Equals(region.EnglishName, pais, StringComparison.OrdinalIgnoreCase) OrElse
+                If mismoNombre(region.NativeName, pais) OrElse mismoNombre(region.EnglishName, pais) OrElse
                    String.Equals(region.TwoLetterISORegionName, pais, StringComparison.OrdinalIgnoreCase) OrElse
                    String.Equals(cultura.Name, pais, StringComparison.OrdinalIgnoreCase) Then
                     If cultura.TwoLetterISOLanguageName = "es" Then Return cultura.Name
@@ -1001,6 +1000,11 @@ Namespace Global.Config
                 End If
             Next
             Return If(encontrada, CultureInfo.CurrentCulture.Name)
+        End Function
+
+        ''' <summary>Whether two names are the same country, with or without accents ("Republica" is "República").</summary>
+        Private Shared Function mismoNombre(ByVal nombre As String, ByVal otro As String) As Boolean
+            Return CultureInfo.InvariantCulture.CompareInfo.Compare(nombre, otro, CompareOptions.IgnoreCase Or CompareOptions.IgnoreNonSpace) = 0
         End Function
 
         ''' <summary>The currency of a culture: 1 its symbol, 2 its ISO code, otherwise its name.</summary>

@@ -161,8 +161,68 @@ CREATE TABLE IF NOT EXISTS cuotas (
     modo integer
 );
 
--- What is charged on a loan, one row per charge; TipoDeCuota 4 = TipoDeCobro.cuota.
+-- Charges on a loan besides its installments (late fees, insurance, costs, taxes) and the partial
+-- payments made on any charge (abonos). Estado as in cuotas.
+CREATE TABLE IF NOT EXISTS moras (
+    MoraID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    CuotaID integer,
+    Numero integer NOT NULL,
+    Fecha timestamp NOT NULL,
+    FechaSaldada timestamp,
+    Monto numeric NOT NULL DEFAULT 0,
+    Descuento numeric,
+    Estado integer NOT NULL DEFAULT 0,
+    Recibo text
+);
+CREATE TABLE IF NOT EXISTS seguros_pagos (
+    SeguroPagoID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Numero integer NOT NULL,
+    Fecha timestamp NOT NULL,
+    FechaSaldada timestamp,
+    Monto numeric NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0,
+    Recibo text
+);
+CREATE TABLE IF NOT EXISTS costos_legales (
+    CostosLegalesID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Numero integer NOT NULL DEFAULT 0,
+    TipoDeCosto integer,
+    Fecha timestamp NOT NULL,
+    FechaSaldada timestamp,
+    Costo numeric NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0,
+    Recibo text
+);
+CREATE TABLE IF NOT EXISTS impuestos (
+    ImpuestoID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Numero integer NOT NULL DEFAULT 0,
+    Tipo integer NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL,
+    FechaSaldada timestamp,
+    Monto numeric NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0,
+    Recibo text
+);
+CREATE TABLE IF NOT EXISTS abonos (
+    AbonoID serial PRIMARY KEY,
+    CuotaID integer NOT NULL,
+    TipoDeAbono integer NOT NULL,
+    Abono numeric NOT NULL,
+    Estado integer NOT NULL DEFAULT 0,
+    FechaTransaccion timestamp NOT NULL,
+    Recibo text
+);
+
+-- What is charged on a loan, one row per charge, TipoDeCuota as TipoDeCobro: 12 installment
+-- (pagoACuota), 13 late fee (PagoAMora), 14 insurance (pagoASeguro), 8 cost (Gastos), 15 tax.
 CREATE OR REPLACE VIEW pagos_view AS
     SELECT CuotaID AS PagoID, PrestamoID, Numero, Monto, Principal, Descuento, Fecha, FechaSaldada, Estado, Recibo,
-           0 AS Tipo, 4 AS TipoDeCuota
-    FROM cuotas;
+           0 AS Tipo, 12 AS TipoDeCuota FROM cuotas
+    UNION ALL SELECT MoraID, PrestamoID, Numero, Monto, 0, Descuento, Fecha, FechaSaldada, Estado, Recibo, 0, 13 FROM moras
+    UNION ALL SELECT SeguroPagoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, 0, 14 FROM seguros_pagos
+    UNION ALL SELECT CostosLegalesID, PrestamoID, Numero, Costo, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, TipoDeCosto, 8 FROM costos_legales
+    UNION ALL SELECT ImpuestoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, Tipo, 15 FROM impuestos;

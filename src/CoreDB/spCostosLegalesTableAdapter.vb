@@ -3,9 +3,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCostoLegalID(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function spCostosPrestamoIDEstadoCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function spUpdateCargosRecibos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

@@ -10,9 +10,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
             Throw New NotImplementedException("P3")
         End Function
         Public Property spCuotas As Object
-        Public Function spCuotasAtrasadasEnCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function spCuotasMontoPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.prestamosDSTableAdapters
     Partial Public Class spMorasTableAdapter
-        Public Function spMorasCountPrestamoIDEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function spUpdateMorasRecibos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.prestamosDSTableAdapters
     Partial Public Class spSegurosPagosTableAdapter
-        Public Function spSegurosPagosPrestamoIDEstadoCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function spUpdateSegurosRecibos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

@@ -135,6 +135,12 @@ Namespace Global.ProBase
             End If
         End Sub
 
+        ''' <summary>A loan's balances at a date, as the loan engine works them out.</summary>
+        Public Function calcularSaldo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal soloCuotas As Boolean, ByVal conCargos As Boolean,
+                                      ByVal saldos As loanBase.Saldos, ByVal actualizar As Boolean) As Decimal
+            Return oLoans.calcularSaldo(prestamo, fecha, soloCuotas, conCargos, saldos, actualizar)
+        End Function
+
         ''' <summary>Brings a loan's balance up to a date: what is pending, what is overdue and what was collected.</summary>
         Public Sub actualizarCuota(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date)
             Dim sumas As DataTable = accesoDatos.llenar(New DataTable,

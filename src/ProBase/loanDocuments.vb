@@ -19,9 +19,6 @@ Namespace Global.ProBase
         Public Function calcularInteres(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L32")
         End Function
-        Public Function calcularSaldo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function cambiarWebPage(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W2")
         End Function

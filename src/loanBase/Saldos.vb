@@ -1,33 +1,20 @@
 Namespace Global.loanBase
+    ''' <summary>
+    ''' The balances of one loan at a date (loanManager.calcularSaldo fills them): what was collected,
+    ''' what is overdue, the capital incurred and pending, and the debt now and at the end of the term.
+    ''' </summary>
     Partial Public Class Saldos
         Inherits System.Data.DataSet
-        Public Property cantidadDeCostosVencidos As Object
-        Public Property cantidadDeMorasVencidas As Object
-        Public Property cantidadDeSegurosVencidos As Object
-        Public Property cuotasAtrasadas As Object
-        Public Property cuotasSaldadas As Object
-        Public Property curBalance As Object
-        Public Property curSaldos As Object
-        Public Property deudaAlTermino As Object
-        Public Property montoEnPagosAtrasados As Object
-        Public Property montoSeguroVencidos As Object
-        Public Property rCapitalAtrasado As Object
-        Public Property rCapitalCobrado As Object
-        Public Property rCapitalIncurrido As Object
-        Public Property rCapitalNoIncurrido As Object
-        Public Property rCapitalPendiente As Object
-        Public Property rCargosCobrado As Object
-        Public Property retInteresesAtrasados As Object
-        Public Property returnCostosVencidos As Object
-        Public Property returnMorasVencidas As Object
-        Public Property rImpuestoSaldados As Object
-        Public Property rImpuestosAtrasados As Object
-        Public Property rInteresCobrado As Object
-        Public Property rMorasCobradas As Object
-        Public Property rSegurosCobrado As Object
-        Public Property rTotalCobrado As Object
-        Public Property rTotalVencido As Object
-        Public Property totalPagosAtrasados As Object
-    End Class
+        Public cuotasSaldadas, cuotasAtrasadas, cantidadDeCostosVencidos, cantidadDeMorasVencidas, cantidadDeSegurosVencidos As Integer
+        Public rCapitalCobrado, rInteresCobrado, rCargosCobrado, rSegurosCobrado, rMorasCobradas, rImpuestoSaldados, rTotalCobrado As Decimal
+        Public montoEnPagosAtrasados, rCapitalAtrasado, retInteresesAtrasados, returnCostosVencidos, returnMorasVencidas, montoSeguroVencidos, rImpuestosAtrasados As Decimal
+        Public rCapitalIncurrido, rCapitalNoIncurrido, rCapitalPendiente, rTotalVencido, totalPagosAtrasados, curBalance, deudaAlTermino As Decimal
 
+        ''' <summary>The balances as the main window keeps them.</summary>
+        Public ReadOnly Property curSaldos As Saldos
+            Get
+                Return Me
+            End Get
+        End Property
+    End Class
 End Namespace

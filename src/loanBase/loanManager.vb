@@ -1,8 +1,5 @@
 Namespace Global.loanBase
     Partial Public Class loanManager
-        Public Function calcularSaldo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function coreDataCopy(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M1")
         End Function
