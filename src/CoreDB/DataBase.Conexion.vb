@@ -223,15 +223,17 @@ Namespace Global.CoreDB
         Friend Shared Function leerParametro(ByVal parametro As Integer, ByVal predeterminado As Object) As Object
             Dim valor As Object = accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", parametro)
             If valor Is Nothing Then
-                accesoDatos.ejecutar("INSERT INTO parametros (ParametroID, Valor) VALUES (@p0, @p1) ON CONFLICT (ParametroID) DO NOTHING", parametro, Convert.ToString(predeterminado))
+                guardarParametro(parametro, predeterminado)
                 Return predeterminado
             End If
             If predeterminado Is Nothing OrElse TypeOf predeterminado Is String Then Return valor
-            Return Convert.ChangeType(valor, predeterminado.GetType())
+            If TypeOf predeterminado Is [Enum] Then Return [Enum].ToObject(predeterminado.GetType(), CInt(valor))
+            Return Convert.ChangeType(valor, predeterminado.GetType(), Globalization.CultureInfo.InvariantCulture)
         End Function
 
         Friend Shared Sub guardarParametro(ByVal parametro As Integer, ByVal valor As Object)
-            accesoDatos.ejecutar("INSERT INTO parametros (ParametroID, Valor) VALUES (@p0, @p1) ON CONFLICT (ParametroID) DO UPDATE SET Valor = EXCLUDED.Valor", parametro, Convert.ToString(valor))
+            accesoDatos.ejecutar("INSERT INTO parametros (ParametroID, Valor) VALUES (@p0, @p1) ON CONFLICT (ParametroID) DO UPDATE SET Valor = EXCLUDED.Valor", parametro,
+                                 Convert.ToString(If(TypeOf valor Is [Enum], Convert.ToInt32(valor), valor), Globalization.CultureInfo.InvariantCulture))
         End Sub
     End Class
 End Namespace

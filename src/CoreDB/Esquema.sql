@@ -226,3 +226,8 @@ CREATE OR REPLACE VIEW pagos_view AS
     UNION ALL SELECT SeguroPagoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, 0, 14 FROM seguros_pagos
     UNION ALL SELECT CostosLegalesID, PrestamoID, Numero, Costo, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, TipoDeCosto, 8 FROM costos_legales
     UNION ALL SELECT ImpuestoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, Tipo, 15 FROM impuestos;
+
+-- Column widths of the installment list (capital, tax, interest, collected) and of the loan list's
+-- code column; 0 keeps a column hidden.
+INSERT INTO parametros (ParametroID, Valor) VALUES (24, '100'), (25, '0'), (26, '100'), (27, '100'), (58, '100')
+    ON CONFLICT (ParametroID) DO NOTHING;

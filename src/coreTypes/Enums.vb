@@ -208,35 +208,36 @@ Namespace Global.coreTypes
         Trabajo = 2
     End Enum
 
+    ''' <summary>The styles of the loan list's totals line; the names the menus store and the names the lists read stand for the same seven styles.</summary>
     Public Enum OpcionesEnLineaDeImportes
-        atrasadoMayor90Dias = 0
-        Atraso90dias = 1
-        Automatico = 2
-        capitalGastosAdmon = 3
-        capitalSeguroGastos90dias = 4
-        corrienteYvencido = 5
-        detallado = 6
-        ingresoEgresosYOthers = 7
-        LimitadoAlServicio = 8
-        PrestadoCorrienteVencido = 9
-        prestadoEnLinea = 10
-        PrestadoPendienteAtrasado90PromedioCp180 = 11
-        PrestadoVencidoAtrasado90Cobrado = 12
-        PrestadoVencidoCapital90Costos90Seguros90Cobrado = 13
-        PrestadoVencidoCapitalCostosVencidosCobrado = 14
-        PrestadoVencidoCobrado = 15
-        PromedioConAtrasoPorCapital = 16
-        Reporte = 17
-        SoloVencido = 18
-        tituloDescripcionBreve = 19
-        tituloDescripcionDetallada = 20
-        Todo = 21
-        Todo4Data = 22
-        totalConCorriente = 23
-        totalconVencido = 24
-        totalConVencidoYCorriente = 25
-        vencidos3y6meses = 26
-        vencidosYNoVencidos = 27
+        atrasadoMayor90Dias = 5
+        Atraso90dias = 2
+        Automatico = 7
+        capitalGastosAdmon = 5
+        capitalSeguroGastos90dias = 3
+        corrienteYvencido = 1
+        detallado = 3
+        ingresoEgresosYOthers = 5
+        LimitadoAlServicio = 6
+        PrestadoCorrienteVencido = 1
+        prestadoEnLinea = 0
+        PrestadoPendienteAtrasado90PromedioCp180 = 6
+        PrestadoVencidoAtrasado90Cobrado = 3
+        PrestadoVencidoCapital90Costos90Seguros90Cobrado = 4
+        PrestadoVencidoCapitalCostosVencidosCobrado = 5
+        PrestadoVencidoCobrado = 2
+        PromedioConAtrasoPorCapital = 6
+        Reporte = 4
+        SoloVencido = 1
+        tituloDescripcionBreve = 4
+        tituloDescripcionDetallada = 0
+        Todo = 0
+        Todo4Data = 3
+        totalConCorriente = 0
+        totalconVencido = 2
+        totalConVencidoYCorriente = 1
+        vencidos3y6meses = 6
+        vencidosYNoVencidos = 2
     End Enum
 
     Public Enum ParamTypes
@@ -286,7 +287,7 @@ Namespace Global.coreTypes
         embargo = 133
         EmpresaID = 134
         enviarInfoResumidaAlCrearPrestamo = 135
-        estilo_de_impotes_en_linea = 136
+        estilo_de_impotes_en_linea = 163
         fecha_de_soporte = 137
         FechaDeDesembolsos = 138
         GaranteAutomaticoParaNumeroDeSolicitud = 139
@@ -299,7 +300,7 @@ Namespace Global.coreTypes
         LaEmpresaEmail = 147
         LaEmpresaServer = 148
         licencia_de_sistema = 149
-        LineaDeImportesEstiloContable = 150
+        LineaDeImportesEstiloContable = 163
         MensajeSuiteCreditosCapital = 154
         moneda = 155
         MonedaNacional = 156
