@@ -42,7 +42,6 @@ Namespace Global.CoreBase
         Friend WithEvents lnkGestionarPrestamo As New LinkLabel
         Public Property oConfig As Global.Config.curConf
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property pTent As Object
         Friend WithEvents tmrArrowAlert As New Timer
     End Class
 

@@ -3,9 +3,6 @@ Namespace Global.CoreBase
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("S16")
-        End Sub
         Public Property curClienteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Property curClienteTable As New Global.CoreDB.ClientesDS.spClientesDataTable
         Public Property curEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow

@@ -4,7 +4,7 @@ Namespace Global.CoreDB
         Partial Public Class spClientesDataTable
             Inherits Global.CoreDB.tablaTipada(Of spClientesRow)
             Public Sub New()
-                MyBase.New("spClientes", {"Apellidos", "ClienteID", "Nombres"})
+                MyBase.New("spClientes", {"Apellidos", "ClienteID", "Nombres", "Estado", "IDFormatID", "Identificacion", "FechaDeNacimiento", "Telefono", "Direccion", "CarteraPredeterminada", "EmpleadoID", "Fecha"})
             End Sub
         End Class
         Partial Public Class spClientesRow
@@ -40,7 +40,7 @@ Namespace Global.CoreDB
         Partial Public Class spDireccionesDataTable
             Inherits Global.CoreDB.tablaTipada(Of spDireccionesRow)
             Public Sub New()
-                MyBase.New("spDirecciones", {})
+                MyBase.New("spDirecciones", {"DireccionID", "EntidadID", "EntidadTipo", "Direccion", "Ciudad", "Provincia", "Pais"})
             End Sub
             Public Function NewspDireccionesRow() As spDireccionesRow
                 Return CType(NewRow(), spDireccionesRow)
@@ -121,7 +121,7 @@ Namespace Global.CoreDB
         Partial Public Class spEmpleoDataTable
             Inherits Global.CoreDB.tablaTipada(Of spEmpleoRow)
             Public Sub New()
-                MyBase.New("spEmpleo", {})
+                MyBase.New("spEmpleo", {"EmpleoID", "ClienteID", "Empresa", "Cargo", "Ingreso", "Pais"})
             End Sub
             Public Function NewspEmpleoRow() As spEmpleoRow
                 Return CType(NewRow(), spEmpleoRow)
@@ -156,9 +156,8 @@ Namespace Global.CoreDB
         Partial Public Class spReferenciaDataTable
             Inherits Global.CoreDB.tablaTipada(Of spReferenciaRow)
             Public Sub New()
-                MyBase.New("spReferencia", {})
+                MyBase.New("spReferencia", {"ReferenciaID", "EntidadID", "EntidadTipo", "Nombre", "Telefono", "Relacion"})
             End Sub
-            Public Property NewspReferenciasRow As Object
         End Class
         Partial Public Class spReferenciaRow
             Inherits System.Data.DataRow
@@ -169,7 +168,7 @@ Namespace Global.CoreDB
         Partial Public Class spTelefoniaDataTable
             Inherits Global.CoreDB.tablaTipada(Of spTelefoniaRow)
             Public Sub New()
-                MyBase.New("spTelefonia", {})
+                MyBase.New("spTelefonia", {"TelefonoID", "EntidadID", "EntidadTipo", "Numero", "Tipo"})
             End Sub
             Public Function NewspTelefoniaRow() As spTelefoniaRow
                 Return CType(NewRow(), spTelefoniaRow)

@@ -137,10 +137,92 @@ CREATE TABLE IF NOT EXISTS prestamos (
     excluirDiasFestivos boolean
 );
 
--- Clients (the Clientes tab adds the columns its jobs need here).
+-- Clients, their contact data (EntidadID is the client, EntidadTipo a coreTypes.Entidades) and
+-- the documents stored for them.
 CREATE TABLE IF NOT EXISTS clientes (
     ClienteID serial PRIMARY KEY,
     Nombres text NOT NULL,
     Apellidos text NOT NULL DEFAULT '',
+    Estado integer NOT NULL DEFAULT 0,
+    IDFormatID integer,
+    Identificacion text,
+    FechaDeNacimiento date,
+    Telefono text,
+    Direccion text,
+    CarteraPredeterminada text,
+    EmpleadoID integer,
+    Fecha date NOT NULL DEFAULT current_date
+);
+
+CREATE TABLE IF NOT EXISTS direcciones (
+    DireccionID serial PRIMARY KEY,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    Direccion text,
+    Ciudad text,
+    Provincia text,
+    Pais text
+);
+
+CREATE TABLE IF NOT EXISTS telefonia (
+    TelefonoID serial PRIMARY KEY,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    Numero text,
+    Tipo text
+);
+
+CREATE TABLE IF NOT EXISTS email (
+    EmailID serial PRIMARY KEY,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    EmailAddress text,
+    Estado integer NOT NULL DEFAULT 0,
+    Fecha date NOT NULL DEFAULT current_date
+);
+
+CREATE TABLE IF NOT EXISTS empleo (
+    EmpleoID serial PRIMARY KEY,
+    ClienteID integer NOT NULL,
+    Empresa text,
+    Cargo text,
+    Ingreso text,
+    Pais text
+);
+
+CREATE TABLE IF NOT EXISTS referencias (
+    ReferenciaID serial PRIMARY KEY,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    Nombre text,
+    Telefono text,
+    Relacion text
+);
+
+-- Guarantees (collateral) a client offers; the columns of prestamosDS.spGarantiasRow.
+CREATE TABLE IF NOT EXISTS garantias (
+    GarantiaID serial PRIMARY KEY,
+    ClienteID integer NOT NULL,
+    Articulo text NOT NULL,
+    Descripcion text,
+    Marca text,
+    Modelo text,
+    Serie text,
+    Tipo integer NOT NULL DEFAULT 0,
+    Cantidad integer NOT NULL DEFAULT 1,
+    ValorUnidad numeric NOT NULL DEFAULT 0,
+    Condicion integer NOT NULL DEFAULT 0,
     Estado integer NOT NULL DEFAULT 0
+);
+
+-- Scanned copies and documents: Entidad is a coreTypes.Entidades, Tipo a DigitalFilesTypes.
+CREATE TABLE IF NOT EXISTS copias_digitales (
+    CopiaID serial PRIMARY KEY,
+    EntidadID text NOT NULL,
+    Entidad integer NOT NULL,
+    Tipo integer NOT NULL,
+    Nombre text NOT NULL,
+    Datos bytea NOT NULL,
+    EmpleadoID integer,
+    Fecha timestamp NOT NULL DEFAULT now()
 );

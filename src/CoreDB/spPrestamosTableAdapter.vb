@@ -9,9 +9,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spPrestamosAgrupados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R14")
         End Function
-        Public Function spPrestamosClienteIDEtapasMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M3")
-        End Function
         Public Property spPrestamosCount As Object
         Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")

@@ -3,13 +3,9 @@ Namespace Global.ProBase
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("C5")
+        Public Sub New(ByVal host As Object, ByVal perfil As Global.coreTypes.tipoDePerfil)
+            Throw New NotImplementedException("H9")
         End Sub
-        Public Property curGarantiasTable As New Global.CoreDB.prestamosDS.spGarantiasDataTable
-        Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
     End Class
 
 End Namespace

@@ -28,9 +28,6 @@ Namespace Global.ProBase
         Public Function cambiarWebPage(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W2")
         End Function
-        Public Function cargarDigitalCopia(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L36")
-        End Function
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -63,9 +60,6 @@ Namespace Global.ProBase
         End Function
         Public Function desactivarPendientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
-        End Function
-        Public Function descargarDigitalCopia(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing) As Object
-            Throw New NotImplementedException("L36")
         End Function
         Public Function descontarMoras(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P10")
@@ -180,9 +174,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L28")
         End Function
         Public Property filePath As Object
-        Public Function formularioDeSolicitud(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C9")
-        End Function
         Public Function guardarAnotaciones(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing, Optional a7 As Object = Nothing, Optional a8 As Object = Nothing, Optional a9 As Object = Nothing, Optional a10 As Object = Nothing, Optional a11 As Object = Nothing, Optional a12 As Object = Nothing) As Object
             Throw New NotImplementedException("L31")
         End Function
@@ -365,9 +356,6 @@ Namespace Global.ProBase
         End Function
         Public Function resumenDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
-        End Function
-        Public Function retrieveCliente(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C1")
         End Function
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
