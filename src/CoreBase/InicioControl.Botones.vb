@@ -38,7 +38,12 @@ Namespace Global.CoreBase
                     .Boton.BackColor = SystemColors.ControlLight
                     .Titulo.SetBounds(x, y + 75, 160, 36)
                     .Titulo.Text = .Texto
-                    CType(.Titulo, Label).TextAlign = ContentAlignment.TopCenter
+                    If TypeOf .Titulo Is LinkLabel Then
+                        .Titulo.Width = .Titulo.PreferredSize.Width + 6
+                        .Titulo.Left = x + 80 - .Titulo.Width \ 2
+                    Else
+                        CType(.Titulo, Label).TextAlign = ContentAlignment.TopCenter
+                    End If
                     Controls.Add(.Boton)
                     Controls.Add(.Titulo)
                 End With
@@ -163,11 +168,12 @@ Namespace Global.CoreBase
             ir(AddressOf pTent.OpcionesToolStripMenuItem.PerformClick)
         End Sub
 
+        ''' <summary>Runs the main window's helper; a helper that fails has already said so (as curConf.displayMessages asks) and is only logged here.</summary>
         Private Sub ir(ByVal destino As Action)
             Try
                 destino()
             Catch ex As Exception
-                Debug.debugg.debugLog(ex, True)
+                Debug.debugg.debugLog(ex, False)
             End Try
         End Sub
     End Class

@@ -25,12 +25,12 @@ Namespace Global.CoreBase
         Friend WithEvents lblClienteID As New Label With {.AutoSize = True}
         Friend WithEvents lstDatos As New ListView With {.View = View.Details, .FullRowSelect = True}
         Friend WithEvents TabListaClientes As New TabPage
-        Friend WithEvents lstClientes As New ListView With {.View = View.Details, .FullRowSelect = True, .MultiSelect = False}
+        Friend WithEvents lstClientes As New ListView With {.View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
 
         Friend WithEvents btnNuevo As New ToolStripButton("Nuevo")
         Friend WithEvents btnGuardar As New ToolStripButton("Guardar")
         Friend WithEvents btnBorrar As New ToolStripButton("Borrar") With {.Enabled = False}
-        Friend WithEvents txtBuscar As New ToolStripTextBox With {.ToolTipText = "Nombre, identificación, teléfono o ID"}
+        Friend WithEvents txtBuscar As New TextBox With {.Width = 160}
         Friend WithEvents btnBuscar As New ToolStripButton("Buscar")
         Friend WithEvents ddAgregar As New ToolStripDropDownButton("Agregar")
         Friend WithEvents ddDocumentos As New ToolStripDropDownButton("Documentos")
@@ -39,7 +39,7 @@ Namespace Global.CoreBase
 
         Public Sub New()
             Size = New Size(855, 609)
-            clienteToolStrip.Items.AddRange(New ToolStripItem() {btnNuevo, btnGuardar, btnBorrar, New ToolStripSeparator, txtBuscar, btnBuscar, New ToolStripSeparator,
+            clienteToolStrip.Items.AddRange(New ToolStripItem() {btnNuevo, btnGuardar, btnBorrar, New ToolStripSeparator, btnBuscar, New ToolStripSeparator,
                                                                  ddAgregar, ddDocumentos, New ToolStripSeparator, btnPrestamos, btnNuevoPrestamo})
             For Each texto As String In {"Forma de Ingreso", "Dirección", "Teléfono", "Email - Cuenta Social", "Referencia"}
                 ddAgregar.DropDownItems.Add(texto, Nothing, AddressOf agregarDato)
@@ -70,7 +70,12 @@ Namespace Global.CoreBase
             For Each columna In {Tuple.Create("ID", 60), Tuple.Create("Nombre", 300), Tuple.Create("Identificación", 160), Tuple.Create("Teléfono", 150)}
                 lstClientes.Columns.Add(columna.Item1, columna.Item2)
             Next
+            Dim busqueda As New Panel With {.Dock = DockStyle.Top, .Height = 34}
+            busqueda.Controls.Add(New Label With {.Text = "Buscar (nombre, identificación, teléfono o ID):", .Left = 8, .Top = 9, .Width = 290})
+            txtBuscar.SetBounds(300, 6, 250, 22)
+            busqueda.Controls.Add(txtBuscar)
             TabListaClientes.Controls.Add(lstClientes)
+            TabListaClientes.Controls.Add(busqueda)
             TabClientes.TabPages.AddRange({TabCliente, TabListaClientes})
             TabClientes.Dock = DockStyle.Fill
             clienteToolStrip.Dock = DockStyle.Top
@@ -337,8 +342,14 @@ Namespace Global.CoreBase
             End Try
         End Sub
 
+        ''' <summary>Searches what the list page's box holds; with the box empty, brings the box forward.</summary>
         Private Sub btnBuscar_Click(sender As Object, e As EventArgs) Handles btnBuscar.Click
             Try
+                If txtBuscar.Text.Trim = "" Then
+                    TabClientes.SelectedTab = TabListaClientes
+                    txtBuscar.Focus()
+                    Return
+                End If
                 buscarClientes(txtBuscar.Text)
             Catch ex As Exception
                 Debug.debugg.debugLog(ex, True)
@@ -346,7 +357,7 @@ Namespace Global.CoreBase
         End Sub
 
         Private Sub txtBuscar_KeyDown(sender As Object, e As KeyEventArgs) Handles txtBuscar.KeyDown
-            If e.KeyCode = Keys.Enter Then btnBuscar.PerformClick()
+            If e.KeyCode = Keys.Enter Then btnBuscar_Click(sender, e)
         End Sub
 
         Private Sub lstClientes_DoubleClick(sender As Object, e As EventArgs) Handles lstClientes.DoubleClick

@@ -10,7 +10,7 @@ Namespace Global.CoreBase
                        ByVal editar As Boolean, ByVal oLoans As loanBase.loanManager)
             fila("EntidadID") = entidadID
             fila("EntidadTipo") = CInt(entidad)
-            entrada = New entradaDeDatos(Me, "Agregar Teléfono", "telefonia", fila, "Numero", "Número", "Tipo", "Tipo (Casa, Celular, Trabajo)")
+            entrada = New entradaDeDatos(Me, "Agregar Teléfono", "telefonia", fila, "Numero", "Número", "Tipo", "Tipo")
         End Sub
     End Class
 End Namespace

@@ -26,7 +26,10 @@ Namespace Global.CoreBase
             txtDescripcion.SetBounds(105, 252, 303, 22)
             cmdAgregar.SetBounds(252, 290, 75, 25)
             cmdGuardar.SetBounds(333, 290, 75, 25)
-            Controls.AddRange(New Control() {lstFormatos, txtNombre, txtDescripcion, cmdAgregar, cmdGuardar})
+            Dim cmdCerrar As New Button With {.Text = "Cerrar", .DialogResult = DialogResult.Cancel}
+            cmdCerrar.SetBounds(12, 290, 75, 25)
+            Controls.AddRange(New Control() {lstFormatos, txtNombre, txtDescripcion, cmdAgregar, cmdGuardar, cmdCerrar})
+            CancelButton = cmdCerrar
             cargar()
         End Sub
 

@@ -46,7 +46,10 @@ Namespace Global.CoreBase
             cmdAgregar.SetBounds(470, 242, 158, 25)
             cmdImagen.SetBounds(470, 272, 158, 25)
             cmdDocumento.SetBounds(470, 302, 158, 25)
-            formulario.Controls.AddRange(New Control() {cmdAgregar, cmdImagen, cmdDocumento})
+            Dim cmdCerrar As New Button With {.Text = "Cerrar", .DialogResult = DialogResult.Cancel}
+            cmdCerrar.SetBounds(553, 385, 75, 25)
+            formulario.Controls.AddRange(New Control() {cmdAgregar, cmdImagen, cmdDocumento, cmdCerrar})
+            formulario.CancelButton = cmdCerrar
             cargar()
         End Sub
 
