@@ -69,6 +69,17 @@ Public Class ClientesTests
             ventana.switchToManejarCliente(id)
             Assert.Equal("Ana María", ventana.oClientes.txtNombres.Text)
             Assert.Equal("Ana María Pérez", ventana.oLoans.spClientesTA.spClienteRetrieveNombre(id))
+
+            accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID) VALUES ('P-1', @p0)", id)
+            ventana.oClientes.borrarCliente()
+            Assert.Equal("Ana María Pérez tiene préstamos y no puede ser borrado.", mensajes.Textos.Last)
+
+            Dim lista As New CoreBase.frmItemList(ventana.oLoans.coreDataCopy, ventana.oConfig, loadingOption.Individuales)
+            lista.Show()
+            lista.txtFiltro.Text = "luis"
+            lista.elegir()
+            Assert.Equal("Luis Pérez", lista.individualName)
+            Assert.False(lista.operacionCancelada)
         End Using
         ventana.Dispose()
     End Sub
