@@ -426,7 +426,8 @@ Partial Public Class frmPresTent
                     oLoans.startProgressWindows()
 
                     Dim myProgress As New Action(Of FluentFTP.FtpProgress)(AddressOf oLoans.DownloadProgress)
-                    ftpconnect = New FluentFTP.FtpClient("ftp://ftp.updates.example/", "FTP_USER_PLACEHOLDER", "FTP_PASSWORD_PLACEHOLDER")
+                    ftpconnect = New FluentFTP.FtpClient(New Uri(Config.curConf.servidorFTP).Host, "FTP_USER_PLACEHOLDER", "FTP_PASSWORD_PLACEHOLDER", New Uri(Config.curConf.servidorFTP).Port)
+                    ftpconnect.Connect()
                     ftpconnect.DownloadFile(archivoAescribir, "SistemaParche.exe", Nothing, Nothing, myProgress)
 
                     Shell("Explorer.exe " & Config.curConf.EvrifenParcheDir, AppWinStyle.NormalFocus)

@@ -8,7 +8,9 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   POST /soporte/peticiones        stores a support request (body: its text); answers its number
   GET  /hospedaje/<instalacion>   days of data hosting left (0 when none recorded)
   PUT  /hospedaje/<instalacion>   records the days of hosting (body: the number)
-  POST /licencias/...             licences and activations: always refused (403)
+  POST /registro                  registers an installation (body: its data); answers 201
+  GET  /registro/<instalacion>    what the installation registered (404 when nothing)
+  POST /licencias/...             licences, activations, the free-licence offer: kept, always refused (403)
 
   python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
 """
@@ -26,9 +28,12 @@ candado = threading.Lock()
 
 def leer():
     if not os.path.exists(archivo):
-        return {'soporte': {}, 'hospedaje': {}, 'peticiones': []}
+        return {'soporte': {}, 'hospedaje': {}, 'peticiones': [], 'registros': {}, 'licencias': []}
     with open(archivo, encoding='utf-8') as f:
-        return json.load(f)
+        datos = json.load(f)
+    for clave, vacio in (('registros', {}), ('licencias', [])):
+        datos.setdefault(clave, vacio)
+    return datos
 
 
 def guardar(datos):
@@ -57,6 +62,11 @@ class Servicios(BaseHTTPRequestHandler):
         if m:
             with candado:
                 return self.responder(200, leer()[m.group(1)].get(m.group(2), 0))
+        m = re.fullmatch(r'/registro/(\w+)', self.path)
+        if m:
+            with candado:
+                registro = leer()['registros'].get(m.group(1))
+            return self.responder(200, registro) if registro else self.responder(404, 'no registrada')
         self.responder(404, 'no existe')
 
     def do_PUT(self):
@@ -72,7 +82,22 @@ class Servicios(BaseHTTPRequestHandler):
 
     def do_POST(self):
         if self.path.startswith('/licencias/'):
+            texto = self.cuerpo()
+            with candado:
+                datos = leer()
+                datos['licencias'].append(self.path + '\n' + texto)
+                guardar(datos)
             return self.responder(403, 'Licencia rechazada')
+        if self.path == '/registro':
+            texto = self.cuerpo()
+            m = re.search(r'^Instalación: (\w+)$', texto, re.M)
+            if not m:
+                return self.responder(400, 'falta la instalación')
+            with candado:
+                datos = leer()
+                datos['registros'][m.group(1)] = texto
+                guardar(datos)
+            return self.responder(201, 'registrada')
         if self.path == '/soporte/peticiones':
             texto = self.cuerpo()
             with candado:

@@ -44,8 +44,9 @@ Namespace Global.CoreBase
             clienteAlDia = CInt(servicio("soporte/" & instalacion)) > 0
         End Sub
 
-        ''' <summary>For hosted data, ends the program (terminate) once the hosting time is over.</summary>
+        ''' <summary>For hosted data, ends the program (terminate) once the hosting time is over; data on its own server has no hosting to end.</summary>
         Public Sub checkHosting()
+            If Config.curConf.isCurDataBaseLocal Then Return
             If CInt(servicio("hospedaje/" & instalacion)) <= 0 Then RaiseEvent terminate()
         End Sub
 

@@ -1,15 +1,11 @@
 Namespace Global.CoreDB
     Partial Public Class PlanControl
-        Public Function checkLicencia(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A1")
-        End Function
         Public Function checkMaxLoans(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
         Public Function checkUsuarios(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function
-        Public Property curLicenciaDeSistema As Object
         Public Event suspender()
         Public Event terminate(msg As String)
     End Class

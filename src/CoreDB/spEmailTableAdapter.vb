@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.ClientesDSTableAdapters
     Partial Public Class spEmailTableAdapter
-        Public Function spEmailAddressActiva(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A4")
-        End Function
         Public Function Update(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function

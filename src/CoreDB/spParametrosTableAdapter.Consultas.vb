@@ -1,8 +1,18 @@
 Namespace Global.CoreDB.PresTentDSTableAdapters
     Partial Public Class spParametrosTableAdapter
-        ''' <summary>The value of one company parameter, empty when it was never stored.</summary>
+        ''' <summary>The value of one company parameter, Nothing when it was never stored (as a number it reads 0).</summary>
         Public Function spParametroID(ByVal parametroID As Integer) As String
-            Return Convert.ToString(accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", parametroID))
+            Return CStr(accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", parametroID))
         End Function
+
+        ''' <summary>The parameters that register mobile devices for the installation (the demo app's number, ServidorConDemo).</summary>
+        Public Function spDispositivosParametros() As PresTentDS.spParametrosDataTable
+            Return accesoDatos.llenar(New PresTentDS.spParametrosDataTable, "SELECT ParametroID, Valor FROM parametros WHERE ParametroID = @p0 AND coalesce(Valor, '') <> ''", coreTypes.Parametros.ServidorConDemo)
+        End Function
+
+        ''' <summary>Removes every registered mobile device and Web API.</summary>
+        Public Sub spDeleteAllDispositivos()
+            accesoDatos.ejecutar("DELETE FROM parametros WHERE ParametroID = @p0", coreTypes.Parametros.ServidorConDemo)
+        End Sub
     End Class
 End Namespace

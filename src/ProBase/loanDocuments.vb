@@ -53,9 +53,6 @@ Namespace Global.ProBase
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function createInstances(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H1")
-        End Function
         Public Property curPrestamoID As Object
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
@@ -151,9 +148,6 @@ Namespace Global.ProBase
         Public Function detallesDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Sub DownloadProgress()
-            Throw New NotImplementedException("A11")
-        End Sub
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
         End Function
@@ -388,9 +382,6 @@ Namespace Global.ProBase
         Public Function saltarFecha(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Function saveInMemory(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A1")
-        End Function
         Public Function selectDoc(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L33")
         End Function
@@ -462,9 +453,6 @@ Namespace Global.ProBase
         Public spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
         Public Property spTiposDePrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
         Public Property spTiposDePrestamosTable As New Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
-        Public Function startProgressWindows(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A11")
-        End Function
         Public Event updatePrestamosItem(PrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable)
         Public Function visitarPagina(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W1")

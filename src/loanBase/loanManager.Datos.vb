@@ -10,6 +10,11 @@ Namespace Global.loanBase
             Me.datos = datos
         End Sub
 
+        ''' <summary>The data adapters this manager works with (a new set when none were copied in).</summary>
+        Public Function coreDataCopy() As CoreDB.coreData
+            Return If(datos, New CoreDB.coreData)
+        End Function
+
         Public ReadOnly Property currentDate As Date
             Get
                 Return Date.Today

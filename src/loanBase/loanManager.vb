@@ -3,9 +3,6 @@ Namespace Global.loanBase
         Public Function calcularSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function coreDataCopy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Property oConfig As Global.Config.curConf
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
