@@ -18,6 +18,7 @@ Partial Public Class frmLogin
     Private Sub ActivarHospedajeDeDatosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivarHospedajeDeDatosToolStripMenuItem.Click
         Try
             Dim activacion As New CoreBase.frmActivar(True)
+            activacion.Owner = Me
             activacion.instalacionID = CInt(Val(oDataBase.oConfig.InstalacionID))
             activacion.txtEndFolder.Text = curConf.PresTentReg
             activacion.ShowDialog()
