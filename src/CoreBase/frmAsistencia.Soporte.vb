@@ -44,10 +44,19 @@ Namespace Global.CoreBase
             clienteAlDia = CInt(servicio("soporte/" & instalacion)) > 0
         End Sub
 
-        ''' <summary>For hosted data, ends the program (terminate) once the hosting time is over; data on its own server has no hosting to end.</summary>
+        ''' <summary>
+        ''' For hosted data, once the hosting time is over: the user may activate hosting again
+        ''' (activarHospedaje), otherwise the program ends (terminate). Data on its own server has
+        ''' no hosting to end.
+        ''' </summary>
         Public Sub checkHosting()
             If Config.curConf.isCurDataBaseLocal Then Return
-            If CInt(servicio("hospedaje/" & instalacion)) <= 0 Then RaiseEvent terminate()
+            If CInt(servicio("hospedaje/" & instalacion)) > 0 Then Return
+            If MsgBox("El servicio de hospedaje de datos ha expirado.  ¿Desea activarlo ahora?", MsgBoxStyle.YesNo, "Hospedaje") = MsgBoxResult.Yes Then
+                RaiseEvent activarHospedaje()
+            Else
+                RaiseEvent terminate()
+            End If
         End Sub
 
         Private Sub cmdEnviar_Click(sender As Object, e As EventArgs) Handles cmdEnviar.Click

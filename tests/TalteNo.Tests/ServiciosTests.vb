@@ -155,6 +155,7 @@ Public Class ServiciosTests
         Try
             Threading.Thread.Sleep(1500)
             Config.curConf.servidorFTP = "ftp://127.0.0.1:18822/"
+            Config.curConf.isCurDataBaseLocal = True
             Config.curConf.EvrifenParcheDir = IO.Path.Combine(datos, "Parche")
             ventana.GetType().GetField("actualizacionManual", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(ventana, True)
             Using mensajes As New Mensajes
