@@ -44,9 +44,6 @@ Namespace Global.ProBase
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function createInstances(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H1")
-        End Function
         Public Property curPrestamoID As Object
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
@@ -139,9 +136,6 @@ Namespace Global.ProBase
         Public Function detallesDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Sub DownloadProgress()
-            Throw New NotImplementedException("A11")
-        End Sub
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
         End Function
@@ -367,9 +361,6 @@ Namespace Global.ProBase
         Public Function saltarFecha(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Function saveInMemory(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A1")
-        End Function
         Public Function selectDoc(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L33")
         End Function
@@ -441,9 +432,6 @@ Namespace Global.ProBase
         Public spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
         Public Property spTiposDePrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
         Public Property spTiposDePrestamosTable As New Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
-        Public Function startProgressWindows(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A11")
-        End Function
         Public Event updatePrestamosItem(PrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable)
         Public Function visitarPagina(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W1")

@@ -1,8 +1,5 @@
 Namespace Global.loanBase
     Partial Public Class loanManager
-        Public Function coreDataCopy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Property oConfig As Global.Config.curConf
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
