@@ -81,9 +81,9 @@ Namespace Global.ProBase
         End Function
 
         ''' <summary>The identification documents loans can be searched by.</summary>
-        Public Function retrieveIDFormats() As String()
-            Dim tabla As DataTable = accesoDatos.llenar(New DataTable, "SELECT Nombre FROM formatos_de_id ORDER BY IDFormatID")
-            Return (From fila As DataRow In tabla.Rows Select CStr(fila("Nombre"))).ToArray
+        Public Function retrieveIDFormats() As coreTech.IDFormat()
+            Dim formatos As spIDCardsDS.spIDFormatsDataTable = accesoDatos.llenar(New spIDCardsDS.spIDFormatsDataTable, "SELECT * FROM formatos_de_id ORDER BY IDFormatID")
+            Return (From fila In formatos Select New coreTech.IDFormat(fila)).ToArray
         End Function
 
         ''' <summary>The country in the address of an office.</summary>

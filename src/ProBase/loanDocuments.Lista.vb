@@ -12,7 +12,8 @@ Namespace Global.ProBase
             {apartaciones.frecuencia, "FrecuenciaDePagos"}, {apartaciones.PrestamosDiarios, "FrecuenciaDePagos"},
             {apartaciones.monto, "MontoAprobado"}, {apartaciones.pagos, "MontoPorPagos"}, {apartaciones.termino, "Termino"},
             {apartaciones.terminoDePago, "Termino"}, {apartaciones.cuotas, "CantidadDeCuotas"},
-            {apartaciones.FechaIncurrimiento, "Incurrimiento"}, {apartaciones.tipoDePrestamo, "TipoDePrestamo"},
+            {apartaciones.FechaIncurrimiento, "Incurrimiento"}, {apartaciones.prestamos_incurrimiento, "Incurrimiento"},
+            {apartaciones.tipoDePrestamo, "TipoDePrestamo"}, {apartaciones.garanteNombre, "GaranteID"},
             {apartaciones.oficina, "OficinaID"}, {apartaciones.Proximas, "OficinaID"}, {apartaciones.RepPrestamoPrestamos, "EmpleadoID"}}
 
         ''' <summary>The amount filters: the column and how it compares with the amount asked for.</summary>
@@ -20,7 +21,15 @@ Namespace Global.ProBase
             {apartaciones.porIncobrables_menor, "MontoPrestamo <"}, {apartaciones.CostoLegal_mayor, "MontoPrestamo >"},
             {apartaciones.pendientesDeCobro_menor, "BalanceCorriente <"}, {apartaciones.pendientesDeCobro_mayor, "BalanceCorriente >"},
             {apartaciones.pendientesDeGarantia_menor, "MontoVencido <"}, {apartaciones.pendientesDeGarantia_mayor, "MontoVencido >"},
-            {apartaciones.prestado, "MontoPrestamo >="}}
+            {apartaciones.prestado, "MontoPrestamo >="}, {apartaciones.montoPrestado, "MontoPrestamo >"},
+            {apartaciones.cuotas_mayor_que, "CantidadDeCuotas >"}, {apartaciones.cuotas_menor_que, "CantidadDeCuotas <"}}
+
+        ''' <summary>The lists that ask which of a loan's charges are paid in, or fall due in, a month or a year.</summary>
+        Private Shared ReadOnly periodoDeApartacion As New Dictionary(Of apartaciones, String) From {
+            {apartaciones.mesDePago, "Estado = @p1 AND date_trunc('month', FechaSaldada) = date_trunc('month', @p0::timestamp)"},
+            {apartaciones.añoDePago, "Estado = @p1 AND extract(year FROM FechaSaldada) = @p0"},
+            {apartaciones.mesVencido, "Estado <> @p1 AND date_trunc('month', Fecha) = date_trunc('month', @p0::timestamp)"},
+            {apartaciones.AñoVencido, "Estado <> @p1 AND extract(year FROM Fecha) = @p0"}}
 
         ''' <summary>
         ''' The loans a list shows, by the kind of list and its filter value: without a filter
@@ -41,8 +50,38 @@ Namespace Global.ProBase
             ElseIf comparacionDeApartacion.ContainsKey(tipo) Then
                 condicion = "COALESCE(" & comparacionDeApartacion(tipo).Replace(" ", ", 0) ") & " @p0"
                 valores.Add(Convert.ToDecimal(filtro))
+            ElseIf periodoDeApartacion.ContainsKey(tipo) Then
+                condicion = "PrestamoID IN (SELECT PrestamoID FROM pagos_view WHERE " & periodoDeApartacion(tipo) & ")"
+                valores.AddRange({If(TypeOf filtro Is Date, filtro, Convert.ToDecimal(filtro)), estados.Cancelado})
             Else
                 Select Case tipo
+                    Case apartaciones.mes
+                        condicion = "date_trunc('month', Fecha) = date_trunc('month', @p0::timestamp)"
+                        valores.Add(CDate(filtro))
+                    Case apartaciones.cuotasPagadas
+                        condicion = "(SELECT count(*) FROM cuotas c WHERE c.PrestamoID = prestamos.PrestamoID AND c.Estado = @p1) = @p0"
+                        valores.AddRange({Convert.ToInt32(filtro), estados.Cancelado})
+                    Case apartaciones.PorcentajeDeCobro
+                        condicion = "COALESCE(MontoCobrado, 0) * 100 >= @p0 * (COALESCE(MontoCobrado, 0) + COALESCE(BalanceCorriente, 0)) AND COALESCE(MontoCobrado, 0) + COALESCE(BalanceCorriente, 0) > 0"
+                        valores.Add(Convert.ToDecimal(filtro))
+                    Case apartaciones.vencidos, apartaciones.enTérmino
+                        condicion = "Etapa = @p0 AND FechaTermino " & If(tipo = apartaciones.vencidos, "<", ">=") & " @p1"
+                        valores.AddRange({etapaDePrestamo.Activo, currentDate})
+                    Case apartaciones.prestamos_corrientes
+                        condicion = "Etapa = @p0 AND COALESCE(MontoVencido, 0) = 0"
+                        valores.Add(etapaDePrestamo.Activo)
+                    Case apartaciones.PrestamosSinCancelar
+                        condicion = "Etapa NOT IN (@p0, @p1, @p2)"
+                        valores.AddRange({etapaDePrestamo.Saldado, etapaDePrestamo.Cancelado, etapaDePrestamo.CerradoPagado})
+                    Case apartaciones.pendientes, apartaciones.confirmados, apartaciones.anulados, apartaciones.prestamos_castigados, apartaciones.prestamos_incobrables
+                        Dim estadosDeLista As New Dictionary(Of apartaciones, estadoDePrestamo()) From {
+                            {apartaciones.pendientes, {estadoDePrestamo.Solicitado, estadoDePrestamo.SolicitudDePrestamo}},
+                            {apartaciones.confirmados, {estadoDePrestamo.Aprobado, estadoDePrestamo.PrestamoPorDesembolsar}},
+                            {apartaciones.anulados, {estadoDePrestamo.Anulado}},
+                            {apartaciones.prestamos_castigados, {estadoDePrestamo.RetiradoPerdido}},
+                            {apartaciones.prestamos_incobrables, {estadoDePrestamo.RetiradoPerdiendo, estadoDePrestamo.RetiradoPorBancaRota}}}
+                        condicion = "Estado = ANY(@p0)"
+                        valores.Add(estadosDeLista(tipo).Select(Function(e) CInt(e)).ToArray)
                     Case apartaciones.fechaDeDesembolso, apartaciones.fechaDeAprobación
                         condicion = "Fecha >= @p0 AND Fecha < @p1"
                         valores.AddRange({CDate(filtro).Date, CDate(filtroDos).Date.AddDays(1)})
@@ -134,6 +173,44 @@ Namespace Global.ProBase
                 porcentaje180 = capitalAtrasado180 / capitalPendiente * 100
             End If
         End Sub
+
+        ''' <summary>
+        ''' Looks for what the loan search asks: by an identification format (its number, dashes and spaces
+        ''' aside), by a client's names, number or birth date, or by a loan's code, plate or receipt. Returns
+        ''' {1, the client} for one client, {count, the clients} for several, {-1, the loans} for loans
+        ''' and {0, Nothing} when nothing is found.
+        ''' </summary>
+        Public Function buscarCliente(ByVal campo As Object, ByVal texto As String, ByVal esFormatoDeID As Boolean) As Object()
+            Dim condicion As String = Nothing
+            Dim valor As Object = texto.Trim
+            Dim prestamos As String = Nothing
+            If esFormatoDeID Then
+                condicion = "IDFormatID = @p1 AND regexp_replace(Identificacion, '[- ]', '', 'g') = regexp_replace(@p0, '[- ]', '', 'g')"
+            Else
+                Select Case CStr(campo)
+                    Case "Nombres" : condicion = "Nombres ILIKE '%' || @p0 || '%'"
+                    Case "Apellidos" : condicion = "Apellidos ILIKE '%' || @p0 || '%'"
+                    Case "Nombre Completo" : condicion = "(Nombres || ' ' || Apellidos) ILIKE '%' || @p0 || '%'"
+                    Case "Fecha De Nacimiento" : condicion = "FechaDeNacimiento = @p0" : valor = CDate(valor).Date
+                    Case "Préstamo" : prestamos = "PrestamoID = @p0"
+                    Case "Placa" : prestamos = "Placa = @p0"
+                    Case "Número de Recibo" : prestamos = "PrestamoID IN (SELECT PrestamoID FROM pagos_view WHERE Recibo = @p0)"
+                    Case "Final de Recibo" : prestamos = "PrestamoID IN (SELECT PrestamoID FROM pagos_view WHERE Recibo LIKE '%' || @p0)"
+                    Case Else
+                        ' "Número de <cliente>"; no alias is kept, so Alias/Apodo finds nothing.
+                        Dim numero As Integer
+                        If Not CStr(campo).StartsWith("Número de ") OrElse Not Integer.TryParse(valor, numero) Then Return {0, Nothing}
+                        condicion = "ClienteID = @p0" : valor = numero
+                End Select
+            End If
+            If prestamos IsNot Nothing Then
+                Dim encontrados As prestamosDS.spPrestamosDataTable = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE " & prestamos & " ORDER BY Fecha", valor)
+                Return If(encontrados.Count = 0, {0, Nothing}, {-1, encontrados})
+            End If
+            Dim clientes As ClientesDS.spClientesDataTable = accesoDatos.llenar(New ClientesDS.spClientesDataTable, "SELECT * FROM clientes WHERE " & condicion & " ORDER BY Nombres, Apellidos", valor, campo)
+            If clientes.Count = 1 Then Return {1, clientes(0)}
+            Return {clientes.Count, If(clientes.Count = 0, Nothing, clientes)}
+        End Function
 
         ''' <summary>A loan's balances at a date, as the loan engine works them out.</summary>
         Public Function calcularSaldo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal soloCuotas As Boolean, ByVal conCargos As Boolean,

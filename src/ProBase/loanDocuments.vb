@@ -13,9 +13,6 @@ Namespace Global.ProBase
         Public Function anularMora(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P8")
         End Function
-        Public Function buscarCliente(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L3")
-        End Function
         Public Function calcularInteres(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L32")
         End Function

@@ -72,6 +72,9 @@ Public Class PrestamosTests
         Assert.Equal("P-2", codigos(oLoans.refilter(vacia, 2, apartaciones.centeredClientePrestamos)))
         Assert.Equal("P-2", codigos(oLoans.refilter(vacia, 1000, apartaciones.porIncobrables_menor)))
         Assert.Equal("", codigos(oLoans.refilter(vacia, estadoDePrestamo.Saldado, apartaciones.estado)))
+        Assert.Equal("P-1", codigos(oLoans.refilter(vacia, 2, apartaciones.cuotasPagadas)))
+        Assert.Equal("P-1", codigos(oLoans.refilter(vacia, Date.Today.AddMonths(-1), apartaciones.mesVencido)))
+        Assert.Equal("P-1,P-2", codigos(oLoans.refilter(vacia, Date.Today.AddMonths(1), apartaciones.mesVencido)))
         ' A representative sees only the loans they manage.
         ventana.oConfig.curEmpleadoCargo = RecursoRol.Oficinista
         ventana.oConfig.curEmpleadoID = 99
