@@ -418,7 +418,7 @@ Partial Public Class frmLogin
                             .Recibo = reciboNuevo
                             .PrestamoID = Me.oDataBase.spCuotasRow.PrestamoID
                             .Monto = Me.oDataBase.spCuotasRow.Monto
-                            .OficinaID = Me.oDataBase.spPrestamosTA.spPrestamoClienteID(Me.oDataBase.spCuotasRow.PrestamoID)
+                            .OficinaID = Me.oDataBase.spPrestamosTA.spOficinaIDPrestamoID(Me.oDataBase.spCuotasRow.PrestamoID)
                             .CobradoPorEID = 1
                             .Estado = 1
                             .Fecha = Me.oDataBase.spCuotasRow.FechaSaldada

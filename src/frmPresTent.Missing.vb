@@ -7,9 +7,6 @@ Partial Public Class frmPresTent
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
         Throw New NotImplementedException("A9")
     End Function
-    Public Sub k()
-        Throw New NotImplementedException("B6")
-    End Sub
     Public Function montoTotalVencido(ParamArray args() As Object) As Object
         Throw New NotImplementedException("R13")
     End Function

@@ -139,11 +139,10 @@ Partial Public Class frmPresTent
     ''' </summary>
     Dim folderForLocalBackup As String
     ''' <summary>
-    ''' Starts at 0. If it sets a Timer Interval, the milliseconds are minutes times 60,000; for
-    ''' example, 15 gives 900,000. Interval must be at least 1, so 0 is rejected. As an Integer
-    ''' product, anything above 35,791 minutes overflows.
+    ''' Counts tmrBackup's ticks; -1 until the first tick loads the backup folder and makes the
+    ''' day's first backup.
     ''' </summary>
-    Dim backupMinutes As Integer
+    Dim backupMinutes As Integer = -1
 
     Dim maxLoans As Integer
 

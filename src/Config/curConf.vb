@@ -810,6 +810,16 @@ Namespace Global.Config
             End Set
         End Property
 
+        ''' <summary>Remote backup server (ftp://user:password@host:port/folder/); empty keeps backups on this PC only.</summary>
+        Public Shared Property servidorRespaldosFTP As String
+            Get
+                Return leer("servidorRespaldosFTP", "")
+            End Get
+            Set(value As String)
+                guardar("servidorRespaldosFTP", value)
+            End Set
+        End Property
+
         Public Shared Property servidorSMTP As String
             Get
                 Return leer("servidorSMTP", "127.0.0.1")

@@ -12,9 +12,6 @@ Namespace Global.CoreDB
         Public Function activationSoporteWebAPI(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M6")
         End Function
-        Public Function addCuotaAlterada(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
         Public Function authenticatable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A3")
         End Function
@@ -42,9 +39,6 @@ Namespace Global.CoreDB
         End Function
         Public Function proActivationSoporte(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M6")
-        End Function
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
         End Function
         Public Function reconnectRemoteServer(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A5")

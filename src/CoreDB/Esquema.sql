@@ -144,3 +144,87 @@ CREATE TABLE IF NOT EXISTS clientes (
     Apellidos text NOT NULL DEFAULT '',
     Estado integer NOT NULL DEFAULT 0
 );
+
+-- Respaldos (B7, the data repair): installments, receipts and what hangs on a receipt number
+-- (payments on account, late fees, legal costs, insurance payments), the installments altered by a
+-- receipt, and the program's numbering counters.
+CREATE TABLE IF NOT EXISTS cuotas (
+    CuotaID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Numero integer NOT NULL,
+    Fecha timestamp,
+    FechaInicio timestamp,
+    FechaSaldada timestamp,
+    Monto numeric NOT NULL DEFAULT 0,
+    Principal numeric NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0,
+    modo integer,
+    Recibo text
+);
+
+CREATE TABLE IF NOT EXISTS recibos (
+    Recibo text NOT NULL,
+    PrestamoID text,
+    CuotaID integer,
+    CuotaNumero integer,
+    Monto numeric NOT NULL DEFAULT 0,
+    Ingreso numeric,
+    OficinaID integer,
+    CobradoPorEID integer,
+    EmpleadoID integer,
+    NominaID integer,
+    Estado integer NOT NULL DEFAULT 0,
+    FormaDeCobro integer,
+    TipoDeCobro integer,
+    Fecha timestamp,
+    FechaRegistrado timestamp
+);
+
+CREATE TABLE IF NOT EXISTS abonos (
+    AbonoID serial PRIMARY KEY,
+    CuotaID integer,
+    Abono numeric,
+    Estado integer NOT NULL DEFAULT 0,
+    FechaTransaccion timestamp,
+    Recibo text,
+    TipoDeAbono integer
+);
+
+CREATE TABLE IF NOT EXISTS moras (
+    MoraID serial PRIMARY KEY,
+    PrestamoID text,
+    Recibo text
+);
+
+CREATE TABLE IF NOT EXISTS costos_legales (
+    CostosLegalesID serial PRIMARY KEY,
+    PrestamoID text,
+    Costo numeric,
+    TipoDeCosto integer,
+    Recibo text
+);
+
+CREATE TABLE IF NOT EXISTS seguros_pagos (
+    SeguroPagoID serial PRIMARY KEY,
+    PrestamoID text,
+    Recibo text
+);
+
+CREATE TABLE IF NOT EXISTS cuotas_alteradas (
+    CuotaAlteradaID serial PRIMARY KEY,
+    CuotaID integer,
+    PrestamoID text,
+    Numero integer,
+    Monto numeric,
+    Recibo text,
+    CobradoPorEID integer,
+    Fecha timestamp NOT NULL DEFAULT now()
+);
+
+-- Counters behind processIndex: the last number given per index and scope.
+CREATE TABLE IF NOT EXISTS indices (
+    IndiceID integer NOT NULL,
+    Ambito integer NOT NULL DEFAULT 0,
+    Valor bigint NOT NULL DEFAULT 0,
+    PRIMARY KEY (IndiceID, Ambito)
+);

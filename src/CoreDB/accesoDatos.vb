@@ -51,5 +51,34 @@ Namespace Global.CoreDB
                 Return comando(cn, sql, valores).ExecuteNonQuery()
             End Using
         End Function
+        ''' <summary>
+        ''' Writes the changes of typed rows to a table, as a TableAdapter's Update does: added rows are
+        ''' inserted, changed rows updated and deleted rows deleted, each found by the key columns.
+        ''' </summary>
+        Public Function guardarFilas(ByVal filas As IEnumerable(Of DataRow), ByVal tabla As String, ByVal ParamArray claves() As String) As Integer
+            Dim cambiadas As Integer = 0
+            For Each fila As DataRow In filas.ToList
+                Dim columnas As List(Of DataColumn) = fila.Table.Columns.Cast(Of DataColumn).ToList
+                Select Case fila.RowState
+                    Case DataRowState.Added
+                        columnas = columnas.Where(Function(c) Not fila.IsNull(c)).ToList
+                        cambiadas += ejecutar("INSERT INTO " & tabla & " (" & String.Join(", ", columnas.Select(Function(c) c.ColumnName)) & ") VALUES (" &
+                                              String.Join(", ", columnas.Select(Function(c, i) "@p" & i)) & ")", columnas.Select(Function(c) fila(c)).ToArray)
+                    Case DataRowState.Modified
+                        columnas = columnas.Where(Function(c) Not claves.Contains(c.ColumnName)).ToList
+                        Dim valores As List(Of Object) = columnas.Select(Function(c) fila(c)).ToList
+                        valores.AddRange(claves.Select(Function(k) fila(k, DataRowVersion.Original)))
+                        cambiadas += ejecutar("UPDATE " & tabla & " SET " & String.Join(", ", columnas.Select(Function(c, i) c.ColumnName & " = @p" & i)) & " WHERE " &
+                                              String.Join(" AND ", claves.Select(Function(k, i) k & " = @p" & (columnas.Count + i))), valores.ToArray)
+                    Case DataRowState.Deleted
+                        cambiadas += ejecutar("DELETE FROM " & tabla & " WHERE " & String.Join(" AND ", claves.Select(Function(k, i) k & " = @p" & i)),
+                                              claves.Select(Function(k) fila(k, DataRowVersion.Original)).ToArray)
+                    Case Else
+                        Continue For
+                End Select
+                fila.AcceptChanges()
+            Next
+            Return cambiadas
+        End Function
     End Module
 End Namespace

@@ -12,12 +12,6 @@ Namespace Global.CoreDB.cobrosDSTableAdapters
         Public Function spAbonosPrestamoIDEstadoRows(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L20")
         End Function
-        Public Function spDeleteAbonosCuotaID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
-        Public Function spUpdateAbonosRecibo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

@@ -6,9 +6,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCostosPrestamoIDEstadoCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function spUpdateCargosRecibos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

@@ -3,9 +3,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spMorasCountPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function spUpdateMorasRecibos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

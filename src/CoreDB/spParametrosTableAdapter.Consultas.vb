@@ -4,5 +4,9 @@ Namespace Global.CoreDB.PresTentDSTableAdapters
         Public Function spParametroID(ByVal parametroID As Integer) As String
             Return Convert.ToString(accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", parametroID))
         End Function
+
+        Public Function spParametroIDCount(ByVal parametroID As Integer) As Integer
+            Return CInt(accesoDatos.escalar("SELECT COUNT(*) FROM parametros WHERE ParametroID = @p0", parametroID))
+        End Function
     End Class
 End Namespace

@@ -10,9 +10,6 @@ Namespace Global.CoreDB.PresTentDSTableAdapters
             Throw New NotImplementedException("A9")
         End Function
         Public Property spDispositivosParametros As Object
-        Public Function spParametroIDCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

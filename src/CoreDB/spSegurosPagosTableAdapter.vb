@@ -3,9 +3,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spSegurosPagosPrestamoIDEstadoCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function spUpdateSegurosRecibos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

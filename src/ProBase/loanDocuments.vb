@@ -57,7 +57,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("H1")
         End Function
         Public Property curPrestamoID As Object
-        Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
