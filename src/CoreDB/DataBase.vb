@@ -1,8 +1,5 @@
 Namespace Global.CoreDB
     Partial Public Class DataBase
-        Public Function addCuotaAlterada(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
         Public Function confirmarEmpresa(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R1")
         End Function
@@ -10,9 +7,6 @@ Namespace Global.CoreDB
         Public Event hideSplash()
         Public Event OnNuevaEmpresaError()
         Public Property presTentConnect As Object
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
-        End Function
         Public Event regMessage(msg As String, acreditada As Boolean)
         Public Property spAbonosTA As New Global.CoreDB.cobrosDSTableAdapters.spAbonosTableAdapter
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter

@@ -313,3 +313,41 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     EmpleadoID integer,
     Fecha timestamp NOT NULL DEFAULT now()
 );
+
+-- Receipts, the installments a receipt altered (the data repair) and the program's numbering
+-- counters (processIndex: the last number given per index and scope).
+CREATE TABLE IF NOT EXISTS recibos (
+    Recibo text NOT NULL,
+    PrestamoID text,
+    CuotaID integer,
+    CuotaNumero integer,
+    Monto numeric NOT NULL DEFAULT 0,
+    Ingreso numeric,
+    OficinaID integer,
+    CobradoPorEID integer,
+    EmpleadoID integer,
+    NominaID integer,
+    Estado integer NOT NULL DEFAULT 0,
+    FormaDeCobro integer,
+    TipoDeCobro integer,
+    Fecha timestamp,
+    FechaRegistrado timestamp
+);
+
+CREATE TABLE IF NOT EXISTS cuotas_alteradas (
+    CuotaAlteradaID serial PRIMARY KEY,
+    CuotaID integer,
+    PrestamoID text,
+    Numero integer,
+    Monto numeric,
+    Recibo text,
+    CobradoPorEID integer,
+    Fecha timestamp NOT NULL DEFAULT now()
+);
+
+CREATE TABLE IF NOT EXISTS indices (
+    IndiceID integer NOT NULL,
+    Ambito integer NOT NULL DEFAULT 0,
+    Valor bigint NOT NULL DEFAULT 0,
+    PRIMARY KEY (IndiceID, Ambito)
+);

@@ -14,5 +14,9 @@ Namespace Global.CoreDB.PresTentDSTableAdapters
         Public Sub spDeleteAllDispositivos()
             accesoDatos.ejecutar("DELETE FROM parametros WHERE ParametroID = @p0", coreTypes.Parametros.ServidorConDemo)
         End Sub
+
+        Public Function spParametroIDCount(ByVal parametroID As Integer) As Integer
+            Return CInt(accesoDatos.escalar("SELECT COUNT(*) FROM parametros WHERE ParametroID = @p0", parametroID))
+        End Function
     End Class
 End Namespace

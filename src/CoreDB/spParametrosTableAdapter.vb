@@ -6,9 +6,6 @@ Namespace Global.CoreDB.PresTentDSTableAdapters
         Public Function spActualizarParametro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W3")
         End Function
-        Public Function spParametroIDCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("B7")
-        End Function
     End Class
 
 End Namespace

@@ -42,7 +42,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L10")
         End Function
         Public Property curPrestamoID As Object
-        Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
