@@ -125,11 +125,11 @@ Public Class RespaldosTests
     Public Sub LaReparacionDaUnReciboNuevoALaCuotaCobradaDeMas()
         fixture.crearEmpresa("RESP3")
         CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, OficinaID, Etapa, MontoPorPagos) VALUES ('P-1', 1, 5, 100)")
-        Dim cuota As Integer = CInt(CoreDB.accesoDatos.escalar("INSERT INTO cuotas (PrestamoID, Numero, Monto, Principal, Recibo, FechaSaldada) VALUES ('P-1', 1, 100, 80, 'R9', now()) RETURNING CuotaID"))
+        Dim cuota As Integer = CInt(CoreDB.accesoDatos.escalar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal, Recibo, FechaSaldada) VALUES ('P-1', 1, now(), 100, 80, 'R9', now()) RETURNING CuotaID"))
         For i As Integer = 1 To 2
             CoreDB.accesoDatos.ejecutar("INSERT INTO recibos (Recibo, PrestamoID, CuotaID, CuotaNumero, Monto, TipoDeCobro, Fecha) VALUES ('R9', 'P-1', @p0, 1, 100, 0, now())", cuota)
         Next
-        CoreDB.accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, Recibo) VALUES ('P-1', 'R9')")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, Numero, Fecha, Recibo) VALUES ('P-1', 1, now(), 'R9')")
 
         Dim login As New frmLogin
         Using mensajes As New Mensajes
