@@ -3,7 +3,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spPrestamosAgrupados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R14")
         End Function
-        Public Property spPrestamosCount As Object
         Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function

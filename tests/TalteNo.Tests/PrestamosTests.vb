@@ -58,6 +58,20 @@ Public Class PrestamosTests
         Assert.Equal(FormatCurrency(200, 2), pantalla.lblCapitalCobrado.Text)
         Assert.Equal(FormatCurrency(110, 2), pantalla.lblAtrassadoCuotas.Text)
         Assert.Equal("1", pantalla.lblAtrassadoCantidadCuotas.Text)
+
+        ' L3: searching by loan code, then by a client's name, lists only their loans.
+        Dim buscar = Sub(campo As String, texto As String)
+                         pantalla.busquedaComboBox.ComboBox.SelectedItem = campo
+                         pantalla.txtBuscadoToolStrip.Text = texto
+                         pantalla.GetType().GetMethod("buscarPrestamo", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pantalla, Nothing)
+                     End Sub
+        Using mensajes As New Mensajes
+            buscar("Préstamo", "P-2")
+            Assert.Equal({"P-2"}, pantalla.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            buscar("Nombres", "ana")
+            Assert.Equal({"P-1"}, pantalla.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Empty(mensajes.Textos)
+        End Using
         ventana.Dispose()
     End Sub
 
