@@ -236,7 +236,7 @@ Partial Public Class frmPresTent
             ' not being filled by code. This keeps programmatic changes from starting follow-ups.
             If progLoaded And Not ManageLoan.updatingBoxes And ManageLoan.progLoaded Then
                 If Not SegDeCarterasComboBox.ComboBox.SelectedItem Is Nothing Then
-                    newSeg.curPrestamoTable = oLoans.spPrestamosTA.spPrestamosAgrupados(SegWhatsAppToolStripComboBox.ComboBox.SelectedItem.carteraIndex, oConfig.curMoneda)
+                    newSeg.curPrestamoTable = oLoans.spPrestamosTA.spPrestamosAgrupados(SegDeCarterasComboBox.ComboBox.SelectedItem.carteraIndex, oConfig.curMoneda)
                     statusProgressBar.Value = 0
                     ' The bar is sized to the number of loan rows fetched for the chosen
                     ' portfolio.
@@ -370,7 +370,7 @@ Partial Public Class frmPresTent
                 If Wp2021.Contains("https://") Or Wp2021.Contains(".com") Or Wp2021.Contains(".net") Then
                     webArray = "<a href=" & ControlChars.Quote & Wp2021 & ControlChars.Quote & ">Web</a>"
                 Else
-                    webArray = "<a href=" & ControlChars.Quote & "https://demo-site.example/" & Wp2021 & ControlChars.Quote & ">" & oLoans.downloadParametro(Parametros.Web, "Web") & "</a>"
+                    webArray = "<a href=" & ControlChars.Quote & curConf.servidorDeServicios & "paginas/" & Wp2021 & ControlChars.Quote & ">" & oLoans.downloadParametro(Parametros.Web, "Web") & "</a>"
                 End If
                 newContacts = New frmEmailRecipient()
                 newContacts.Owner = Me
@@ -457,7 +457,7 @@ Partial Public Class frmPresTent
                     ' makes GetResponse throw and ends the loop before the parameters below are
                     ' reset, so the page stays marked as created.
                     For Each webm In oLoans.spParametrosTA.spParametroID(72).ToString.Split("|"c)
-                        borrarDeWeb = Net.WebRequest.Create("ftp://ftp.files-host.example/" & webm)
+                        borrarDeWeb = Net.WebRequest.Create(curConf.servidorFTPPaginas & webm)
                         borrarDeWeb.Credentials = New System.Net.NetworkCredential("FTP_USER_PLACEHOLDER", "FTP_PASSWORD_PLACEHOLDER")
                         borrarDeWeb.Method = Net.WebRequestMethods.Ftp.DeleteFile
                         Dim Resp As Net.FtpWebResponse = borrarDeWeb.GetResponse()

@@ -9,10 +9,18 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   GET  /hospedaje/<instalacion>   days of data hosting left (0 when none recorded)
   PUT  /hospedaje/<instalacion>   records the days of hosting (body: the number)
   POST /licencias/...             licences and activations: always refused (403)
+  Web pages, SMS and WhatsApp (functions web_get/web_post below):
+  GET  /paginas/<archivo>         a company web page, from DATOS/paginas (the folder the FTP server publishes to)
+  POST /solicitudes/<pagina>      stores a loan request sent by a page's form (form fields); answers its number
+  GET  /solicitudes/<pagina>      the requests stored for a page (JSON list of their fields)
+  GET  /sms/gateway.ashx?producttoken=&body=&to=&from=&reference=   sends (stores) one SMS
+  GET  /sms/<cuenta>              the SMS sent with an account (JSON list)
+  POST /whatsapp/<telefono>       sends (stores) one WhatsApp message (JSON: texto, archivo, imagen in base64)
+  GET  /whatsapp/<telefono>       the messages sent to a number (JSON list, without the images)
 
   python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
 """
-import argparse, json, os, re, threading
+import argparse, base64, json, os, re, threading, urllib.parse
 from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 
 parser = argparse.ArgumentParser()
@@ -49,6 +57,8 @@ class Servicios(BaseHTTPRequestHandler):
         return self.rfile.read(int(self.headers.get('Content-Length', 0))).decode('utf-8')
 
     def do_GET(self):
+        if web_get(self):
+            return
         if self.path == '/actualizaciones/version':
             numeros = [int(m.group(1)) for n in os.listdir(os.path.join(args.datos, 'parches'))
                        for m in [re.fullmatch(r'SistemaParche(\d+)\.exe', n)] if m]
@@ -71,6 +81,8 @@ class Servicios(BaseHTTPRequestHandler):
         self.responder(200, dias)
 
     def do_POST(self):
+        if web_post(self):
+            return
         if self.path.startswith('/licencias/'):
             return self.responder(403, 'Licencia rechazada')
         if self.path == '/soporte/peticiones':
@@ -84,6 +96,103 @@ class Servicios(BaseHTTPRequestHandler):
 
     def log_message(self, *a):
         pass
+
+
+# --- Web pages, SMS and WhatsApp -------------------------------------------------------------
+os.makedirs(os.path.join(args.datos, 'paginas'), exist_ok=True)
+archivo_web = os.path.join(args.datos, 'web.json')
+
+
+def leer_web():
+    if not os.path.exists(archivo_web):
+        return {'solicitudes': {}, 'sms': [], 'whatsapp': []}
+    with open(archivo_web, encoding='utf-8') as f:
+        return json.load(f)
+
+
+def guardar_web(datos):
+    with open(archivo_web, 'w', encoding='utf-8') as f:
+        json.dump(datos, f, ensure_ascii=False, indent=1)
+
+
+def responder_json(h, codigo, valor):
+    cuerpo = json.dumps(valor, ensure_ascii=False).encode('utf-8')
+    h.send_response(codigo)
+    h.send_header('Content-Type', 'application/json; charset=utf-8')
+    h.send_header('Content-Length', str(len(cuerpo)))
+    h.end_headers()
+    h.wfile.write(cuerpo)
+
+
+def web_get(h):
+    ruta, _, consulta = h.path.partition('?')
+    m = re.fullmatch(r'/paginas/([\w.-]+)', ruta)
+    if m:
+        archivo = os.path.join(args.datos, 'paginas', m.group(1))
+        if not os.path.isfile(archivo):
+            h.responder(404, 'no existe')
+            return True
+        with open(archivo, 'rb') as f:
+            cuerpo = f.read()
+        h.send_response(200)
+        h.send_header('Content-Type', 'text/html; charset=utf-8')
+        h.send_header('Content-Length', str(len(cuerpo)))
+        h.end_headers()
+        h.wfile.write(cuerpo)
+        return True
+    m = re.fullmatch(r'/solicitudes/(\w+)', ruta)
+    if m:
+        with candado:
+            responder_json(h, 200, leer_web()['solicitudes'].get(m.group(1), []))
+        return True
+    if ruta == '/sms/gateway.ashx':
+        campos = {k: v[0] for k, v in urllib.parse.parse_qs(consulta).items()}
+        if not campos.get('producttoken') or not campos.get('to') or not campos.get('body'):
+            h.responder(400, 'faltan producttoken, to o body')
+            return True
+        with candado:
+            datos = leer_web()
+            datos['sms'].append(campos)
+            guardar_web(datos)
+            h.responder(200, len(datos['sms']))
+        return True
+    m = re.fullmatch(r'/(sms|whatsapp)/([^/]+)', ruta)
+    if m:
+        clave = urllib.parse.unquote(m.group(2))
+        with candado:
+            if m.group(1) == 'sms':
+                lista = [s for s in leer_web()['sms'] if s.get('producttoken') == clave]
+            else:
+                lista = [{k: v for k, v in w.items() if k != 'imagen'} for w in leer_web()['whatsapp'] if w['telefono'] == clave]
+        responder_json(h, 200, lista)
+        return True
+    return False
+
+
+def web_post(h):
+    m = re.fullmatch(r'/solicitudes/(\w+)', h.path)
+    if m:
+        campos = {k: v[0] for k, v in urllib.parse.parse_qs(h.cuerpo()).items()}
+        with candado:
+            datos = leer_web()
+            lista = datos['solicitudes'].setdefault(m.group(1), [])
+            lista.append(campos)
+            guardar_web(datos)
+            h.responder(201, 'Solicitud recibida, número %d' % len(lista))
+        return True
+    m = re.fullmatch(r'/whatsapp/(\d+)', h.path)
+    if m:
+        mensaje = json.loads(h.cuerpo())
+        mensaje['telefono'] = m.group(1)
+        if mensaje.get('imagen'):
+            base64.b64decode(mensaje['imagen'], validate=True)
+        with candado:
+            datos = leer_web()
+            datos['whatsapp'].append(mensaje)
+            guardar_web(datos)
+            h.responder(201, len(datos['whatsapp']))
+        return True
+    return False
 
 
 ThreadingHTTPServer(('127.0.0.1', args.puerto), Servicios).serve_forever()

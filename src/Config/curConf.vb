@@ -810,6 +810,16 @@ Namespace Global.Config
             End Set
         End Property
 
+        ''' <summary>FTP server the company's web page is published to and deleted from.</summary>
+        Public Shared Property servidorFTPPaginas As String
+            Get
+                Return leer("servidorFTPPaginas", "ftp://ftp.files-host.example/")
+            End Get
+            Set(value As String)
+                guardar("servidorFTPPaginas", value)
+            End Set
+        End Property
+
         Public Shared Property servidorSMTP As String
             Get
                 Return leer("servidorSMTP", "127.0.0.1")

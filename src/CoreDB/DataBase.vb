@@ -71,9 +71,6 @@ Namespace Global.CoreDB
         Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
         Public Property spSegurosPagosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Event updateProgress(ByVal progreso As Integer)
-        Public Function updateSeguimientos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W8")
-        End Function
     End Class
 
 End Namespace

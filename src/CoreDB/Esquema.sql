@@ -144,3 +144,25 @@ CREATE TABLE IF NOT EXISTS clientes (
     Apellidos text NOT NULL DEFAULT '',
     Estado integer NOT NULL DEFAULT 0
 );
+
+-- Web, e-mail, SMS, WhatsApp and follow-ups (issue 14).
+-- Follow-ups of loans with amounts overdue: DataBase.updateSeguimientos opens and closes them,
+-- DocPortes.Seguimientos reports the pending ones and records each one sent.
+CREATE TABLE IF NOT EXISTS seguimientos (
+    SeguimientoID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    ClienteID integer,
+    EmpleadoID integer,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    UltimoEnvio timestamp,
+    Envios integer NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0
+);
+-- Phone numbers of clients and other entities (tipoTelefonico: Casa, Celular, Trabajo ...).
+CREATE TABLE IF NOT EXISTS telefonia (
+    TelefonoID serial PRIMARY KEY,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    TipoTelefonico integer NOT NULL,
+    Numero text NOT NULL
+);

@@ -3,9 +3,6 @@ Namespace Global.CoreDB.PresTentDSTableAdapters
         Public Function Insert(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function spActualizarParametro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W3")
-        End Function
         Public Function spDeleteAllDispositivos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")
         End Function

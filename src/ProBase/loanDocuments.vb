@@ -25,9 +25,6 @@ Namespace Global.ProBase
         Public Function calcularSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function cambiarWebPage(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W2")
-        End Function
         Public Function cargarDigitalCopia(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -170,9 +167,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L10")
         End Function
         Public Property empleadoID As Object
-        Public Function enviarImageEnWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
@@ -224,9 +218,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R18")
         End Function
         Public Property loanBaseCopy As Object
-        Public Function mensajeDeCobroPorWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function modificarEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
@@ -236,9 +227,6 @@ Namespace Global.ProBase
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function ponerEnColeccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
-        End Function
-        Public Function prepareEmail(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W3")
         End Function
         Public Function prestamosAtrasadosReport(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R13")
@@ -376,9 +364,6 @@ Namespace Global.ProBase
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function retrieveWhatsAPPphoneNumber(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
         End Function
@@ -466,9 +451,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("A11")
         End Function
         Public Event updatePrestamosItem(PrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable)
-        Public Function visitarPagina(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W1")
-        End Function
     End Class
 
 End Namespace

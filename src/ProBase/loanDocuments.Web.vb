@@ -1,0 +1,145 @@
+Imports System.Net
+Imports System.Net.Mail
+Imports CoreDB
+
+Namespace Global.ProBase
+    ''' <summary>
+    ''' The company's web page, e-mail and WhatsApp sends. The page is hosted by the maker: its files
+    ''' are published to curConf.servidorFTPPaginas and served under curConf.servidorDeServicios
+    ''' "paginas/"; WhatsApp messages go through the maker's service at "whatsapp/".
+    ''' </summary>
+    Partial Public Class loanDocuments
+        ''' <summary>Parameter 72: the page's file name on the maker's host, or a full address of the company's own page.</summary>
+        Public Const parametroPaginaWeb As Integer = 72
+
+        ''' <summary>Where the company's page is seen: its own address, or its file on the maker's host; Nothing without a page.</summary>
+        Public Function direccionDePagina() As String
+            Dim pagina As String = spParametrosTA.spParametroID(parametroPaginaWeb)
+            If pagina = "" Then Return Nothing
+            If pagina.ToLower.Contains("://") OrElse pagina.ToLower.Contains(".com") OrElse pagina.ToLower.Contains(".net") Then
+                Return If(pagina.Contains("://"), pagina, "https://" & pagina)
+            End If
+            Return Config.curConf.servidorDeServicios & "paginas/" & pagina.Split("|"c)(0)
+        End Function
+
+        ''' <summary>Opens the company's web page in the browser.</summary>
+        Public Function visitarPagina() As String
+            Dim direccion As String = direccionDePagina()
+            If direccion Is Nothing Then
+                Debug.debugg.handleMessage("No ha creado una página web con " & Config.curConf.curPresTentType.ToString() & ". Créela desde el menú Web, Crear Página de Internet.")
+                Return Nothing
+            End If
+            Process.Start(direccion)
+            Return direccion
+        End Function
+
+        ''' <summary>Makes the web page the address the company gives (its own site).</summary>
+        Public Sub cambiarWebPage(ByVal direccion As String)
+            spParametrosTA.spActualizarParametro(direccion.Trim, parametroPaginaWeb)
+            Debug.debugg.handleMessage("La dirección de su página web ahora es " & direccion.Trim & ".")
+        End Sub
+
+        ''' <summary>
+        ''' Sends an e-mail. With the company's own mail account (parameters LaEmpresaServer,
+        ''' LaEmpresaEmail, LaEmpresaClave) it goes through that server, with SSL if asked; without
+        ''' one it goes through the program's relay, curConf.servidorSMTP:puertoSMTP.
+        ''' </summary>
+        Public Sub prepareEmail(ByVal boleta As Debug.emailBlock)
+            Dim servidor As String = CStr(downloadParametro(coreTypes.Parametros.LaEmpresaServer, ""))
+            Dim remitente As String = CStr(downloadParametro(coreTypes.Parametros.LaEmpresaEmail, ""))
+            Using mensaje As New MailMessage()
+                mensaje.From = New MailAddress(If(remitente = "", Config.curConf.remitenteSMTP, remitente), If(boleta.empresa, ""))
+                For Each destinatario As String In boleta.recipient
+                    If Not String.IsNullOrWhiteSpace(destinatario) AndAlso Not mensaje.To.Any(Function(a) a.Address.Equals(destinatario.Trim, StringComparison.OrdinalIgnoreCase)) Then
+                        mensaje.To.Add(destinatario.Trim)
+                    End If
+                Next
+                If mensaje.To.Count = 0 Then Throw New Exception("El correo no tiene destinatario.")
+                mensaje.Subject = boleta.subject
+                mensaje.Body = boleta.body
+                mensaje.IsBodyHtml = True
+                If boleta.sendAttachement AndAlso boleta.attachement <> "" Then mensaje.Attachments.Add(New Attachment(boleta.attachement))
+                Using cliente As SmtpClient = If(servidor = "", New SmtpClient(Config.curConf.servidorSMTP, Config.curConf.puertoSMTP), New SmtpClient(servidor))
+                    If servidor <> "" Then
+                        cliente.EnableSsl = boleta.sslEnable
+                        cliente.Credentials = New NetworkCredential(remitente, CStr(downloadParametro(coreTypes.Parametros.LaEmpresaClave, "")))
+                    End If
+                    cliente.Send(mensaje)
+                End Using
+            End Using
+            If boleta.displaymessage Then Debug.debugg.handleMessage("El correo fue enviado a " & String.Join(", ", boleta.recipient.Where(Function(d) Not String.IsNullOrWhiteSpace(d)).Distinct) & ".")
+        End Sub
+
+        ''' <summary>The client's WhatsApp number: the mobile, else any phone recorded; 0 when none.</summary>
+        Public Function retrieveWhatsAPPphoneNumber(ByVal clienteID As Integer) As Long
+            Dim numero As String = Convert.ToString(accesoDatos.escalar("SELECT Numero FROM telefonia WHERE EntidadID = @p0 AND EntidadTipo = @p1 ORDER BY TipoTelefonico <> @p2, TelefonoID LIMIT 1",
+                                                                        clienteID, CInt(coreTypes.Entidades.Clientes), CInt(coreTypes.tipoTelefonico.Celular)))
+            Dim digitos As String = New String(numero.Where(Function(c) Char.IsDigit(c)).ToArray)
+            Return If(digitos = "", 0, CLng(digitos))
+        End Function
+
+        ''' <summary>Sends a WhatsApp message to a number, with an image or document when archivo names one.</summary>
+        Public Sub enviarMensajeEnWhatsApp(ByVal telefono As Long, ByVal texto As String, Optional ByVal archivo As String = Nothing)
+            If telefono = 0 Then Throw New Exception("El cliente no tiene número de WhatsApp registrado.")
+            Dim mensaje As New Text.StringBuilder("{""texto"":" & jsonTexto(texto))
+            If archivo <> "" Then
+                mensaje.Append(",""archivo"":" & jsonTexto(IO.Path.GetFileName(archivo)) & ",""imagen"":""" & Convert.ToBase64String(IO.File.ReadAllBytes(archivo)) & """")
+            End If
+            mensaje.Append("}")
+            Using cliente As New WebClient With {.Encoding = Text.Encoding.UTF8}
+                cliente.Headers(HttpRequestHeader.ContentType) = "application/json; charset=utf-8"
+                cliente.UploadString(Config.curConf.servidorDeServicios & "whatsapp/" & telefono, "POST", mensaje.ToString)
+            End Using
+        End Sub
+
+        ''' <summary>Sends a document (statement, receipt) to a client's WhatsApp.</summary>
+        Public Sub enviarImageEnWhatsApp(ByVal telefono As Long, ByVal archivo As String)
+            enviarMensajeEnWhatsApp(telefono, IO.Path.GetFileNameWithoutExtension(archivo) & " - " & CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "")), archivo)
+            PTent.statusText.Text = "Enviado por WhatsApp al " & telefono & "."
+        End Sub
+
+        ''' <summary>Sends the loan's overdue notice, from its figures in saldos, to the client's WhatsApp.</summary>
+        Public Sub mensajeDeCobroPorWhatsApp(ByVal saldos As loanBase.Saldos, ByVal prestamos As TalteNo.LoanControl)
+            Dim prestamo As prestamosDS.spPrestamosRow = prestamos.curPrestamoRow
+            enviarMensajeEnWhatsApp(retrieveWhatsAPPphoneNumber(CInt(prestamo.ClienteID)), textoDeCobro(prestamo, saldos))
+            PTent.statusText.Text = "Notificación de atraso del préstamo " & CStr(prestamo.PrestamoID) & " enviada por WhatsApp."
+        End Sub
+
+        ''' <summary>The overdue notice: client, loan, installments and amount overdue, balance.</summary>
+        Public Function textoDeCobro(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal saldos As loanBase.Saldos) As String
+            Dim cliente As String = Convert.ToString(accesoDatos.escalar("SELECT Nombres || ' ' || Apellidos FROM clientes WHERE ClienteID = @p0", prestamo.ClienteID))
+            Dim vencido As Decimal = If(saldos Is Nothing OrElse saldos.montoEnPagosAtrasados Is Nothing, If(IsDBNull(prestamo.MontoVencido), 0D, CDec(prestamo.MontoVencido)), CDec(saldos.montoEnPagosAtrasados))
+            Dim texto As String = "Saludos " & cliente & ". Le recordamos que su préstamo " & CStr(prestamo.PrestamoID) & " con " & CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "")) &
+                                  " tiene " & vencido.ToString("N2") & " en pagos atrasados"
+            If saldos IsNot Nothing AndAlso saldos.cuotasAtrasadas IsNot Nothing Then texto &= " (" & CStr(saldos.cuotasAtrasadas) & " cuotas)"
+            If saldos IsNot Nothing AndAlso saldos.curBalance IsNot Nothing Then texto &= "; su balance es " & CDec(saldos.curBalance).ToString("N2")
+            Return texto & ". Favor de pasar a saldar su atraso."
+        End Function
+
+        ''' <summary>Sends one SMS through the SMS gateway with the company's account (parameter cuentaSMS).</summary>
+        Public Shared Sub enviarSMS(ByVal numero As String, ByVal texto As String)
+            Dim cuenta As String = CStr(DataBase.leerParametro(coreTypes.Parametros.cuentaSMS, ""))
+            If cuenta = "" Then Throw New Exception("No tiene cuenta SMS para el envío de mensajes de textos.")
+            Using cliente As New WebClient With {.Encoding = Text.Encoding.UTF8}
+                cliente.QueryString.Add("producttoken", cuenta)
+                cliente.QueryString.Add("body", texto)
+                cliente.QueryString.Add("to", numero)
+                cliente.QueryString.Add("from", CStr(DataBase.leerParametro(coreTypes.Parametros.NombreDeEmpresa, "")))
+                cliente.QueryString.Add("reference", Application.ProductName)
+                cliente.DownloadString(Config.curConf.servidorDeServicios & "sms/gateway.ashx")
+            End Using
+        End Sub
+
+        Private Shared Function jsonTexto(ByVal texto As String) As String
+            Dim salida As New Text.StringBuilder("""")
+            For Each c As Char In If(texto, "")
+                Select Case c
+                    Case """"c, "\"c : salida.Append("\"c).Append(c)
+                    Case Else
+                        If AscW(c) < 32 Then salida.Append("\u" & AscW(c).ToString("x4")) Else salida.Append(c)
+                End Select
+            Next
+            Return salida.Append("""").ToString
+        End Function
+    End Class
+End Namespace
