@@ -62,7 +62,12 @@ Namespace Global.DocPortes
                 rutaDocumento = IO.Path.Combine(carpeta, "Seguimientos " & Now.ToString("yyyy-MM-dd HHmmss") & ".html")
                 IO.File.WriteAllText(rutaDocumento, html.ToString)
                 avanzar(n, "Documento de seguimientos: " & rutaDocumento, n)
-                Process.Start(rutaDocumento)
+                Try
+                    Process.Start(rutaDocumento)
+                Catch exAbrir As Exception
+                    ' Without a program for HTML files the document stays where the status bar says.
+                    Debug.debugg.debugLog(exAbrir)
+                End Try
             Catch ex As Exception
                 Debug.debugg.debugLog(ex, True)
             End Try
