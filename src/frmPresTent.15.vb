@@ -413,7 +413,12 @@ Partial Public Class frmPresTent
         End Sub
 
         Private Sub ProgramarSMSToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ProgramarSMSToolStripMenuItem.Click
-
+            Try
+                Dim programarSMS As Control = New CoreBase.frmEnviarSMS(oLoans, True) With {.Owner = Me}
+                programarSMS.Show()
+            Catch ex As Exception
+                debugLog(ex)
+            End Try
         End Sub
 
         Private Sub ActivarEquipoMóvilToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ActivarEquipoMóvilToolStripMenuItem.Click

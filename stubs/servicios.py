@@ -13,7 +13,7 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   GET  /paginas/<archivo>         a company web page, from DATOS/paginas (the folder the FTP server publishes to)
   POST /solicitudes/<pagina>      stores a loan request sent by a page's form (form fields); answers its number
   GET  /solicitudes/<pagina>      the requests stored for a page (JSON list of their fields)
-  GET  /sms/gateway.ashx?producttoken=&body=&to=&from=&reference=   sends (stores) one SMS
+  GET  /sms/gateway.ashx?producttoken=&body=&to=&from=&reference=[&scheduledatetime=]   sends (stores) one SMS, scheduled when asked
   GET  /sms/<cuenta>              the SMS sent with an account (JSON list)
   POST /whatsapp/<telefono>       sends (stores) one WhatsApp message (JSON: texto, archivo, imagen in base64)
   GET  /whatsapp/<telefono>       the messages sent to a number (JSON list, without the images)

@@ -12,14 +12,15 @@ Namespace Global.CoreBase
             oDataBase = dataBase
             Text = "Estado de Uso SMS"
             StartPosition = FormStartPosition.CenterParent
-            ClientSize = New Size(560, 340)
+            ClientSize = New Size(670, 340)
             lblCuenta.Bounds = New Rectangle(12, 10, 536, 18)
             lblUso.Bounds = New Rectangle(12, 30, 536, 18)
-            lstMensajes.Bounds = New Rectangle(12, 52, 536, 276)
+            lstMensajes.Bounds = New Rectangle(12, 52, 646, 276)
             lstMensajes.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
             lstMensajes.Columns.Add("Para", 110)
             lstMensajes.Columns.Add("Mensaje", 320)
             lstMensajes.Columns.Add("Remitente", 100)
+            lstMensajes.Columns.Add("Programado", 110)
             Controls.AddRange({lblCuenta, lblUso, lstMensajes})
             cargar()
         End Sub
@@ -36,7 +37,8 @@ Namespace Global.CoreBase
             lblCuenta.Text = "Cuenta SMS: " & cuenta
             Using cliente As New WebClient With {.Encoding = System.Text.Encoding.UTF8}
                 For Each sms As Dictionary(Of String, Object) In New JavaScriptSerializer().Deserialize(Of List(Of Dictionary(Of String, Object)))(cliente.DownloadString(Config.curConf.servidorDeServicios & "sms/" & Uri.EscapeDataString(cuenta)))
-                    lstMensajes.Items.Add(New ListViewItem({CStr(sms("to")), CStr(sms("body")), If(sms.ContainsKey("from"), CStr(sms("from")), "")}))
+                    lstMensajes.Items.Add(New ListViewItem({CStr(sms("to")), CStr(sms("body")), If(sms.ContainsKey("from"), CStr(sms("from")), ""),
+                                                     If(sms.ContainsKey("scheduledatetime"), CStr(sms("scheduledatetime")).Replace("T", " "), "")}))
                 Next
             End Using
             lblUso.Text = "Mensajes enviados: " & lstMensajes.Items.Count

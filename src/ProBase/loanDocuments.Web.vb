@@ -116,8 +116,8 @@ Namespace Global.ProBase
             Return texto & ". Favor de pasar a saldar su atraso."
         End Function
 
-        ''' <summary>Sends one SMS through the SMS gateway with the company's account (parameter cuentaSMS).</summary>
-        Public Shared Sub enviarSMS(ByVal numero As String, ByVal texto As String)
+        ''' <summary>Sends one SMS through the SMS gateway with the company's account (parameter cuentaSMS), at once or at the time given.</summary>
+        Public Shared Sub enviarSMS(ByVal numero As String, ByVal texto As String, Optional ByVal programado As Date? = Nothing)
             Dim cuenta As String = CStr(DataBase.leerParametro(coreTypes.Parametros.cuentaSMS, ""))
             If cuenta = "" Then Throw New Exception("No tiene cuenta SMS para el envío de mensajes de textos.")
             Using cliente As New WebClient With {.Encoding = Text.Encoding.UTF8}
@@ -126,6 +126,7 @@ Namespace Global.ProBase
                 cliente.QueryString.Add("to", numero)
                 cliente.QueryString.Add("from", CStr(DataBase.leerParametro(coreTypes.Parametros.NombreDeEmpresa, "")))
                 cliente.QueryString.Add("reference", Application.ProductName)
+                If programado.HasValue Then cliente.QueryString.Add("scheduledatetime", programado.Value.ToString("yyyy-MM-ddTHH:mm:ss"))
                 cliente.DownloadString(Config.curConf.servidorDeServicios & "sms/gateway.ashx")
             End Using
         End Sub

@@ -127,9 +127,17 @@ Public Class WebTests
             invocar(envio, "cmdEnviar_Click")
             Assert.Contains("Mensaje enviado a 2 números.", respuestas.Textos)
         End Using
+        Dim programar As New CoreBase.frmEnviarSMS(ventana.oLoans, True)
+        programar.txtNumeros.Text = "8095550003"
+        programar.txtMensaje.Text = "Feliz Navidad"
+        programar.dtpEnvio.Value = New Date(2026, 12, 24, 9, 0, 0)
+        Using respuestas As New Respuestas
+            invocar(programar, "cmdEnviar_Click")
+        End Using
         estado.cargar()
-        Assert.Equal("Mensajes enviados: 2", estado.lblUso.Text)
+        Assert.Equal("Mensajes enviados: 3", estado.lblUso.Text)
         Assert.Equal("Su cuota vence mañana", estado.lstMensajes.Items(1).SubItems(1).Text)
+        Assert.Equal("2026-12-24 09:00:00", estado.lstMensajes.Items(2).SubItems(3).Text)
     End Sub
 
     <Fact>
