@@ -24,8 +24,9 @@ Namespace Global.CoreBase
             txtNumeros.Bounds = New Rectangle(12, 30, 396, 50)
             Controls.Add(New Label With {.Text = "Mensaje (hasta 160 letras):", .Bounds = New Rectangle(12, 88, 396, 18)})
             txtMensaje.Bounds = New Rectangle(12, 108, 396, 90)
-            dtpEnvio.Bounds = New Rectangle(12, 212, 150, 24)
+            dtpEnvio.Bounds = New Rectangle(75, 212, 140, 24)
             dtpEnvio.Visible = programar
+            If programar Then Controls.Add(New Label With {.Text = "Enviar el:", .Bounds = New Rectangle(12, 216, 62, 18)})
             If programar Then cmdEnviar.Text = "Programar"
             cmdEnviar.Bounds = New Rectangle(222, 210, 90, 28)
             cmdCerrar.Bounds = New Rectangle(318, 210, 90, 28)

@@ -126,7 +126,7 @@ Namespace Global.ProBase
                 cliente.QueryString.Add("to", numero)
                 cliente.QueryString.Add("from", CStr(DataBase.leerParametro(coreTypes.Parametros.NombreDeEmpresa, "")))
                 cliente.QueryString.Add("reference", Application.ProductName)
-                If programado.HasValue Then cliente.QueryString.Add("scheduledatetime", programado.Value.ToString("yyyy-MM-ddTHH:mm:ss"))
+                If programado.HasValue Then cliente.QueryString.Add("scheduledatetime", programado.Value.ToString("yyyy-MM-ddTHH:mm:00"))
                 cliente.DownloadString(Config.curConf.servidorDeServicios & "sms/gateway.ashx")
             End Using
         End Sub
