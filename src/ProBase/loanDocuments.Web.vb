@@ -29,6 +29,7 @@ Namespace Global.ProBase
                 Debug.debugg.handleMessage("No ha creado una página web con " & Config.curConf.curPresTentType.ToString() & ". Créela desde el menú Web, Crear Página de Internet.")
                 Return Nothing
             End If
+            PTent.statusText.Text = "Página de Internet: " & direccion
             Process.Start(direccion)
             Return direccion
         End Function
