@@ -351,3 +351,18 @@ CREATE TABLE IF NOT EXISTS indices (
     Valor bigint NOT NULL DEFAULT 0,
     PRIMARY KEY (IndiceID, Ambito)
 );
+
+-- web
+-- Web, e-mail, SMS, WhatsApp and follow-ups (issue 14).
+-- Follow-ups of loans with amounts overdue: DataBase.updateSeguimientos opens and closes them,
+-- DocPortes.Seguimientos reports the pending ones and records each one sent.
+CREATE TABLE IF NOT EXISTS seguimientos (
+    SeguimientoID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    ClienteID integer,
+    EmpleadoID integer,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    UltimoEnvio timestamp,
+    Envios integer NOT NULL DEFAULT 0,
+    Estado integer NOT NULL DEFAULT 0
+);

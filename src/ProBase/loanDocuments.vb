@@ -16,9 +16,6 @@ Namespace Global.ProBase
         Public Function calcularInteres(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L32")
         End Function
-        Public Function cambiarWebPage(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W2")
-        End Function
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -148,9 +145,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L10")
         End Function
         Public Property empleadoID As Object
-        Public Function enviarImageEnWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
@@ -199,9 +193,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R18")
         End Function
         Public Property loanBaseCopy As Object
-        Public Function mensajeDeCobroPorWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function modificarEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
@@ -211,9 +202,6 @@ Namespace Global.ProBase
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function ponerEnColeccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
-        End Function
-        Public Function prepareEmail(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W3")
         End Function
         Public Function prestamosAtrasadosReport(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R13")
@@ -345,9 +333,6 @@ Namespace Global.ProBase
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function
-        Public Function retrieveWhatsAPPphoneNumber(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
         End Function
@@ -429,9 +414,6 @@ Namespace Global.ProBase
         Public Property spTiposDePrestamosTA As New Global.CoreDB.prestamosDSTableAdapters.spTiposDePrestamosTableAdapter
         Public Property spTiposDePrestamosTable As New Global.CoreDB.prestamosDS.spTiposDePrestamosDataTable
         Public Event updatePrestamosItem(PrestamoTable As Global.CoreDB.prestamosDS.spPrestamosDataTable)
-        Public Function visitarPagina(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W1")
-        End Function
     End Class
 
 End Namespace
