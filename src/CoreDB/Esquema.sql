@@ -313,3 +313,46 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     EmpleadoID integer,
     Fecha timestamp NOT NULL DEFAULT now()
 );
+
+-- Reportes (issue 11): the tables the reports read that other areas fill, as those areas define
+-- them (loans placed in portfolios, currency exchanges, accounting entries).
+CREATE TABLE IF NOT EXISTS carteras_prestamos (
+    CarteraID integer NOT NULL REFERENCES carteras,
+    PrestamoID text NOT NULL,
+    PRIMARY KEY (CarteraID, PrestamoID)
+);
+CREATE TABLE IF NOT EXISTS monedas (
+    MonedaID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Simbolo text,
+    Tasa numeric NOT NULL DEFAULT 1,
+    Activa boolean NOT NULL DEFAULT true
+);
+CREATE TABLE IF NOT EXISTS cambios_de_monedas (
+    CambioID serial PRIMARY KEY,
+    MonedaID integer NOT NULL REFERENCES monedas,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Monto numeric NOT NULL,
+    Tasa numeric NOT NULL,
+    Equivalente numeric NOT NULL,
+    EmpleadoID integer,
+    Anulado boolean NOT NULL DEFAULT false
+);
+CREATE TABLE IF NOT EXISTS cuentas (
+    CuentaID serial PRIMARY KEY,
+    Codigo text NOT NULL UNIQUE,
+    Nombre text NOT NULL
+);
+CREATE TABLE IF NOT EXISTS entradas (
+    EntradaID serial PRIMARY KEY,
+    Fecha timestamp NOT NULL,
+    Descripcion text,
+    Referencia text,
+    EmpleadoID integer
+);
+CREATE TABLE IF NOT EXISTS entradas_lineas (
+    EntradaID integer NOT NULL REFERENCES entradas,
+    CuentaID integer NOT NULL REFERENCES cuentas,
+    Debito numeric NOT NULL DEFAULT 0,
+    Credito numeric NOT NULL DEFAULT 0
+);

@@ -58,81 +58,6 @@ Namespace Global.ProBase
         Public Function descuentosEnMoras(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P10")
         End Function
-        Public Function DesgloseDeCambioDeMonedaEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R9")
-        End Function
-        Public Function DesgloseDeCambioDeMonedaGeneral(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R9")
-        End Function
-        Public Function DesgloseDeCambioDeMonedaSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R9")
-        End Function
-        Public Function DesgloseDeCobros(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosAnulados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosenPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosExcel(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosPorCliente(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R5")
-        End Function
-        Public Function DesgloseDeCobrosporEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosporEmpleadoPorPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCobrosPorPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function DesgloseDeCostos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R11")
-        End Function
-        Public Function DesgloseDePrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosActivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosActivosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosActivosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosGestionados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosSaldados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosSaldadosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosSaldadosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosSucursal(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDePrestamosSucursalTodos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseDeTodosPrestamosPorEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function DesgloseEnExcel(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R5")
-        End Function
         Public Function detallesDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
@@ -168,36 +93,6 @@ Namespace Global.ProBase
         Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
         End Function
-        Public Function indiceDeEficienciaReport(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R13")
-        End Function
-        Public Function InformeDeCarterasHasta(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R15")
-        End Function
-        Public Function InformeDeCobros(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R14")
-        End Function
-        Public Function InformeDeCobrosHasta(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R14")
-        End Function
-        Public Function InformeDeCobrosPotenciales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R16")
-        End Function
-        Public Function InformeDeCuotasVencidas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R16")
-        End Function
-        Public Function IngresosCobrados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R1")
-        End Function
-        Public Function IngresosCobradosporEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R1")
-        End Function
-        Public Function IngresosGanados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R1")
-        End Function
-        Public Function IngresosGenerales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R1")
-        End Function
         Public Property isRegularLoan As Object
         Public Function itinerarioDePagos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
@@ -218,15 +113,6 @@ Namespace Global.ProBase
         End Function
         Public Function prepareEmail(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W3")
-        End Function
-        Public Function prestamosAtrasadosReport(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R13")
-        End Function
-        Public Function prestamosGestionados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R2")
-        End Function
-        Public Function prestamosSaldados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L5")
         End Function
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
@@ -264,80 +150,11 @@ Namespace Global.ProBase
         Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function relacionDePerfiles(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R7")
-        End Function
-        Public Function relacionDePerfilesGarantias(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H10")
-        End Function
-        Public Function relacionDePerfilesyCapital(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("A5")
-        End Function
         Public Function releaseIndexID(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function
-        Public Function ReporteDeCarteraHasta(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R8")
-        End Function
-        Public Function ReporteDeCuentaConBalance(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R10")
-        End Function
-        Public Function reporteDesgloseAcumulados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R6")
-        End Function
-        Public Function reporteDesgloseBalancesAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L23")
-        End Function
-        Public Function reporteDesgloseGarantiasCorrientes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R7")
-        End Function
-        Public Function reporteDesgloseIngresosAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R4")
-        End Function
-        Public Function reporteDesglosePrestamosAlCorte(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R3")
-        End Function
-        Public Function ReporteDesgloseProyectado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R6")
-        End Function
-        Public Function reporteDesgloseSaldosCorrientes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R6")
-        End Function
-        Public Function ReporteDesgloseSeleccionado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R6")
-        End Function
         Public Function reporteEstadoDeEmpleados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H6")
-        End Function
-        Public Function ReporteEstadoDeResultadoHasta(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R10")
-        End Function
-        Public Function ReporteFiscalSAR(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R8")
-        End Function
-        Public Function ReporteFiscalTrimestral(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R8")
-        End Function
-        Public Function reporteQPLayoutSistemaNominas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R8")
-        End Function
-        Public Function reporteRelacionValoresDeCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R7")
-        End Function
-        Public Function ReporteSaldosCorrientesHasta(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R6")
-        End Function
-        Public Function ReportesContabilidadImpresionDeCatalogoDeCuentas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R10")
-        End Function
-        Public Function ReportesContabilidadImpresionDeEntradas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R10")
-        End Function
-        Public Function ReportesDeEntradasScript(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R10")
-        End Function
-        Public Function reporteTrimestralPR(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R8")
         End Function
         Public Function resumenDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
