@@ -6,9 +6,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spPrestamoClienteID(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function
-        Public Function spPrestamosAgrupados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R14")
-        End Function
         Public Property spPrestamosCount As Object
         Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")

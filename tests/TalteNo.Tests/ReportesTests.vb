@@ -1,0 +1,185 @@
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>R1–R16: the reports of the Reportes and Informes menus write the figures of the loans into their files.</summary>
+<Collection("BaseDeDatos")>
+Public Class ReportesTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    ''' <summary>
+    ''' P-1 (branch 1, 1,000 in 4 installments of 300, capital 250, due the 5th of Feb–May 2026): the
+    ''' first paid on 5 Feb (R1), the second on 6 Mar with a late fee of 20 (R2). P-2 (branch 2, 500
+    ''' in 2 of 275, due 10 Mar and 10 Apr): the first paid on 10 Mar (R3), and a cost of 50 pending.
+    ''' </summary>
+    Private Function ventanaConPrestamos(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos, Identificacion, Telefono) VALUES ('Ana', 'Gómez', '001', '555-1'), ('Luis', 'Mota', '002', '555-2')")
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Fecha, MontoPrestamo, CantidadDeCuotas, MontoPorPagos) VALUES " &
+                             "('P-1', 1, 1, 1, 0, '2026-01-05', 1000, 4, 300), ('P-2', 2, 1, 2, 0, '2026-02-10', 500, 2, 275)")
+        For numero As Integer = 1 To 4
+            accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('P-1', @p0, @p1, 300, 250)", numero, New Date(2026, 1 + numero, 5))
+        Next
+        accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('P-2', 1, '2026-03-10', 275, 250), ('P-2', 2, '2026-04-10', 275, 250)")
+        accesoDatos.ejecutar("UPDATE cuotas SET Estado = 1, FechaSaldada = Fecha, Recibo = 'R1' WHERE PrestamoID = 'P-1' AND Numero = 1")
+        accesoDatos.ejecutar("UPDATE cuotas SET Estado = 1, FechaSaldada = '2026-03-06', Recibo = 'R2' WHERE PrestamoID = 'P-1' AND Numero = 2")
+        accesoDatos.ejecutar("UPDATE cuotas SET Estado = 1, FechaSaldada = Fecha, Recibo = 'R3' WHERE PrestamoID = 'P-2' AND Numero = 1")
+        accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, Numero, Fecha, FechaSaldada, Monto, Estado, Recibo) VALUES ('P-1', 2, '2026-03-06', '2026-03-06', 20, 1, 'R2')")
+        accesoDatos.ejecutar("INSERT INTO costos_legales (PrestamoID, TipoDeCosto, Fecha, Costo) VALUES ('P-2', 1, '2026-03-15', 50)")
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Return New frmPresTent(login.oDataBase.oConfig, login)
+    End Function
+
+    Private Shared Function n(valor As Decimal) As String
+        Return FormatNumber(valor, 2)
+    End Function
+
+    ''' <summary>The cells of the totals line of a report file (HTML page or workbook).</summary>
+    Private Shared Function totales(archivo As String) As String()
+        If archivo.EndsWith(".xlsx") Then
+            Using flujo As New IO.FileStream(archivo, IO.FileMode.Open, IO.FileAccess.Read)
+                Dim hoja = New NPOI.XSSF.UserModel.XSSFWorkbook(flujo).GetSheetAt(0)
+                Dim fila = hoja.GetRow(hoja.LastRowNum)
+                Return Enumerable.Range(0, hoja.GetRow(4).LastCellNum).Select(Function(i) If(fila.GetCell(i) Is Nothing, "", If(fila.GetCell(i).CellType = NPOI.SS.UserModel.CellType.Numeric, n(CDec(fila.GetCell(i).NumericCellValue)), fila.GetCell(i).StringCellValue))).ToArray
+            End Using
+        End If
+        Dim linea As String = Regex.Match(IO.File.ReadAllText(archivo), "<tr class='total'>(.*?)</tr>").Groups(1).Value
+        Return Regex.Matches(linea, "<td[^>]*>([^<]*)</td>").Cast(Of Match).Select(Function(m) Net.WebUtility.HtmlDecode(m.Groups(1).Value)).ToArray
+    End Function
+
+    ''' <summary>Answers the calendars with the dates given, in turn, and the input boxes with the text given.</summary>
+    Private Class Dialogos
+        Implements IDisposable
+        Private ReadOnly fechas As Queue(Of Date)
+        Private ReadOnly texto As String
+        Private WithEvents reloj As New Timer With {.Interval = 100}
+
+        Public Sub New(texto As String, ParamArray fechas() As Date)
+            Me.fechas = New Queue(Of Date)(fechas)
+            Me.texto = texto
+            reloj.Start()
+        End Sub
+
+        Private Shared Function control(Of T)(ventana As Form, nombre As String) As T
+            Return CType(ventana.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(ventana), T)
+        End Function
+
+        Private Sub reloj_Tick(sender As Object, e As EventArgs) Handles reloj.Tick
+            For Each ventana As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList
+                If TypeOf ventana Is CoreBase.frmCalendar AndAlso fechas.Count > 0 Then
+                    control(Of MonthCalendar)(ventana, "calendario").SetDate(fechas.Dequeue)
+                    control(Of Button)(ventana, "cmdAceptar").PerformClick()
+                ElseIf TypeOf ventana Is CoreBase.frmInput Then
+                    control(Of TextBox)(ventana, "txtMonto").Text = texto
+                    control(Of Button)(ventana, "cmdAceptar").PerformClick()
+                End If
+            Next
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            reloj.Dispose()
+        End Sub
+    End Class
+
+    ''' <summary>Runs a menu handler of the main window and returns the report file it wrote.</summary>
+    Private Shared Function porMenu(ventana As frmPresTent, manejador As String, texto As String, ParamArray fechas() As Date) As String
+        Dim carpeta As String = ProBase.loanDocuments.carpetaDeDocumentos("Reportes")
+        Dim antes As New HashSet(Of String)(IO.Directory.GetFiles(carpeta))
+        Using mensajes As New Mensajes, dialogos As New Dialogos(texto, fechas)
+            ventana.GetType().GetMethod(manejador, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(ventana, {Nothing, EventArgs.Empty})
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Return IO.Directory.GetFiles(carpeta).Single(Function(f) Not antes.Contains(f))
+    End Function
+
+    <Fact>
+    Public Sub LosCobrosSeDesglosanPorReciboPorDiaYPorSucursal()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES1")
+        ' Reportes › Desglose de Cobros › Por Recibos › General, from 1 Feb to 31 Mar.
+        Dim archivo As String = porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 2, 1), New Date(2026, 3, 31))
+        Assert.Matches("R1.*R2.*R3", IO.File.ReadAllText(archivo).Replace(vbLf, ""))
+        Assert.Equal({"Total (3)", "", "", "", n(750), n(125), n(20), n(0), n(0), n(0), n(895)}, totales(archivo))
+        ' Reportes › Cobros por Sucursal: branch 2 has only R3.
+        archivo = porMenu(ventana, "CobrosDeOficinaToolStripMenuItem_Click", "002", New Date(2026, 2, 1), New Date(2026, 3, 31))
+        Assert.Equal({"Total (1)", "", n(250), n(25), n(0), n(0), n(0), n(0), n(275)}, totales(archivo))
+        ' Por Clientes: what Ana paid on her loans.
+        Assert.Equal(n(620), totales(ventana.oLoans.DesgloseDeCobrosPorCliente(1, True)).Last)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LosPrestamosMuestranLoCobradoPendienteYVencidoAlCorte()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES2")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        ' Desglose de Préstamos › Todos › Generales, January to March: nothing overdue by 31 Mar.
+        Assert.Equal({"Total (2)", "", "", "", n(1500), n(875), n(875), n(0)},
+                     totales(porMenu(ventana, "GeneralesToolStripMenuItem2_Click", "", New Date(2026, 1, 1), New Date(2026, 3, 31))))
+        ' At 30 April the April installments of both are overdue.
+        Assert.Equal({"Total (2)", "", "", "", n(1500), n(875), n(875), n(575)},
+                     totales(oLoans.reporteDesglosePrestamosAlCorte(New Date(2026, 4, 30), New Date(2026, 4, 30), RecursoRol.Administrador, 1, reportesDeCobros.Todos, TipoDeCuenta.Corriente)))
+        ' At 28 February P-2 had not been paid yet: P-1 alone had collected 300.
+        Assert.Equal(n(300), totales(oLoans.reporteDesglosePrestamosAlCorte(New Date(2026, 2, 28), New Date(2026, 2, 28), RecursoRol.Administrador, 1, reportesDeCobros.Todos, TipoDeCuenta.Corriente))(5))
+        ' Saldados: none settled; a representative with no loans sees none.
+        Assert.Equal("Total (0)", totales(oLoans.prestamosSaldados(New Date(2026, 1, 1), New Date(2026, 12, 31), 1, RecursoRol.Administrador, 1))(0))
+        Assert.Equal("Total (0)", totales(oLoans.DesgloseDePrestamosActivos(RecursoRol.Oficinista, 99))(0))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LosDesglosesExcelTraenSaldosYAtrasosEnElLibro()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES3")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        Dim archivo As String = oLoans.ReporteSaldosCorrientesHasta(New Date(2026, 4, 30), RecursoRol.Administrador, 1)
+        Assert.EndsWith(".xlsx", archivo)
+        Assert.Equal({"Total (2)", "", "", "", n(1500), n(875), n(875), n(575)}, totales(archivo))
+        ' Pending charges at 30 April, one by one: three installments and the cost.
+        Assert.Equal({"Total (4)", "", "", "", "", n(925), n(0), n(925), ""},
+                     totales(oLoans.reporteDesgloseSaldosCorrientes(New Date(2026, 4, 30), New Date(2026, 4, 30), RecursoRol.Administrador, 1, reportesDeCobros.Todos, TipoDeCuenta.Corriente)).Take(9).ToArray)
+        ' Perfiles y Atrasos from 1 Jan to 1 May: both April installments.
+        Assert.Equal({"Total (2)", "", "", "", "", n(575), ""}, totales(oLoans.relacionDePerfiles(New Date(2026, 1, 1), New Date(2026, 5, 1), RecursoRol.Administrador, 1)))
+        ' Payroll layout of April: what each client is to have deducted.
+        Assert.Equal(n(575), totales(oLoans.reporteQPLayoutSistemaNominas(New Date(2026, 4, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1)).Last)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LasHojasDeCobroSonDeLaCarteraSucursalOEncargado()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES4")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        accesoDatos.ejecutar("INSERT INTO carteras (Nombre) VALUES ('Ruta 1')")
+        accesoDatos.ejecutar("INSERT INTO carteras_prestamos (CarteraID, PrestamoID) VALUES (1, 'P-2')")
+        Dim cartera As prestamosDS.spPrestamosDataTable = oLoans.spPrestamosTA.spPrestamosAgrupados(1, ventana.oConfig.curMoneda)
+        Assert.Equal("P-2", CStr(cartera.Single.PrestamoID))
+        ' Cobrable en Cartera hasta 30 April: the April installment and the cost of P-2.
+        Assert.Equal({"Total (1)", "", "", "", "", "", n(325), ""}, totales(oLoans.InformeDeCobrosHasta(cartera, New Date(2026, 4, 30), "Ruta 1")))
+        ' Branch 1 up to 30 April: P-1's third installment; the collector's payroll sheet up to 31 May.
+        Assert.Equal(n(300), totales(oLoans.InformeDeCobrosHasta(CShort(1), New Date(2026, 4, 30)))(6))
+        Assert.Equal(n(925), totales(oLoans.InformeDeCarterasHasta("Admin", RecursoRol.Administrador, 1, New Date(2026, 5, 31))).Last)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CostosCambiosYContabilidadSeSumanEnSusReportes()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES5")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        Assert.Equal({"Total (1)", "", "", "", n(50), n(0), n(50)}, totales(oLoans.DesgloseDeCostos(New Date(2026, 3, 1), New Date(2026, 3, 31), RecursoRol.Administrador, 1)))
+        accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Tasa) VALUES ('USD', 58)")
+        accesoDatos.ejecutar("INSERT INTO cambios_de_monedas (MonedaID, Fecha, Monto, Tasa, Equivalente, EmpleadoID, Anulado) VALUES (1, '2026-03-02', 100, 58, 5800, 1, false), (1, '2026-03-03', 10, 58, 580, 1, true)")
+        Assert.Equal({"Total (1)", "", n(100), "", n(5800), ""}, totales(oLoans.DesgloseDeCambioDeMonedaGeneral(New Date(2026, 3, 1), New Date(2026, 3, 31))))
+        accesoDatos.ejecutar("INSERT INTO cuentas (Codigo, Nombre) VALUES ('1101', 'Caja'), ('4101', 'Intereses'), ('5101', 'Gastos')")
+        accesoDatos.ejecutar("INSERT INTO entradas (Fecha, Descripcion) VALUES ('2026-03-06', 'Cobro'), ('2026-03-07', 'Pago')")
+        accesoDatos.ejecutar("INSERT INTO entradas_lineas VALUES (1, 1, 80, 0), (1, 2, 0, 80), (2, 3, 30, 0), (2, 1, 0, 30)")
+        Assert.Equal({"Total (3)", "", n(110), n(110), n(0)}, totales(oLoans.ReporteDeCuentaConBalance(New Date(2026, 3, 31), RecursoRol.Administrador, 1, 0, 251)))
+        ' The result: 80 of interest less 30 of expenses.
+        Assert.Equal(n(50), totales(oLoans.ReporteEstadoDeResultadoHasta(New Date(2026, 3, 31), RecursoRol.Administrador, 1, 0, 251)).Last)
+        ventana.Dispose()
+    End Sub
+End Class
