@@ -35,8 +35,8 @@ Partial Public Class frmPresTent
                 paraGerente = True
 
                 ' paraGerente is set before Start so the value is already in place when the work
-                ' on listaDeClientesThread begins. Start runs whatever thread object is held in
-                ' listaDeClientesThread at this point.
+                ' on listaDeClientesThread begins.
+                listaDeClientesThread = New Threading.Thread(AddressOf oLoans.listaDeClientes)
                 listaDeClientesThread.Start()
             End If
         Catch ex As Exception
@@ -551,7 +551,7 @@ Partial Public Class frmPresTent
         End Try
     End Sub
 
-    Private Sub PéstamosAtrasadosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub PéstamosAtrasadosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles PéstamosAtrasadosToolStripMenuItem.Click
         Try
             oLoans.prestamosAtrasadosReport()
         Catch ex As Exception
@@ -559,7 +559,7 @@ Partial Public Class frmPresTent
         End Try
     End Sub
 
-    Private Sub IndiceDeEficienciaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub IndiceDeEficienciaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles IndiceDeEficienciaToolStripMenuItem.Click
         Try
             indiceDeEficiencia()
         Catch ex As Exception

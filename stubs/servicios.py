@@ -10,6 +10,8 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   PUT  /hospedaje/<instalacion>   records the days of hosting (body: the number)
   POST /registro                  registers an installation (body: its data); answers 201
   GET  /registro/<instalacion>    what the installation registered (404 when nothing)
+  POST /reportes-crediticios/<proveedor>   stores a credit-history report (body: its lines); answers how many it holds
+  GET  /reportes-crediticios/<proveedor>   the last report stored for that credit bureau (404 when none)
   POST /licencias/...             licences, activations, the free-licence offer: kept, always refused (403)
 
   python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
@@ -41,6 +43,19 @@ def guardar(datos):
         json.dump(datos, f, ensure_ascii=False, indent=1)
 
 
+def reporte_crediticio(peticion):
+    """Credit-bureau reports, kept per bureau in the order they arrive."""
+    proveedor = peticion.path.split('/', 2)[2]
+    with candado:
+        datos = leer()
+        reportes = datos.setdefault('reportes_crediticios', {}).setdefault(proveedor, [])
+        if peticion.command == 'POST':
+            reportes.append(peticion.cuerpo())
+            guardar(datos)
+            return peticion.responder(201, len(reportes))
+    return peticion.responder(200, reportes[-1]) if reportes else peticion.responder(404, 'sin reportes')
+
+
 class Servicios(BaseHTTPRequestHandler):
     def responder(self, codigo, texto):
         cuerpo = str(texto).encode('utf-8')
@@ -54,6 +69,8 @@ class Servicios(BaseHTTPRequestHandler):
         return self.rfile.read(int(self.headers.get('Content-Length', 0))).decode('utf-8')
 
     def do_GET(self):
+        if self.path.startswith('/reportes-crediticios/'):
+            return reporte_crediticio(self)
         if self.path == '/actualizaciones/version':
             numeros = [int(m.group(1)) for n in os.listdir(os.path.join(args.datos, 'parches'))
                        for m in [re.fullmatch(r'SistemaParche(\d+)\.exe', n)] if m]
@@ -81,6 +98,8 @@ class Servicios(BaseHTTPRequestHandler):
         self.responder(200, dias)
 
     def do_POST(self):
+        if self.path.startswith('/reportes-crediticios/'):
+            return reporte_crediticio(self)
         if self.path.startswith('/licencias/'):
             texto = self.cuerpo()
             with candado:

@@ -10,6 +10,8 @@ Namespace Global.ProBase
     ''' (estados.Cancelado), voided 2 (estados.Inhabilitado), anything else pending.
     ''' </summary>
     Partial Public Class loanDocuments
+        Public Property oNotificaciones As New Notificaciones
+
         ''' <summary>The values of a query, numbered @p0, @p1 … in the order they are added.</summary>
         Private Class consulta
             Public ReadOnly valores As New List(Of Object)
@@ -458,6 +460,12 @@ Namespace Global.ProBase
                           "SUM(CASE WHEN c.TipoDeCuota = 12 THEN c.Cobrado - c.Capital ELSE 0 END) AS ""Interés"", SUM(CASE WHEN c.TipoDeCuota = 15 THEN c.Cobrado ELSE 0 END) AS ""Impuestos"", SUM(c.Cobrado) AS ""Total""" &
                           desdeCobrosSQL & entre(q, "c.FechaCobro", desde, hasta) & porCargo(q, cargo, empleadoID) & " GROUP BY c.Recibo, cl.Identificacion, cl.Nombres, cl.Apellidos ORDER BY 2, 1", q)
         End Function
+
+        ''' <summary>The loans made in the range, with what they had collected and owed at its end, as a workbook.</summary>
+        Public Function ReporteRecapitulationOfContracts(ByVal desde As Date, ByVal hasta As Date) As String
+            Dim q As New consulta
+            Return desgloseDePrestamos("Recapitulation of Contracts", rango(desde, hasta), entre(q, "p.Fecha", desde, hasta) & porCargo(q, PTent.oConfig.curEmpleadoCargo, PTent.oConfig.curEmpleadoID), q, hasta, True)
+        End Function
 #End Region
 
 #Region "Cambio de moneda (R9)"
@@ -551,6 +559,21 @@ Namespace Global.ProBase
                 " GROUP BY p.EmpleadoID, e.Nombres, e.Apellidos ORDER BY 1"
             Return emitir("Indice De Eficiencia", rango(desde, hasta), sql, q)
         End Function
+
+        ''' <summary>Lista De Clientes: the clients with active loans, with what they owe and have overdue.</summary>
+        Public Sub listaDeClientes()
+            Try
+                Dim q As New consulta
+                Dim hoy As String = q.p(currentDate)
+                Dim sql As String = "SELECT cl.Identificacion AS ""Identificación"", " & clienteSQL & " AS ""Cliente"", cl.Telefono AS ""Teléfono"", COUNT(DISTINCT p.PrestamoID) AS ""Préstamos"", " &
+                    "COALESCE(SUM(v.Monto), 0) AS ""Balance"", COALESCE(SUM(CASE WHEN v.Fecha < " & hoy & " THEN v.Monto END), 0) AS ""Vencido"" " &
+                    "FROM prestamos p" & unirSQL & "LEFT JOIN pagos_view v ON v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2) WHERE p.Etapa = " & q.p(CInt(etapaDePrestamo.Activo)) &
+                    porCargo(q, PTent.oConfig.curEmpleadoCargo, PTent.oConfig.curEmpleadoID) & " GROUP BY p.ClienteID, cl.Identificacion, cl.Nombres, cl.Apellidos, cl.Telefono ORDER BY 2"
+                emitir("Lista De Clientes", "Al " & currentDate.ToShortDateString, sql, q)
+            Catch ex As Exception
+                Debug.debugg.debugLog(ex, True)
+            End Try
+        End Sub
 #End Region
 
 #Region "Informes (R14, R15, R16)"

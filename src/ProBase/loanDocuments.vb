@@ -105,7 +105,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L31")
         End Function
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
         Public Property oSaldos As Global.loanBase.Saldos
         Public Function ponerEnColeccion(ParamArray args() As Object) As Object

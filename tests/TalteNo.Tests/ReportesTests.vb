@@ -182,4 +182,35 @@ Public Class ReportesTests
         Assert.Equal(n(50), totales(oLoans.ReporteEstadoDeResultadoHasta(New Date(2026, 3, 31), RecursoRol.Administrador, 1, 0, 251)).Last)
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ElHistorialDeCreditosSeEnviaAlBuroYLosTotalesVencidosAlEstado()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES6")
+        Dim datos As String = IO.Path.Combine(IO.Path.GetTempPath, "reportes-servicios-" & Guid.NewGuid.ToString("N"))
+        Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
+        Dim servicios As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18811 --datos " & datos) With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(1500)
+            Config.curConf.servidorDeServicios = "http://127.0.0.1:18811/"
+            ventana.oLoans.changeParametro(Parametros.ProveedorReportesCrediticios, "Buro")
+            Using mensajes As New Mensajes
+                ventana.enviarDataCredito(False)
+                Dim limite As Date = Now.AddSeconds(15)
+                While Not mensajes.Textos.Any AndAlso Now < limite
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.Equal({"El historial de créditos de 2 préstamos fue enviado a Buro."}, mensajes.Textos)
+            End Using
+            Dim lineas As String() = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:18811/reportes-crediticios/Buro").Trim.Split({vbLf}, StringSplitOptions.None)
+            ' P-1 owes its last two installments, overdue since April and May.
+            Assert.Equal("001;Ana Gómez;P-1;" & New Date(2026, 1, 5).ToShortDateString & ";" & n(1000) & ";" & n(600) & ";" & n(600), String.Join(";", lineas(0).Split(";"c).Take(7)))
+        Finally
+            servicios.Kill()
+        End Try
+        ' Informes › Monto por Cobrar: the overdue charges of both loans today.
+        ventana.montoTotalVencido()
+        Assert.Equal("Total vencido de 2 préstamos corrientes es igual a " & FormatCurrency(925, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
+        ventana.Dispose()
+    End Sub
 End Class
