@@ -67,9 +67,12 @@ Namespace Global.ProBase
             Return "(v.Estado = 1 AND COALESCE(v.FechaSaldada, v.Fecha) < " & q.p(corte.Date.AddDays(1)) & ")"
         End Function
 
+        ''' <summary>Set while a document is written to be sent by e-mail rather than opened.</summary>
+        Private paraEnviar As Boolean
+
         Private Function emitir(ByVal titulo As String, ByVal alcance As String, ByVal sql As String, ByVal q As consulta, Optional ByVal excel As Boolean = False) As String
             Dim tabla As DataTable = accesoDatos.llenar(New DataTable, sql, q.valores.ToArray)
-            Return reporteArchivo.escribir(Convert.ToString(downloadParametro(Parametros.NombreDeEmpresa, "")), titulo, alcance, tabla, excel)
+            Return reporteArchivo.escribir(Convert.ToString(downloadParametro(Parametros.NombreDeEmpresa, "")), titulo, alcance, tabla, excel, Not paraEnviar)
         End Function
 
         ''' <summary>Collections by receipt, or by loan, with their parts (capital, interest, late fees…).</summary>

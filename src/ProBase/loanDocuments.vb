@@ -58,9 +58,6 @@ Namespace Global.ProBase
         Public Function descuentosEnMoras(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P10")
         End Function
-        Public Function detallesDePrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R18")
-        End Function
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
         End Function
@@ -94,9 +91,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("W10")
         End Function
         Public Property isRegularLoan As Object
-        Public Function itinerarioDePagos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R18")
-        End Function
         Public Property loanBaseCopy As Object
         Public Function mensajeDeCobroPorWhatsApp(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
@@ -115,15 +109,6 @@ Namespace Global.ProBase
         End Function
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
-        End Function
-        Public Function procesarDesgloseSaldosEnPrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R17")
-        End Function
-        Public Function procesarEstadoDePrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R17")
-        End Function
-        Public Function procesarPerfilDePrestamos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R18")
         End Function
         Public Function processIndex(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L12")
@@ -154,9 +139,6 @@ Namespace Global.ProBase
         End Function
         Public Function reporteEstadoDeEmpleados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H6")
-        End Function
-        Public Function resumenDePrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R18")
         End Function
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")

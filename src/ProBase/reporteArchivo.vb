@@ -12,7 +12,7 @@ Namespace Global.ProBase
     Public Class reporteArchivo
         Private Shared contador As Integer
 
-        Public Shared Function escribir(ByVal empresa As String, ByVal titulo As String, ByVal alcance As String, ByVal tabla As DataTable, ByVal excel As Boolean) As String
+        Public Shared Function escribir(ByVal empresa As String, ByVal titulo As String, ByVal alcance As String, ByVal tabla As DataTable, ByVal excel As Boolean, Optional ByVal abrir As Boolean = True) As String
             Threading.Interlocked.Increment(contador)
             Dim nombre As String = String.Concat(titulo.Split(Path.GetInvalidFileNameChars)) & " " & Now.ToString("yyyyMMdd-HHmmss") & "-" & contador & If(excel, ".xlsx", ".html")
             Dim archivo As String = Path.Combine(loanDocuments.carpetaDeDocumentos("Reportes"), nombre)
@@ -21,11 +21,13 @@ Namespace Global.ProBase
             Else
                 escribirHtml(archivo, empresa, titulo, alcance, tabla)
             End If
-            Try
-                Process.Start(archivo)
-            Catch ex As Exception
-                Debug.debugg.debugLog(ex, False, archivo)
-            End Try
+            If abrir Then
+                Try
+                    Process.Start(archivo)
+                Catch ex As Exception
+                    Debug.debugg.debugLog(ex, False, archivo)
+                End Try
+            End If
             Return archivo
         End Function
 

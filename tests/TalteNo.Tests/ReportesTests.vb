@@ -213,4 +213,34 @@ Public Class ReportesTests
         Assert.Equal("Total vencido de 2 préstamos corrientes es igual a " & FormatCurrency(925, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LosDocumentosDelPrestamoSeAbrenOSeEnvianAlCliente()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES7")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        Dim prestamos As prestamosDS.spPrestamosDataTable = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = 'P-1'")
+        ' Cronograma Simple: the four installments, two of them collected.
+        Assert.Equal({"Total (4)", "", "", "", "", n(1200), n(600), n(600), ""}, totales(oLoans.itinerarioDePagos(prestamos(0), tipoDeItinerario.Simple)))
+        ' Historial: the two receipts of P-1, with the late fee.
+        Assert.Equal(n(620), totales(oLoans.detallesDePrestamo("P-1")).Last)
+        ' Estado de Préstamos por Email goes to the client's e-mail.
+        accesoDatos.ejecutar("INSERT INTO email (EntidadID, EntidadTipo, EmailAddress) VALUES (1, @p0, 'ana@example.com')", Entidades.Clientes)
+        Dim correo As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:2539") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            Threading.Thread.Sleep(1500)
+            Config.curConf.servidorSMTP = "127.0.0.1"
+            Config.curConf.puertoSMTP = 2539
+            Using mensajes As New Mensajes
+                oLoans.procesarEstadoDePrestamos(prestamos, ventana, True, templateFiles.state2, New Date(2026, 4, 30), True)
+                Assert.Equal({"El documento fue enviado a ana@example.com."}, mensajes.Textos)
+            End Using
+        Finally
+            Threading.Thread.Sleep(500)
+            correo.Kill()
+        End Try
+        Dim recibido As String = correo.StandardOutput.ReadToEnd
+        Assert.Contains("To: ana@example.com", recibido)
+        Assert.Contains("Content-Disposition: attachment", recibido)
+        ventana.Dispose()
+    End Sub
 End Class
