@@ -240,7 +240,7 @@ Public Class ReportesTests
         End Try
         Dim recibido As String = correo.StandardOutput.ReadToEnd
         Assert.Contains("To: ana@example.com", recibido)
-        Assert.Contains("Content-Disposition: attachment", recibido)
+        Assert.Contains("content-disposition: attachment", recibido.ToLower)
         ventana.Dispose()
     End Sub
 End Class
