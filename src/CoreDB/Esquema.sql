@@ -356,3 +356,10 @@ CREATE TABLE IF NOT EXISTS entradas_lineas (
     Debito numeric NOT NULL DEFAULT 0,
     Credito numeric NOT NULL DEFAULT 0
 );
+-- Document and receipt templates edited in Documentos.frmDocuments (Modo: coreTypes.DocumentMode).
+CREATE TABLE IF NOT EXISTS plantillas (
+    Modo integer NOT NULL,
+    Nombre text NOT NULL,
+    Contenido text,
+    PRIMARY KEY (Modo, Nombre)
+);

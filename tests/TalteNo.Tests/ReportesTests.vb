@@ -243,4 +243,23 @@ Public Class ReportesTests
         Assert.Contains("content-disposition: attachment", recibido.ToLower)
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub UnModeloDeReciboSeGuardaYSeVuelveAAbrir()
+        fixture.crearEmpresa("REPORTES8")
+        Dim control = Function(ventana As Form, nombre As String) ventana.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana)
+        Dim editor As New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Template, Nothing)
+        CType(control(editor, "txtNombre"), TextBox).Text = "Recibo"
+        CType(control(editor, "txtContenido"), TextBox).Text = "Recibo No. {Recibo}"
+        Using mensajes As New Mensajes
+            editor.GetType().GetMethod("cmdGuardar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(editor, {Nothing, EventArgs.Empty})
+            Assert.Equal({"El modelo Recibo fue guardado."}, mensajes.Textos)
+        End Using
+        editor.destroy()
+        ' A document template of the same name is another template; the receipt opens with its text.
+        Assert.Empty(CType(control(New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Reserved, Nothing), "lstPlantillas"), ListBox).Items)
+        editor = New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Template, "Recibo")
+        Assert.Equal("Recibo No. {Recibo}", CType(control(editor, "txtContenido"), TextBox).Text)
+        editor.destroy()
+    End Sub
 End Class
