@@ -4,7 +4,6 @@ Namespace Global.CoreBase
         Public Function destroy(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function
-        Public Property operacionCancelada As Object
         Friend WithEvents txtEmail As New TextBox
     End Class
 
