@@ -7,9 +7,6 @@ Partial Public Class frmPresTent
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
         Throw New NotImplementedException("A9")
     End Function
-    Public Function montoTotalVencido(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("R13")
-    End Function
     Public Property oFrmRegistro As Object
     Public Property optRutasControlArmar As Object
     Public Property presentationID As Object

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.prestamosDSTableAdapters
     Partial Public Class spPrestamosTableAdapter
-        Public Function spPrestamosAgrupados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("R14")
-        End Function
         Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function
