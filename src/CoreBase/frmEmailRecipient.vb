@@ -1,10 +1,6 @@
 Namespace Global.CoreBase
     Partial Public Class frmEmailRecipient
         Inherits System.Windows.Forms.Form
-        Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
-        Public Property operacionCancelada As Object
         Friend WithEvents txtEmail As New TextBox
     End Class
 

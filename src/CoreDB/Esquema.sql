@@ -38,7 +38,8 @@ CREATE TABLE IF NOT EXISTS credenciales (
     Clave text NOT NULL,
     EmpleadoID integer NOT NULL REFERENCES empleados,
     Rol integer NOT NULL,
-    Email text
+    Email text,
+    CredentialID serial
 );
 
 CREATE TABLE IF NOT EXISTS instalacion (
@@ -143,4 +144,20 @@ CREATE TABLE IF NOT EXISTS clientes (
     Nombres text NOT NULL,
     Apellidos text NOT NULL DEFAULT '',
     Estado integer NOT NULL DEFAULT 0
+);
+
+-- Human resources, users and company settings: e-mails of people (the employee's is the one
+-- their password is recovered with) and the counters processIndex hands numbers out from.
+CREATE TABLE IF NOT EXISTS email (
+    EmailID bigint PRIMARY KEY,
+    EmailAddress text NOT NULL,
+    EntidadID integer NOT NULL,
+    EntidadTipo integer NOT NULL,
+    Estado integer NOT NULL DEFAULT 0,
+    Fecha timestamp
+);
+
+CREATE TABLE IF NOT EXISTS indices (
+    Indice integer PRIMARY KEY,
+    Ultimo bigint NOT NULL
 );

@@ -6,9 +6,6 @@ Namespace Global.CoreDB
         Public Function checkMaxLoans(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function checkUsuarios(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S16")
-        End Function
         Public Property curLicenciaDeSistema As Object
         Public Event suspender()
         Public Event terminate(msg As String)

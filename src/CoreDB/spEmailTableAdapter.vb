@@ -3,9 +3,6 @@ Namespace Global.CoreDB.ClientesDSTableAdapters
         Public Function spEmailAddressActiva(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A4")
         End Function
-        Public Function Update(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
     End Class
 
 End Namespace

@@ -261,9 +261,6 @@ Namespace Global.ProBase
         Public Function procesarPerfilDePrestamos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
-        End Function
         Public Function reacreditarCuota(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
@@ -293,9 +290,6 @@ Namespace Global.ProBase
         End Function
         Public Function relacionDePerfilesyCapital(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A5")
-        End Function
-        Public Function releaseIndexID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
         End Function
         Public Function renderFill(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L2")
@@ -368,9 +362,6 @@ Namespace Global.ProBase
         End Function
         Public Function retrieveCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C1")
-        End Function
-        Public Function retrieveEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S16")
         End Function
         Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object
