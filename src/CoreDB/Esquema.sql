@@ -30,7 +30,8 @@ CREATE TABLE IF NOT EXISTS empleados (
     Celular text,
     TipoDeIdentificacion text,
     Identificacion text,
-    Estado integer NOT NULL DEFAULT 0
+    Estado integer NOT NULL DEFAULT 0,
+    EncargadoID integer
 );
 
 CREATE TABLE IF NOT EXISTS credenciales (
@@ -160,4 +161,9 @@ CREATE TABLE IF NOT EXISTS email (
 CREATE TABLE IF NOT EXISTS indices (
     Indice integer PRIMARY KEY,
     Ultimo bigint NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS dias_feriados (
+    Fecha date PRIMARY KEY,
+    Descripcion text
 );

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.PresTentDSTableAdapters
     Partial Public Class spParametrosTableAdapter
-        Public Function Insert(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function spActualizarParametro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W3")
         End Function

@@ -5,19 +5,13 @@ Namespace Global.ProBase
         Friend WithEvents CargoToolStripMenuItem As New ToolStripMenuItem
         Friend WithEvents EncargadoToolStripMenuItem As New ToolStripMenuItem
         Friend WithEvents EstadoToolStripMenuItem As New ToolStripMenuItem
-        Public Function nuevoRecurso(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H6")
-        End Function
         Friend WithEvents OficinaToolStripMenuItem As New ToolStripMenuItem
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property passedOfficeID As Object
         Public Property PTent As Global.TalteNo.frmPresTent
         Public Property referenteCel As Object
         Public Property referenteNombre As Object
         Public Property referenteTel As Object
         Public Property referenteTelefono As Object
-        Friend WithEvents TabManejarRecursos As New TabPage
-        Friend WithEvents TabRecursos As New TabControl
     End Class
 
 End Namespace

@@ -1,11 +1,6 @@
 Namespace Global.ProBase
     Partial Public Class frmOficinas
         Inherits System.Windows.Forms.Form
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("H2")
-        End Sub
     End Class
 
 End Namespace

@@ -15,5 +15,29 @@ Namespace Global.ProBase
         ''' <summary>Ends the employee's use of an index. The counter hands each number out once, so nothing is held back.</summary>
         Public Sub releaseIndexID(ByVal indice As coreTypes.IndexesID, ByVal empleadoID As Integer)
         End Sub
+
+        ''' <summary>The employees with their office, role and state, written as a page in the temporary folder and opened.</summary>
+        Public Sub reporteEstadoDeEmpleados()
+            Dim tabla As DataTable = accesoDatos.llenar(New DataTable, "SELECT trim(e.Nombres || ' ' || coalesce(e.Apellidos, '')) AS Nombre, o.Nombre AS Oficina, e.Cargo, e.Estado, e.Telefono, e.Email " &
+                                                         "FROM empleados e LEFT JOIN oficinas o ON o.OficinaID = e.OficinaID ORDER BY o.Nombre, e.Nombres")
+            Dim html As New Text.StringBuilder("<html><head><meta charset=""utf-8""><title>Estado de Empleados</title></head><body><h2>Estado de Empleados</h2><table border=""1"" cellpadding=""4"">" &
+                                               "<tr><th>Empleado</th><th>Sucursal</th><th>Cargo</th><th>Estado</th><th>Teléfono</th><th>Correo</th></tr>")
+            For Each fila As DataRow In tabla.Rows
+                html.Append("<tr>")
+                For Each valor As Object In {fila("Nombre"), fila("Oficina"), CType(CInt(fila("Cargo")), coreTypes.RecursoRol), CType(CInt(fila("Estado")), coreTypes.empleadoEstado), fila("Telefono"), fila("Email")}
+                    html.Append("<td>" & Net.WebUtility.HtmlEncode(valor.ToString) & "</td>")
+                Next
+                html.Append("</tr>")
+            Next
+            Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath, "EstadoDeEmpleados.html")
+            IO.File.WriteAllText(archivo, html.Append("</table></body></html>").ToString)
+            Process.Start(archivo)
+        End Sub
+
+        ''' <summary>Takes up the company's data again after it changed: its name in the main window's title.</summary>
+        Public Sub createInstances()
+            PTent.nombreEmpresa = CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "Nombre de Empresa"))
+            PTent.topTitle()
+        End Sub
     End Class
 End Namespace

@@ -53,9 +53,6 @@ Namespace Global.ProBase
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function createInstances(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H1")
-        End Function
         Public Property curPrestamoID As Object
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
@@ -323,9 +320,6 @@ Namespace Global.ProBase
         End Function
         Public Function ReporteDesgloseSeleccionado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R6")
-        End Function
-        Public Function reporteEstadoDeEmpleados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H6")
         End Function
         Public Function ReporteEstadoDeResultadoHasta(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R10")

@@ -65,4 +65,38 @@ Public Class RecursosTests
         docs.spCredentialTA.spDeleteEmpleadoID(luis)
         Assert.Equal(RecursoRol.fail, rol("luis", "tres"))
     End Sub
+
+    <Fact>
+    Public Sub UnRecursoNuevoSeListaEnSuSucursalYSuCargoDecideSusAutorizaciones()
+        fixture.crearEmpresa("RRHH2")
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curUsuario = "admin"
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        Using mensajes As New Mensajes
+            ' Agregar Usuario answered No leads to the new-employee page.
+            GetType(frmPresTent).GetMethod("AgregarUsuarioToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana, {Nothing, EventArgs.Empty})
+            Dim recursos As ProBase.RecursosControl = ventana.oRecursosControl
+            Assert.Equal(2, ventana.tabFrame.SelectedIndex)
+            Assert.Equal(0, recursos.TabRecursos.SelectedIndex)
+            recursos.txtNombres.Text = "Marta"
+            recursos.cbxCargo.SelectedItem = RecursoRol.Gestor
+            pulsar(recursos, "cmdAgregar_Click")
+            Assert.Equal(1, recursos.TabRecursos.SelectedIndex)
+            Dim fila As ListViewItem = recursos.lstRecursos.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Marta")
+            Assert.Equal("Gestor", fila.SubItems(2).Text)
+
+            Dim autorizacion As New CoreBase.frmAutorizacion(ventana)
+            autorizacion.cbxCargo.SelectedItem = RecursoRol.Gestor
+            Assert.False(ventana.oLoans.estaAutorizado(Funciones.COBROS, RecursoRol.Gestor))
+            autorizacion.lstFunciones.SetItemChecked(autorizacion.lstFunciones.Items.IndexOf(Funciones.COBROS), True)
+            pulsar(autorizacion, "cmdGuardar_Click")
+            Assert.True(ventana.oLoans.estaAutorizado(Funciones.COBROS, RecursoRol.Gestor))
+            Assert.False(ventana.oLoans.estaAutorizado(Funciones.systemOptions, RecursoRol.Gestor))
+        End Using
+        ventana.Dispose()
+        login.Dispose()
+    End Sub
 End Class
