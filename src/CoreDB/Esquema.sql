@@ -167,3 +167,9 @@ CREATE TABLE IF NOT EXISTS dias_feriados (
     Fecha date PRIMARY KEY,
     Descripcion text
 );
+
+CREATE TABLE IF NOT EXISTS carteras_prestamos (
+    CarteraID integer NOT NULL REFERENCES carteras,
+    PrestamoID text NOT NULL,
+    PRIMARY KEY (CarteraID, PrestamoID)
+);

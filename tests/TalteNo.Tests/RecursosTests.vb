@@ -99,4 +99,28 @@ Public Class RecursosTests
         ventana.Dispose()
         login.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub UnaCarteraSeCreaRecibePrestamosSeRenombraYAlBorrarseLosSuelta()
+        fixture.crearEmpresa("RRHH3")
+        Dim cartera As New loanBase.Cartera(New loanBase.loanManager)
+        Assert.Throws(Of Exception)(Sub() cartera.crearCartera(" ", 1, tipoDeCarteras.Carteras))
+        cartera.crearCartera("Ruta Norte", 1, tipoDeCarteras.Carteras)
+        ' The loan screen lists the portfolios the Carteras menu creates.
+        Dim creada As loanBase.carteraBox = cartera.retrieveCarteras(tipoDeCarteras.cartera).Single
+        Dim agregados As Short
+        cartera.addToCartera(1, creada.carteraIndex, {"P-1", "P-2"}, creada.ToString, agregados)
+        cartera.addToCartera(1, creada.carteraIndex, {"P-2"}, creada.ToString, agregados)
+        Assert.Equal(0S, agregados)
+        cartera.removeFromCartera(1, creada.carteraIndex, {"P-1"})
+        Assert.Equal(1L, CLng(CoreDB.accesoDatos.escalar("SELECT count(*) FROM carteras_prestamos")))
+
+        Dim fila As Object = creada.grupoRow
+        fila.Grupo = "Ruta Sur"
+        Call New CoreDB.prestamosDSTableAdapters.spGruposTableAdapter().Update(fila)
+        Assert.Equal("Ruta Sur", cartera.retrieveCarteras(tipoDeCarteras.Carteras).Single.ToString)
+        cartera.removeCartera(1, creada.carteraIndex)
+        Assert.Empty(cartera.retrieveCarteras(tipoDeCarteras.Carteras))
+        Assert.Equal(0L, CLng(CoreDB.accesoDatos.escalar("SELECT count(*) FROM carteras_prestamos")))
+    End Sub
 End Class
