@@ -173,3 +173,22 @@ CREATE TABLE IF NOT EXISTS carteras_prestamos (
     PrestamoID text NOT NULL,
     PRIMARY KEY (CarteraID, PrestamoID)
 );
+
+CREATE TABLE IF NOT EXISTS monedas (
+    MonedaID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Simbolo text,
+    Tasa numeric NOT NULL DEFAULT 1,
+    Activa boolean NOT NULL DEFAULT true
+);
+
+CREATE TABLE IF NOT EXISTS cambios_de_monedas (
+    CambioID serial PRIMARY KEY,
+    MonedaID integer NOT NULL REFERENCES monedas,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Monto numeric NOT NULL,
+    Tasa numeric NOT NULL,
+    Equivalente numeric NOT NULL,
+    EmpleadoID integer,
+    Anulado boolean NOT NULL DEFAULT false
+);

@@ -24,7 +24,7 @@ Namespace Global.ProBase
         Private Sub cargar()
             oficinas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre, Direccion, Ciudad, Provincia, Pais, Telefono FROM oficinas ORDER BY OficinaID")
             grdOficinas.DataSource = oficinas
-            grdOficinas.Columns("OficinaID").ReadOnly = True
+            oficinas.Columns("OficinaID").ReadOnly = True
         End Sub
 
         Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click

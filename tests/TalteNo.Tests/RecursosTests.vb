@@ -123,4 +123,16 @@ Public Class RecursosTests
         Assert.Empty(cartera.retrieveCarteras(tipoDeCarteras.Carteras))
         Assert.Equal(0L, CLng(CoreDB.accesoDatos.escalar("SELECT count(*) FROM carteras_prestamos")))
     End Sub
+
+    <Fact>
+    Public Sub UnCambioDeMonedaSeRegistraALaTasaDeLaMoneda()
+        fixture.crearEmpresa("RRHH4")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Simbolo, Tasa) VALUES ('Dólar', 'US$', 58.5)")
+        Dim cambios As New CoreBase.frmMonedaCambios(Nothing, 1, False, False, False, True, False, True)
+        cambios.txtMonto.Text = "100"
+        pulsar(cambios, "cmdCambiar_Click")
+        Assert.Equal(5850D, CDec(CoreDB.accesoDatos.escalar("SELECT Equivalente FROM cambios_de_monedas")))
+        Assert.Equal("5,850.00", cambios.lstCambios.Items(0).SubItems(5).Text)
+        Assert.Equal(1, cambios.cbxMoneda.Items.Count)
+    End Sub
 End Class
