@@ -192,3 +192,24 @@ CREATE TABLE IF NOT EXISTS cambios_de_monedas (
     EmpleadoID integer,
     Anulado boolean NOT NULL DEFAULT false
 );
+
+CREATE TABLE IF NOT EXISTS cuentas (
+    CuentaID serial PRIMARY KEY,
+    Codigo text NOT NULL UNIQUE,
+    Nombre text NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS entradas (
+    EntradaID serial PRIMARY KEY,
+    Fecha timestamp NOT NULL,
+    Descripcion text,
+    Referencia text,
+    EmpleadoID integer
+);
+
+CREATE TABLE IF NOT EXISTS entradas_lineas (
+    EntradaID integer NOT NULL REFERENCES entradas,
+    CuentaID integer NOT NULL REFERENCES cuentas,
+    Debito numeric NOT NULL DEFAULT 0,
+    Credito numeric NOT NULL DEFAULT 0
+);

@@ -34,9 +34,6 @@ Namespace Global.ProBase
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
-        Public Function cargarTransaccion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -275,9 +272,6 @@ Namespace Global.ProBase
         End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
-        End Function
-        Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
         End Function
         Public Function relacionDePerfiles(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R7")

@@ -135,4 +135,23 @@ Public Class RecursosTests
         Assert.Equal("5,850.00", cambios.lstCambios.Items(0).SubItems(5).Text)
         Assert.Equal(1, cambios.cbxMoneda.Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub ElDesembolsoAsientaUnaEntradaCuadradaYUnaDescuadradaSeRechaza()
+        fixture.crearEmpresa("RRHH5")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, MontoAprobado, Fecha, EmitidoPorEID) VALUES ('P-7', 25000, now(), 1)")
+        Dim prestamos As DataTable = CType(Activator.CreateInstance(Type.GetType("CoreDB.prestamosDS+spPrestamosDataTable, TalteNo")), DataTable)
+        CoreDB.accesoDatos.llenar(prestamos, "SELECT * FROM prestamos")
+        Dim docs As Object = New ProBase.loanDocuments(Nothing)
+        docs.RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(prestamos.Rows(0), False)
+        Assert.Throws(Of Exception)(Sub() CoreDB.Contabilidad.registrarEntrada(Now, "descuadrada", Nothing, 1,
+                                        New CoreDB.Contabilidad.lineaDeEntrada("1101", 10, 0), New CoreDB.Contabilidad.lineaDeEntrada("1201", 0, 9)))
+
+        Dim contabilidad As New CoreBase.ContabilidadControl
+        contabilidad.cargar()
+        Dim balances = contabilidad.lstCuentas.Items.Cast(Of ListViewItem).ToDictionary(Function(i) i.Text, Function(i) i.SubItems(4).Text)
+        Assert.Equal("25,000.00", balances("1201"))
+        Assert.Equal("-25,000.00", balances("1101"))
+        Assert.Equal(2, contabilidad.lstEntradas.Items.Count)
+    End Sub
 End Class

@@ -9,4 +9,13 @@ Partial Public Class frmPresTent
             Debug.debugg.debugLog(ex, True)
         End Try
     End Sub
+
+    ''' <summary>Entering the Contabilidad tab shows the accounts and entries as they are now.</summary>
+    Private Sub TabContabilidad_Enter(sender As Object, e As EventArgs) Handles TabContabilidad.Enter
+        Try
+            If progLoaded Then oContabilidadControl.cargar()
+        Catch ex As Exception
+            Debug.debugg.debugLog(ex, True)
+        End Try
+    End Sub
 End Class
