@@ -1,9 +1,9 @@
 Namespace Global.CoreBase
-    ''' <summary>Asks for an e-mail address (txtEmail).</summary>
+    ''' <summary>Asks for an e-mail address: txtEmail takes it.</summary>
     Partial Public Class frmEmailRecipient
         ''' <summary>True unless the dialog was closed with Aceptar.</summary>
         Public operacionCancelada As Boolean = True
-        Private ReadOnly lblEmail As New Label With {.Text = "Correo electrónico:"}
+        Friend lblEmail As New Label With {.Text = "Correo electrónico:"}
         Friend WithEvents cmdAceptar As New Button
         Friend WithEvents cmdCancelar As New Button
 
@@ -19,10 +19,6 @@ Namespace Global.CoreBase
         Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
             operacionCancelada = True
             Close()
-        End Sub
-
-        Public Sub destroy()
-            Dispose()
         End Sub
     End Class
 End Namespace
