@@ -1,11 +1,6 @@
 Namespace Global.CoreBase
     Partial Public Class frmFacturacion
         Inherits System.Windows.Forms.Form
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("H10")
-        End Sub
     End Class
 
 End Namespace

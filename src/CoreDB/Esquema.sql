@@ -213,3 +213,55 @@ CREATE TABLE IF NOT EXISTS entradas_lineas (
     Debito numeric NOT NULL DEFAULT 0,
     Credito numeric NOT NULL DEFAULT 0
 );
+
+CREATE TABLE IF NOT EXISTS suplidores (
+    SuplidorID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Contacto text,
+    Telefono text,
+    Email text,
+    Direccion text
+);
+
+CREATE TABLE IF NOT EXISTS unidades (
+    UnidadID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Abreviatura text
+);
+
+CREATE TABLE IF NOT EXISTS tipos_de_productos (
+    TipoID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Descripcion text
+);
+
+CREATE TABLE IF NOT EXISTS productos (
+    ProductoID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Descripcion text,
+    TipoID integer REFERENCES tipos_de_productos,
+    UnidadID integer REFERENCES unidades,
+    SuplidorID integer REFERENCES suplidores,
+    Costo numeric NOT NULL DEFAULT 0,
+    Precio numeric NOT NULL DEFAULT 0,
+    Existencia numeric NOT NULL DEFAULT 0
+);
+
+-- Invoices and quotes (Tipo: coreTypes.TipoDeLlamadoFacturas) and their lines.
+CREATE TABLE IF NOT EXISTS facturas (
+    FacturaID serial PRIMARY KEY,
+    Tipo integer NOT NULL,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Cliente text,
+    EmpleadoID integer,
+    Subtotal numeric NOT NULL,
+    Impuesto numeric NOT NULL,
+    Total numeric NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS facturas_lineas (
+    FacturaID integer NOT NULL REFERENCES facturas,
+    ProductoID integer NOT NULL REFERENCES productos,
+    Cantidad numeric NOT NULL,
+    Precio numeric NOT NULL
+);

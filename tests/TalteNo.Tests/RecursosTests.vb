@@ -154,4 +154,28 @@ Public Class RecursosTests
         Assert.Equal("-25,000.00", balances("1101"))
         Assert.Equal(2, contabilidad.lstEntradas.Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub UnaFacturaSumaElImpuestoYDescuentaLaExistencia()
+        fixture.crearEmpresa("RRHH6")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO parametros (ParametroID, Valor) VALUES (@p0, '18')", Parametros.PorcientoImpuesto_IVA_ITBIS)
+        Using mensajes As New Mensajes
+            Dim producto As New ProBase.frmGarantiaPro(Nothing, tipoDePerfil.Producto)
+            producto.txtProducto.Text = "Abanico"
+            producto.txtProductoPrecio.Text = "100"
+            producto.txtProductoExistencia.Text = "10"
+            pulsar(producto, "cmdGuardarProducto_Click")
+            For Each tipo In {TipoDeLlamadoFacturas.Cotizacion, TipoDeLlamadoFacturas.Facturaciones}
+                Dim factura As New CoreBase.frmFacturacion(Nothing, tipo)
+                factura.cbxProducto.SelectedIndex = 0
+                factura.txtCantidad.Text = "2"
+                pulsar(factura, "cmdAgregarLinea_Click")
+                Assert.Equal(236D, factura.total)
+                pulsar(factura, "cmdGuardar_Click")
+            Next
+        End Using
+        Assert.Equal(8D, CDec(CoreDB.accesoDatos.escalar("SELECT Existencia FROM productos")))
+        Dim desglose As New CoreBase.frmDesgloseDeFacturas(Nothing, 1, TipoDeLlamadoFacturas.Facturaciones)
+        Assert.Equal(1, desglose.lstFacturas.Items.Count)
+    End Sub
 End Class
