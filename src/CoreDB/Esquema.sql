@@ -265,3 +265,14 @@ CREATE TABLE IF NOT EXISTS facturas_lineas (
     Cantidad numeric NOT NULL,
     Precio numeric NOT NULL
 );
+
+-- Insurance on loans (Estado 0 active, 1 removed).
+CREATE TABLE IF NOT EXISTS seguros (
+    SeguroID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Aseguradora text,
+    Poliza text,
+    MontoCosto numeric NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Estado integer NOT NULL DEFAULT 0
+);

@@ -39,5 +39,11 @@ Namespace Global.ProBase
             PTent.nombreEmpresa = CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "Nombre de Empresa"))
             PTent.topTitle()
         End Sub
+
+        ''' <summary>Removes the active insurance of a loan (it stays listed as removed).</summary>
+        Public Sub eliminarSegurosActivos(ByVal prestamoID As String)
+            Dim eliminados As Integer = accesoDatos.ejecutar("UPDATE seguros SET Estado = 1 WHERE PrestamoID = @p0 AND Estado = 0", prestamoID)
+            Debug.debugg.handleMessage(eliminados & " seguros activos del préstamo " & prestamoID & " han sido eliminados.")
+        End Sub
     End Class
 End Namespace

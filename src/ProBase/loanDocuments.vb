@@ -157,9 +157,6 @@ Namespace Global.ProBase
         Public Function eliminarPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
-        Public Function eliminarSegurosActivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H7")
-        End Function
         Public Function emailEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function

@@ -178,4 +178,24 @@ Public Class RecursosTests
         Dim desglose As New CoreBase.frmDesgloseDeFacturas(Nothing, 1, TipoDeLlamadoFacturas.Facturaciones)
         Assert.Equal(1, desglose.lstFacturas.Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub UnSeguroSeAgregaAUnPrestamoExistenteYSeElimina()
+        fixture.crearEmpresa("RRHH7")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID) VALUES ('P-9')")
+        Dim seguros As New CoreBase.segurosControl
+        Using mensajes As New Mensajes
+            seguros.txtPrestamo.Text = "P-404"
+            seguros.txtCosto.Text = "1200"
+            pulsar(seguros, "cmdAgregar_Click")
+            Assert.Contains("No existe el préstamo P-404.", mensajes.Textos)
+            seguros.txtPrestamo.Text = "P-9"
+            seguros.txtCosto.Text = "1200"
+            pulsar(seguros, "cmdAgregar_Click")
+            Assert.Equal("Activo", seguros.lstSeguros.Items(0).SubItems(7).Text)
+            Call New ProBase.loanDocuments(Nothing).eliminarSegurosActivos("P-9")
+        End Using
+        seguros.cargar()
+        Assert.Equal(0, seguros.lstSeguros.Items.Count)
+    End Sub
 End Class
