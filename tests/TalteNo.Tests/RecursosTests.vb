@@ -198,4 +198,38 @@ Public Class RecursosTests
         seguros.cargar()
         Assert.Equal(0, seguros.lstSeguros.Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub LasOpcionesGuardanSoloLoCambiadoYAbrenEnLaPaginaPedida()
+        fixture.crearEmpresa("RRHH8")
+        Dim opciones As New PresTion.frmPresTion(Nothing, 7, New Config.curConf)
+        Assert.Equal("Moras", opciones.tabOpciones.SelectedTab.Text)
+        ' The loan screen reads the column widths, so opening the options stores them.
+        Assert.Equal("85", CoreDB.accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", Parametros.ListCuotaACobrado))
+        Dim cajas = CType(opciones.GetType().GetField("cajas", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(opciones), Dictionary(Of Parametros, TextBox))
+        cajas(Parametros.decimales).Text = "0"
+        pulsar(opciones, "cmdGuardar_Click")
+        Assert.Equal("0", CoreDB.accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", Parametros.decimales))
+        Assert.Null(CoreDB.accesoDatos.escalar("SELECT Valor FROM parametros WHERE ParametroID = @p0", Parametros.DocumentoPersonalizado1))
+    End Sub
+
+    <Fact>
+    Public Sub SucursalesYFeriadosSeGuardan()
+        fixture.crearEmpresa("RRHH9")
+        Using mensajes As New Mensajes
+            Dim oficinas As New ProBase.frmOficinas(Nothing)
+            Dim tabla = CType(oficinas.grdOficinas.DataSource, DataTable)
+            tabla.Rows(0)("Ciudad") = "Santiago"
+            tabla.Rows.Add(Nothing, "Sucursal Norte")
+            pulsar(oficinas, "cmdGuardar_Click")
+            Assert.Equal(2L, CLng(CoreDB.accesoDatos.escalar("SELECT count(*) FROM oficinas")))
+            Assert.Equal("Santiago", CoreDB.accesoDatos.escalar("SELECT Ciudad FROM oficinas WHERE OficinaID = 1"))
+
+            Dim feriados As New CoreBase.frmDiasFeriados(Nothing)
+            feriados.dtpFecha.Value = New Date(2026, 12, 25)
+            feriados.txtDescripcion.Text = "Navidad"
+            pulsar(feriados, "cmdAgregar_Click")
+            Assert.Equal(1, feriados.lstDias.Items.Count)
+        End Using
+    End Sub
 End Class
