@@ -53,7 +53,7 @@ Namespace Global.CoreBase
         End Sub
 
         Private Sub cargar()
-            monedas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT MonedaID, Nombre, Simbolo, Tasa, Activa FROM monedas ORDER BY MonedaID")
+            monedas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT MonedaID AS ""MonedaID"", Nombre AS ""Nombre"", Simbolo AS ""Simbolo"", Tasa AS ""Tasa"", Activa AS ""Activa"" FROM monedas ORDER BY 1")
             grdMonedas.DataSource = monedas
             monedas.Columns("MonedaID").ReadOnly = True
             monedas.Columns("Tasa").ReadOnly = Not editarTasa

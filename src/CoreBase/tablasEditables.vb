@@ -21,9 +21,9 @@ Namespace Global.CoreBase
             ventana.CancelButton = cerrar
         End Sub
 
-        ''' <summary>The table's rows with its key (first column, read-only) and the columns given.</summary>
+        ''' <summary>The table's rows with its key (first column, read-only) and the columns given, named as given.</summary>
         Friend Function leerTabla(ByVal tabla As String, ByVal columnas As String()) As DataTable
-            Dim datos As DataTable = CoreDB.accesoDatos.llenar(New DataTable(tabla), "SELECT " & String.Join(", ", columnas) & " FROM " & tabla & " ORDER BY 1")
+            Dim datos As DataTable = CoreDB.accesoDatos.llenar(New DataTable(tabla), "SELECT " & String.Join(", ", columnas.Select(Function(c) c & " AS """ & c & """")) & " FROM " & tabla & " ORDER BY 1")
             datos.Columns(0).ReadOnly = True
             Return datos
         End Function

@@ -22,16 +22,16 @@ Namespace Global.ProBase
         End Sub
 
         Private Sub cargar()
-            oficinas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT OficinaID, Nombre, Direccion, Ciudad, Provincia, Pais, Telefono FROM oficinas ORDER BY OficinaID")
+            oficinas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT OficinaID AS ""ID"", Nombre, Direccion AS ""Dirección"", Ciudad, Provincia, Pais AS ""País"", Telefono AS ""Teléfono"" FROM oficinas ORDER BY 1")
             grdOficinas.DataSource = oficinas
-            oficinas.Columns("OficinaID").ReadOnly = True
+            oficinas.Columns("ID").ReadOnly = True
         End Sub
 
         Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
             Try
                 grdOficinas.EndEdit()
                 For Each fila As DataRow In oficinas.Rows
-                    Dim valores As Object() = {fila("Nombre"), fila("Direccion"), fila("Ciudad"), fila("Provincia"), fila("Pais"), fila("Telefono"), fila("OficinaID")}
+                    Dim valores As Object() = {fila("Nombre"), fila("Dirección"), fila("Ciudad"), fila("Provincia"), fila("País"), fila("Teléfono"), fila("ID")}
                     If fila.RowState = DataRowState.Added Then
                         CoreDB.accesoDatos.ejecutar("INSERT INTO oficinas (Nombre, Direccion, Ciudad, Provincia, Pais, Telefono) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", valores)
                     ElseIf fila.RowState = DataRowState.Modified Then
