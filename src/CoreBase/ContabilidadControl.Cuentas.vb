@@ -37,7 +37,8 @@ Namespace Global.CoreBase
             cbxDebito.SetBounds(330, y, 140, 22)
             Controls.Add(New Label With {.Text = "Crédito:", .Left = 478, .Top = y + 3, .Width = 55})
             cbxCredito.SetBounds(533, y, 140, 22)
-            txtMonto.SetBounds(680, y, 70, 22)
+            Controls.Add(New Label With {.Text = "Monto:", .Left = 680, .Top = y + 3, .Width = 52})
+            txtMonto.SetBounds(734, y, 104, 22)
             cmdRegistrar.SetBounds(700, y + 28, 138, 26)
             lstEntradas.SetBounds(8, y + 60, 830, 300)
             For Each columna As String In {"No.", "Fecha", "Descripción", "Referencia", "Cuenta", "Débito", "Crédito"}

@@ -16,10 +16,11 @@ Namespace Global.CoreBase
 
         Public Sub New()
             Dim x As Integer = 8
-            For Each par In {Tuple.Create("Préstamo:", txtPrestamo, 100), Tuple.Create("Aseguradora:", txtAseguradora, 160), Tuple.Create("Póliza:", txtPoliza, 100), Tuple.Create("Costo:", txtCosto, 80)}
-                Controls.Add(New Label With {.Text = par.Item1, .Left = x, .Top = 11, .AutoSize = True})
-                par.Item2.SetBounds(x + 78, 8, par.Item3, 22)
-                x += 78 + par.Item3 + 8
+            For Each par In {Tuple.Create("Préstamo:", txtPrestamo, 90), Tuple.Create("Aseguradora:", txtAseguradora, 150), Tuple.Create("Póliza:", txtPoliza, 90), Tuple.Create("Costo:", txtCosto, 70)}
+                Dim etiqueta As New Label With {.Text = par.Item1, .Left = x, .Top = 11, .AutoSize = True}
+                Controls.Add(etiqueta)
+                par.Item2.SetBounds(x + etiqueta.PreferredWidth + 2, 8, par.Item3, 22)
+                x = par.Item2.Right + 10
             Next
             cmdAgregar.SetBounds(x, 6, 120, 26)
             chkTodos.SetBounds(8, 38, 300, 22)

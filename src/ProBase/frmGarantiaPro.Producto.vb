@@ -10,6 +10,7 @@ Namespace Global.ProBase
         Friend WithEvents txtProductoPrecio As New TextBox With {.Text = "0"}
         Friend WithEvents txtProductoExistencia As New TextBox With {.Text = "0"}
         Friend WithEvents cmdGuardarProducto As New Button With {.Text = "Guardar"}
+        Friend WithEvents cmdCerrarProducto As New Button With {.Text = "Cerrar", .DialogResult = DialogResult.Cancel}
 
         Public Sub New(ByVal host As Object, ByVal perfil As coreTypes.tipoDePerfil)
             Text = "Agregar Productos"
@@ -30,9 +31,11 @@ Namespace Global.ProBase
                 Next
                 par.Item1.DisplayMember = "Value"
             Next
-            cmdGuardarProducto.SetBounds(335, 284, 75, 26)
-            Controls.Add(cmdGuardarProducto)
+            cmdGuardarProducto.SetBounds(254, 284, 75, 26)
+            cmdCerrarProducto.SetBounds(335, 284, 75, 26)
+            Controls.AddRange(New Control() {cmdGuardarProducto, cmdCerrarProducto})
             AcceptButton = cmdGuardarProducto
+            CancelButton = cmdCerrarProducto
         End Sub
 
         Private Shared Function elegido(ByVal caja As ComboBox) As Object
