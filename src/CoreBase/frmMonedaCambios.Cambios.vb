@@ -73,7 +73,8 @@ Namespace Global.CoreBase
         Private Sub cmdGuardarMonedas_Click(sender As Object, e As EventArgs) Handles cmdGuardarMonedas.Click
             Try
                 grdMonedas.EndEdit()
-                For Each fila As DataRow In monedas.Rows
+                ' A new row left blank adds nothing.
+                For Each fila As DataRow In monedas.Rows.Cast(Of DataRow).Where(Function(f) Not (f.RowState = DataRowState.Added AndAlso IsDBNull(f("Nombre"))))
                     Dim valores As Object() = {fila("Nombre"), fila("Simbolo"), If(IsDBNull(fila("Tasa")), 1D, fila("Tasa")), If(IsDBNull(fila("Activa")), True, fila("Activa")), fila("MonedaID")}
                     If fila.RowState = DataRowState.Added Then
                         CoreDB.accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Simbolo, Tasa, Activa) VALUES (@p0, @p1, @p2, @p3)", valores)

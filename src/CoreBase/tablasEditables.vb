@@ -28,11 +28,12 @@ Namespace Global.CoreBase
             Return datos
         End Function
 
-        ''' <summary>Inserts the rows added and updates the rows changed; the key is the first column.</summary>
+        ''' <summary>Inserts the rows added and updates the rows changed; the key is the first column, the name the second.</summary>
         Friend Sub guardarTabla(ByVal datos As DataTable)
             Dim columnas As String() = (From c As DataColumn In datos.Columns Select c.ColumnName).ToArray
             Dim campos As String() = columnas.Skip(1).ToArray
-            For Each fila As DataRow In datos.Rows
+            ' A new row left blank (no name) adds nothing.
+            For Each fila As DataRow In datos.Rows.Cast(Of DataRow).Where(Function(f) Not (f.RowState = DataRowState.Added AndAlso IsDBNull(f(campos(0)))))
                 Dim valores As Object() = campos.Select(Function(c) fila(c)).Concat({fila(columnas(0))}).ToArray
                 If fila.RowState = DataRowState.Added Then
                     CoreDB.accesoDatos.ejecutar("INSERT INTO " & datos.TableName & " (" & String.Join(", ", campos) & ") VALUES (" & String.Join(", ", campos.Select(Function(c, i) "@p" & i)) & ")", valores)

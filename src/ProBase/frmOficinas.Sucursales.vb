@@ -30,7 +30,8 @@ Namespace Global.ProBase
         Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
             Try
                 grdOficinas.EndEdit()
-                For Each fila As DataRow In oficinas.Rows
+                ' A new row left blank adds nothing.
+                For Each fila As DataRow In oficinas.Rows.Cast(Of DataRow).Where(Function(f) Not (f.RowState = DataRowState.Added AndAlso IsDBNull(f("Nombre"))))
                     Dim valores As Object() = {fila("Nombre"), fila("Dirección"), fila("Ciudad"), fila("Provincia"), fila("País"), fila("Teléfono"), fila("ID")}
                     If fila.RowState = DataRowState.Added Then
                         CoreDB.accesoDatos.ejecutar("INSERT INTO oficinas (Nombre, Direccion, Ciudad, Provincia, Pais, Telefono) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)", valores)
