@@ -147,8 +147,9 @@ CREATE TABLE IF NOT EXISTS clientes (
     Estado integer NOT NULL DEFAULT 0
 );
 
--- Human resources, users and company settings: e-mails of people (the employee's is the one
--- their password is recovered with) and the counters processIndex hands numbers out from.
+-- Human resources, users, company settings, portfolios, currencies, accounting, inventory and
+-- insurance. First the e-mails of people (the employee's is the one their password is recovered
+-- with) and the counters processIndex hands numbers out from.
 CREATE TABLE IF NOT EXISTS email (
     EmailID bigint PRIMARY KEY,
     EmailAddress text NOT NULL,
