@@ -6,11 +6,8 @@ Namespace Global.CoreBase
     ''' </summary>
     Partial Public Class frmMonedaCambios
         Private ReadOnly empleadoID As Integer
-        Private ReadOnly editarTasa As Boolean
-        Private monedas As DataTable
         Friend WithEvents tabMonedas As New TabControl
-        Friend WithEvents grdMonedas As New DataGridView With {.AllowUserToDeleteRows = False}
-        Friend WithEvents cmdGuardarMonedas As New Button With {.Text = "Guardar"}
+        Friend WithEvents editorMonedas As New editorDeTabla("monedas", "MonedaID", "Nombre|Moneda|texto", "Simbolo|Símbolo|texto", "Tasa|Tasa|numero", "Activa|Activa|siNo")
         Friend WithEvents cbxMoneda As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
         Friend WithEvents txtMonto As New TextBox
         Friend WithEvents lblEquivalente As New Label
@@ -21,17 +18,18 @@ Namespace Global.CoreBase
         Public Sub New(ByVal PTent As TalteNo.frmPresTent, ByVal empleadoID As Integer, ByVal agregar As Boolean, ByVal editar As Boolean, ByVal cambiarEstado As Boolean,
                        ByVal revisarCambios As Boolean, ByVal editarTasa As Boolean, ByVal anularComprobante As Boolean)
             Me.empleadoID = empleadoID
-            Me.editarTasa = editarTasa
             Text = "Monedas y Cambios"
-            ClientSize = New Size(620, 420)
-            tabMonedas.SetBounds(8, 8, 604, 404)
+            ClientSize = New Size(660, 420)
+            tabMonedas.SetBounds(8, 8, 644, 404)
             Dim pagMonedas As New TabPage("Monedas"), pagCambios As New TabPage("Cambios")
-            grdMonedas.SetBounds(8, 8, 580, 320)
-            grdMonedas.AllowUserToAddRows = agregar
-            grdMonedas.ReadOnly = Not (agregar OrElse editar OrElse cambiarEstado OrElse editarTasa)
-            cmdGuardarMonedas.SetBounds(513, 336, 75, 26)
-            cmdGuardarMonedas.Enabled = Not grdMonedas.ReadOnly
-            pagMonedas.Controls.AddRange(New Control() {grdMonedas, cmdGuardarMonedas})
+            editorMonedas.Location = New Point(6, 6)
+            editorMonedas.puedeAgregar = agregar
+            editorMonedas.puedeEditar = editar OrElse cambiarEstado OrElse editarTasa
+            editorMonedas.cajas("Nombre").Enabled = agregar OrElse editar
+            editorMonedas.cajas("Simbolo").Enabled = agregar OrElse editar
+            editorMonedas.cajas("Tasa").Enabled = agregar OrElse editarTasa
+            editorMonedas.cajas("Activa").Enabled = agregar OrElse cambiarEstado
+            pagMonedas.Controls.Add(editorMonedas)
             pagCambios.Controls.Add(New Label With {.Text = "Moneda:", .Left = 8, .Top = 13, .Width = 70})
             cbxMoneda.SetBounds(80, 10, 200, 22)
             pagCambios.Controls.Add(New Label With {.Text = "Monto:", .Left = 290, .Top = 13, .Width = 55})
@@ -49,16 +47,14 @@ Namespace Global.CoreBase
             tabMonedas.TabPages.AddRange({pagMonedas, pagCambios})
             tabMonedas.SelectedIndex = 1
             Controls.Add(tabMonedas)
+            editorMonedas.cargar()
             cargar()
         End Sub
 
-        Private Sub cargar()
-            monedas = CoreDB.accesoDatos.llenar(New DataTable, "SELECT MonedaID AS ""MonedaID"", Nombre AS ""Nombre"", Simbolo AS ""Simbolo"", Tasa AS ""Tasa"", Activa AS ""Activa"" FROM monedas ORDER BY 1")
-            grdMonedas.DataSource = monedas
-            monedas.Columns("MonedaID").ReadOnly = True
-            monedas.Columns("Tasa").ReadOnly = Not editarTasa
+        ''' <summary>The active currencies to exchange, and the exchanges made.</summary>
+        Private Sub cargar() Handles editorMonedas.guardado
             cbxMoneda.Items.Clear()
-            For Each fila As DataRow In monedas.Select("Activa")
+            For Each fila As DataRow In CoreDB.accesoDatos.llenar(New DataTable, "SELECT MonedaID, Nombre FROM monedas WHERE Activa ORDER BY MonedaID").Rows
                 cbxMoneda.Items.Add(New KeyValuePair(Of Integer, String)(CInt(fila("MonedaID")), CStr(fila("Nombre"))))
             Next
             cbxMoneda.DisplayMember = "Value"
@@ -68,25 +64,6 @@ Namespace Global.CoreBase
                 lstCambios.Items.Add(New ListViewItem({fila("CambioID").ToString, CDate(fila("Fecha")).ToShortDateString, fila("Nombre").ToString, CDec(fila("Monto")).ToString("N2"),
                                                        fila("Tasa").ToString, CDec(fila("Equivalente")).ToString("N2"), If(CBool(fila("Anulado")), "Anulado", "")}))
             Next
-        End Sub
-
-        Private Sub cmdGuardarMonedas_Click(sender As Object, e As EventArgs) Handles cmdGuardarMonedas.Click
-            Try
-                grdMonedas.EndEdit()
-                ' A new row left blank adds nothing.
-                For Each fila As DataRow In monedas.Rows.Cast(Of DataRow).Where(Function(f) Not (f.RowState = DataRowState.Added AndAlso IsDBNull(f("Nombre"))))
-                    Dim valores As Object() = {fila("Nombre"), fila("Simbolo"), If(IsDBNull(fila("Tasa")), 1D, fila("Tasa")), If(IsDBNull(fila("Activa")), True, fila("Activa")), fila("MonedaID")}
-                    If fila.RowState = DataRowState.Added Then
-                        CoreDB.accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Simbolo, Tasa, Activa) VALUES (@p0, @p1, @p2, @p3)", valores)
-                    ElseIf fila.RowState = DataRowState.Modified Then
-                        CoreDB.accesoDatos.ejecutar("UPDATE monedas SET Nombre = @p0, Simbolo = @p1, Tasa = @p2, Activa = @p3 WHERE MonedaID = @p4", valores)
-                    End If
-                Next
-                cargar()
-                Debug.debugg.handleMessage("Las monedas han sido guardadas.")
-            Catch ex As Exception
-                Debug.debugg.debugLog(ex, True)
-            End Try
         End Sub
 
         ''' <summary>Records the exchange of the amount at the chosen currency's rate.</summary>

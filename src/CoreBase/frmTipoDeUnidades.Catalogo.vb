@@ -1,34 +1,10 @@
 Namespace Global.CoreBase
-    ''' <summary>Tipo De Unidades of the inventory: edited in the grid, a new row adds one; Guardar stores the changes.</summary>
+    ''' <summary>Tipo De Unidades of the inventory: listed, chosen and edited, or added with Nuevo.</summary>
     Partial Public Class frmTipoDeUnidades
-        Private datos As DataTable
-        Friend WithEvents grdDatos As New DataGridView
-        Friend WithEvents cmdGuardar As New Button
-        Friend WithEvents cmdCerrar As New Button
+        Friend WithEvents editor As New editorDeTabla("unidades", "UnidadID", "Nombre|Unidad|texto", "Abreviatura|Abreviatura|texto")
 
         Public Sub New(ByVal PTent As TalteNo.frmPresTent, ByVal oLoans As ProBase.loanDocuments)
-            componerTabla(Me, "Tipo De Unidades", grdDatos, cmdGuardar, cmdCerrar)
-            cargar()
-        End Sub
-
-        Private Sub cargar()
-            datos = leerTabla("unidades", "UnidadID, Nombre, Abreviatura".Split({", "}, StringSplitOptions.None))
-            grdDatos.DataSource = datos
-        End Sub
-
-        Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
-            Try
-                grdDatos.EndEdit()
-                guardarTabla(datos)
-                cargar()
-                Debug.debugg.handleMessage("Los cambios han sido guardados.")
-            Catch ex As Exception
-                Debug.debugg.debugLog(ex, True)
-            End Try
-        End Sub
-
-        Private Sub cmdCerrar_Click(sender As Object, e As EventArgs) Handles cmdCerrar.Click
-            Close()
+            componerCatalogo(Me, "Tipo De Unidades", editor)
         End Sub
     End Class
 End Namespace

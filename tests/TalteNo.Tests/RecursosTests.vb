@@ -229,13 +229,17 @@ Public Class RecursosTests
     Public Sub SucursalesYFeriadosSeGuardan()
         fixture.crearEmpresa("RRHH9")
         Using mensajes As New Mensajes
-            Dim oficinas As New ProBase.frmOficinas(Nothing)
-            Dim tabla = CType(oficinas.grdOficinas.DataSource, DataTable)
-            tabla.Rows(0)("Ciudad") = "Santiago"
-            tabla.Rows.Add(Nothing, "Sucursal Norte")
-            pulsar(oficinas, "cmdGuardar_Click")
+            Dim oficinas As ProBase.frmOficinas = New ProBase.frmOficinas(Nothing)
+            oficinas.Show()
+            oficinas.editor.lstFilas.Items(0).Selected = True
+            oficinas.editor.cajas("Ciudad").Text = "Santiago"
+            pulsar(oficinas.editor, "cmdGuardar_Click")
+            pulsar(oficinas.editor, "cmdNuevo_Click")
+            oficinas.editor.cajas("Nombre").Text = "Sucursal Norte"
+            pulsar(oficinas.editor, "cmdGuardar_Click")
             Assert.Equal(2L, CLng(CoreDB.accesoDatos.escalar("SELECT count(*) FROM oficinas")))
             Assert.Equal("Santiago", CoreDB.accesoDatos.escalar("SELECT Ciudad FROM oficinas WHERE OficinaID = 1"))
+            oficinas.Close()
 
             Dim feriados As New CoreBase.frmDiasFeriados(Nothing)
             feriados.dtpFecha.Value = New Date(2026, 12, 25)
