@@ -32,7 +32,7 @@ Namespace Global.CoreBase
                 Dim campo As String() = Me.campos(i)
                 lstFilas.Columns.Add(campo(1), 110)
                 Dim x As Integer = (i Mod 2) * 310, y As Integer = 228 + (i \ 2) * 30
-                Dim caja As Control = If(campo(2) = "siNo", CType(New CheckBox, Control), New TextBox)
+                Dim caja As Control = If(campo(2) = "siNo", CType(New CheckBox With {.Checked = True}, Control), New TextBox)
                 Controls.Add(New Label With {.Text = campo(1) & ":", .Left = x, .Top = y + 3, .Width = 100, .Anchor = AnchorStyles.Bottom Or AnchorStyles.Left})
                 caja.SetBounds(x + 102, y, 200, 22)
                 caja.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left
