@@ -30,7 +30,8 @@ CREATE TABLE IF NOT EXISTS empleados (
     Celular text,
     TipoDeIdentificacion text,
     Identificacion text,
-    Estado integer NOT NULL DEFAULT 0
+    Estado integer NOT NULL DEFAULT 0,
+    EncargadoID integer
 );
 
 CREATE TABLE IF NOT EXISTS credenciales (
@@ -38,7 +39,8 @@ CREATE TABLE IF NOT EXISTS credenciales (
     Clave text NOT NULL,
     EmpleadoID integer NOT NULL REFERENCES empleados,
     Rol integer NOT NULL,
-    Email text
+    Email text,
+    CredentialID serial
 );
 
 CREATE TABLE IF NOT EXISTS instalacion (
@@ -422,4 +424,73 @@ CREATE TABLE IF NOT EXISTS plantillas (
     Nombre text NOT NULL,
     Contenido text,
     PRIMARY KEY (Modo, Nombre)
+);
+
+-- recursos
+CREATE TABLE IF NOT EXISTS dias_feriados (
+    Fecha date PRIMARY KEY,
+    Descripcion text
+);
+
+CREATE TABLE IF NOT EXISTS suplidores (
+    SuplidorID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Contacto text,
+    Telefono text,
+    Email text,
+    Direccion text
+);
+
+CREATE TABLE IF NOT EXISTS unidades (
+    UnidadID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Abreviatura text
+);
+
+CREATE TABLE IF NOT EXISTS tipos_de_productos (
+    TipoID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Descripcion text
+);
+
+CREATE TABLE IF NOT EXISTS productos (
+    ProductoID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Descripcion text,
+    TipoID integer REFERENCES tipos_de_productos,
+    UnidadID integer REFERENCES unidades,
+    SuplidorID integer REFERENCES suplidores,
+    Costo numeric NOT NULL DEFAULT 0,
+    Precio numeric NOT NULL DEFAULT 0,
+    Existencia numeric NOT NULL DEFAULT 0
+);
+
+-- Invoices and quotes (Tipo: coreTypes.TipoDeLlamadoFacturas) and their lines.
+CREATE TABLE IF NOT EXISTS facturas (
+    FacturaID serial PRIMARY KEY,
+    Tipo integer NOT NULL,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Cliente text,
+    EmpleadoID integer,
+    Subtotal numeric NOT NULL,
+    Impuesto numeric NOT NULL,
+    Total numeric NOT NULL
+);
+
+CREATE TABLE IF NOT EXISTS facturas_lineas (
+    FacturaID integer NOT NULL REFERENCES facturas,
+    ProductoID integer NOT NULL REFERENCES productos,
+    Cantidad numeric NOT NULL,
+    Precio numeric NOT NULL
+);
+
+-- Insurance on loans (Estado 0 active, 1 removed).
+CREATE TABLE IF NOT EXISTS seguros (
+    SeguroID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    Aseguradora text,
+    Poliza text,
+    MontoCosto numeric NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Estado integer NOT NULL DEFAULT 0
 );

@@ -3,9 +3,6 @@ Namespace Global.ProBase
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub
-        Public Sub New(ByVal host As Object, ByVal perfil As Global.coreTypes.tipoDePerfil)
-            Throw New NotImplementedException("H9")
-        End Sub
     End Class
 
 End Namespace

@@ -14,10 +14,12 @@ Namespace Global.ProBase
             Me.licenciaActiva = licenciaActiva
         End Sub
 
-        ''' <summary>Reads the installation row again (after the company data was confirmed).</summary>
+        ''' <summary>Takes up the company's data again after it changed or was confirmed: the installation row and the company's name in the main window's title.</summary>
         Public Sub createInstances()
             Dim instalacion As PresTentDS.spInstalacionDataTable = accesoDatos.llenar(New PresTentDS.spInstalacionDataTable, "SELECT curPlan FROM instalacion ORDER BY Fecha LIMIT 1")
             spInstalacionRow = If(instalacion.Count = 0, Nothing, instalacion(0))
+            PTent.nombreEmpresa = CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "Nombre de Empresa"))
+            PTent.topTitle()
         End Sub
 
         ''' <summary>Shows the main window's progress bar for a download.</summary>

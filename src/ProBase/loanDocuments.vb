@@ -19,9 +19,6 @@ Namespace Global.ProBase
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
-        Public Function cargarTransaccion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -60,9 +57,6 @@ Namespace Global.ProBase
         Public Function eliminarPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
-        Public Function eliminarSegurosActivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H7")
-        End Function
         Public Function emailEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
@@ -94,9 +88,6 @@ Namespace Global.ProBase
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
-        End Function
         Public Function reacreditarCuota(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
@@ -114,18 +105,6 @@ Namespace Global.ProBase
         End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
-        End Function
-        Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
-        Public Function releaseIndexID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
-        End Function
-        Public Function reporteEstadoDeEmpleados(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H6")
-        End Function
-        Public Function retrieveEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("S16")
         End Function
         Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object
