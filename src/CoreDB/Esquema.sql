@@ -301,7 +301,7 @@ CREATE OR REPLACE VIEW pagos_view AS
 
 -- Column widths of the installment list (capital, tax, interest, collected) and of the loan list's
 -- code column; 0 keeps a column hidden.
-INSERT INTO parametros (ParametroID, Valor) VALUES (24, '100'), (25, '0'), (26, '100'), (27, '100'), (58, '100')
+INSERT INTO parametros (ParametroID, Valor) VALUES (24, '85'), (25, '0'), (26, '70'), (27, '85'), (58, '100')
     ON CONFLICT (ParametroID) DO NOTHING;
 
 -- Scanned copies and documents: Entidad is a coreTypes.Entidades, Tipo a DigitalFilesTypes.

@@ -264,7 +264,7 @@ Namespace Global.coreTypes
         cerosEnDecimales = 110
         clasificacionDePrestamos = 111
         codigoCuentaBanco = 112
-        CodigoPrestamos = 113
+        CodigoPrestamos = 58
         confirmPLoan = 114
         ContratoPersonalizado1 = 115
         ContratoPersonalizado2 = 116
