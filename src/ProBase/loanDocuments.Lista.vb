@@ -55,6 +55,9 @@ Namespace Global.ProBase
                 valores.AddRange({If(TypeOf filtro Is Date, filtro, Convert.ToDecimal(filtro)), estados.Cancelado})
             Else
                 Select Case tipo
+                    Case apartaciones.Grupos
+                        condicion = "PrestamoID IN (SELECT PrestamoID FROM carteras_prestamos WHERE CarteraID = @p0)"
+                        valores.Add(Convert.ToInt32(filtro))
                     Case apartaciones.mes
                         condicion = "date_trunc('month', Fecha) = date_trunc('month', @p0::timestamp)"
                         valores.Add(CDate(filtro))

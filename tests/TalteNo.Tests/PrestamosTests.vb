@@ -87,6 +87,9 @@ Public Class PrestamosTests
         Assert.Equal("P-2", codigos(oLoans.refilter(vacia, 1000, apartaciones.porIncobrables_menor)))
         Assert.Equal("", codigos(oLoans.refilter(vacia, estadoDePrestamo.Saldado, apartaciones.estado)))
         Assert.Equal("P-1", codigos(oLoans.refilter(vacia, 2, apartaciones.cuotasPagadas)))
+        Dim cartera As Integer = CInt(accesoDatos.escalar("INSERT INTO carteras (Nombre) VALUES ('Norte') RETURNING CarteraID"))
+        accesoDatos.ejecutar("INSERT INTO carteras_prestamos (CarteraID, PrestamoID) VALUES (@p0, 'P-2')", cartera)
+        Assert.Equal("P-2", codigos(oLoans.refilter(vacia, cartera, apartaciones.Grupos)))
         Assert.Equal("P-1", codigos(oLoans.refilter(vacia, Date.Today.AddMonths(-1), apartaciones.mesVencido)))
         Assert.Equal("P-1,P-2", codigos(oLoans.refilter(vacia, Date.Today.AddMonths(1), apartaciones.mesVencido)))
         ' A representative sees only the loans they manage.
