@@ -10,9 +10,6 @@ Partial Public Class frmPresTent
     Public Sub k()
         Throw New NotImplementedException("B6")
     End Sub
-    Public Function montoTotalVencido(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("R13")
-    End Function
     Public Property oFrmRegistro As Object
     Public Property optRutasControlArmar As Object
     Public Property presentationID As Object

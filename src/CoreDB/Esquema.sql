@@ -313,3 +313,29 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     EmpleadoID integer,
     Fecha timestamp NOT NULL DEFAULT now()
 );
+
+-- Payments, receipts and late fees (issue 7). A receipt is one row per charge it pays (TipoDeCobro
+-- as in pagos_view, CuotaID the charge's ID); Estado 1 valid, 2 annulled. Charges a receipt pays in
+-- part get an abono with the receipt's number. The counters behind processIndex (receipt numbers).
+CREATE TABLE IF NOT EXISTS recibos (
+    Recibo text NOT NULL,
+    PrestamoID text,
+    CuotaID integer,
+    CuotaNumero integer,
+    Monto numeric NOT NULL DEFAULT 0,
+    Ingreso numeric,
+    OficinaID integer,
+    CobradoPorEID integer,
+    EmpleadoID integer,
+    NominaID integer,
+    Estado integer NOT NULL DEFAULT 0,
+    FormaDeCobro integer,
+    TipoDeCobro integer,
+    Fecha timestamp,
+    FechaRegistrado timestamp
+);
+
+CREATE TABLE IF NOT EXISTS indices (
+    Indice integer PRIMARY KEY,
+    Ultimo bigint NOT NULL
+);

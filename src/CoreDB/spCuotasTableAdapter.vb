@@ -13,9 +13,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCuotasMontoPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function
-        Public Function spCuotasPrestamoID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
         Public Function spCuotasPrestamoIDEstadoCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

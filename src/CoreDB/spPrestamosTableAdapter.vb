@@ -16,22 +16,10 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spPrestamosCountGaranteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function
-        Public Function spPrestamosEnLegalAbogadoIDMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Function spPrestamosEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function
-        Public Function spPrestamosEtapasDirectorIDMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
-        Public Function spPrestamosEtapasEjecutivoIDMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Function spPrestamosEtapasEmpleadoIDMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
-        Public Function spPrestamosEtapasMoneda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M1")
         End Function
         Public Function spUpdatePrestamoTipo(ParamArray args() As Object) As Object

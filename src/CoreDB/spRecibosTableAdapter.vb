@@ -10,9 +10,6 @@ Namespace Global.CoreDB.cobrosDSTableAdapters
         Public Function spRecibosCuotaIDMonto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function
-        Public Function spRecibosDesdeEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P11")
-        End Function
         Public Function spRecibosListPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function

@@ -10,9 +10,6 @@ Namespace Global.ProBase
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
         End Function
-        Public Function anularMora(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P8")
-        End Function
         Public Function buscarCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L3")
         End Function
@@ -142,9 +139,6 @@ Namespace Global.ProBase
         Public Function eliminarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
-        Public Function eliminarPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
-        End Function
         Public Function eliminarSegurosActivos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
         End Function
@@ -240,23 +234,8 @@ Namespace Global.ProBase
         Public Function procesarPerfilDePrestamos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
-        End Function
-        Public Function reacreditarCuota(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
-        End Function
-        Public Function recalcularMora(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P9")
-        End Function
-        Public Sub recalcularMoras()
-            Throw New NotImplementedException("P9")
-        End Sub
         Public Function recordPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
-        End Function
-        Public Function RectificarPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
         End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
@@ -272,9 +251,6 @@ Namespace Global.ProBase
         End Function
         Public Function relacionDePerfilesyCapital(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A5")
-        End Function
-        Public Function releaseIndexID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
         End Function
         Public Function ReporteDeCarteraHasta(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R8")
@@ -345,7 +321,6 @@ Namespace Global.ProBase
         Public Function retrieveEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function
-        Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function

@@ -623,15 +623,15 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum etapaDePrestamo
-        Activo = 0
-        Cancelado = 1
+        Activo = 1
+        Cancelado = 0
         cartera = 2
         Cerrado = 3
         CerradoPagado = 4
-        Cálculo = 5
+        Cálculo = 8
         Inactivo = 6
         Interrumpida = 7
-        Legal = 8
+        Legal = 5
         NoEstaActivo = 9
         Saldado = 10
     End Enum

@@ -5,9 +5,6 @@ Namespace Global.loanBase
         Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function
-        Public Function restablecerPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P11")
-        End Function
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spImpuestosTA As New Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
         Public Property spMorasTA As New Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter

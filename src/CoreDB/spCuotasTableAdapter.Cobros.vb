@@ -1,0 +1,8 @@
+Namespace Global.CoreDB.prestamosDSTableAdapters
+    Partial Public Class spCuotasTableAdapter
+        ''' <summary>A loan's installments in their order.</summary>
+        Public Function spCuotasPrestamoID(ByVal prestamoID As String) As prestamosDS.spCuotasDataTable
+            Return accesoDatos.llenar(New prestamosDS.spCuotasDataTable, "SELECT * FROM cuotas WHERE PrestamoID = @p0 ORDER BY Numero, CuotaID", prestamoID)
+        End Function
+    End Class
+End Namespace

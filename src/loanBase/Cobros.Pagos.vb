@@ -1,0 +1,157 @@
+Imports System.IO
+Imports System.Net
+Imports CoreDB
+Imports coreTypes
+
+Namespace Global.loanBase
+    Partial Public Class Cobros
+        ''' <summary>The table, key column and amount column of each kind of charge (TipoDeCuota of pagos_view).</summary>
+        Private Shared ReadOnly tablaDeCargo As New Dictionary(Of TipoDeCobro, String()) From {
+            {TipoDeCobro.pagoACuota, {"cuotas", "CuotaID"}}, {TipoDeCobro.PagoAMora, {"moras", "MoraID"}},
+            {TipoDeCobro.pagoASeguro, {"seguros_pagos", "SeguroPagoID"}}, {TipoDeCobro.Gastos, {"costos_legales", "CostosLegalesID"}},
+            {TipoDeCobro.PagosAImpuestosACuotas, {"impuestos", "ImpuestoID"}}}
+
+        ''' <summary>The abonos kind the installment list reads for each kind of charge.</summary>
+        Private Shared ReadOnly tipoDeAbono As New Dictionary(Of TipoDeCobro, tipoDeCuotas) From {
+            {TipoDeCobro.pagoACuota, tipoDeCuotas.PagoACuota}, {TipoDeCobro.PagoAMora, tipoDeCuotas.PagoAMora},
+            {TipoDeCobro.pagoASeguro, tipoDeCuotas.PagoADeducidosIDs}, {TipoDeCobro.Gastos, tipoDeCuotas.PagoACostosIDs},
+            {TipoDeCobro.PagosAImpuestosACuotas, tipoDeCuotas.PagoADeducidosIDs}}
+
+        Public ReadOnly Property oLoans As loanManager
+
+        Public Sub New(ByVal loans As loanManager)
+            oLoans = loans
+        End Sub
+
+        ''' <summary>
+        ''' The charges of a loan still to be paid, in the order a payment settles them: by due date,
+        ''' and on one date costs, late fees, insurance and taxes before the installment. resto is what
+        ''' is left of each after its discount and the abonos made on it.
+        ''' </summary>
+        Public Function pendientes(ByVal prestamoID As String) As DataTable
+            Return accesoDatos.llenar(New DataTable,
+                "SELECT v.PagoID, v.TipoDeCuota, v.Numero, v.Fecha, v.Monto, v.Principal, " &
+                "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.Estado = @p1 AND a.TipoDeAbono = " &
+                "CASE v.TipoDeCuota WHEN 12 THEN @p3 WHEN 13 THEN @p4 WHEN 8 THEN @p5 ELSE @p6 END), 0) AS resto " &
+                "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado NOT IN (@p2, @p7) " &
+                "ORDER BY v.Fecha, CASE v.TipoDeCuota WHEN 8 THEN 0 WHEN 13 THEN 1 WHEN 14 THEN 2 WHEN 15 THEN 3 ELSE 4 END, v.Numero, v.PagoID",
+                prestamoID, estados.Adelantada, estados.Cancelado, tipoDeCuotas.PagoACuota, tipoDeCuotas.PagoAMora, tipoDeCuotas.PagoACostosIDs,
+                tipoDeCuotas.PagoADeducidosIDs, estados.Inhabilitado)
+        End Function
+
+        ''' <summary>
+        ''' Applies a payment to the loan's pending charges in the order of pendientes: each charge it
+        ''' covers is marked paid (Cancelado) with the receipt's number and date, the one it reaches in
+        ''' part gets an abono. Every charge touched becomes a line of the receipt; on an installment the
+        ''' interest is paid before the capital and the interest paid is the line's Ingreso, on other
+        ''' charges the whole line is income. Returns what was left over after every charge was paid.
+        ''' </summary>
+        Public Function aplicarPago(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal monto As Decimal, ByVal fecha As Date, ByVal recibo As String,
+                                    ByVal empleadoID As Integer, Optional ByVal formaDeCobro As Integer = 0) As Decimal
+            Dim resto As Decimal = monto
+            For Each cargo As DataRow In pendientes(CStr(prestamo.PrestamoID)).Rows
+                If resto <= 0 Then Exit For
+                Dim tipo As TipoDeCobro = CType(CInt(cargo("TipoDeCuota")), TipoDeCobro)
+                Dim debe As Decimal = Convert.ToDecimal(cargo("resto"))
+                If debe <= 0 OrElse Not tablaDeCargo.ContainsKey(tipo) Then Continue For
+                Dim pago As Decimal = Math.Min(resto, debe)
+                Dim ingreso As Decimal = pago
+                If tipo = TipoDeCobro.pagoACuota Then
+                    ' What is left of the installment's interest: the part of the total above its capital not yet paid.
+                    Dim interesPendiente As Decimal = Math.Max(0D, debe - Convert.ToDecimal(cargo("Principal")))
+                    ingreso = Math.Min(pago, interesPendiente)
+                End If
+                If pago = debe Then
+                    accesoDatos.ejecutar("UPDATE " & tablaDeCargo(tipo)(0) & " SET Estado = @p1, FechaSaldada = @p2, Recibo = @p3 WHERE " & tablaDeCargo(tipo)(1) & " = @p0",
+                                         cargo("PagoID"), estados.Cancelado, fecha, recibo)
+                Else
+                    accesoDatos.ejecutar("INSERT INTO abonos (CuotaID, TipoDeAbono, Abono, Estado, FechaTransaccion, Recibo) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                                         cargo("PagoID"), tipoDeAbono(tipo), pago, estados.Adelantada, fecha, recibo)
+                End If
+                accesoDatos.ejecutar("INSERT INTO recibos (Recibo, PrestamoID, CuotaID, CuotaNumero, Monto, Ingreso, OficinaID, CobradoPorEID, EmpleadoID, Estado, FormaDeCobro, TipoDeCobro, Fecha, FechaRegistrado) " &
+                                     "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p7, @p8, @p9, @p10, @p11, now())",
+                                     recibo, CStr(prestamo.PrestamoID), cargo("PagoID"), cargo("Numero"), pago, ingreso, If(prestamo.IsNull("OficinaID"), Nothing, prestamo.OficinaID),
+                                     empleadoID, estados.Cancelado, formaDeCobro, tipo, fecha)
+                resto -= pago
+            Next
+            If resto < monto Then accesoDatos.ejecutar("UPDATE prestamos SET ultimoPago = @p1 WHERE PrestamoID = @p0", CStr(prestamo.PrestamoID), fecha)
+            Return resto
+        End Function
+
+        ''' <summary>
+        ''' Annuls a receipt: its lines become annulled (Inhabilitado), its abonos too, and each charge it
+        ''' paid in full is pending again. Returns how many lines it had.
+        ''' </summary>
+        Public Function anularRecibo(ByVal recibo As String) As Integer
+            Dim lineas As DataTable = accesoDatos.llenar(New DataTable, "SELECT CuotaID, TipoDeCobro FROM recibos WHERE Recibo = @p0 AND Estado = @p1", recibo, estados.Cancelado)
+            For Each linea As DataRow In lineas.Rows
+                Dim tipo As TipoDeCobro = CType(CInt(linea("TipoDeCobro")), TipoDeCobro)
+                If tablaDeCargo.ContainsKey(tipo) Then
+                    accesoDatos.ejecutar("UPDATE " & tablaDeCargo(tipo)(0) & " SET Estado = @p1, FechaSaldada = NULL, Recibo = NULL WHERE " & tablaDeCargo(tipo)(1) & " = @p0 AND Recibo = @p2",
+                                         linea("CuotaID"), estados.Adelantada, recibo)
+                End If
+            Next
+            accesoDatos.ejecutar("UPDATE abonos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Inhabilitado)
+            accesoDatos.ejecutar("UPDATE recibos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Inhabilitado)
+            Return lineas.Rows.Count
+        End Function
+
+        ''' <summary>
+        ''' Applies a receipt again as it was recorded: its lines and abonos count again, and each charge
+        ''' it paid in full (a line with no abono of the receipt) is paid with it, at the receipt's date.
+        ''' </summary>
+        Public Function restablecerRecibo(ByVal recibo As String, ByVal estado As Integer) As Integer
+            Dim lineas As DataTable = accesoDatos.llenar(New DataTable,
+                "SELECT r.CuotaID, r.TipoDeCobro, r.Fecha, EXISTS (SELECT 1 FROM abonos a WHERE a.Recibo = r.Recibo AND a.CuotaID = r.CuotaID) AS abono FROM recibos r WHERE r.Recibo = @p0", recibo)
+            For Each linea As DataRow In lineas.Rows
+                Dim tipo As TipoDeCobro = CType(CInt(linea("TipoDeCobro")), TipoDeCobro)
+                If Not CBool(linea("abono")) AndAlso tablaDeCargo.ContainsKey(tipo) Then
+                    accesoDatos.ejecutar("UPDATE " & tablaDeCargo(tipo)(0) & " SET Estado = @p1, FechaSaldada = @p2, Recibo = @p3 WHERE " & tablaDeCargo(tipo)(1) & " = @p0",
+                                         linea("CuotaID"), estados.Cancelado, linea("Fecha"), recibo)
+                End If
+            Next
+            accesoDatos.ejecutar("UPDATE abonos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Adelantada)
+            accesoDatos.ejecutar("UPDATE recibos SET Estado = @p1 WHERE Recibo = @p0", recibo, estado)
+            Return lineas.Rows.Count
+        End Function
+
+        ''' <summary>
+        ''' Writes the receipt as a page under the user's documents (Recibos) and opens it: the loan, the
+        ''' client, the date and each charge paid with its capital and interest. nuevoRecibo prints it as
+        ''' issued, any other kind marks it as a copy. Returns the file written.
+        ''' </summary>
+        Public Function printRecibo(ByVal recibo As String, ByVal clase As claseDeRecibo, ByVal contenido As claseDeRecibo) As String
+            Dim lineas As DataTable = accesoDatos.llenar(New DataTable,
+                "SELECT r.*, TRIM(c.Nombres || ' ' || c.Apellidos) AS Cliente FROM recibos r LEFT JOIN prestamos p ON p.PrestamoID = r.PrestamoID " &
+                "LEFT JOIN clientes c ON c.ClienteID = p.ClienteID WHERE r.Recibo = @p0 ORDER BY r.Fecha, r.CuotaNumero", recibo)
+            If lineas.Rows.Count = 0 Then Throw New Exception("No existe el recibo " & recibo & ".")
+            Dim primera As DataRow = lineas.Rows(0)
+            Dim texto = Function(valor As Object) WebUtility.HtmlEncode(Convert.ToString(valor))
+            Dim html As New Text.StringBuilder
+            html.Append("<html><head><meta charset=""utf-8""><title>Recibo " & texto(recibo) & "</title></head><body>")
+            html.Append("<h2>Recibo de pago No. " & texto(recibo) & If(clase = claseDeRecibo.nuevoRecibo, "", " (copia)") & "</h2>")
+            If CInt(primera("Estado")) = estados.Inhabilitado Then html.Append("<h3>ANULADO</h3>")
+            html.Append("<p>Préstamo: " & texto(primera("PrestamoID")) & "<br>Cliente: " & texto(primera("Cliente")) & "<br>Fecha: " & texto(CDate(primera("Fecha")).ToShortDateString) & "</p>")
+            html.Append("<table border=""1"" cellpadding=""4""><tr><th>Concepto</th><th>Cuota</th><th>Capital</th><th>Intereses / cargos</th><th>Monto</th></tr>")
+            Dim total As Decimal = 0
+            For Each linea As DataRow In lineas.Rows
+                Dim monto As Decimal = Convert.ToDecimal(linea("Monto"))
+                Dim ingreso As Decimal = If(IsDBNull(linea("Ingreso")), 0D, Convert.ToDecimal(linea("Ingreso")))
+                html.Append("<tr><td>" & texto(Config.curConf.toPhrase([Enum].GetName(GetType(TipoDeCobro), CInt(linea("TipoDeCobro"))))) & "</td><td>" & texto(linea("CuotaNumero")) &
+                            "</td><td>" & texto(FormatCurrency(monto - ingreso, 2)) & "</td><td>" & texto(FormatCurrency(ingreso, 2)) & "</td><td>" & texto(FormatCurrency(monto, 2)) & "</td></tr>")
+                total += monto
+            Next
+            html.Append("<tr><th colspan=""4"">Total</th><th>" & texto(FormatCurrency(total, 2)) & "</th></tr></table></body></html>")
+            Dim archivo As String = Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"),
+                                                 "Recibo-" & String.Concat(recibo.Split(Path.GetInvalidFileNameChars)) & If(clase = claseDeRecibo.nuevoRecibo, "", "-copia") & ".html")
+            File.WriteAllText(archivo, html.ToString)
+            Try
+                Process.Start(archivo)
+            Catch ex As Exception
+                ' No program to open pages with: the receipt stays written in its folder.
+                Debug.debugg.debugLog(ex, False, archivo)
+            End Try
+            Return archivo
+        End Function
+    End Class
+End Namespace
