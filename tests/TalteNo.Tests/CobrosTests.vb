@@ -1,0 +1,126 @@
+Imports System.Reflection
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>P1–P3, P9, P11, R13: payments over a loan's charges, receipts, annulling and late fees.</summary>
+<Collection("BaseDeDatos")>
+Public Class CobrosTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    ''' <summary>
+    ''' A company with loan C-1: three installments of 110 (100 capital, 10 interest) 60 days apart, the
+    ''' first 40 days overdue, with a legal cost of 20 and a late fee of 5 on it; late fees 10% a
+    ''' month after 5 days of grace.
+    ''' </summary>
+    Private Function ventanaConPrestamo(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        Dim hoy As Date = Date.Today
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Ana', 'Gómez')")
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, FrecuenciaDePagos, MontoPorPagos, Incurrimiento, Interes, PorcentajeMoratorio, perdonMoratorioTermino) " &
+                             "VALUES ('C-1', 1, 1, 1, @p0, @p1, @p2, 300, 300, 3, @p3, 110, 0, 1, 10, 5)", etapaDePrestamo.Activo, estadoDePrestamo.Cumpliendo, hoy.AddDays(-70), FrecuenciaDePagos.mensual)
+        For numero As Integer = 1 To 3
+            accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('C-1', @p0, @p1, 110, 100)", numero, hoy.AddDays(60 * numero - 100))
+        Next
+        accesoDatos.ejecutar("INSERT INTO costos_legales (PrestamoID, Numero, Fecha, Costo) VALUES ('C-1', 1, @p0, 20)", hoy.AddDays(-40))
+        accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES ('C-1', 1, 1, @p0, 5)", hoy.AddDays(-40))
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        ventana.ManageLoan.GetType().GetMethod("LoanControl_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        Return ventana
+    End Function
+
+    Private Function prestamo(ventana As frmPresTent) As prestamosDS.spPrestamosRow
+        Return ventana.oLoans.retrievePrestamoRow("C-1")
+    End Function
+
+    Private Function cobrar(ventana As frmPresTent, monto As Decimal) As String
+        Using mensajes As New Mensajes, forma As New CoreBase.frmCobros(ventana, prestamo(ventana), False)
+            Dim recibo As String = forma.cobrar(monto, Date.Today)
+            Assert.Empty(mensajes.Textos)
+            Return recibo
+        End Using
+    End Function
+
+    Private Function estado(tabla As String, clave As String, id As Integer) As Integer
+        Return CInt(accesoDatos.escalar("SELECT Estado FROM " & tabla & " WHERE " & clave & " = @p0", id))
+    End Function
+
+    <Fact>
+    Public Sub ElPagoSaldaCargosMoraYCuotaYAbonaLaSiguiente()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS1")
+        Dim recibo As String = cobrar(ventana, 140)
+        Assert.Equal(estados.Cancelado, estado("costos_legales", "CostosLegalesID", 1))
+        Assert.Equal(estados.Cancelado, estado("moras", "MoraID", 1))
+        Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
+        Assert.Equal(estados.Adelantada, estado("cuotas", "CuotaID", 2))
+        Assert.Equal(5D, ventana.oLoans.spAbonosTA.spAbonosCuotaIDMonto(2, estados.Adelantada, tipoDeCuotas.PagoACuota, 4, 16))
+        ' The receipt's lines: 20 cost, 5 late fee, 110 installment of which 10 interest, 5 interest of the next.
+        Dim lineas As DataTable = accesoDatos.llenar(New DataTable, "SELECT TipoDeCobro, Monto, Ingreso FROM recibos WHERE Recibo = @p0 ORDER BY Fecha, TipoDeCobro, CuotaID", recibo)
+        Assert.Equal({"12:110:10", "12:5:5", "13:5:5", "8:20:20"},
+                     lineas.Rows.Cast(Of DataRow).Select(Function(f) f(0) & ":" & CDec(f(1)).ToString("0") & ":" & CDec(f(2)).ToString("0")).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray)
+        Assert.True(IO.File.Exists(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"), "Recibo-" & recibo & ".html")))
+        Assert.Equal(110D, CDec(prestamo(ventana).MontoCobrado))
+        ' The installment list is repainted: installment 1 shows its receipt.
+        Assert.Contains(ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem), Function(i) i.Text = "1" AndAlso i.SubItems(3).Text = "1" AndAlso i.SubItems(9).Text = recibo)
+        ' The next receipt takes the next number.
+        Assert.Equal(CStr(CLng(recibo) + 1), cobrar(ventana, 50))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AnularElPagoDejaLasCuotasPendientesYReacreditarLoVuelveAAplicar()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS2")
+        Dim recibo As String = cobrar(ventana, 140)
+        ventana.oLoans.eliminarPago(1, 1)
+        Assert.Equal(estados.Adelantada, estado("cuotas", "CuotaID", 1))
+        Assert.Equal(estados.Adelantada, estado("moras", "MoraID", 1))
+        Assert.Equal(0D, ventana.oLoans.spAbonosTA.spAbonosCuotaIDMonto(2, estados.Adelantada, tipoDeCuotas.PagoACuota, 4, 16))
+        Assert.Equal(0D, CDec(prestamo(ventana).MontoCobrado))
+        Dim mensaje As String = Nothing
+        ventana.oLoans.reacreditarCuota(1, prestamo(ventana), 1, mensaje)
+        Assert.Contains(recibo, mensaje)
+        Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
+        Assert.Equal(5D, ventana.oLoans.spAbonosTA.spAbonosCuotaIDMonto(2, estados.Adelantada, tipoDeCuotas.PagoACuota, 4, 16))
+        ' The login's re-processing of Recibos.lst applies a receipt again the same way.
+        ventana.oLoans.eliminarPago(1, 1)
+        Assert.Equal(4, ventana.oLoans.oLoans.restablecerPago(recibo & " ", estados.Cancelado))
+        Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaMoraCuentaLosDiasDeAtrasoPasadaLaGracia()
+        Assert.Equal(0D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/15/2026#, 10, 5))
+        Assert.Equal(0.37D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/16/2026#, 10, 5))
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS3")
+        ' Installment 1 is 40 days late: 35 days past the grace, 110 x 10% x 35 / 30 = 12.83, which
+        ' replaces its pending fee of 5; installments 2 and 3 are not due yet.
+        Assert.Equal(1, ventana.oLoans.recalcularMora(prestamo(ventana)))
+        Assert.Equal(1, ventana.oLoans.recalcularMora(prestamo(ventana)))
+        Assert.Equal(12.83D, CDec(accesoDatos.escalar("SELECT SUM(Monto) FROM moras")))
+        ' After the fee is voided the recalculation leaves the installment alone.
+        Assert.Contains("anulada", ventana.oLoans.anularMora(1, "C-1"))
+        Assert.Equal(0, ventana.oLoans.recalcularMora(prestamo(ventana)))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MontoPorCobrarSumaLoVencidoDeLosPrestamosDelCargo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS4")
+        accesoDatos.ejecutar("UPDATE prestamos SET Moneda = @p0", ventana.oConfig.curMoneda)
+        ventana.oConfig.curEmpleadoCargo = RecursoRol.JefeOperaciones
+        ventana.montoTotalVencido()
+        Assert.Equal("1 préstamos con pagos vencidos para un total por cobrar de " & FormatCurrency(110, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
+        ventana.oConfig.curEmpleadoCargo = RecursoRol.Oficinista
+        ventana.balanceCorriente(False)
+        Assert.Equal("El balance corriente en estos 1 es de " & FormatCurrency(335, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
+        ventana.Dispose()
+    End Sub
+End Class
