@@ -36,8 +36,8 @@ Namespace Global.CoreBase
             Throw New NotImplementedException("L19")
         End Function
         Public Enum Columns
-            CuotaPrestatoID = 0
-            CuotasNumeroRecibo = 1
+            CuotaPrestatoID = 2
+            CuotasNumeroRecibo = 9
         End Enum
     End Class
 

@@ -9,7 +9,7 @@ Namespace Global.CoreBase
         Public Property cuotaDescuento As Object
         Public Property cuotaEstado As Object
         Public Property cuotaID As Object
-        Public Property cuotaNumero As Object
+        Public Property cuotaNumero As Short
         Public Property DescuentosMoratorios As Object
         Public Property fechaSaldado As Object
         Public Property montoMoratorio As Object

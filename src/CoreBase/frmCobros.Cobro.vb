@@ -84,7 +84,7 @@ Namespace Global.CoreBase
             For Each cargo As DataRow In oCobros.pendientes(CStr(prestamo.PrestamoID)).Rows
                 Dim resto As Decimal = Convert.ToDecimal(cargo("resto"))
                 If resto <= 0 Then Continue For
-                Dim item As ListViewItem = lstCargos.Items.Add(Config.curConf.toPhrase([Enum].GetName(GetType(coreTypes.TipoDeCobro), CInt(cargo("TipoDeCuota")))))
+                Dim item As ListViewItem = lstCargos.Items.Add(loanBase.Cobros.concepto(CType(CInt(cargo("TipoDeCuota")), coreTypes.TipoDeCobro)))
                 item.SubItems.Add(CStr(cargo("Numero")))
                 item.SubItems.Add(CDate(cargo("Fecha")).ToShortDateString)
                 item.SubItems.Add(FormatCurrency(resto, decimales))

@@ -17,6 +17,15 @@ Namespace Global.loanBase
             {TipoDeCobro.pagoASeguro, tipoDeCuotas.PagoADeducidosIDs}, {TipoDeCobro.Gastos, tipoDeCuotas.PagoACostosIDs},
             {TipoDeCobro.PagosAImpuestosACuotas, tipoDeCuotas.PagoADeducidosIDs}}
 
+        ''' <summary>What each kind of charge is called on the payment form and the receipt.</summary>
+        Private Shared ReadOnly nombreDeCargo As New Dictionary(Of TipoDeCobro, String) From {
+            {TipoDeCobro.pagoACuota, "Cuota"}, {TipoDeCobro.PagoAMora, "Mora"}, {TipoDeCobro.pagoASeguro, "Seguro"},
+            {TipoDeCobro.Gastos, "Gasto/Cargo"}, {TipoDeCobro.PagosAImpuestosACuotas, "Impuesto"}, {TipoDeCobro.Ninguna, "Otros Ingresos"}}
+
+        Public Shared Function concepto(ByVal tipo As TipoDeCobro) As String
+            Return If(nombreDeCargo.ContainsKey(tipo), nombreDeCargo(tipo), Config.curConf.toPhrase(tipo.ToString))
+        End Function
+
         Public ReadOnly Property oLoans As loanManager
 
         Public Sub New(ByVal loans As loanManager)
@@ -137,7 +146,7 @@ Namespace Global.loanBase
             For Each linea As DataRow In lineas.Rows
                 Dim monto As Decimal = Convert.ToDecimal(linea("Monto"))
                 Dim ingreso As Decimal = If(IsDBNull(linea("Ingreso")), 0D, Convert.ToDecimal(linea("Ingreso")))
-                html.Append("<tr><td>" & texto(Config.curConf.toPhrase([Enum].GetName(GetType(TipoDeCobro), CInt(linea("TipoDeCobro"))))) & "</td><td>" & texto(linea("CuotaNumero")) &
+                html.Append("<tr><td>" & texto(concepto(CType(CInt(linea("TipoDeCobro")), TipoDeCobro))) & "</td><td>" & texto(linea("CuotaNumero")) &
                             "</td><td>" & texto(FormatCurrency(monto - ingreso, 2)) & "</td><td>" & texto(FormatCurrency(ingreso, 2)) & "</td><td>" & texto(FormatCurrency(monto, 2)) & "</td></tr>")
                 total += monto
             Next
