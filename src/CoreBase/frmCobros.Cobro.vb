@@ -134,7 +134,7 @@ Namespace Global.CoreBase
         Public Function cobrar(ByVal monto As Decimal, ByVal fecha As Date) As String
             Dim empleadoID As Integer = CInt(PTent.oConfig.curEmpleadoID)
             If chkDescontarMoras.Enabled AndAlso chkDescontarMoras.Checked Then
-                accesoDatos.ejecutar("UPDATE moras SET Estado = @p1 WHERE PrestamoID = @p0 AND Estado = @p2", CStr(prestamo.PrestamoID), estados.Inhabilitado, estados.Adelantada)
+                PTent.oLoans.descontarMoras(prestamo, 0, fecha, PTent.oConfig.curEmpleadoCargo)
             End If
             Dim recibo As String = If(reciboManual, PTent.oLoans.nuevoRecibo(empleadoID))
             Dim sobrante As Decimal = oCobros.aplicarPago(prestamo, monto, fecha, recibo, empleadoID)

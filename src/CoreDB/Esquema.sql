@@ -334,6 +334,8 @@ CREATE TABLE IF NOT EXISTS recibos (
     Fecha timestamp,
     FechaRegistrado timestamp
 );
+-- What an income outside the loans (Otros Ingresos) was for.
+ALTER TABLE recibos ADD COLUMN IF NOT EXISTS Concepto text;
 
 CREATE TABLE IF NOT EXISTS indices (
     Indice integer PRIMARY KEY,

@@ -4,9 +4,6 @@ Namespace Global.ProBase
         Public Function actualizarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L26")
         End Function
-        Public Function ActualizarPrestamoBalances(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
         End Function
@@ -32,9 +29,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L35")
         End Function
         Public Property coreDataCopy As Object
-        Public Function costosLegales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
         Public Function crearDemanda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L34")
         End Function
@@ -43,17 +37,8 @@ Namespace Global.ProBase
         End Function
         Public Property curPrestamoID As Object
         Public Property dbConnect As Object
-        Public Function desactivarCosto(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
         Public Function desactivarPendientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
-        End Function
-        Public Function descontarMoras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P10")
-        End Function
-        Public Function descuentosEnMoras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P10")
         End Function
         Public Function DesgloseDeCambioDeMonedaEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R9")
@@ -135,9 +120,6 @@ Namespace Global.ProBase
         End Function
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
-        End Function
-        Public Function eliminarCosto(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
         End Function
         Public Function eliminarSegurosActivos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")

@@ -87,6 +87,13 @@ Namespace Global.loanBase
             Return resto
         End Function
 
+        ''' <summary>Records an income outside the loans (Otros Ingresos) as a receipt of one line.</summary>
+        Public Sub registrarOtroIngreso(ByVal concepto As String, ByVal monto As Decimal, ByVal fecha As Date, ByVal recibo As String, ByVal empleadoID As Integer, ByVal oficinaID As Object)
+            accesoDatos.ejecutar("INSERT INTO recibos (Recibo, Monto, Ingreso, OficinaID, CobradoPorEID, EmpleadoID, Estado, TipoDeCobro, Fecha, FechaRegistrado, Concepto) " &
+                                 "VALUES (@p0, @p1, @p1, @p2, @p3, @p3, @p4, @p5, @p6, now(), @p7)",
+                                 recibo, monto, oficinaID, empleadoID, estados.Cancelado, TipoDeCobro.Ninguna, fecha, concepto)
+        End Sub
+
         ''' <summary>
         ''' Annuls a receipt: its lines become annulled (Inhabilitado), its abonos too, and each charge it
         ''' paid in full is pending again. Returns how many lines it had.
@@ -146,7 +153,7 @@ Namespace Global.loanBase
             For Each linea As DataRow In lineas.Rows
                 Dim monto As Decimal = Convert.ToDecimal(linea("Monto"))
                 Dim ingreso As Decimal = If(IsDBNull(linea("Ingreso")), 0D, Convert.ToDecimal(linea("Ingreso")))
-                html.Append("<tr><td>" & texto(concepto(CType(CInt(linea("TipoDeCobro")), TipoDeCobro))) & "</td><td>" & texto(linea("CuotaNumero")) &
+                html.Append("<tr><td>" & texto(If(IsDBNull(linea("Concepto")), concepto(CType(CInt(linea("TipoDeCobro")), TipoDeCobro)), linea("Concepto"))) & "</td><td>" & texto(linea("CuotaNumero")) &
                             "</td><td>" & texto(FormatCurrency(monto - ingreso, 2)) & "</td><td>" & texto(FormatCurrency(ingreso, 2)) & "</td><td>" & texto(FormatCurrency(monto, 2)) & "</td></tr>")
                 total += monto
             Next

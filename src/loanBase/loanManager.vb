@@ -13,11 +13,6 @@ Namespace Global.loanBase
         Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
         Public Property spSegurosPagosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Property spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
-        Public Enum DescuentosMoratorios
-            descuentoMoratorioMaximo = 0
-            hayMorasPendientes = 1
-            pagoMoratorioMinimo = 2
-        End Enum
     End Class
 
 End Namespace
