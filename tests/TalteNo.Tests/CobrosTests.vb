@@ -123,4 +123,32 @@ Public Class CobrosTests
         Assert.Equal("El balance corriente en estos 1 es de " & FormatCurrency(335, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
         ventana.Dispose()
     End Sub
+    <Fact>
+    Public Sub LosCargosYLosDescuentosDeMorasCambianLoQueSePaga()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS5")
+        Assert.Equal(2, ventana.oLoans.costosLegales("C-1", 30, Date.MinValue, criterioDeApartacion.CostosLegales))
+        ventana.oLoans.desactivarCosto(1, 1)
+        ' Of the late fee of 5 only 2 is to be received: 3 is discounted.
+        Assert.Contains("quedan " & FormatCurrency(2, 2), ventana.oLoans.descontarMoras(prestamo(ventana), 2, Date.Today, RecursoRol.Oficinista, False))
+        ' 30 of the new charge, 2 of the fee and the first installment; the disabled cost is not owed.
+        Dim recibo As String = cobrar(ventana, 142)
+        Assert.Equal(142D, CDec(accesoDatos.escalar("SELECT SUM(Monto) FROM recibos WHERE Recibo = @p0 AND TipoDeCobro IN (8, 12, 13)", recibo)))
+        Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
+        Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 1))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElDesgloseListaLosRecibosYLosOtrosIngresos()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS6")
+        Dim recibo As String = cobrar(ventana, 135)
+        Dim cobros As New loanBase.Cobros(ventana.oLoans.oLoans)
+        cobros.registrarOtroIngreso("Venta de formularios", 50, Date.Today, ventana.oLoans.nuevoRecibo(1), 1, Nothing)
+        cobros.anularRecibo(recibo)
+        Using delPrestamo As New CoreBase.frmDesgloseRecibos(ventana, prestamo(ventana), True), otros As New CoreBase.frmDesgloseRecibos(ventana, "Otros Ingresos", True)
+            Assert.Equal({recibo, "1, 1, 1", "Anulado"}, {0, 2, 4}.Select(Function(i) delPrestamo.lstRecibos.Items(0).SubItems(i).Text))
+            Assert.Equal({"Venta de formularios", FormatCurrency(50, 2)}, {2, 3}.Select(Function(i) otros.lstRecibos.Items(0).SubItems(i).Text))
+        End Using
+        ventana.Dispose()
+    End Sub
 End Class
