@@ -80,5 +80,21 @@ Namespace Global.ProBase
             actualizarCuota(prestamo, fecha)
             Return "Se descontaron " & FormatCurrency(descuento, 2) & " de moras al préstamo " & CStr(prestamo.PrestamoID) & "; quedan " & FormatCurrency(pendiente - descuento, 2) & " de moras por cobrar."
         End Function
+
+        ''' <summary>Gives an unpaid installment a new total; returns the status-bar sentence.</summary>
+        Public Function modificarMontoCuota(ByVal cuotaID As Long, ByVal monto As Decimal, ByVal prestamo As prestamosDS.spPrestamosRow) As String
+            If accesoDatos.ejecutar("UPDATE cuotas SET Monto = @p1 WHERE CuotaID = @p0 AND Estado <> @p2", cuotaID, monto, estados.Cancelado) = 0 Then
+                Return "La cuota ya está saldada; su monto no cambia."
+            End If
+            actualizarCuota(prestamo, currentDate)
+            Return "La cuota tiene ahora un monto de " & FormatCurrency(monto, 2) & "."
+        End Function
+
+        ''' <summary>Sets the loan's late-fee percentage; returns the status-bar sentence.</summary>
+        Public Function cambiarPorcentajeMoratorio(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal porcentaje As Decimal) As String
+            accesoDatos.ejecutar("UPDATE prestamos SET PorcentajeMoratorio = @p1 WHERE PrestamoID = @p0", CStr(prestamo.PrestamoID), porcentaje)
+            prestamo.PorcentajeMoratorio = porcentaje
+            Return "El porcentaje moratorio del préstamo " & CStr(prestamo.PrestamoID) & " es ahora " & porcentaje & "%."
+        End Function
     End Class
 End Namespace

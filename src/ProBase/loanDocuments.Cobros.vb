@@ -124,7 +124,7 @@ Namespace Global.ProBase
                     hechos += 1
                     RaiseEvent updateProgress(hechos, "Recalculando moras del préstamo " & CStr(prestamo.PrestamoID))
                 Next
-                Debug.debugg.handleMessage(escritas & " moras recalculadas en " & hechos & " préstamos activos.", "recalcularMoras", False, False)
+                Debug.debugg.handleMessage(escritas & " moras recalculadas en " & hechos & " préstamos activos.", "recalcularMoras", False, True)
             Catch ex As Exception
                 Debug.debugg.debugLog(ex, False, "recalcularMoras")
             End Try
