@@ -6,6 +6,9 @@ Namespace Global.CoreBase
     Partial Public Class frmCostosLegales
         Private ReadOnly PTent As TalteNo.frmPresTent
         Private ReadOnly prestamo As prestamosDS.spPrestamosRow
+        Private tipos As DataTable
+        Friend WithEvents lblTipo As New Label With {.Text = "Cargo:"}
+        Friend WithEvents cmbTipo As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList}
         Friend WithEvents lblMonto As New Label With {.Text = "Costo:"}
         Friend WithEvents txtMonto As New TextBox
         Friend WithEvents lblFecha As New Label With {.Text = "Vence el:"}
@@ -21,12 +24,19 @@ Namespace Global.CoreBase
             MaximizeBox = False
             MinimizeBox = False
             StartPosition = FormStartPosition.CenterParent
-            ClientSize = New Size(330, 120)
-            lblMonto.SetBounds(12, 15, 70, 20) : txtMonto.SetBounds(90, 12, 120, 22)
-            lblFecha.SetBounds(12, 47, 70, 20) : dtpFecha.SetBounds(90, 44, 120, 22)
-            btnAgregar.SetBounds(152, 82, 80, 28) : btnCerrar.SetBounds(238, 82, 80, 28)
+            ClientSize = New Size(330, 152)
+            lblTipo.SetBounds(12, 15, 70, 20) : cmbTipo.SetBounds(90, 12, 228, 22)
+            lblMonto.SetBounds(12, 47, 70, 20) : txtMonto.SetBounds(90, 44, 120, 22)
+            lblFecha.SetBounds(12, 79, 70, 20) : dtpFecha.SetBounds(90, 76, 120, 22)
+            btnAgregar.SetBounds(152, 114, 80, 28) : btnCerrar.SetBounds(238, 114, 80, 28)
+            ' The kinds of charges of "Tipo De Cargos"; the first entry is a charge of no kind.
+            tipos = accesoDatos.llenar(New DataTable, "SELECT 0 AS TipoDeCostoID, '(Sin tipo)' AS Nombre UNION ALL (SELECT TipoDeCostoID, Nombre FROM tipos_de_costos ORDER BY Nombre)")
+            For Each tipo As DataRow In tipos.Rows
+                cmbTipo.Items.Add(CStr(tipo("Nombre")))
+            Next
+            cmbTipo.SelectedIndex = 0
             dtpFecha.Value = PTent.oLoans.currentDate
-            Controls.AddRange(New Control() {lblMonto, txtMonto, lblFecha, dtpFecha, btnAgregar, btnCerrar})
+            Controls.AddRange(New Control() {lblTipo, cmbTipo, lblMonto, txtMonto, lblFecha, dtpFecha, btnAgregar, btnCerrar})
             AcceptButton = btnAgregar
             CancelButton = btnCerrar
         End Sub
@@ -38,7 +48,8 @@ Namespace Global.CoreBase
                     Debug.debugg.handleMessage("Debe indicar el monto del costo.")
                     Exit Sub
                 End If
-                Dim numero As Integer = PTent.oLoans.costosLegales(CStr(prestamo.PrestamoID), monto, dtpFecha.Value.Date, criterioDeApartacion.CostosLegales)
+                Dim numero As Integer = PTent.oLoans.costosLegales(CStr(prestamo.PrestamoID), monto, dtpFecha.Value.Date, criterioDeApartacion.CostosLegales,
+                                                                  CInt(tipos.Rows(cmbTipo.SelectedIndex)("TipoDeCostoID")))
                 PTent.ManageLoan.distributeCuotas(prestamo)
                 PTent.statusText.Text = "Cargo GC-" & numero & " de " & FormatCurrency(monto, PTent.oConfig.decimalPlaces) & " agregado al préstamo " & CStr(prestamo.PrestamoID) & "."
                 txtMonto.Clear()

@@ -341,3 +341,16 @@ CREATE TABLE IF NOT EXISTS indices (
     Indice integer PRIMARY KEY,
     Ultimo bigint NOT NULL
 );
+
+-- Kinds of costs and charges (Tipo De Cargos) and of fiscal vouchers (Facturas Fiscales): the
+-- prefix and the next number a voucher of the kind takes.
+CREATE TABLE IF NOT EXISTS tipos_de_costos (
+    TipoDeCostoID serial PRIMARY KEY,
+    Nombre text NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tipos_de_comprobantes (
+    ComprobanteID serial PRIMARY KEY,
+    Nombre text NOT NULL,
+    Prefijo text NOT NULL DEFAULT '',
+    Proximo bigint NOT NULL DEFAULT 1
+);

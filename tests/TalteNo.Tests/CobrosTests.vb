@@ -151,4 +151,32 @@ Public Class CobrosTests
         End Using
         ventana.Dispose()
     End Sub
+    <Fact>
+    Public Sub LosTiposDeCargosLosAgreganLosAdministradores()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS7")
+        Dim control = Function(forma As Form, nombre As String) CType(forma.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(forma), Control)
+        Using tipos As New CoreBase.frmTipoDeCostos(ventana, ventana.oLoans, False)
+            control(tipos, "txtNombre").Text = "Tasación"
+            tipos.GetType().GetMethod("btnAgregar_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tipos, {Nothing, EventArgs.Empty})
+            Assert.Equal(1, CType(control(tipos, "lstTipos"), ListView).Items.Count)
+        End Using
+        Assert.Equal("Tasación", ventana.oLoans.spTipoDeCostosTA.spRetrieveTipoDeCosto(1))
+        ventana.oConfig.curEmpleadoCargo = RecursoRol.Oficinista
+        Using tipos As New CoreBase.frmTipoDeComprobantes(ventana)
+            Assert.False(control(tipos, "btnAgregar").Enabled)
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnaCuotaPendienteCambiaDeMontoYRecibeMoras()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS8")
+        ventana.oLoans.agregarMora("C-1", 2, 7)
+        Assert.Equal(7D, CDec(accesoDatos.escalar("SELECT Monto FROM moras WHERE CuotaID = 2")))
+        Assert.Contains("90", ventana.oLoans.modificarMontoCuota(3, 90, prestamo(ventana)))
+        cobrar(ventana, 135)
+        Assert.Contains("saldada", ventana.oLoans.modificarMontoCuota(1, 90, prestamo(ventana)))
+        Assert.Equal({110D, 110D, 90D}, accesoDatos.llenar(New DataTable, "SELECT Monto FROM cuotas ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) CDec(f(0))))
+        ventana.Dispose()
+    End Sub
 End Class
