@@ -6,9 +6,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCuotaFecha(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Function spCuotaID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
-        End Function
         Public Property spCuotas As Object
         Public Function spCuotasMontoPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
