@@ -118,6 +118,8 @@ Public Class CobrosTests
         ventana.oConfig.curEmpleadoCargo = RecursoRol.JefeOperaciones
         ventana.montoTotalVencido()
         Assert.Equal("1 préstamos con pagos vencidos para un total por cobrar de " & FormatCurrency(110, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
+        ventana.montoTotalAtrasado()
+        Assert.Equal("1 préstamos con pagos atrasados para un total por cobrar de " & FormatCurrency(110, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
         ventana.oConfig.curEmpleadoCargo = RecursoRol.Oficinista
         ventana.balanceCorriente(False)
         Assert.Equal("El balance corriente en estos 1 es de " & FormatCurrency(335, ventana.oConfig.decimalPlaces), ventana.statusText.Text)
