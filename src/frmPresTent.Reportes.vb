@@ -83,17 +83,4 @@ Partial Public Class frmPresTent
             debugLog(ex, True)
         End Try
     End Sub
-
-    ''' <summary>Informes › Monto por Cobrar: what the active loans the user sees have overdue today, on the status bar.</summary>
-    Public Sub montoTotalVencido()
-        Dim valores As New List(Of Object) From {CInt(etapaDePrestamo.Activo), oLoans.currentDate}
-        Dim condicion As String = ""
-        If oConfig.curEmpleadoCargo <> RecursoRol.Administrador AndAlso oConfig.curEmpleadoCargo <> RecursoRol.Director Then
-            condicion = " AND (p.EmpleadoID = @p2 OR p.EjecutivoID = @p2)"
-            valores.Add(CInt(oConfig.curEmpleadoID))
-        End If
-        Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COUNT(DISTINCT p.PrestamoID) AS prestamos, COALESCE(SUM(v.Monto), 0) AS vencido FROM pagos_view v " &
-                                                    "JOIN prestamos p ON p.PrestamoID = v.PrestamoID WHERE p.Etapa = @p0 AND v.Estado NOT IN (1, 2) AND v.Fecha < @p1" & condicion, valores.ToArray)
-        statusText.Text = "Total vencido de " & CLng(sumas.Rows(0)("prestamos")) & " préstamos corrientes es igual a " & FormatCurrency(sumas.Rows(0)("vencido"), oConfig.decimalPlaces)
-    End Sub
 End Class

@@ -3,12 +3,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCuotaFecha(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Function spCuotaID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
-        End Function
-        Public Function spCuotasPrestamoID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
     End Class
 
 End Namespace

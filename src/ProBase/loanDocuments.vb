@@ -1,17 +1,14 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
+        Public Function desactivarPendientes(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L31")
+        End Function
         Public Function actualizarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L26")
         End Function
-        Public Function ActualizarPrestamoBalances(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
-        End Function
-        Public Function anularMora(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P8")
         End Function
         Public Function calcularInteres(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L32")
@@ -26,9 +23,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L35")
         End Function
         Public Property coreDataCopy As Object
-        Public Function costosLegales(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
         Public Function crearDemanda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L34")
         End Function
@@ -36,26 +30,8 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L10")
         End Function
         Public Property curPrestamoID As Object
-        Public Function desactivarCosto(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
-        Public Function desactivarPendientes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
-        Public Function descontarMoras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P10")
-        End Function
-        Public Function descuentosEnMoras(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P10")
-        End Function
         Public Function editarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L11")
-        End Function
-        Public Function eliminarCosto(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P5")
-        End Function
-        Public Function eliminarPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
         End Function
         Public Function emailEmpleado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
@@ -88,25 +64,12 @@ Namespace Global.ProBase
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function reacreditarCuota(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
-        End Function
-        Public Function recalcularMora(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P9")
-        End Function
-        Public Sub recalcularMoras()
-            Throw New NotImplementedException("P9")
-        End Sub
         Public Function recordPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
-        End Function
-        Public Function RectificarPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P3")
         End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
-        Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
         End Function

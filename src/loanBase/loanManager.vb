@@ -5,9 +5,6 @@ Namespace Global.loanBase
         Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L15")
         End Function
-        Public Function restablecerPago(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("P11")
-        End Function
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spImpuestosTA As New Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
         Public Property spMorasTA As New Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter
@@ -16,11 +13,6 @@ Namespace Global.loanBase
         Public Property spRecibosTable As New Global.CoreDB.cobrosDS.spRecibosDataTable
         Public Property spSegurosPagosTA As New Global.CoreDB.prestamosDSTableAdapters.spSegurosPagosTableAdapter
         Public Property spTiposDePrestamoRow As Global.CoreDB.prestamosDS.spTiposDePrestamosRow
-        Public Enum DescuentosMoratorios
-            descuentoMoratorioMaximo = 0
-            hayMorasPendientes = 1
-            pagoMoratorioMinimo = 2
-        End Enum
     End Class
 
 End Namespace
