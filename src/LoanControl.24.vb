@@ -318,7 +318,7 @@ Partial Public Class LoanControl : Inherits coreCredits
                 ' an Integer, and have a client count above zero.
                 If Integer.TryParse(lastPrestamo.PrestamoGID, lastIDPrestamo) Then
                     If PTent.oLoans.spClienteIDCount(lastIDPrestamo) > 0 Then
-                        downloadPrestamos(lastIDPrestamo, 2, 0, True)
+                        downloadPrestamos(lastIDPrestamo, apartaciones.Cliente, 0, True)
                     Else : debugg.handleMessage("El Préstamo " & ListPrestamos.FocusedItem.Text & " no tiene un segundo Co-Deudor.")
                         Exit Sub
                     End If

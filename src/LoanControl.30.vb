@@ -492,7 +492,7 @@ Partial Public Class LoanControl
 
     Private Sub DocumentoPersonalizadoDosToolStripMenuItem44_Click(sender As Object, e As EventArgs) Handles DocumentoPersonalizadoDosToolStripMenuItem44.Click
         Try
-            imprimirContrato(TipoDeActo.ContratoPersonalizadoDos)
+            imprimirContrato(TipoDeActo.DocumentoPersonalizadoDos)
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
         End Try
@@ -502,7 +502,7 @@ Partial Public Class LoanControl
 
     Private Sub DocumentoPersonalizadoTresToolStripMenuItem44_Click(sender As Object, e As EventArgs) Handles DocumentoPersonalizadoTresToolStripMenuItem44.Click
         Try
-            imprimirContrato(TipoDeActo.ContratoPersonalizadoTres)
+            imprimirContrato(TipoDeActo.DocumentoPersonalizadoTres)
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
         End Try

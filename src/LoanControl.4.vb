@@ -433,7 +433,7 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private Sub ReasignarRepToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles ReasignarRepToolStripMenuItem1.Click
         Dim curPrestamoTable As New CoreDB.prestamosDS.spPrestamosDataTable
         Dim curitem As ListViewItem = Nothing
-        Dim asignar As frmAssign = Nothing
+        Dim asignar As New frmAssign(PTent, False)
         Try
             For Each curitem In ListPrestamos.SelectedItems
                 curPrestamoRow = curPrestamosTable.FindByPrestamoID(curitem.Text)

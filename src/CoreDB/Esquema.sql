@@ -313,3 +313,21 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     EmpleadoID integer,
     Fecha timestamp NOT NULL DEFAULT now()
 );
+
+-- Loan actions (context menus of the loan list): the loans placed in each portfolio, and the
+-- notes (anotaciones) kept on a loan.
+CREATE TABLE IF NOT EXISTS carteras_prestamos (
+    CarteraID integer NOT NULL,
+    PrestamoID text NOT NULL,
+    EmpleadoID integer,
+    PRIMARY KEY (CarteraID, PrestamoID)
+);
+CREATE TABLE IF NOT EXISTS anotaciones (
+    AnotacionID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    ClienteID integer,
+    EmpleadoID integer,
+    Tipo integer NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL,
+    Nota text NOT NULL
+);

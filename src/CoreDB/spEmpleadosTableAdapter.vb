@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.RecursosHDSTableAdapters
     Partial Public Class spEmpleadosTableAdapter
-        Public Function spEmpleadoNombre(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function spRecursosSucursalIDCargo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L13")
         End Function

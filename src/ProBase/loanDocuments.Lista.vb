@@ -52,6 +52,9 @@ Namespace Global.ProBase
                     Case apartaciones.enColeccion, apartaciones.enLegal
                         condicion = "Etapa = @p0"
                         valores.Add(etapaDePrestamo.Legal)
+                    Case apartaciones.Grupos
+                        condicion = "PrestamoID IN (SELECT PrestamoID FROM carteras_prestamos WHERE CarteraID = @p0)"
+                        valores.Add(Convert.ToInt32(filtro))
                     Case apartaciones.conGarante
                         condicion = "GaranteID IS NOT NULL"
                     Case apartaciones.porCobrar

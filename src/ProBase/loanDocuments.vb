@@ -1,9 +1,6 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Function actualizarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L26")
-        End Function
         Public Function ActualizarPrestamoBalances(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
@@ -22,14 +19,8 @@ Namespace Global.ProBase
         Public Function cambiarWebPage(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W2")
         End Function
-        Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L36")
-        End Function
         Public Function cargarTransaccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
-        End Function
-        Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L36")
         End Function
         Public Function confirmarEmbargo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L35")
@@ -38,9 +29,6 @@ Namespace Global.ProBase
         Public Function costosLegales(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
-        Public Function crearDemanda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L34")
-        End Function
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
@@ -48,9 +36,6 @@ Namespace Global.ProBase
         Public Property dbConnect As Object
         Public Function desactivarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
-        End Function
-        Public Function desactivarPendientes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
         End Function
         Public Function descontarMoras(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P10")
@@ -162,9 +147,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L28")
         End Function
         Public Property filePath As Object
-        Public Function guardarAnotaciones(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing, Optional a7 As Object = Nothing, Optional a8 As Object = Nothing, Optional a9 As Object = Nothing, Optional a10 As Object = Nothing, Optional a11 As Object = Nothing, Optional a12 As Object = Nothing) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
         End Function
@@ -206,16 +188,9 @@ Namespace Global.ProBase
         Public Function mensajeDeCobroPorWhatsApp(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
         End Function
-        Public Function modificarEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property oNotificaciones As Global.ProBase.Notificaciones
         Public Property oReportes As Object
         Public Property oSaldos As Global.loanBase.Saldos
-        Public Function ponerEnColeccion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function prepareEmail(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W3")
         End Function
@@ -355,14 +330,8 @@ Namespace Global.ProBase
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
         End Function
-        Public Function saldarPrestamoEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function saltarFecha(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
-        End Function
-        Public Function selectDoc(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L33")
         End Function
         Public Function servNitorConnect(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")
@@ -373,9 +342,6 @@ Namespace Global.ProBase
         Public Property spApoderadoRow As Global.CoreDB.RecursosHDS.spApoderadosRow
         Public Property spApoderadosTA As New Global.CoreDB.RecursosHDSTableAdapters.spApoderadosTableAdapter
         Public Property spApoderadosTable As New Global.CoreDB.RecursosHDS.spApoderadosDataTable
-        Public Function spClienteIDCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C2")
-        End Function
         Public Property spCostosLegalesRow As Global.CoreDB.prestamosDS.spCostosLegalesRow
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spCostosLegalesTable As New Global.CoreDB.prestamosDS.spCostosLegalesDataTable

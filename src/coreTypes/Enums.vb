@@ -399,6 +399,8 @@ Namespace Global.coreTypes
         PagaréSimple = 19
         PagaréSimpleCapital = 20
         Venta = 21
+        DocumentoPersonalizadoDos = 22
+        DocumentoPersonalizadoTres = 23
     End Enum
 
     Public Enum TipoDeCobro
