@@ -16,7 +16,7 @@ Namespace Global.CoreBase
 
         Public Sub New(ByVal datos As Object, ByVal oConfig As Config.curConf, Optional ByVal opcion As loadingOption = loadingOption.Individuales)
             Select Case opcion
-                Case loadingOption.Cliente, loadingOption.Clientes, loadingOption.Individuales, loadingOption.ModoConClientes, loadingOption.NameIDDirIdentIDLimitado
+                Case loadingOption.Cliente, loadingOption.Clientes, loadingOption.Individuales, loadingOption.ModoConClientes, loadingOption.NameIDDirIdentIDLimitado, loadingOption.NotariosAuthorized
                 Case Else
                     Throw New NotImplementedException("S16")
             End Select
@@ -42,6 +42,7 @@ Namespace Global.CoreBase
         End Sub
 
         Private Sub frmItemList_Load(sender As Object, e As EventArgs) Handles Me.Load
+            If opcion = loadingOption.NotariosAuthorized Then cargarTestigos() : Exit Sub
             If loadTableItems Then curClienteTable = New ClientesDSTableAdapters.spClientesTableAdapter().spClientesBuscar("")
             filtrar()
         End Sub
@@ -67,9 +68,13 @@ Namespace Global.CoreBase
                 Debug.debugg.handleMessage("Debe elegir un " & Config.curConf.curConsumidor.ToLower & ".")
                 Return
             End If
-            curClienteRow = CType(lstItems.SelectedItems(0).Tag, ClientesDS.spClientesRow)
-            individualID = CInt(curClienteRow.ClienteID)
-            individualName = Trim(curClienteRow.Nombres & " " & curClienteRow.Apellidos)
+            If opcion = loadingOption.NotariosAuthorized Then
+                curEmpleadoRow = CType(lstItems.SelectedItems(0).Tag, RecursosHDS.spEmpleadosRow)
+            Else
+                curClienteRow = CType(lstItems.SelectedItems(0).Tag, ClientesDS.spClientesRow)
+                individualID = CInt(curClienteRow.ClienteID)
+                individualName = Trim(curClienteRow.Nombres & " " & curClienteRow.Apellidos)
+            End If
             SelectedItem = True
             operacionCancelada = False
             DialogResult = DialogResult.OK

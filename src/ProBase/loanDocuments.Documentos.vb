@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net
 Imports CoreDB
 Imports coreTypes
 
@@ -86,12 +85,17 @@ Namespace Global.ProBase
             Dim email As String = Convert.ToString(accesoDatos.escalar("SELECT EmailAddress FROM email WHERE EntidadID = @p0 AND EntidadTipo = @p1 AND EmailAddress <> '' ORDER BY EmailID DESC LIMIT 1",
                                                                        CInt(prestamo.ClienteID), Entidades.Clientes))
             If email = "" Then Throw New Exception("El cliente del Préstamo " & CStr(prestamo.PrestamoID) & " no tiene un correo registrado.")
-            Using cliente As New Mail.SmtpClient(Config.curConf.servidorSMTP, Config.curConf.puertoSMTP),
-                  mensaje As New Mail.MailMessage(Config.curConf.remitenteSMTP, email, titulo & " - Préstamo " & CStr(prestamo.PrestamoID), File.ReadAllText(archivo)) With {.IsBodyHtml = True}
+            Using cliente As New Net.Mail.SmtpClient(Config.curConf.servidorSMTP, Config.curConf.puertoSMTP),
+                  mensaje As New Net.Mail.MailMessage(Config.curConf.remitenteSMTP, email, titulo & " - Préstamo " & CStr(prestamo.PrestamoID), File.ReadAllText(archivo)) With {.IsBodyHtml = True}
                 cliente.Send(mensaje)
             End Using
             Debug.debugg.handleMessage("La " & titulo & " ha sido enviada a " & email & ".")
         End Sub
+
+        ''' <summary>Text as HTML: only the markup characters are escaped (the documents are UTF-8).</summary>
+        Friend Shared Function html(ByVal texto As String) As String
+            Return If(texto, "").Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;")
+        End Function
 
         ''' <summary>The data entered for a legal act (the act's dialog stores it on the main window).</summary>
         Private Function actoDelDocumento(ByVal tipo As tipoDeDocumento) As actoLegalSet
@@ -144,7 +148,7 @@ Namespace Global.ProBase
                 {"Testigo1", If(contrato Is Nothing, "", testigo(contrato.curPrimerTestigo))}, {"Testigo2", If(contrato Is Nothing, "", testigo(contrato.curSegundoTestigo))}}
             Dim texto As String = File.ReadAllText(ruta)
             For Each campo In campos
-                texto = texto.Replace("{{" & campo.Key & "}}", WebUtility.HtmlEncode(campo.Value))
+                texto = texto.Replace("{{" & campo.Key & "}}", html(campo.Value))
             Next
             texto = texto.Replace("{{Detalle}}", detalle)
             Dim archivo As String = Path.Combine(carpetaDeDocumentos("Documentos"), prestamoID & " " & titulo & ".html")
@@ -163,8 +167,8 @@ Namespace Global.ProBase
         ''' <summary>The act's data as lines of the document.</summary>
         Public Function detalle() As String
             Dim lineas As New List(Of String) From {"<p>Fecha: " & Fecha.ToLongDateString & "</p>"}
-            If Lugar <> "" Then lineas.Add("<p>Lugar: " & WebUtility.HtmlEncode(Lugar) & "</p>")
-            If Descripcion <> "" Then lineas.Add("<p>Descripción: " & WebUtility.HtmlEncode(Descripcion) & "</p>")
+            If Lugar <> "" Then lineas.Add("<p>Lugar: " & loanDocuments.html(Lugar) & "</p>")
+            If Descripcion <> "" Then lineas.Add("<p>Descripción: " & loanDocuments.html(Descripcion) & "</p>")
             If Monto <> 0 Then lineas.Add("<p>Monto: " & FormatCurrency(Monto, 2) & "</p>")
             Return String.Join(vbNewLine, lineas)
         End Function

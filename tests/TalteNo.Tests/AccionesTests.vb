@@ -1,0 +1,211 @@
+Imports System.Reflection
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>L26, L31, L33–L36, C2, C7: the actions of the loan list's context menu on a loan.</summary>
+<Collection("BaseDeDatos")>
+Public Class AccionesTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    ''' <summary>
+    ''' A company with loan P-1 of Ana Gómez (co-debtor Luis Mota, second co-debtor Eva Ruiz): 3
+    ''' monthly installments of 110, the first paid, the second overdue; and P-3, a loan of Eva's.
+    ''' P-1 is the focused loan of the list.
+    ''' </summary>
+    Private Function ventanaConPrestamo(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        Dim hoy As Date = Date.Today
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Ana', 'Gómez'), ('Luis', 'Mota'), ('Eva', 'Ruiz')")
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, GaranteID, PrestamoGID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, MontoPorPagos, FrecuenciaDePagos, Incurrimiento, Interes) VALUES " &
+                             "('P-1', 1, 2, 3, 1, 1, @p0, @p1, @p2, 300, 300, 3, 110, @p3, 0, 1), ('P-3', 3, NULL, NULL, 1, 1, @p0, @p1, @p2, 100, 100, 1, 110, @p3, 0, 1)",
+                             etapaDePrestamo.Activo, estadoDePrestamo.Cumpliendo, hoy.AddMonths(-2), FrecuenciaDePagos.mensual)
+        For numero As Integer = 1 To 3
+            accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal, Estado) VALUES ('P-1', @p0, @p1, 110, 100, @p2)",
+                                 numero, hoy.AddMonths(numero - 2).AddDays(-1), If(numero = 1, estados.Cancelado, estados.Adelantada))
+        Next
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        ventana.ManageLoan.GetType().GetMethod("LoanControl_Load", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        ventana.ManageLoan.downloadPrestamos("P-1", apartaciones.Todas, 0, True)
+        enfocar(ventana.ManageLoan, "P-1")
+        Return ventana
+    End Function
+
+    Private Shared Sub enfocar(pantalla As LoanControl, prestamoID As String)
+        Assert.NotEqual(IntPtr.Zero, pantalla.ListPrestamos.Handle)
+        Dim item As ListViewItem = pantalla.ListPrestamos.Items.Cast(Of ListViewItem).First(Function(i) i.Text = prestamoID)
+        item.Selected = True
+        item.Focused = True
+    End Sub
+
+    Private Shared Sub clic(objeto As Object, metodo As String)
+        Dim tipo As Type = objeto.GetType()
+        While tipo.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) Is Nothing
+            tipo = tipo.BaseType
+        End While
+        tipo.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(objeto, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function prestamo(columna As String, Optional id As String = "P-1") As Object
+        Return accesoDatos.escalar("SELECT " & columna & " FROM prestamos WHERE PrestamoID = @p0", id)
+    End Function
+
+    Private Shared Function documento(nombre As String) As String
+        Return IO.File.ReadAllText(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Documentos"), nombre & ".html"))
+    End Function
+
+    <Fact>
+    Public Sub LosContratosYDocumentosSalenDeSusModelosConElTituloDeLaEmpresa()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES1")
+        ventana.oLoans.changeParametro(Parametros.ContratoPersonalizado1, "Contrato de Arrendamiento")
+        ventana.oLoans.changeParametro(Parametros.DocumentoPersonalizado2, "Carta de Cobro Amistosa")
+        Using mensajes As New Mensajes
+            clic(ventana.ManageLoan, "ContratoPersonalizadoUnoToolStripMenuItem44_Click")
+            clic(ventana.ManageLoan, "DocumentoPersonalizadoDosToolStripMenuItem44_Click")
+            ventana.oLoans.CertificacionDeSaldo(ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1"), ventana)
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Contains("Ana Gómez", documento("P-1 Contrato de Arrendamiento"))
+        Assert.Contains("Luis Mota", documento("P-1 Contrato de Arrendamiento"))
+        Assert.Equal(CInt(TipoDeActo.DocumentoPersonalizadoDos), CInt(prestamo("TipoDeActo")))
+        Assert.Contains("<h1>Carta de Cobro Amistosa</h1>", documento("P-1 Carta de Cobro Amistosa"))
+        Assert.Contains(FormatCurrency(220, 2), documento("P-1 Carta de Saldo y Paz"))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnaNotificacionPoneElPrestamoEnCursoYSeConfirmaOSeAnula()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES2")
+        clic(ventana.ManageLoan, "NotificacionDeCobroToolStripMenuItem_Click")
+        Assert.Equal(CInt(estadoDePrestamo.NotificaciónenCurso), CInt(prestamo("Estado")))
+        Assert.False(ventana.creatingInforme)
+        Assert.Contains(FormatCurrency(110, 2), documento("P-1 Notificación de Cobro"))
+
+        ventana.oLoans.oNotificaciones.confirmarNotificacion(ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1"), Date.Today, 500D)
+        Assert.Equal(CInt(estadoDePrestamo.Notificado), CInt(prestamo("Estado")))
+        Assert.Equal(500D, CDec(accesoDatos.escalar("SELECT Costo FROM costos_legales WHERE PrestamoID = 'P-1'")))
+        ' Nothing is in course any more: there is nothing to void.
+        Assert.Throws(Of Exception)(Sub() ventana.oLoans.oNotificaciones.anularNotificacion("P-1"))
+
+        clic(ventana.ManageLoan, "AdvertenciaLegalToolStripMenuItem_Click")
+        ventana.oLoans.oNotificaciones.anularNotificacion("P-1")
+        Assert.Equal(CInt(estadoDePrestamo.AdvertenciaAnulada), CInt(prestamo("Estado")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnActoLegalLlevaLosDatosDeSuDialogoOSeCancela()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES3")
+        Dim embargo As New CoreBase.frmEmbargo(ventana, "P-1")
+        embargo.txtDescripcion.Text = "Motocicleta roja placa N123456"
+        clic(embargo, "cmdAceptar_Click")
+        ventana.ManageLoan.curPrestamoRow = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        ventana.oLoans.selectDoc(tipoDeDocumento.EmbargoEjecutivo, Nothing, 0D)
+        Assert.Contains("Motocicleta roja placa N123456", documento("P-1 Embargo Ejecutivo"))
+        Assert.Equal(CInt(estadoDePrestamo.EmbargoEnCurso), CInt(prestamo("Estado")))
+
+        ' A dialog closed without Aceptar leaves no act to draw up.
+        Dim subasta As New CoreBase.frmSubasta(ventana, "P-1")
+        clic(subasta, "cmdCancelar_Click")
+        Using mensajes As New Mensajes
+            Assert.Null(ventana.oLoans.selectDoc(tipoDeDocumento.subasta, Nothing, 0D))
+            Assert.Equal({"La operación ha sido cancelada."}, mensajes.Textos)
+        End Using
+        Assert.Equal(CInt(estadoDePrestamo.EmbargoEnCurso), CInt(prestamo("Estado")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CambiarElEstadoDesactivaLoPendienteYQuedaEnLasAnotaciones()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES4")
+        Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        ventana.oLoans.desactivarPendientes("P-1")
+        ventana.oLoans.modificarEstado(fila, estadoDePrestamo.Cerrado_por_dación_en_pago, etapaDePrestamo.Cerrado)
+        Assert.Equal(CInt(etapaDePrestamo.Cerrado), CInt(prestamo("Etapa")))
+        Assert.Equal(CInt(estadoDePrestamo.Cerrado_por_dación_en_pago), CInt(prestamo("Estado")))
+        Assert.Equal("El estado del Préstamo P-1 es ahora Cerrado por dación en pago.", ventana.statusText.Text)
+        Assert.Equal(2L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = 'P-1' AND Estado = @p0", estados.Inhabilitado)))
+        Assert.Equal(estadoDePrestamo.NotificadoSaldado, ventana.oLoans.saldarPrestamoEstado(estadoDePrestamo.Notificado, enumCCD.saldadoAdministrativo))
+
+        ventana.oLoans.guardarAnotaciones("Cerrado por dación", "P-1", 1, 1, Now, False, tipoDeSeguimientos.Ninguno, False, Date.MinValue, Nothing, True)
+        Dim notas As New CoreBase.frmAnotaciones
+        notas.notasMode("P-1", 1, 1, tipoDeSeguimientos.Ninguno, ventana)
+        notas.txtNotas.Text = "Entregó el vehículo"
+        clic(notas, "cmdGuardar_Click")
+        notas = New CoreBase.frmAnotaciones
+        notas.notasMode("P-1", 1, 1, tipoDeSeguimientos.Ninguno, ventana)
+        Assert.True(notas.loadNotes)
+        Assert.Equal({"Entregó el vehículo", "Cerrado por dación"}, notas.lstNotas.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LosPrestamosPasanAOtroEmpleadoYAColeccion()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES5")
+        accesoDatos.ejecutar("INSERT INTO empleados (Nombres, Apellidos, Cargo, OficinaID) VALUES ('Rosa', 'Díaz', @p0, 1)", RecursoRol.Notario)
+        Dim notario As New CoreBase.frmGetRecurso(ventana, RecursoRol.Notario)
+        clic(notario, "cmdAceptar_Click")
+        Assert.True(notario.estaElRecursoElegido)
+        Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        fila.NotarioID = notario.oRecursoRow.EmpleadoID
+        ventana.oLoans.actualizarPrestamo(fila)
+        Assert.Equal(2, CInt(prestamo("NotarioID")))
+
+        Dim asignar As New ProBase.frmAssign(ventana, False)
+        Dim personas = asignar.cbxDe.Items.Cast(Of coreTech.Empleado).ToList
+        Using mensajes As New Mensajes
+            Assert.Equal(2, asignar.transferir(personas.First(Function(p) p.EmpleadoID = 1), personas.First(Function(p) p.EmpleadoID = 2)))
+            Assert.Equal({"2 Préstamos han sido trasferidos satisfactoriamente a cargo de Rosa Díaz como representante."}, mensajes.Textos)
+        End Using
+        Assert.Equal(2, CInt(prestamo("EmpleadoID", "P-3")))
+
+        Assert.Equal("1 Préstamos han sido puestos en colección a cargo de Rosa Díaz.", ventana.oLoans.ponerEnColeccion({"P-1"}, notario.oRecursoRow))
+        Assert.Equal(CInt(etapaDePrestamo.Legal), CInt(prestamo("Etapa")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LasCarterasGuardanSusPrestamos()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES6")
+        accesoDatos.ejecutar("INSERT INTO carteras (Nombre) VALUES ('Ruta Norte')")
+        Dim resultado As Short
+        ventana.ManageLoan.oCartera.addToCartera(1, 1, {"P-1", "P-3"}, "Ruta Norte", resultado)
+        Assert.Equal(2S, resultado)
+        ventana.ManageLoan.oCartera.addToCartera(1, 1, {"P-1"}, "Ruta Norte", resultado)
+        Assert.Equal(0S, resultado)
+        ventana.ManageLoan.oCartera.removeFromCartera(1, 1, {"P-3"})
+        Dim codigos = Function() String.Join(",", ventana.oLoans.refilter(New prestamosDS.spPrestamosDataTable, 1, apartaciones.Grupos).Select(Function(f) CStr(f.PrestamoID)))
+        Assert.Equal("P-1", codigos())
+        ventana.ManageLoan.oCartera.removeFromCarteras(1, {"P-1"})
+        Assert.Equal("", codigos())
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SeVenLosDeudoresSusPrestamosYLasCopiasDelPrestamo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES7")
+        Dim deudores As New CoreBase.frmCoDeudores(ventana.oLoans.coreDataCopy, "P-1", False, ventana)
+        Assert.Equal({"Ana Gómez", "Luis Mota", "Eva Ruiz"}, deudores.lstDeudores.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text))
+
+        Dim archivo As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(archivo, "carta")
+        ventana.oLoans.guardarCopia("P-1", DigitalFilesTypes.CartaAprobacion, Entidades.Prestamos, 1, archivo)
+        clic(ventana.ManageLoan, "VerCopiasDeDocumentosToolStripMenuItem1_Click")
+        Assert.Equal("carta", IO.File.ReadAllText(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Ana Gómez/P-1"), IO.Path.GetFileName(archivo))))
+
+        ' Segundo Co-Deudor › Mostrar Préstamo lists the second co-debtor's own loans.
+        Using mensajes As New Mensajes
+            clic(ventana.ManageLoan, "MostrarPréstamosToolStripMenuItem_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal({"P-3"}, ventana.ManageLoan.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        ventana.Dispose()
+    End Sub
+End Class
