@@ -18,7 +18,7 @@ Namespace Global.CoreBase
             Text = "Anotaciones"
             StartPosition = FormStartPosition.CenterParent
             ClientSize = New Size(560, 400)
-            lstNotas.Columns.Add("Fecha", 130) : lstNotas.Columns.Add("Empleado", 130) : lstNotas.Columns.Add("Nota", 280)
+            lstNotas.Columns.Add("Fecha", 120) : lstNotas.Columns.Add("Empleado", 120) : lstNotas.Columns.Add("Nota", 700)
             lstNotas.SetBounds(12, 12, 536, 220)
             txtNotas.SetBounds(12, 240, 536, 112)
             cmdGuardar.SetBounds(392, 362, 75, 26)

@@ -22,6 +22,12 @@ Namespace Global.ProBase
             {tipoDeDocumento.subasta, {"Venta Por Subasta", "ActoLegal"}}, {tipoDeDocumento.fuerzaPublica, {"Solicitud de Fuerza Pública", "ActoLegal"}},
             {tipoDeDocumento.OposiciónATransferencia, {"Oposición a Transferencia", "ActoLegal"}}, {tipoDeDocumento.DacionEnPagoNotarial, {"Dación En Pago", "ActoLegal"}}}
 
+        ''' <summary>Titles of the contracts whose name does not read as their menu item.</summary>
+        Private Shared ReadOnly titulosDeContratos As New Dictionary(Of TipoDeActo, String) From {
+            {TipoDeActo.ConsentimientoSimple, "Contrato De Préstamo"}, {TipoDeActo.ContratoDePrestamo, "Contrato De Préstamo Con Testigos"},
+            {TipoDeActo.PagareNotarial, "Pagaré Notarial"}, {TipoDeActo.PagaréSimpleCapital, "Pagaré Simple - Capital"},
+            {TipoDeActo.Venta, "Financiamiento De Vehículo"}, {TipoDeActo.CartaDeRecuperación, "Carta de Recuperación de Vehículo"}}
+
         ''' <summary>The company parameter holding the caption of each custom document, contract and act.</summary>
         Private Shared ReadOnly titulosPersonalizados As New Dictionary(Of TipoDeActo, Parametros) From {
             {TipoDeActo.DocumentoPersonalizadoUno, Parametros.DocumentoPersonalizado1}, {TipoDeActo.DocumentoPersonalizadoDos, Parametros.DocumentoPersonalizado2},
@@ -50,7 +56,7 @@ Namespace Global.ProBase
                 Dim titulo As String, plantilla As String, detalle As String = ""
                 If tipo = tipoDeDocumento.Contrato Then
                     Dim acto As TipoDeActo = CType(CInt(prestamo.TipoDeActo), TipoDeActo)
-                    titulo = Config.curConf.toPhrase(acto.ToString)
+                    titulo = If(titulosDeContratos.ContainsKey(acto), titulosDeContratos(acto), Config.curConf.toPhrase(acto.ToString))
                     If titulosPersonalizados.ContainsKey(acto) Then titulo = Convert.ToString(downloadParametro(titulosPersonalizados(acto), titulo))
                     plantilla = acto.ToString
                     actualizarPrestamo(prestamo)
