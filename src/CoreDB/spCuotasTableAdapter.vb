@@ -3,18 +3,12 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spCuota(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
         End Function
-        Public Function spCuotaFecha(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
         Public Function spCuotaID(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
         Public Property spCuotas As Object
         Public Function spCuotasMontoPrestamoIDEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")
-        End Function
-        Public Function spCuotasPrestamoID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
         End Function
         Public Function spCuotasPrestamoIDEstadoCount(ParamArray args() As Object) As Object
             Throw New NotImplementedException("B7")

@@ -13,9 +13,6 @@ Namespace Global.ProBase
         Public Function buscarCliente(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L3")
         End Function
-        Public Function calcularInteres(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L32")
-        End Function
         Public Function cambiarWebPage(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W2")
         End Function
@@ -233,9 +230,6 @@ Namespace Global.ProBase
         Public Function RectificarPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
-        Public Function refecharCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
         Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
@@ -329,9 +323,6 @@ Namespace Global.ProBase
         End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
-        End Function
-        Public Function saltarFecha(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
         End Function
         Public Function servNitorConnect(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")

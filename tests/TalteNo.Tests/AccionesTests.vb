@@ -208,4 +208,25 @@ Public Class AccionesTests
         Assert.Equal({"P-3"}, ventana.ManageLoan.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LasFechasDeLasCuotasSeMuevenYLosMontosSeRecalculan()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES8")
+        Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        Dim fechas = Function() accesoDatos.llenar(New DataTable, "SELECT Fecha FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray
+        Dim antes As Date() = fechas()
+        ' The first pending installment (2) now falls in ten days; the paid one stays.
+        Assert.True(ventana.oLoans.refecharCuotas(fila, Date.Today.AddDays(10), False, True, True, 0, Nothing, False, Nothing))
+        Dim despues As Date() = fechas()
+        Assert.Equal({antes(0), Date.Today.AddDays(10), antes(2).AddDays((Date.Today.AddDays(10) - antes(1)).Days)}, despues)
+        ' Skipping installment 2's date moves it to installment 3's, and 3 one period on.
+        Assert.Equal(1, ventana.oLoans.saltarFecha({"P-1"}, ventana.ManageLoan.curPrestamosTable, despues(1)))
+        Assert.Equal({antes(0), despues(2), despues(2).Add(despues(2) - despues(1))}, fechas())
+
+        ventana.oLoans.calcularInteres(fila, Date.Today, True, 0, False, True)
+        Assert.Equal(330D, CDec(prestamo("MontoEstimadoAlTermino")))
+        Assert.Equal(10D, CDec(prestamo("GananciaCobrada")))
+        Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        ventana.Dispose()
+    End Sub
 End Class

@@ -1,0 +1,13 @@
+Namespace Global.CoreDB.prestamosDSTableAdapters
+    Partial Public Class spCuotasTableAdapter
+        ''' <summary>The installments of a loan by number.</summary>
+        Public Function spCuotasPrestamoID(ByVal prestamoID As String) As prestamosDS.spCuotasDataTable
+            Return accesoDatos.llenar(New prestamosDS.spCuotasDataTable, "SELECT * FROM cuotas WHERE PrestamoID = @p0 ORDER BY Numero", prestamoID)
+        End Function
+
+        ''' <summary>The due date of installment number of a loan.</summary>
+        Public Function spCuotaFecha(ByVal prestamoID As String, ByVal numero As Integer) As Date
+            Return CDate(accesoDatos.escalar("SELECT Fecha FROM cuotas WHERE PrestamoID = @p0 AND Numero = @p1", prestamoID, numero))
+        End Function
+    End Class
+End Namespace

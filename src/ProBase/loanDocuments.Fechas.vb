@@ -1,0 +1,78 @@
+Imports CoreDB
+Imports coreTypes
+
+Namespace Global.ProBase
+    Partial Public Class loanDocuments
+        ''' <summary>
+        ''' Moves the dates of a loan's pending installments. With cambiarFecha the loan's date has
+        ''' become fecha and its installments move by as many days as the loan did; otherwise the
+        ''' first pending installment falls on fecha and the later ones keep their spacing. False
+        ''' (and a message) when there is nothing pending.
+        ''' </summary>
+        Public Function refecharCuotas(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal cambiarFecha As Boolean, Optional ByVal a4 As Boolean = True,
+                                       Optional ByVal a5 As Boolean = True, Optional ByVal a6 As Integer = 0, Optional ByVal a7 As Object = Nothing,
+                                       Optional ByVal a8 As Boolean = False, Optional ByVal a9 As Object = Nothing) As Boolean
+            Dim prestamoID As String = CStr(prestamo.PrestamoID)
+            Dim desde As Object = If(cambiarFecha, accesoDatos.escalar("SELECT Fecha FROM prestamos WHERE PrestamoID = @p0", prestamoID),
+                                     accesoDatos.escalar("SELECT MIN(Fecha) FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado))
+            If desde Is Nothing Then
+                Debug.debugg.handleMessage("El Préstamo " & prestamoID & " no tiene cuotas pendientes.")
+                Return False
+            End If
+            Dim dias As Integer = (fecha.Date - CDate(desde).Date).Days
+            accesoDatos.ejecutar("UPDATE cuotas SET Fecha = Fecha + @p1 * interval '1 day', FechaInicio = FechaInicio + @p1 * interval '1 day' WHERE PrestamoID = @p0 AND Estado NOT IN (@p2, @p3)",
+                                 prestamoID, dias, estados.Cancelado, estados.Inhabilitado)
+            If cambiarFecha Then
+                accesoDatos.ejecutar("UPDATE prestamos SET Fecha = @p1, FechaInicioDeIncurrimiento = FechaInicioDeIncurrimiento + @p2 * interval '1 day' WHERE PrestamoID = @p0", prestamoID, fecha, dias)
+                If Not prestamo.IsNull("FechaInicioDeIncurrimiento") Then prestamo.FechaInicioDeIncurrimiento = CDate(prestamo.FechaInicioDeIncurrimiento).AddDays(dias)
+            End If
+            actualizarCuota(prestamo, currentDate)
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Skips a collection date: in each loan the pending installment due on or after fecha,
+        ''' and every later one, move to the next installment's date (the last one a period on).
+        ''' Returns how many loans were changed.
+        ''' </summary>
+        Public Function saltarFecha(ByVal prestamos As String(), ByVal tabla As prestamosDS.spPrestamosDataTable, ByVal fecha As Date) As Integer
+            Dim cambiados As Integer = 0
+            For Each prestamoID As String In prestamos
+                Dim cuotas As prestamosDS.spCuotasDataTable = spCuotasTA.spCuotasPrestamoID(prestamoID)
+                Dim fechas As List(Of Date) = (From c In cuotas Select CDate(c.Fecha)).ToList
+                Dim primera As Integer = -1
+                For i As Integer = 0 To cuotas.Count - 1
+                    If CInt(cuotas(i).Estado) <> estados.Cancelado AndAlso CInt(cuotas(i).Estado) <> estados.Inhabilitado AndAlso fechas(i) >= fecha.Date Then primera = i : Exit For
+                Next
+                If primera < 0 Then Continue For
+                For i As Integer = primera To cuotas.Count - 1
+                    If CInt(cuotas(i).Estado) = estados.Cancelado Then Continue For
+                    Dim siguiente As Date = If(i + 1 < fechas.Count, fechas(i + 1), If(i > 0, fechas(i).Add(fechas(i) - fechas(i - 1)), fechas(i).AddMonths(1)))
+                    accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1 WHERE CuotaID = @p0", cuotas(i).CuotaID, siguiente)
+                Next
+                Dim fila As prestamosDS.spPrestamosRow = tabla.FindByPrestamoID(prestamoID)
+                If fila IsNot Nothing Then actualizarCuota(fila, currentDate)
+                cambiados += 1
+            Next
+            Return cambiados
+        End Function
+
+        ''' <summary>
+        ''' Recalculates a loan's amounts from its installments at a date: the balances, the total
+        ''' due at the end, and the interest earned and collected.
+        ''' </summary>
+        Public Sub calcularInteres(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, Optional ByVal a3 As Boolean = True, Optional ByVal a4 As Integer = 0,
+                                   Optional ByVal a5 As Boolean = False, Optional ByVal a6 As Boolean = True)
+            actualizarCuota(prestamo, fecha)
+            Dim sumas As DataTable = accesoDatos.llenar(New DataTable,
+                "SELECT COALESCE(SUM(Monto), 0) AS total, COALESCE(SUM(CASE WHEN Fecha <= @p2 THEN Monto - Principal END), 0) AS incurrida, " &
+                "COALESCE(SUM(CASE WHEN Estado = @p1 THEN Monto - Principal END), 0) AS cobrada FROM cuotas WHERE PrestamoID = @p0 AND Estado <> @p3",
+                CStr(prestamo.PrestamoID), estados.Cancelado, fecha, estados.Inhabilitado)
+            prestamo.MontoEstimadoAlTermino = sumas.Rows(0)("total")
+            prestamo.GananciaIncurrida = sumas.Rows(0)("incurrida")
+            prestamo.GananciaCobrada = sumas.Rows(0)("cobrada")
+            accesoDatos.ejecutar("UPDATE prestamos SET MontoEstimadoAlTermino = @p1, GananciaIncurrida = @p2, GananciaCobrada = @p3 WHERE PrestamoID = @p0",
+                                 CStr(prestamo.PrestamoID), prestamo.MontoEstimadoAlTermino, prestamo.GananciaIncurrida, prestamo.GananciaCobrada)
+        End Sub
+    End Class
+End Namespace
