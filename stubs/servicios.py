@@ -11,10 +11,13 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   POST /registro                  registers an installation (body: its data); answers 201
   GET  /registro/<instalacion>    what the installation registered (404 when nothing)
   POST /licencias/...             licences, activations, the free-licence offer: kept, always refused (403)
+  POST /whatsapp/mensajes         sends a WhatsApp message (form: telefono, texto, and archivo + datos in
+                                  base64 for an image or document); answers its number
+  GET  /whatsapp/mensajes         the messages sent, as JSON
 
   python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
 """
-import argparse, json, os, re, threading
+import argparse, json, os, re, threading, urllib.parse
 from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 
 parser = argparse.ArgumentParser()
@@ -28,10 +31,10 @@ candado = threading.Lock()
 
 def leer():
     if not os.path.exists(archivo):
-        return {'soporte': {}, 'hospedaje': {}, 'peticiones': [], 'registros': {}, 'licencias': []}
+        return {'soporte': {}, 'hospedaje': {}, 'peticiones': [], 'registros': {}, 'licencias': [], 'whatsapp': []}
     with open(archivo, encoding='utf-8') as f:
         datos = json.load(f)
-    for clave, vacio in (('registros', {}), ('licencias', [])):
+    for clave, vacio in (('registros', {}), ('licencias', []), ('whatsapp', [])):
         datos.setdefault(clave, vacio)
     return datos
 
@@ -67,6 +70,9 @@ class Servicios(BaseHTTPRequestHandler):
             with candado:
                 registro = leer()['registros'].get(m.group(1))
             return self.responder(200, registro) if registro else self.responder(404, 'no registrada')
+        if self.path == '/whatsapp/mensajes':
+            with candado:
+                return self.responder(200, json.dumps(leer()['whatsapp'], ensure_ascii=False))
         self.responder(404, 'no existe')
 
     def do_PUT(self):
@@ -105,6 +111,15 @@ class Servicios(BaseHTTPRequestHandler):
                 datos['peticiones'].append(texto)
                 guardar(datos)
                 return self.responder(201, len(datos['peticiones']))
+        if self.path == '/whatsapp/mensajes':
+            campos = {k: v[0] for k, v in urllib.parse.parse_qs(self.cuerpo()).items()}
+            if not campos.get('telefono'):
+                return self.responder(400, 'falta el teléfono')
+            with candado:
+                datos = leer()
+                datos['whatsapp'].append(campos)
+                guardar(datos)
+                return self.responder(201, len(datos['whatsapp']))
         self.responder(404, 'no existe')
 
     def log_message(self, *a):

@@ -134,9 +134,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L10")
         End Function
         Public Property empleadoID As Object
-        Public Function enviarImageEnWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
@@ -182,9 +179,6 @@ Namespace Global.ProBase
             Throw New NotImplementedException("R18")
         End Function
         Public Property loanBaseCopy As Object
-        Public Function mensajeDeCobroPorWhatsApp(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Property oLoans As Global.loanBase.loanManager
         Public Property oReportes As Object
         Public Property oSaldos As Global.loanBase.Saldos
@@ -317,9 +311,6 @@ Namespace Global.ProBase
         Public Property retrievePrestamoRow As Global.CoreDB.prestamosDS.spPrestamosRow
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
-        End Function
-        Public Function retrieveWhatsAPPphoneNumber(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
         End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")

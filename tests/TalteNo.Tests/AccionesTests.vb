@@ -229,4 +229,35 @@ Public Class AccionesTests
         Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ElDeudorRecibeElAvisoPorWhatsAppYLaNotificacionPorCorreo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES9")
+        accesoDatos.ejecutar("INSERT INTO telefonia (EntidadID, EntidadTipo, Numero, Tipo) VALUES (1, @p0, '809-555-0000', 'Casa'), (1, @p0, '829-555-1234', 'WhatsApp')", Entidades.Clientes)
+        accesoDatos.ejecutar("INSERT INTO email (EntidadID, EntidadTipo, EmailAddress) VALUES (1, @p0, 'ana@correo.com')", Entidades.Clientes)
+        Dim datos As String = IO.Path.Combine(IO.Path.GetTempPath, "acciones-servicios-" & Guid.NewGuid.ToString("N"))
+        Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
+        Dim servicios As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18808 --datos " & datos) With {.UseShellExecute = False})
+        Dim correo As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:18825") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            Threading.Thread.Sleep(1500)
+            Config.curConf.servidorDeServicios = "http://127.0.0.1:18808/"
+            Config.curConf.servidorSMTP = "127.0.0.1"
+            Config.curConf.puertoSMTP = 18825
+            Using mensajes As New Mensajes
+                clic(ventana.ManageLoan, "PagoAtrasadoToolStripMenuItem_Click")
+                clic(ventana.ManageLoan, "mnuNotificacionPorEmail_Click")
+                Assert.Equal({"La Notificación de Cobro ha sido enviada a ana@correo.com."}, mensajes.Textos)
+            End Using
+            Dim enviados As String = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:18808/whatsapp/mensajes")
+            Assert.Contains("""telefono"": ""8295551234""", enviados)
+            Assert.Contains("tiene 1 cuota(s) atrasada(s) por un total de " & FormatCurrency(110, 2), enviados)
+        Finally
+            Threading.Thread.Sleep(500)
+            servicios.Kill()
+            correo.Kill()
+        End Try
+        Assert.Contains("To: ana@correo.com", correo.StandardOutput.ReadToEnd)
+        ventana.Dispose()
+    End Sub
 End Class
