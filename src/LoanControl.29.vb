@@ -297,7 +297,7 @@ Partial Public Class LoanControl
                 wc.QueryString.Add("to", "00525550000000")
                 wc.QueryString.Add("from", "Remitente")
                 wc.QueryString.Add("reference", "your_reference")
-                Dim webAddr As String = "https://secure.cm.nl/smssgateway/cm/gateway.ashx"
+                Dim webAddr As String = Config.curConf.servidorDeServicios & "sms/gateway.ashx"
                 Dim requestStream As IO.Stream = wc.OpenRead(webAddr)
                 Dim responseReader As IO.StreamReader = New IO.StreamReader(requestStream)
                 Dim responseFromServer As String = responseReader.ReadToEnd

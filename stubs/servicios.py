@@ -14,6 +14,7 @@ library only. It keeps what it is sent in DATOS/servicios.json and serves it bac
   POST /whatsapp/mensajes         sends a WhatsApp message (form: telefono, texto, and archivo + datos in
                                   base64 for an image or document); answers its number
   GET  /whatsapp/mensajes         the messages sent, as JSON
+  GET  /sms/gateway.ashx?to=..&body=..  sends an SMS (the SMS gateway's query); GET /sms/mensajes lists them
 
   python3 stubs/servicios.py [--puerto 8765] [--datos stubs/datos]
 """
@@ -31,10 +32,10 @@ candado = threading.Lock()
 
 def leer():
     if not os.path.exists(archivo):
-        return {'soporte': {}, 'hospedaje': {}, 'peticiones': [], 'registros': {}, 'licencias': [], 'whatsapp': []}
+        return {'soporte': {}, 'hospedaje': {}, 'peticiones': [], 'registros': {}, 'licencias': [], 'whatsapp': [], 'sms': []}
     with open(archivo, encoding='utf-8') as f:
         datos = json.load(f)
-    for clave, vacio in (('registros', {}), ('licencias', []), ('whatsapp', [])):
+    for clave, vacio in (('registros', {}), ('licencias', []), ('whatsapp', []), ('sms', [])):
         datos.setdefault(clave, vacio)
     return datos
 
@@ -70,9 +71,18 @@ class Servicios(BaseHTTPRequestHandler):
             with candado:
                 registro = leer()['registros'].get(m.group(1))
             return self.responder(200, registro) if registro else self.responder(404, 'no registrada')
-        if self.path == '/whatsapp/mensajes':
+        if self.path in ('/whatsapp/mensajes', '/sms/mensajes'):
             with candado:
-                return self.responder(200, json.dumps(leer()['whatsapp'], ensure_ascii=False))
+                return self.responder(200, json.dumps(leer()[self.path.split('/')[1]], ensure_ascii=False))
+        if self.path.startswith('/sms/gateway.ashx?'):
+            campos = {k: v[0] for k, v in urllib.parse.parse_qs(urllib.parse.urlsplit(self.path).query).items()}
+            if not campos.get('to'):
+                return self.responder(400, 'falta el destinatario')
+            with candado:
+                datos = leer()
+                datos['sms'].append(campos)
+                guardar(datos)
+                return self.responder(200, len(datos['sms']))
         self.responder(404, 'no existe')
 
     def do_PUT(self):
