@@ -20,9 +20,6 @@ Namespace Global.CoreBase
         Public Function marcarFormasDePagos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L17")
         End Function
-        Public Function oCoreCredit(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L27")
-        End Function
         Public Property oIncurrimientos As Object
         Public Property oLoans As Global.loanBase.loanManager
         Public Function recalcularLosPagos(ParamArray args() As Object) As Object

@@ -1,11 +1,5 @@
 Namespace Global.CoreBase
     Partial Public Class frmRefinanciar
-        Inherits System.Windows.Forms.Form
-        Public Sub New()
-        End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("L27")
-        End Sub
     End Class
 
 End Namespace

@@ -260,4 +260,25 @@ Public Class AccionesTests
         Assert.Contains("To: ana@correo.com", correo.StandardOutput.ReadToEnd)
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub RenegociarReparteLoPendienteEnNuevasCuotas()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES10")
+        Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        Dim dialogo As New CoreBase.frmRefinanciar(ventana, fila, tipoDeRestructuracion.Refinanciación, ventana.ManageLoan.oCoreCredit())
+        Assert.Equal(2D, dialogo.nudCuotas.Value)
+        dialogo.nudCuotas.Value = 4
+        dialogo.dtpPrimera.Value = Date.Today.AddDays(30)
+        Using mensajes As New Mensajes
+            clic(dialogo, "cmdAceptar_Click")
+            Assert.Equal({"El Préstamo P-1 ha sido renegociado en 4 cuotas de " & FormatCurrency(55, 2) & " a partir del " & Date.Today.AddDays(30).ToLongDateString & "."}, mensajes.Textos)
+        End Using
+        Dim cuotas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha, Monto, Principal, Estado FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero")
+        Assert.Equal({1, 2, 3, 4, 5}, cuotas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
+        Assert.Equal(Date.Today.AddDays(30).AddMonths(3), CDate(cuotas.Rows(4)("Fecha")))
+        Assert.Equal({55D, 50D}, {CDec(cuotas.Rows(4)("Monto")), CDec(cuotas.Rows(4)("Principal"))})
+        Assert.Equal(CInt(estadoDePrestamo.Renegociado), CInt(prestamo("Estado")))
+        Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        ventana.Dispose()
+    End Sub
 End Class

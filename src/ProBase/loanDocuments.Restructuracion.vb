@@ -1,0 +1,72 @@
+Imports CoreDB
+Imports coreTypes
+
+Namespace Global.ProBase
+    Partial Public Class loanDocuments
+        ''' <summary>Months, or days when no months, between two installments of each payment frequency.</summary>
+        Public Shared Function periodoDePago(ByVal frecuencia As FrecuenciaDePagos) As KeyValuePair(Of Integer, Integer)
+            Select Case frecuencia
+                Case FrecuenciaDePagos.Anual : Return New KeyValuePair(Of Integer, Integer)(12, 0)
+                Case FrecuenciaDePagos.Semestrales : Return New KeyValuePair(Of Integer, Integer)(6, 0)
+                Case FrecuenciaDePagos.Trimestrales : Return New KeyValuePair(Of Integer, Integer)(3, 0)
+                Case FrecuenciaDePagos.Bimensual : Return New KeyValuePair(Of Integer, Integer)(2, 0)
+                Case FrecuenciaDePagos.Quincenal, FrecuenciaDePagos.Quincenas : Return New KeyValuePair(Of Integer, Integer)(0, 15)
+                Case FrecuenciaDePagos.Catorcenal : Return New KeyValuePair(Of Integer, Integer)(0, 14)
+                Case FrecuenciaDePagos.Decenal : Return New KeyValuePair(Of Integer, Integer)(0, 10)
+                Case FrecuenciaDePagos.semanal, FrecuenciaDePagos.Semanalmente : Return New KeyValuePair(Of Integer, Integer)(0, 7)
+                Case FrecuenciaDePagos.CadaDosDias, FrecuenciaDePagos.Interdiario : Return New KeyValuePair(Of Integer, Integer)(0, 2)
+                Case FrecuenciaDePagos.Diariamente : Return New KeyValuePair(Of Integer, Integer)(0, 1)
+                Case Else : Return New KeyValuePair(Of Integer, Integer)(1, 0)
+            End Select
+        End Function
+
+        ''' <summary>What a loan still owes in installments, and the capital among it.</summary>
+        Public Function deudaPendiente(ByVal prestamoID As String) As Decimal()
+            Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto), 0) AS total, COALESCE(SUM(Principal), 0) AS capital FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)",
+                                                        prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Return {CDec(sumas.Rows(0)("total")), CDec(sumas.Rows(0)("capital"))}
+        End Function
+
+        ''' <summary>
+        ''' Restructures a loan: what its pending installments owe (plus, when re-crediting, the
+        ''' amount lent again) is spread over new installments from the date given at the loan's
+        ''' frequency, which replace them; the loan is marked renegotiated, refinanced or renewed.
+        ''' Returns the status text.
+        ''' </summary>
+        Public Function restructurarPrestamo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal tipo As tipoDeRestructuracion, ByVal cuotas As Integer, ByVal primeraFecha As Date,
+                                             ByVal adicional As Decimal, ByVal empleadoID As Integer) As String
+            If cuotas < 1 Then Throw New Exception("Debe indicar la cantidad de cuotas.")
+            Dim prestamoID As String = CStr(prestamo.PrestamoID)
+            Dim deuda As Decimal() = deudaPendiente(prestamoID)
+            Dim total As Decimal = deuda(0) + adicional, capital As Decimal = deuda(1) + adicional
+            If total <= 0 Then Throw New Exception("El Préstamo " & prestamoID & " no tiene balance pendiente para reestructurar.")
+            ' The pending installments give way to the new ones; paid ones and other charges stay.
+            accesoDatos.ejecutar("DELETE FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Dim numero As Integer = CInt(accesoDatos.escalar("SELECT COALESCE(MAX(Numero), 0) FROM cuotas WHERE PrestamoID = @p0", prestamoID))
+            Dim periodo = periodoDePago(If(prestamo.IsNull("FrecuenciaDePagos"), FrecuenciaDePagos.Mensual, CType(CInt(prestamo.FrecuenciaDePagos), FrecuenciaDePagos)))
+            Dim monto As Decimal = Math.Round(total / cuotas, 2), principal As Decimal = Math.Round(capital / cuotas, 2)
+            Dim anterior As Date = currentDate
+            For i As Integer = 0 To cuotas - 1
+                Dim fecha As Date = primeraFecha.AddMonths(periodo.Key * i).AddDays(periodo.Value * i)
+                Dim ultima As Boolean = i = cuotas - 1
+                accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, FechaInicio, Fecha, Monto, Principal, Estado) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
+                                     prestamoID, numero + i + 1, anterior, fecha, If(ultima, total - monto * (cuotas - 1), monto), If(ultima, capital - principal * (cuotas - 1), principal), estados.Adelantada)
+                anterior = fecha
+            Next
+            Dim estado As estadoDePrestamo = If(tipo = tipoDeRestructuracion.Revolver, estadoDePrestamo.Renovado,
+                                                If(tipo = tipoDeRestructuracion.Refinanciamiento, estadoDePrestamo.Refinanciado, estadoDePrestamo.Renegociado))
+            prestamo.Estado = estado
+            prestamo.EstadoModificado = currentTime
+            prestamo.CantidadDeCuotas = numero + cuotas
+            prestamo.MontoPorPagos = monto
+            If adicional <> 0 Then prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
+            accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, CantidadDeCuotas = @p3, MontoPorPagos = @p4, MontoAprobado = @p5 WHERE PrestamoID = @p0",
+                                 prestamoID, estado, prestamo.EstadoModificado, prestamo.CantidadDeCuotas, monto, prestamo.MontoAprobado)
+            actualizarCuota(prestamo, currentDate)
+            Dim texto As String = "El Préstamo " & prestamoID & " ha sido " & Config.curConf.toPhrase(estado.ToString).ToLower & " en " & cuotas & " cuotas de " & FormatCurrency(monto, 2) &
+                                  " a partir del " & primeraFecha.ToLongDateString & "."
+            guardarAnotaciones(texto & " Deuda reestructurada: " & FormatCurrency(total, 2) & ".", prestamoID, empleadoID, CInt(prestamo.ClienteID), currentTime, False, tipoDeSeguimientos.Prestamo)
+            Return texto
+        End Function
+    End Class
+End Namespace
