@@ -38,8 +38,30 @@ Namespace Global.ProBase
             If cuotas < 1 Then Throw New Exception("Debe indicar la cantidad de cuotas.")
             Dim prestamoID As String = CStr(prestamo.PrestamoID)
             Dim deuda As Decimal() = deudaPendiente(prestamoID)
-            Dim total As Decimal = deuda(0) + adicional, capital As Decimal = deuda(1) + adicional
+            Dim total As Decimal = deuda(0) + adicional
             If total <= 0 Then Throw New Exception("El Préstamo " & prestamoID & " no tiene balance pendiente para reestructurar.")
+            Dim monto As Decimal = repartirCuotas(prestamo, cuotas, primeraFecha, total, deuda(1) + adicional)
+            Dim estado As estadoDePrestamo = If(tipo = tipoDeRestructuracion.Revolver, estadoDePrestamo.Renovado,
+                                                If(tipo = tipoDeRestructuracion.Refinanciamiento, estadoDePrestamo.Refinanciado, estadoDePrestamo.Renegociado))
+            prestamo.Estado = estado
+            prestamo.EstadoModificado = currentTime
+            If adicional <> 0 Then prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
+            accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, MontoAprobado = @p3 WHERE PrestamoID = @p0",
+                                 prestamoID, estado, prestamo.EstadoModificado, prestamo.MontoAprobado)
+            actualizarCuota(prestamo, currentDate)
+            Dim texto As String = "El Préstamo " & prestamoID & " ha sido " & Config.curConf.toPhrase(estado.ToString).ToLower & " en " & cuotas & " cuotas de " & FormatCurrency(monto, 2) &
+                                  " a partir del " & primeraFecha.ToLongDateString & "."
+            guardarAnotaciones(texto & " Deuda reestructurada: " & FormatCurrency(total, 2) & ".", prestamoID, empleadoID, CInt(prestamo.ClienteID), currentTime, False, tipoDeSeguimientos.Prestamo)
+            Return texto
+        End Function
+
+        ''' <summary>
+        ''' Replaces the pending installments of a loan by as many as given for the amount and
+        ''' capital given, the first on the date given and the others at the loan's frequency;
+        ''' updates the loan's count of installments and installment amount; returns that amount.
+        ''' </summary>
+        Private Function repartirCuotas(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal cuotas As Integer, ByVal primeraFecha As Date, ByVal total As Decimal, ByVal capital As Decimal) As Decimal
+            Dim prestamoID As String = CStr(prestamo.PrestamoID)
             ' The pending installments give way to the new ones; paid ones and other charges stay.
             accesoDatos.ejecutar("DELETE FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
             Dim numero As Integer = CInt(accesoDatos.escalar("SELECT COALESCE(MAX(Numero), 0) FROM cuotas WHERE PrestamoID = @p0", prestamoID))
@@ -53,20 +75,27 @@ Namespace Global.ProBase
                                      prestamoID, numero + i + 1, anterior, fecha, If(ultima, total - monto * (cuotas - 1), monto), If(ultima, capital - principal * (cuotas - 1), principal), estados.Adelantada)
                 anterior = fecha
             Next
-            Dim estado As estadoDePrestamo = If(tipo = tipoDeRestructuracion.Revolver, estadoDePrestamo.Renovado,
-                                                If(tipo = tipoDeRestructuracion.Refinanciamiento, estadoDePrestamo.Refinanciado, estadoDePrestamo.Renegociado))
-            prestamo.Estado = estado
-            prestamo.EstadoModificado = currentTime
             prestamo.CantidadDeCuotas = numero + cuotas
             prestamo.MontoPorPagos = monto
-            If adicional <> 0 Then prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
-            accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, CantidadDeCuotas = @p3, MontoPorPagos = @p4, MontoAprobado = @p5 WHERE PrestamoID = @p0",
-                                 prestamoID, estado, prestamo.EstadoModificado, prestamo.CantidadDeCuotas, monto, prestamo.MontoAprobado)
-            actualizarCuota(prestamo, currentDate)
-            Dim texto As String = "El Préstamo " & prestamoID & " ha sido " & Config.curConf.toPhrase(estado.ToString).ToLower & " en " & cuotas & " cuotas de " & FormatCurrency(monto, 2) &
-                                  " a partir del " & primeraFecha.ToLongDateString & "."
-            guardarAnotaciones(texto & " Deuda reestructurada: " & FormatCurrency(total, 2) & ".", prestamoID, empleadoID, CInt(prestamo.ClienteID), currentTime, False, tipoDeSeguimientos.Prestamo)
-            Return texto
+            accesoDatos.ejecutar("UPDATE prestamos SET CantidadDeCuotas = @p1, MontoPorPagos = @p2 WHERE PrestamoID = @p0", prestamoID, prestamo.CantidadDeCuotas, monto)
+            Return monto
         End Function
+
+        ''' <summary>Changes the term: the pending installments are spread over as many as given, from the first one's date.</summary>
+        Public Function modificarTermino(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal cuotas As Integer) As String
+            If cuotas < 1 Then Throw New Exception("Debe indicar la cantidad de cuotas.")
+            Dim primera As Object = accesoDatos.escalar("SELECT MIN(Fecha) FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", CStr(prestamo.PrestamoID), estados.Cancelado, estados.Inhabilitado)
+            If primera Is Nothing Then Throw New Exception("El Préstamo " & CStr(prestamo.PrestamoID) & " no tiene cuotas pendientes.")
+            Dim deuda As Decimal() = deudaPendiente(CStr(prestamo.PrestamoID))
+            Dim monto As Decimal = repartirCuotas(prestamo, cuotas, CDate(primera), deuda(0), deuda(1))
+            actualizarCuota(prestamo, currentDate)
+            Return "El término del Préstamo " & CStr(prestamo.PrestamoID) & " ha sido cambiado a " & cuotas & " cuotas pendientes de " & FormatCurrency(monto, 2) & "."
+        End Function
+
+        ''' <summary>Confirms the embargo in course on the date given, charging its cost, and notes it.</summary>
+        Public Sub confirmarEmbargo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal costo As Decimal, ByVal empleadoID As Integer)
+            oNotificaciones.confirmarNotificacion(prestamo, fecha, costo)
+            guardarAnotaciones("Embargo ejecutado el " & fecha.ToLongDateString & " con un costo de " & FormatCurrency(costo, 2) & ".", CStr(prestamo.PrestamoID), empleadoID, CInt(prestamo.ClienteID), currentTime)
+        End Sub
     End Class
 End Namespace

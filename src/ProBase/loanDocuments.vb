@@ -19,9 +19,6 @@ Namespace Global.ProBase
         Public Function cargarTransaccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
-        Public Function confirmarEmbargo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L35")
-        End Function
         Public Property coreDataCopy As Object
         Public Function costosLegales(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")

@@ -227,6 +227,12 @@ Public Class AccionesTests
         Assert.Equal(330D, CDec(prestamo("MontoEstimadoAlTermino")))
         Assert.Equal(10D, CDec(prestamo("GananciaCobrada")))
         Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        ' Modificar Término: what is pending is paid in one installment from the first pending date.
+        Dim termino As New CoreBase.frmModificarTermino(ventana, fila)
+        termino.nudCuotas.Value = 1
+        clic(termino, "cmdAceptar_Click")
+        Assert.Equal("El término del Préstamo P-1 ha sido cambiado a 1 cuotas pendientes de " & FormatCurrency(220, 2) & ".", ventana.statusText.Text)
+        Assert.Equal({antes(0), despues(2)}, fechas())
         ventana.Dispose()
     End Sub
 
