@@ -237,11 +237,10 @@ Partial Public Class LoanControl
                     ' Values are copied into a separate table, so the cached row keeps its old
                     ' collector and office until the list is refreshed.
                     curPrestamoRow.ItemArray = curPrestamosTable.FindByPrestamoID(curPrestamoli.Text).ItemArray
-                    ' SelectedItem is used late-bound, so the items of both combos must expose
-                    ' EmpleadoID and OficinaID. With nothing selected this throws and the transfer
-                    ' stops.
+                    ' SelectedItem is used late-bound, so the combo's items must expose EmpleadoID
+                    ' and OficinaID. With nothing selected this throws and the transfer stops.
                     curPrestamoRow.EmpleadoID = ReasignarToolStrip.ComboBox.SelectedItem.EmpleadoID
-                    curPrestamoRow.OficinaID = ReasignarEncargadosToolStrip.ComboBox.SelectedItem.OficinaID
+                    curPrestamoRow.OficinaID = ReasignarToolStrip.ComboBox.SelectedItem.OficinaID
                     ' Each loan is sent as soon as it is changed. If a later loan throws, the
                     ' earlier ones stay reassigned, but the list refresh and the message are
                     ' skipped.

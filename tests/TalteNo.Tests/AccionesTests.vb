@@ -166,6 +166,17 @@ Public Class AccionesTests
         End Using
         Assert.Equal(2, CInt(prestamo("EmpleadoID", "P-3")))
 
+        ' Recursos Humanos › Reasignar Cobrador gives the selected loan back to the administrator.
+        Dim cobradores As ComboBox = ventana.ManageLoan.ReasignarToolStrip.ComboBox
+        cobradores.SelectedItem = cobradores.Items.Cast(Of coreTech.Empleado).First(Function(p) p.EmpleadoID = 1)
+        clic(ventana.ManageLoan, "ReasignarToolStrip_Click")
+        Using mensajes As New Mensajes
+            clic(ventana.ManageLoan, "ReasignarToolStrip_DropDownClosed")
+            Assert.Equal(1, mensajes.Textos.Count)
+            Assert.StartsWith("1 Préstamos han sido trasferidos satisfactoriamente", mensajes.Textos(0))
+        End Using
+        Assert.Equal(1, CInt(prestamo("EmpleadoID")))
+
         Assert.Equal("1 Préstamos han sido puestos en colección a cargo de Rosa Díaz.", ventana.oLoans.ponerEnColeccion({"P-1"}, notario.oRecursoRow))
         Assert.Equal(CInt(etapaDePrestamo.Legal), CInt(prestamo("Etapa")))
         ventana.Dispose()
