@@ -220,7 +220,7 @@ Partial Public Class LoanControl
     ''' Clicking only arms the reassignment; SelectedIndexChanged does the work. Index changes made
     ''' while the combo is being loaded or the list refilled therefore move no loans.
     ''' </summary>
-    Private Sub AsignarNotarioToolStrip_Click(sender As System.Object, e As System.EventArgs) Handles AsignarNotarioToolStrip.Click
+    Private Sub AsignarNotarioToolStrip_Click(sender As System.Object, e As System.EventArgs) Handles AsignarNotarioToolStrip.Click, AsignarNotarioToolStrip.DropDown
 #If Not developerFlag Then
         Try
 #End If

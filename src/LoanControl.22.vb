@@ -35,7 +35,7 @@ Partial Public Class LoanControl
     ''' <summary>
     ''' Only arms reasignarMenuClicked. The reassignment itself happens in SelectedIndexChanged.
     ''' </summary>
-    Private Sub AsignarAlguacilComboBox_Click(sender As System.Object, e As System.EventArgs) Handles AsignarAlguacilComboBox.Click
+    Private Sub AsignarAlguacilComboBox_Click(sender As System.Object, e As System.EventArgs) Handles AsignarAlguacilComboBox.Click, AsignarAlguacilComboBox.DropDown
         Try
             reasignarMenuClicked = True
         Catch ex As Exception
@@ -43,7 +43,7 @@ Partial Public Class LoanControl
         End Try
     End Sub
 
-    Private Sub AsignarAbogadoComboBox_Click(sender As System.Object, e As System.EventArgs) Handles AsignarAbogadoComboBox.Click
+    Private Sub AsignarAbogadoComboBox_Click(sender As System.Object, e As System.EventArgs) Handles AsignarAbogadoComboBox.Click, AsignarAbogadoComboBox.DropDown
         Try
             reasignarMenuClicked = True
         Catch ex As Exception

@@ -357,7 +357,7 @@ Partial Public Class LoanControl
             debugLog(ex, True, Nothing)
         End Try
     End Sub
-    Private Sub ReasignarEncargadosToolStrip_Click(sender As Object, e As EventArgs) Handles ReasignarEncargadosToolStrip.Click
+    Private Sub ReasignarEncargadosToolStrip_Click(sender As Object, e As EventArgs) Handles ReasignarEncargadosToolStrip.Click, ReasignarEncargadosToolStrip.DropDown
         reasignarMenuClicked = True
     End Sub
 
@@ -549,7 +549,7 @@ Partial Public Class LoanControl
         End Try
     End Sub
 
-    Private Sub ToolStripAddGrupoBox_Click(sender As Object, e As EventArgs) Handles ToolStripAddGrupoBox.Click
+    Private Sub ToolStripAddGrupoBox_Click(sender As Object, e As EventArgs) Handles ToolStripAddGrupoBox.Click, ToolStripAddGrupoBox.DropDown
         Try
             updatingBoxes = False
         Catch ex As Exception

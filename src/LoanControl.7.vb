@@ -83,7 +83,7 @@ Partial Public Class LoanControl
         End Try
     End Sub
 
-    Private Sub ToolStripSubtractGrupoBox_Click(sender As Object, e As EventArgs) Handles ToolStripSubtractGrupoBox.Click
+    Private Sub ToolStripSubtractGrupoBox_Click(sender As Object, e As EventArgs) Handles ToolStripSubtractGrupoBox.Click, ToolStripSubtractGrupoBox.DropDown
 
         Try
             ' Clicking the box clears the flag, so the selection change that follows is handled as
@@ -126,7 +126,7 @@ Partial Public Class LoanControl
 
     End Sub
 
-    Private Sub GruoposPrestamosToolStripBox_Click(sender As Object, e As EventArgs) Handles GruoposPrestamosToolStripBox.Click
+    Private Sub GruoposPrestamosToolStripBox_Click(sender As Object, e As EventArgs) Handles GruoposPrestamosToolStripBox.Click, GruoposPrestamosToolStripBox.DropDown
 
         Try
             ' Clicking the box clears the flag, so the selection change that follows loads the

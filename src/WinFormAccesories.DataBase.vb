@@ -262,7 +262,7 @@ Partial Public Class LoanControl
 
 #Region "menu principal"
 
-    Private Sub ReasignarToolStrip_Click(sender As Object, e As EventArgs) Handles ReasignarToolStrip.Click
+    Private Sub ReasignarToolStrip_Click(sender As Object, e As EventArgs) Handles ReasignarToolStrip.Click, ReasignarToolStrip.DropDown
         Try
             Me.reasignarMenuClicked = True
         Catch ex As Exception
