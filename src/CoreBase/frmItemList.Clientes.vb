@@ -5,7 +5,7 @@ Namespace Global.CoreBase
     ''' <summary>
     ''' Picker of a client or, for the employee options, of an employee: the company's clients (or the
     ''' table given in curClienteTable with loadTableItems False) or its active employees (without a
-    ''' user for addUserForm, notaries for NotariosAuthorized), narrowed by a search box. Choosing one
+    ''' user for addUserForm; for NotariosAuthorized the witnesses of a notarial act), narrowed by a search box. Choosing one
     ''' fills individualID, individualName, curClienteRow or curEmpleadoRow and SelectedItem; closing
     ''' without one sets operacionCancelada.
     ''' </summary>
@@ -53,8 +53,7 @@ Namespace Global.CoreBase
             If Not esDeClientes Then
                 Dim sql As String = "SELECT * FROM empleados WHERE Estado = @p0"
                 If opcion = loadingOption.addUserForm Then sql &= " AND EmpleadoID NOT IN (SELECT EmpleadoID FROM credenciales)"
-                If opcion = loadingOption.NotariosAuthorized Then sql &= " AND Cargo = @p1"
-                empleados = accesoDatos.llenar(New RecursosHDS.spEmpleadosDataTable, sql & " ORDER BY Nombres, Apellidos", empleadoEstado.activo, RecursoRol.Notario)
+                empleados = accesoDatos.llenar(New RecursosHDS.spEmpleadosDataTable, sql & " ORDER BY Nombres, Apellidos", empleadoEstado.activo)
             ElseIf loadTableItems Then
                 curClienteTable = New ClientesDSTableAdapters.spClientesTableAdapter().spClientesBuscar("")
             End If

@@ -510,3 +510,14 @@ CREATE TABLE IF NOT EXISTS tipos_de_comprobantes (
     Proximo bigint NOT NULL DEFAULT 1
 );
 ALTER TABLE recibos ADD COLUMN IF NOT EXISTS Concepto text;
+
+-- acciones
+CREATE TABLE IF NOT EXISTS anotaciones (
+    AnotacionID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    ClienteID integer,
+    EmpleadoID integer,
+    Tipo integer NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL,
+    Nota text NOT NULL
+);

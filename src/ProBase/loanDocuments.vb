@@ -4,23 +4,8 @@ Namespace Global.ProBase
         Public Function desactivarPendientes(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
-        Public Function actualizarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L26")
-        End Function
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
-        End Function
-        Public Function calcularInteres(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L32")
-        End Function
-        Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L36")
-        End Function
-        Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L36")
-        End Function
-        Public Function confirmarEmbargo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L35")
         End Function
         Public Property coreDataCopy As Object
         Public Function crearDemanda(ParamArray args() As Object) As Object
