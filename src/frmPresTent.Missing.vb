@@ -1,9 +1,6 @@
 Partial Public Class frmPresTent
     Public Property cerosEnDecimales As Object
     Public Property closefinconTray As Object
-    Public Function extractID(ParamArray args() As Object) As Object
-        Throw New NotImplementedException("L14")
-    End Function
     Public Function formatCountryNumber(ParamArray args() As Object) As Object
         Throw New NotImplementedException("A9")
     End Function

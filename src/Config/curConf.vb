@@ -334,7 +334,7 @@ Namespace Global.Config
 
         Public Shared Property FrecuenciaDePagoIndex As Integer
             Get
-                Return leer("FrecuenciaDePagoIndex", 0)
+                Return leer("FrecuenciaDePagoIndex", CInt(coreTypes.FrecuenciaDePagos.Mensual))
             End Get
             Set(value As Integer)
                 guardar("FrecuenciaDePagoIndex", value)
@@ -343,7 +343,7 @@ Namespace Global.Config
 
         Public Shared Property IncurrimientoIndex As Integer
             Get
-                Return leer("IncurrimientoIndex", 0)
+                Return leer("IncurrimientoIndex", CInt(coreTypes.Incurrimiento.AMORTIZADO))
             End Get
             Set(value As Integer)
                 guardar("IncurrimientoIndex", value)
@@ -1062,8 +1062,35 @@ Namespace Global.Config
             Return fecha.Date
         End Function
 
+        ''' <summary>The due date cuotas periods of the frequency after fecha.</summary>
         Public Shared Function proximaFechaDePago(ByVal frecuencia As Integer, ByVal fecha As Date, ByVal redondearMesesA30Dias As Boolean, ByVal cuotas As Integer) As Date
-            Throw New NotImplementedException("L15")
+            Return sumarPeriodos(CType(frecuencia, coreTypes.FrecuenciaDePagos), startDate(fecha), cuotas, redondearMesesA30Dias)
+        End Function
+
+        ''' <summary>
+        ''' fecha moved on n periods of a payment frequency; with redondearMesesA30Dias a month counts
+        ''' as 30 days. Fortnights fall on the 15th and the month's last day.
+        ''' </summary>
+        Public Shared Function sumarPeriodos(ByVal frecuencia As coreTypes.FrecuenciaDePagos, ByVal fecha As Date, ByVal n As Integer, ByVal redondearMesesA30Dias As Boolean) As Date
+            Dim meses = Function(m As Integer) If(redondearMesesA30Dias, fecha.AddDays(30 * m * n), fecha.AddMonths(m * n))
+            Select Case frecuencia
+                Case coreTypes.FrecuenciaDePagos.Diariamente : Return fecha.AddDays(n)
+                Case coreTypes.FrecuenciaDePagos.CadaDosDias, coreTypes.FrecuenciaDePagos.Interdiario : Return fecha.AddDays(2 * n)
+                Case coreTypes.FrecuenciaDePagos.Semanalmente, coreTypes.FrecuenciaDePagos.semanal : Return fecha.AddDays(7 * n)
+                Case coreTypes.FrecuenciaDePagos.Catorcenal : Return fecha.AddDays(14 * n)
+                Case coreTypes.FrecuenciaDePagos.Decenal : Return fecha.AddDays(10 * n)
+                Case coreTypes.FrecuenciaDePagos.Quincenal, coreTypes.FrecuenciaDePagos.Quincenas
+                    For i As Integer = 1 To n
+                        Dim ultimo As Integer = Date.DaysInMonth(fecha.Year, fecha.Month)
+                        fecha = If(fecha.Day < 15, New Date(fecha.Year, fecha.Month, 15), If(fecha.Day < ultimo, New Date(fecha.Year, fecha.Month, ultimo), New Date(fecha.Year, fecha.Month, 15).AddMonths(1)))
+                    Next
+                    Return fecha
+                Case coreTypes.FrecuenciaDePagos.Bimensual : Return meses(2)
+                Case coreTypes.FrecuenciaDePagos.Trimestrales : Return meses(3)
+                Case coreTypes.FrecuenciaDePagos.Semestrales : Return meses(6)
+                Case coreTypes.FrecuenciaDePagos.Anual : Return meses(12)
+                Case Else : Return meses(1)
+            End Select
         End Function
     End Class
 End Namespace

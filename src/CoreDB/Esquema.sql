@@ -313,3 +313,29 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     EmpleadoID integer,
     Fecha timestamp NOT NULL DEFAULT now()
 );
+
+-- Loans II (creating and approving loans): counters, insurance of a loan, holidays, the journal.
+CREATE TABLE IF NOT EXISTS indices (
+    IndiceID integer PRIMARY KEY,
+    Valor integer NOT NULL
+);
+CREATE TABLE IF NOT EXISTS seguros (
+    SeguroID serial PRIMARY KEY,
+    PrestamoID text NOT NULL,
+    MontoCosto numeric NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS dias_feriados (
+    Fecha date NOT NULL,
+    Pais text,
+    Descripcion text
+);
+CREATE TABLE IF NOT EXISTS diario (
+    DiarioID serial PRIMARY KEY,
+    Fecha timestamp NOT NULL,
+    Cuenta integer,
+    PrestamoID text,
+    Monto numeric NOT NULL,
+    Moneda text,
+    Descripcion text,
+    EmpleadoID integer
+);

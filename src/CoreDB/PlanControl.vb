@@ -1,8 +1,5 @@
 Namespace Global.CoreDB
     Partial Public Class PlanControl
-        Public Function checkMaxLoans(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Function checkUsuarios(ParamArray args() As Object) As Object
             Throw New NotImplementedException("S16")
         End Function

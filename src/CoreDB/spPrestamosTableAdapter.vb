@@ -10,12 +10,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
             Throw New NotImplementedException("R14")
         End Function
         Public Property spPrestamosCount As Object
-        Public Function spPrestamosCountClienteIDEtapas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
-        Public Function spPrestamosCountGaranteIDEtapas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
         Public Function spPrestamosEnLegalAbogadoIDMoneda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M1")
         End Function
@@ -33,12 +27,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         End Function
         Public Function spPrestamosEtapasMoneda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("M1")
-        End Function
-        Public Function spUpdatePrestamoTipo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L24")
-        End Function
-        Public Function Update(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
         End Function
     End Class
 

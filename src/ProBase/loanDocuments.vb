@@ -25,9 +25,6 @@ Namespace Global.ProBase
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
-        Public Function cargarTransaccion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -40,9 +37,6 @@ Namespace Global.ProBase
         End Function
         Public Function crearDemanda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L34")
-        End Function
-        Public Function createCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
         End Function
         Public Property curPrestamoID As Object
         Public Property dbConnect As Object
@@ -136,9 +130,6 @@ Namespace Global.ProBase
         Public Function detallesDePrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
         End Function
-        Public Function editarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L11")
-        End Function
         Public Function eliminarCosto(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P5")
         End Function
@@ -147,9 +138,6 @@ Namespace Global.ProBase
         End Function
         Public Function eliminarSegurosActivos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
-        End Function
-        Public Function emailEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
         End Function
         Public Property empleadoID As Object
         Public Function enviarImageEnWhatsApp(ParamArray args() As Object) As Object
@@ -228,9 +216,6 @@ Namespace Global.ProBase
         Public Function prestamosSaldados(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
-        Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Function procesarDesgloseSaldosEnPrestamos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R17")
         End Function
@@ -239,9 +224,6 @@ Namespace Global.ProBase
         End Function
         Public Function procesarPerfilDePrestamos(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R18")
-        End Function
-        Public Function processIndex(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L12")
         End Function
         Public Function reacreditarCuota(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
@@ -252,17 +234,11 @@ Namespace Global.ProBase
         Public Sub recalcularMoras()
             Throw New NotImplementedException("P9")
         End Sub
-        Public Function recordPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L21")
-        End Function
         Public Function RectificarPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P3")
         End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
-        End Function
-        Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
         End Function
         Public Function relacionDePerfiles(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R7")
@@ -351,9 +327,6 @@ Namespace Global.ProBase
         End Function
         Public Function retrieveWhatsAPPphoneNumber(ParamArray args() As Object) As Object
             Throw New NotImplementedException("W10")
-        End Function
-        Public Function revisarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L21")
         End Function
         Public Function saldarPrestamoEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")

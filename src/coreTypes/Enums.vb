@@ -156,7 +156,7 @@ Namespace Global.coreTypes
         CapitaMontoAcumuladoAlPrincipal = 8
         ClienteIdeal = 9
         FN_Flat_Front_Balance = 10
-        FRANCESA = 11
+        FRANCESA = 3
         INSOLUTOCAPIGINTDECR = 12
         IntercambieSuFavor = 13
         InteresAtrazado = 14
@@ -167,24 +167,24 @@ Namespace Global.coreTypes
         MontoTotalACapital = 19
         Personalizado = 20
         PrimerCuotaAFuturo = 21
-        SaldoInsoluto = 22
-        SinTermino = 23
-        SOLOINTERES = 24
+        SaldoInsoluto = 12
+        SinTermino = 7
+        SOLOINTERES = 5
         SUBSCRIPCIÓN = 25
     End Enum
 
     Public Enum IncurrimientoDePago
-        Amortizacion_Plazos = 0
-        amortizacionAdelantada = 1
-        CantidadDeAbonado = 2
-        FransAmericana = 3
-        Interes_Global = 4
-        interesSimple_con_plazo_fijo = 5
-        Ninguno = 6
-        onza_oro = 7
-        Pagos_Diferidos = 8
-        positivo = 9
-        varia_y_plazo_fijo = 10
+        Amortizacion_Plazos = 5
+        amortizacionAdelantada = 25
+        CantidadDeAbonado = 7
+        FransAmericana = 4
+        Interes_Global = 3
+        interesSimple_con_plazo_fijo = 2
+        Ninguno = 18
+        onza_oro = 26
+        Pagos_Diferidos = 6
+        positivo = 12
+        varia_y_plazo_fijo = 1
     End Enum
 
     Public Enum IndexType
@@ -807,10 +807,10 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum tipoDeGestion
-        abrir = 0
+        abrir = 3
         EdiciónDePrestamo = 1
         Editar = 2
-        PrestamoNuevo = 3
+        PrestamoNuevo = 0
         RevisionDePrestamo = 4
         SolicitudACrédito = 5
     End Enum

@@ -2,9 +2,6 @@ Namespace Global.loanBase
     Partial Public Class loanManager
         Public Property oConfig As Global.Config.curConf
         Public Property oSaldos As Global.loanBase.Saldos
-        Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
-        End Function
         Public Function restablecerPago(ParamArray args() As Object) As Object
             Throw New NotImplementedException("P11")
         End Function

@@ -4,20 +4,16 @@ Namespace Global.loanBase
         Public Property ClienteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Property costosDeTramites As Object
         Public Property cuotaPrincipal As Object
-        Public Property curClienteRow As Object
         Public Property curDesembolsoTrans As Object
         Public Property curEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Property curEncargadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
-        Public Property curGaranteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Property curInteres As Object
         Public Property curNotario As Object
         Public Property curPorcentajeImpuesto As Object
         Public Property curPrestamoID As Object
         Public Property curPrimerTestigo As Object
-        Public Property curSegundoGaranteRow As Global.CoreDB.ClientesDS.spClientesRow
         Public Property curSegundoTestigo As Object
         Public Property curSeguroRow As Global.CoreDB.prestamosDS.spSegurosRow
-        Public Property curSolicitudRow As Object
         Public Property curTipoDeDesembolsoID As Object
         Public Property curTipoDeImpuesto As Object
         Public Property empleadoRepRow As Global.CoreDB.RecursosHDS.spEmpleadosRow

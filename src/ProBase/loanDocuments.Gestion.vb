@@ -1,0 +1,129 @@
+Imports System.Net.Mail
+Imports CoreDB
+Imports coreTypes
+
+Namespace Global.ProBase
+    ''' <summary>Recording the loan built in the editor, its installments, and what approving and disbursing it books.</summary>
+    Partial Public Class loanDocuments
+        ''' <summary>
+        ''' The next number of a counter (requests, contacts, calls …), kept per counter in the
+        ''' indices table.
+        ''' </summary>
+        Public Function processIndex(ByVal indice As Object, Optional ByVal empleadoID As Object = Nothing, Optional ByVal tipo As Object = Nothing, Optional ByVal digitos As Object = Nothing) As Integer
+            Return CInt(accesoDatos.escalar("INSERT INTO indices (IndiceID, Valor) VALUES (@p0, 1) ON CONFLICT (IndiceID) DO UPDATE SET Valor = indices.Valor + 1 RETURNING Valor", CInt(indice)))
+        End Function
+
+        ''' <summary>
+        ''' Records the loan built in the editor (PTent.aContract) as submitted for approval, with
+        ''' the installments its terms give, and adds it to the loan list.
+        ''' </summary>
+        Public Sub recordPrestamo()
+            Dim contrato As loanBase.unContrato = PTent.aContract
+            Dim fila As prestamosDS.spPrestamosRow = contrato.PrestamoRow
+            If contrato.ClienteRow Is Nothing Then Throw New Exception("Debe elegir el " & Config.curConf.curConsumidor & " del préstamo.")
+            Dim codigo As String = If(contrato.curPrestamoID Is Nothing, "", CStr(contrato.curPrestamoID))
+            If codigo = "" Then codigo = PTent.extractID(If(fila.IsNull("OficinaID"), 0, CInt(fila.OficinaID)))
+            If CLng(accesoDatos.escalar("SELECT count(*) FROM prestamos WHERE PrestamoID = @p0", codigo)) > 0 Then
+                Throw New Exception("Ya existe un préstamo con el código " & codigo & ".")
+            End If
+            fila.PrestamoID = codigo
+            llenarContrato(contrato)
+            fila.Estado = estadoDePrestamo.SolicitudDePrestamo
+            fila.Etapa = etapaDePrestamo.Cálculo
+            fila.EstadoModificado = currentDate
+            If fila.IsNull("EmitidoPorEID") Then fila.EmitidoPorEID = PTent.oConfig.curEmpleadoID
+            If fila.IsNull("EmpleadoID") Then fila.EmpleadoID = PTent.oConfig.curEmpleadoID
+            spPrestamosTA.Insert(fila)
+            createCuotas(fila, False)
+            PTent.ManageLoan.addPrestamoToList(fila)
+            PTent.statusText.Text = "El Préstamo " & codigo & " ha sido registrado y sometido para su aprobación."
+            Debug.debugg.handleMessage(PTent.statusText.Text)
+        End Sub
+
+        ''' <summary>Stores the reviewed terms of a submitted loan and its installments anew.</summary>
+        Public Sub revisarPrestamo()
+            guardarCambios("revisado")
+        End Sub
+
+        ''' <summary>Stores the edited terms of a loan and its installments anew.</summary>
+        Public Sub editarPrestamo()
+            guardarCambios("modificado")
+        End Sub
+
+        Private Sub guardarCambios(ByVal accion As String)
+            Dim contrato As loanBase.unContrato = PTent.aContract
+            Dim fila As prestamosDS.spPrestamosRow = contrato.PrestamoRow
+            llenarContrato(contrato)
+            fila.EstadoModificado = currentDate
+            spPrestamosTA.Update(fila)
+            createCuotas(fila, True)
+            PTent.ManageLoan.updatePrestamoList(CStr(fila.PrestamoID))
+            PTent.statusText.Text = "El Préstamo " & CStr(fila.PrestamoID) & " ha sido " & accion & "."
+            Debug.debugg.handleMessage(PTent.statusText.Text)
+        End Sub
+
+        ''' <summary>The client, co-debtor and disbursement data of the contract into its loan row.</summary>
+        Private Sub llenarContrato(ByVal contrato As loanBase.unContrato)
+            Dim fila As prestamosDS.spPrestamosRow = contrato.PrestamoRow
+            If contrato.ClienteRow IsNot Nothing Then fila.ClienteID = contrato.ClienteRow.ClienteID
+            If contrato.GaranteRow IsNot Nothing Then fila.GaranteID = contrato.GaranteRow.ClienteID
+            If contrato.curDesembolsoTrans IsNot Nothing Then fila.desembolsoTrans = CStr(contrato.curDesembolsoTrans)
+            If contrato.excluirDiasFestivos IsNot Nothing Then fila.excluirDiasFestivos = CBool(contrato.excluirDiasFestivos)
+            If fila.IsNull("Moneda") Then fila.Moneda = PTent.oConfig.curMoneda
+        End Sub
+
+        ''' <summary>
+        ''' Writes the installments the loan's terms give; with reemplazar the unpaid ones stored
+        ''' before are replaced (the dates move with the disbursement date). Refreshes the balances.
+        ''' </summary>
+        Public Sub createCuotas(ByVal fila As prestamosDS.spPrestamosRow, ByVal reemplazar As Boolean)
+            If reemplazar Then
+                accesoDatos.ejecutar("DELETE FROM cuotas WHERE PrestamoID = @p0 AND Estado <> @p1", fila.PrestamoID, estados.Cancelado)
+            End If
+            For Each cuota As prestamosDS.spCuotasRow In CoreBase.coreCredits.cuotasDe(fila, oLoans)
+                accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, FechaInicio, Fecha, Monto, Principal, Estado) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
+                                     fila.PrestamoID, cuota.Numero, fila.Fecha, cuota.Fecha, cuota.Monto, cuota.Principal, cuota.Estado)
+            Next
+            actualizarCuota(fila, currentDate)
+        End Sub
+
+        ''' <summary>The insurance installments of a loan: its cost spread over the loan's installments, due with them.</summary>
+        Public Sub ProcesarCuotasDeSeguros(ByVal seguro As prestamosDS.spSegurosRow, ByVal desde As Date, ByVal reemplazar As Boolean, ByVal primerNumero As Integer, ByVal excluirDiasFestivos As Boolean)
+            Dim prestamoID As String = CStr(seguro("PrestamoID"))
+            If reemplazar Then accesoDatos.ejecutar("DELETE FROM seguros_pagos WHERE PrestamoID = @p0 AND Estado <> @p1", prestamoID, estados.Cancelado)
+            Dim fechas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha FROM cuotas WHERE PrestamoID = @p0 AND Numero >= @p1 ORDER BY Numero", prestamoID, primerNumero)
+            If fechas.Rows.Count = 0 Then Return
+            Dim porCuota As Decimal = Decimal.Round(CDec(seguro.MontoCosto) / fechas.Rows.Count, 2)
+            For Each cuota As DataRow In fechas.Rows
+                accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES (@p0, @p1, @p2, @p3)", prestamoID, cuota("Numero"), cuota("Fecha"), porCuota)
+            Next
+        End Sub
+
+        ''' <summary>Books the disbursement of a loan in the journal (diario).</summary>
+        Public Sub RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ByVal fila As prestamosDS.spPrestamosRow, ByVal anular As Boolean)
+            accesoDatos.ejecutar("INSERT INTO diario (Fecha, PrestamoID, Monto, Moneda, Descripcion, EmpleadoID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                                 currentTime, fila.PrestamoID, If(anular, -1D, 1D) * CDec(fila.MontoAprobado), fila.Moneda,
+                                 If(anular, "Anulación del desembolso del préstamo ", "Desembolso del préstamo ") & CStr(fila.PrestamoID), PTent.oConfig.curEmpleadoID)
+        End Sub
+
+        ''' <summary>Debits the company's bank account (an account code of the journal) with an amount.</summary>
+        Public Sub cargarTransaccion(ByVal cuenta As Integer, ByVal monto As Decimal, ByVal empleadoID As Integer, ByVal fecha As Date, ByVal moneda As Object)
+            accesoDatos.ejecutar("INSERT INTO diario (Fecha, Cuenta, Monto, Moneda, Descripcion, EmpleadoID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
+                                 fecha, cuenta, -monto, moneda, "Débito de la cuenta " & cuenta, empleadoID)
+        End Sub
+
+        ''' <summary>Sends an HTML message to an employee's e-mail; an employee without one gets none.</summary>
+        Public Sub emailEmpleado(ByVal empleadoID As Object, ByVal html As String, ByVal asunto As String)
+            If empleadoID Is Nothing OrElse IsDBNull(empleadoID) Then Return
+            Dim email As String = CStr(If(accesoDatos.escalar("SELECT Email FROM empleados WHERE EmpleadoID = @p0", CInt(empleadoID)), ""))
+            If email.Trim = "" Then Return
+            Try
+                Using cliente As New SmtpClient(Config.curConf.servidorSMTP, Config.curConf.puertoSMTP)
+                    cliente.Send(New MailMessage(Config.curConf.remitenteSMTP, email, asunto, html) With {.IsBodyHtml = True})
+                End Using
+            Catch ex As Exception
+                Debug.debugg.debugLog(ex, False)
+            End Try
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,45 @@
+Namespace Global.loanBase
+    Partial Public Class unContrato
+        ''' <summary>The client chosen for the loan; also its ClienteID.</summary>
+        Public Property curClienteRow As CoreDB.ClientesDS.spClientesRow
+            Get
+                Return ClienteRow
+            End Get
+            Set(value As CoreDB.ClientesDS.spClientesRow)
+                ClienteRow = value
+                If value IsNot Nothing Then PrestamoRow.ClienteID = value.ClienteID
+            End Set
+        End Property
+
+        ''' <summary>The first co-debtor; also the loan's GaranteID.</summary>
+        Public Property curGaranteRow As CoreDB.ClientesDS.spClientesRow
+            Get
+                Return GaranteRow
+            End Get
+            Set(value As CoreDB.ClientesDS.spClientesRow)
+                GaranteRow = value
+                If value IsNot Nothing Then PrestamoRow.GaranteID = value.ClienteID
+            End Set
+        End Property
+
+        ''' <summary>The second co-debtor.</summary>
+        Public Property curSegundoGaranteRow As CoreDB.ClientesDS.spClientesRow
+            Get
+                Return GaranteSegundoRow
+            End Get
+            Set(value As CoreDB.ClientesDS.spClientesRow)
+                GaranteSegundoRow = value
+            End Set
+        End Property
+
+        ''' <summary>The loan request the contract comes from.</summary>
+        Public Property curSolicitudRow As CoreDB.prestamosDS.spSolicitudesRow
+            Get
+                Return SolicitudRow
+            End Get
+            Set(value As CoreDB.prestamosDS.spSolicitudesRow)
+                SolicitudRow = value
+            End Set
+        End Property
+    End Class
+End Namespace
