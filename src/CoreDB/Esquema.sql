@@ -339,3 +339,6 @@ CREATE TABLE IF NOT EXISTS diario (
     Descripcion text,
     EmpleadoID integer
 );
+-- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
+INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
+    ON CONFLICT (ParametroID) DO NOTHING;

@@ -399,6 +399,11 @@ Namespace Global.coreTypes
         PagaréSimple = 19
         PagaréSimpleCapital = 20
         Venta = 21
+        ' The names the loan editor's act combo gives (item text without spaces).
+        ContratoDePréstamo = ContratoDePrestamo
+        ContratoConTestigos = 22
+        PagaréNotarial = PagareNotarial
+        ActoPrendario = ContratoPrendario
     End Enum
 
     Public Enum TipoDeCobro

@@ -3,6 +3,10 @@ Namespace Global.loanBase
         ''' <summary>A contract not started yet: a blank loan row that the loan screen's menus fill.</summary>
         Public Sub New()
             PrestamoRow = New CoreDB.prestamosDS.spPrestamosDataTable().NewspPrestamosRow()
+            For Each monto As String In {"MontoAprobado", "MontoPrestamo", "MontoPorPagos", "CostosDeCierre", "Interes"}
+                PrestamoRow(monto) = 0D
+            Next
+            SolicitudRow = New CoreDB.prestamosDS.spSolicitudesDataTable().NewspSolicitudesRow()
         End Sub
 
         ''' <summary>A new contract on the company's data.</summary>

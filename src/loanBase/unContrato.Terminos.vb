@@ -32,6 +32,21 @@ Namespace Global.loanBase
             End Set
         End Property
 
+        Private encargado As CoreDB.RecursosHDS.spEmpleadosRow
+        ''' <summary>The branch manager in charge of the loan; also its DirectorID and EjecutivoID.</summary>
+        Public Property curEncargadoRow As CoreDB.RecursosHDS.spEmpleadosRow
+            Get
+                Return encargado
+            End Get
+            Set(value As CoreDB.RecursosHDS.spEmpleadosRow)
+                encargado = value
+                If value IsNot Nothing Then
+                    PrestamoRow.DirectorID = value.EmpleadoID
+                    PrestamoRow.EjecutivoID = value.EmpleadoID
+                End If
+            End Set
+        End Property
+
         ''' <summary>The loan request the contract comes from.</summary>
         Public Property curSolicitudRow As CoreDB.prestamosDS.spSolicitudesRow
             Get

@@ -6,7 +6,6 @@ Namespace Global.loanBase
         Public Property cuotaPrincipal As Object
         Public Property curDesembolsoTrans As Object
         Public Property curEmpleadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
-        Public Property curEncargadoRow As Global.CoreDB.RecursosHDS.spEmpleadosRow
         Public Property curInteres As Object
         Public Property curNotario As Object
         Public Property curPorcentajeImpuesto As Object

@@ -1,0 +1,64 @@
+Imports System.Reflection
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>L10–L25, C6: a loan is started for a client, its terms calculated, recorded with its installments and approved.</summary>
+<Collection("BaseDeDatos")>
+Public Class GestionDePrestamosTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+    Private Const privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    ''' <summary>The main window of a company with one client, its loan screen loaded.</summary>
+    Private Function ventanaConCliente(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos, Identificacion) VALUES ('Ana', 'Gómez', '001-0000001-1')")
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        llamar(ventana.ManageLoan, "LoanControl_Load", Nothing, EventArgs.Empty)
+        Return ventana
+    End Function
+
+    Private Shared Function llamar(objeto As Object, metodo As String, ParamArray argumentos() As Object) As Object
+        Return objeto.GetType().GetMethod(metodo, privado).Invoke(objeto, argumentos)
+    End Function
+
+    ''' <summary>Starts a loan for the client with the formula and frequency given, fills the terms and saves it.</summary>
+    Private Function guardarPrestamo(ventana As frmPresTent, formula As Incurrimiento, frecuencia As FrecuenciaDePagos, monto As String, interes As String, cuotas As String) As String
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Dim cliente = ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1)
+        pantalla.nuevoPrestamo(cliente)
+        llamar(pantalla, "adjustFormulaMenu", formula, False)
+        pantalla.marcarFormasDePagos(frecuencia, False)
+        pantalla.txtMontoAprobado.Text = monto
+        pantalla.txtIntereses.Text = interes
+        pantalla.txtCuotas.Text = cuotas
+        llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+        Return CStr(accesoDatos.escalar("SELECT max(PrestamoID) FROM prestamos"))
+    End Function
+
+    <Fact>
+    Public Sub UnPrestamoNuevoSeGuardaConSusCuotas()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION1")
+        Dim textos As List(Of String)
+        Dim codigo As String
+        Using mensajes As New Mensajes
+            codigo = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
+            textos = mensajes.Textos
+        End Using
+        Assert.Equal({"El Préstamo " & codigo & " ha sido registrado y sometido para su aprobación."}, textos)
+        Dim cuotas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha, Monto, Principal FROM cuotas WHERE PrestamoID = @p0 ORDER BY Numero", codigo)
+        Assert.Equal(12, cuotas.Rows.Count)
+        Assert.Equal(ventana.ManageLoan.listCuotasNuevas.Items.Count, cuotas.Rows.Count)
+        Assert.Equal(94.56D, CDec(cuotas.Rows(0)("Monto")))
+        Assert.Equal(1000D, cuotas.AsEnumerable.Sum(Function(f) CDec(f("Principal"))), 0)
+        Assert.Equal(Date.Today.AddMonths(1), CDate(cuotas.Rows(0)("Fecha")))
+        ventana.Dispose()
+    End Sub
+End Class
