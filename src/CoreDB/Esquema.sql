@@ -314,30 +314,24 @@ CREATE TABLE IF NOT EXISTS copias_digitales (
     Fecha timestamp NOT NULL DEFAULT now()
 );
 
--- Loans II (creating and approving loans): counters, insurance of a loan, holidays, the journal.
+-- Loans II (creating and approving loans): the counters behind processIndex (loan requests), a
+-- loan's insurance and the holidays due dates skip, as the payments and resources blocks define them.
 CREATE TABLE IF NOT EXISTS indices (
-    IndiceID integer PRIMARY KEY,
-    Valor integer NOT NULL
+    Indice integer PRIMARY KEY,
+    Ultimo bigint NOT NULL
 );
 CREATE TABLE IF NOT EXISTS seguros (
     SeguroID serial PRIMARY KEY,
     PrestamoID text NOT NULL,
-    MontoCosto numeric NOT NULL DEFAULT 0
+    Aseguradora text,
+    Poliza text,
+    MontoCosto numeric NOT NULL DEFAULT 0,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Estado integer NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS dias_feriados (
-    Fecha date NOT NULL,
-    Pais text,
+    Fecha date PRIMARY KEY,
     Descripcion text
-);
-CREATE TABLE IF NOT EXISTS diario (
-    DiarioID serial PRIMARY KEY,
-    Fecha timestamp NOT NULL,
-    Cuenta integer,
-    PrestamoID text,
-    Monto numeric NOT NULL,
-    Moneda text,
-    Descripcion text,
-    EmpleadoID integer
 );
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')

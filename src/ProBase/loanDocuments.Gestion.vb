@@ -6,14 +6,6 @@ Namespace Global.ProBase
     ''' <summary>Recording the loan built in the editor, its installments, and what approving and disbursing it books.</summary>
     Partial Public Class loanDocuments
         ''' <summary>
-        ''' The next number of a counter (requests, contacts, calls …), kept per counter in the
-        ''' indices table.
-        ''' </summary>
-        Public Function processIndex(ByVal indice As Object, Optional ByVal empleadoID As Object = Nothing, Optional ByVal tipo As Object = Nothing, Optional ByVal digitos As Object = Nothing) As Integer
-            Return CInt(accesoDatos.escalar("INSERT INTO indices (IndiceID, Valor) VALUES (@p0, 1) ON CONFLICT (IndiceID) DO UPDATE SET Valor = indices.Valor + 1 RETURNING Valor", CInt(indice)))
-        End Function
-
-        ''' <summary>
         ''' Records the loan built in the editor (PTent.aContract) as submitted for approval, with
         ''' the installments its terms give, and adds it to the loan list.
         ''' </summary>
@@ -97,19 +89,6 @@ Namespace Global.ProBase
             For Each cuota As DataRow In fechas.Rows
                 accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES (@p0, @p1, @p2, @p3)", prestamoID, cuota("Numero"), cuota("Fecha"), porCuota)
             Next
-        End Sub
-
-        ''' <summary>Books the disbursement of a loan in the journal (diario).</summary>
-        Public Sub RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ByVal fila As prestamosDS.spPrestamosRow, ByVal anular As Boolean)
-            accesoDatos.ejecutar("INSERT INTO diario (Fecha, PrestamoID, Monto, Moneda, Descripcion, EmpleadoID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                                 currentTime, fila.PrestamoID, If(anular, -1D, 1D) * CDec(fila.MontoAprobado), fila.Moneda,
-                                 If(anular, "Anulación del desembolso del préstamo ", "Desembolso del préstamo ") & CStr(fila.PrestamoID), PTent.oConfig.curEmpleadoID)
-        End Sub
-
-        ''' <summary>Debits the company's bank account (an account code of the journal) with an amount.</summary>
-        Public Sub cargarTransaccion(ByVal cuenta As Integer, ByVal monto As Decimal, ByVal empleadoID As Integer, ByVal fecha As Date, ByVal moneda As Object)
-            accesoDatos.ejecutar("INSERT INTO diario (Fecha, Cuenta, Monto, Moneda, Descripcion, EmpleadoID) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                                 fecha, cuenta, -monto, moneda, "Débito de la cuenta " & cuenta, empleadoID)
         End Sub
 
         ''' <summary>Sends an HTML message to an employee's e-mail; an employee without one gets none.</summary>

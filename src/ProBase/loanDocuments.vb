@@ -25,6 +25,9 @@ Namespace Global.ProBase
         Public Function cargarDigitalCopiaDeDocumento(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
+        Public Function cargarTransaccion(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L10")
+        End Function
         Public Function CertificacionDeSaldo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L36")
         End Function
@@ -240,6 +243,9 @@ Namespace Global.ProBase
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
+        Public Function RegistrarEntradaDeDiarioDeDesembolsoDePRestamo(ParamArray args() As Object) As Object
+            Throw New NotImplementedException("L10")
+        End Function
         Public Function relacionDePerfiles(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R7")
         End Function
@@ -248,9 +254,6 @@ Namespace Global.ProBase
         End Function
         Public Function relacionDePerfilesyCapital(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A5")
-        End Function
-        Public Function releaseIndexID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
         End Function
         Public Function ReporteDeCarteraHasta(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R8")

@@ -82,9 +82,9 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum Etapas
-        Aprobada = 0
-        Desembolsada = 1
-        Refinanciada = 2
+        Aprobada = 1
+        Desembolsada = 4
+        Refinanciada = 9
     End Enum
 
     Public Enum FTipoDeCuotas
@@ -538,8 +538,8 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum aprobacionEtapas
-        Completada = 0
-        None = 1
+        Completada = 1
+        None = 0
     End Enum
 
     Public Enum claseDeRecibo
@@ -567,7 +567,7 @@ Namespace Global.coreTypes
         Advertido = 2
         AdvertidoSaldado = 3
         Anulado = 4
-        Aprobado = 5
+        Aprobado = PrestamoPorDesembolsar
         Atrasado = 6
         Cancelado = 7
         Cerrado_por_dación_en_pago = 8
@@ -628,15 +628,15 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum etapaDePrestamo
-        Activo = 0
-        Cancelado = 1
+        Activo = 1
+        Cancelado = 0
         cartera = 2
         Cerrado = 3
         CerradoPagado = 4
-        Cálculo = 5
+        Cálculo = 8
         Inactivo = 6
         Interrumpida = 7
-        Legal = 8
+        Legal = 5
         NoEstaActivo = 9
         Saldado = 10
     End Enum
