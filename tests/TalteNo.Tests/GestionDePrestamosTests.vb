@@ -61,4 +61,33 @@ Public Class GestionDePrestamosTests
         Assert.Equal(Date.Today.AddMonths(1), CDate(cuotas.Rows(0)("Fecha")))
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub UnPrestamoSeApruebaSeDesembolsaOSeDeclina()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION2")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Dim estado = Function(id As String) accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = @p0", id)(0)
+        ' Disbursed on the day it is done (the default asks for the date in a calendar).
+        ventana.oLoans.changeParametro(Parametros.FechaDeDesembolsos, fechaDeDesembolsos.FechaOperacion)
+        Using New Mensajes
+            Dim primero As String = guardarPrestamo(ventana, Incurrimiento.LINEAL, FrecuenciaDePagos.Semanalmente, "500", "4%", "4")
+            Dim segundo As String = guardarPrestamo(ventana, Incurrimiento.LINEAL, FrecuenciaDePagos.Semanalmente, "800", "4%", "4")
+            Assert.Equal(etapaDePrestamo.Cálculo, CType(CInt(estado(primero).Etapa), etapaDePrestamo))
+            Assert.Equal(estadoDePrestamo.SolicitudDePrestamo, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "AprobarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(estadoDePrestamo.PrestamoPorDesembolsar, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+            llamar(pantalla, "DesembolsarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("El Préstamo " & primero & " ha sido desembolsado.", ventana.statusText.Text)
+            Assert.Equal(estadoDePrestamo.Desembolsado, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+            Assert.Equal(etapaDePrestamo.Activo, CType(CInt(estado(primero).Etapa), etapaDePrestamo))
+            Assert.Equal(4L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", primero)))
+
+            pantalla.ListPrestamos.Items(1).Focused = True
+            llamar(pantalla, "DeclinarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(estadoDePrestamo.Declinado, CType(CInt(estado(segundo).Estado), estadoDePrestamo))
+        End Using
+        ventana.Dispose()
+    End Sub
 End Class
