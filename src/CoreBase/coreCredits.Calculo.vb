@@ -117,7 +117,8 @@ Namespace Global.CoreBase
 
         ''' <summary>
         ''' The installments a loan's terms give (Numero, Fecha, Monto, Principal), as the preview
-        ''' shows them: from FechaInicioDeIncurrimiento one period apart, with the closing costs
+        ''' shows them: from FechaInicioDeIncurrimiento (or one period after the loan date when the
+        ''' loan's start is not later than it) one period apart, with the closing costs
         ''' spread over the installments.
         ''' </summary>
         Public Shared Function cuotasDe(ByVal prestamo As prestamosDS.spPrestamosRow, Optional ByVal loans As loanBase.loanManager = Nothing) As prestamosDS.spCuotasDataTable
@@ -132,6 +133,8 @@ Namespace Global.CoreBase
             Dim costo As Decimal = If(IsDBNull(prestamo.CostosDeCierre), 0D, Decimal.Round(CDec(prestamo.CostosDeCierre) / n, 2))
             Dim excluir As Boolean = Not IsDBNull(prestamo.excluirDiasFestivos) AndAlso CBool(prestamo.excluirDiasFestivos)
             Dim primera As Date = CDate(prestamo.FechaInicioDeIncurrimiento).Date
+            ' Disbursing moves the start to the disbursement day: the first installment falls one period later.
+            If Not IsDBNull(prestamo.Fecha) AndAlso primera <= CDate(prestamo.Fecha).Date Then primera = Config.curConf.sumarPeriodos(frecuencia, CDate(prestamo.Fecha).Date, 1, False)
             Dim balance As Decimal = monto
             Dim capitalIgual As Decimal = Decimal.Round(monto / n, 2)
             Dim agregar = Sub(numero As Integer, fecha As Date, total As Decimal, capital As Decimal)

@@ -82,6 +82,8 @@ Public Class GestionDePrestamosTests
             Assert.Equal("El Préstamo " & primero & " ha sido desembolsado.", ventana.statusText.Text)
             Assert.Equal(estadoDePrestamo.Desembolsado, CType(CInt(estado(primero).Estado), estadoDePrestamo))
             Assert.Equal(etapaDePrestamo.Activo, CType(CInt(estado(primero).Etapa), etapaDePrestamo))
+            ' The installments count again from the disbursement day: the first a week later.
+            Assert.Equal(Date.Today.AddDays(7), CDate(accesoDatos.escalar("SELECT min(Fecha) FROM cuotas WHERE PrestamoID = @p0", primero)))
             Assert.Equal(4L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", primero)))
 
             pantalla.ListPrestamos.Items(1).Focused = True
