@@ -138,6 +138,10 @@ Namespace Global.coreTypes
 
     Public Enum GarantiaCondicion
         Excelente = 0
+        MuyBuena = 1
+        Buena = 2
+        MediaBuena = 3
+        Acabada = 5
     End Enum
 
     Public Enum IDCardsTipo

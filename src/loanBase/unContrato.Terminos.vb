@@ -1,12 +1,13 @@
 Namespace Global.loanBase
     Partial Public Class unContrato
-        ''' <summary>The client chosen for the loan; also its ClienteID.</summary>
+        ''' <summary>The client chosen for the loan; also its ClienteID, and the client's collateral can be managed.</summary>
         Public Property curClienteRow As CoreDB.ClientesDS.spClientesRow
             Get
                 Return ClienteRow
             End Get
             Set(value As CoreDB.ClientesDS.spClientesRow)
                 ClienteRow = value
+                isClienteActivated = value IsNot Nothing
                 If value IsNot Nothing Then PrestamoRow.ClienteID = value.ClienteID
             End Set
         End Property
