@@ -43,6 +43,46 @@ Public Class GestionDePrestamosTests
         Return CStr(accesoDatos.escalar("SELECT max(PrestamoID) FROM prestamos"))
     End Function
 
+    ''' <summary>The installments calculateTerms gives a loan of 1,200 at 2% a month, by formula (monthly) or by frequency.</summary>
+    Private Shared Function cuotasCalculadas(formula As Incurrimiento, frecuencia As FrecuenciaDePagos, cuotas As Integer, interes As String) As prestamosDS.spCuotasDataTable
+        Dim calculo As New CoreBase.coreCredits With {.formaDePagos = frecuencia}
+        calculo.curContract.PrestamoRow.Incurrimiento = formula
+        calculo.curContract.PrestamoRow.Fecha = New Date(2027, 1, 10)
+        Dim texto As String = ""
+        calculo.calculateTerms(New loanBase.loanManager, "1200", "0", interes, True, texto, cuotas.ToString, texto, texto, texto, texto, texto, texto, "10%", texto)
+        Return CoreBase.coreCredits.cuotasDe(calculo.curContract.PrestamoRow)
+    End Function
+
+    <Theory>
+    <InlineData(Incurrimiento.AMORTIZADO, 4, 315.15, 315.15, 1200)>
+    <InlineData(Incurrimiento.FRANCESA, 4, 315.15, 315.15, 1200)>
+    <InlineData(Incurrimiento.SOLOINTERES, 4, 24, 1224, 1200)>
+    <InlineData(Incurrimiento.LINEAL, 4, 324, 324, 1200)>
+    <InlineData(Incurrimiento.INSOLUTOCAPIGINTDECR, 4, 324, 306, 1200)>
+    <InlineData(Incurrimiento.CAPITALSINTERMINO, 1, 24, 1200, 1200)>
+    <InlineData(Incurrimiento.CAPITALPENDIENTE, 2, 624, 624, 1200)>
+    Public Sub CadaFormulaRepartePagoYCapital(formula As Incurrimiento, cuotas As Integer, primera As Decimal, ultima As Decimal, capital As Decimal)
+        Dim calculadas = cuotasCalculadas(formula, FrecuenciaDePagos.Mensual, cuotas, "2%")
+        Assert.Equal(primera, CDec(calculadas(0).Monto))
+        Assert.Equal(ultima, CDec(calculadas(calculadas.Count - 1).Monto))
+        Assert.Equal(capital, calculadas.Sum(Function(f) CDec(f.Principal)), 0)
+    End Sub
+
+    <Theory>
+    <InlineData(FrecuenciaDePagos.Diariamente, "2027-01-11", "2027-01-12")>
+    <InlineData(FrecuenciaDePagos.Semanalmente, "2027-01-17", "2027-01-24")>
+    <InlineData(FrecuenciaDePagos.Catorcenal, "2027-01-24", "2027-02-07")>
+    <InlineData(FrecuenciaDePagos.Quincenal, "2027-01-15", "2027-01-31")>
+    <InlineData(FrecuenciaDePagos.Mensual, "2027-02-10", "2027-03-10")>
+    <InlineData(FrecuenciaDePagos.Trimestrales, "2027-04-10", "2027-07-10")>
+    <InlineData(FrecuenciaDePagos.Anual, "2028-01-10", "2029-01-10")>
+    Public Sub CadaFrecuenciaFijaLasFechasYLaTasaDelPeriodo(frecuencia As FrecuenciaDePagos, primera As String, segunda As String)
+        Dim calculadas = cuotasCalculadas(Incurrimiento.INSOLUTOCAPIGINTDECR, frecuencia, 2, "3%")
+        Assert.Equal({CDate(primera), CDate(segunda)}, calculadas.Select(Function(f) CDate(f.Fecha)))
+        ' The first installment's interest is the monthly 3% over the periods of a month.
+        Assert.Equal(Decimal.Round(1200D * 0.03D / CoreBase.coreCredits.periodosPorMes(frecuencia), 2), CDec(calculadas(0).Monto) - 600D)
+    End Sub
+
     <Fact>
     Public Sub UnPrestamoNuevoSeGuardaConSusCuotas()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION1")
