@@ -333,6 +333,12 @@ CREATE TABLE IF NOT EXISTS dias_feriados (
     Fecha date PRIMARY KEY,
     Descripcion text
 );
+CREATE TABLE IF NOT EXISTS impuestos_prestamos (
+    PrestamoID text PRIMARY KEY,
+    TipoDeImpuesto integer NOT NULL,
+    ImpuestoPorcentaje numeric NOT NULL,
+    MontoMinimo numeric NOT NULL DEFAULT 0
+);
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;

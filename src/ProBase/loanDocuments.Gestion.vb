@@ -26,6 +26,7 @@ Namespace Global.ProBase
             If fila.IsNull("EmitidoPorEID") Then fila.EmitidoPorEID = PTent.oConfig.curEmpleadoID
             If fila.IsNull("EmpleadoID") Then fila.EmpleadoID = PTent.oConfig.curEmpleadoID
             spPrestamosTA.Insert(fila)
+            guardarImpuesto(contrato)
             createCuotas(fila, False)
             PTent.ManageLoan.addPrestamoToList(fila)
             PTent.statusText.Text = "El Préstamo " & codigo & " ha sido registrado y sometido para su aprobación."
@@ -48,10 +49,18 @@ Namespace Global.ProBase
             llenarContrato(contrato)
             fila.EstadoModificado = currentDate
             spPrestamosTA.Update(fila)
+            guardarImpuesto(contrato)
             createCuotas(fila, True)
             PTent.ManageLoan.updatePrestamoList(CStr(fila.PrestamoID))
             PTent.statusText.Text = "El Préstamo " & CStr(fila.PrestamoID) & " ha sido " & accion & "."
             Debug.debugg.handleMessage(PTent.statusText.Text)
+        End Sub
+
+        ''' <summary>The tax the loan carries (type, rate as a fraction, minimum amount), when the editor applies one.</summary>
+        Private Sub guardarImpuesto(ByVal contrato As loanBase.unContrato)
+            If contrato.implementarImpuesto Is Nothing OrElse Not CBool(contrato.implementarImpuesto) Then Return
+            spImpuestoPrestamosTA.Insert(CStr(contrato.PrestamoRow.PrestamoID), If(contrato.curTipoDeImpuesto, 0), CDec(If(contrato.porcentajeImpuestos, 0D)) / 100D,
+                                         CDec(If(contrato.ImpuestosMontoMinimo, 0D)))
         End Sub
 
         ''' <summary>The client, co-debtor and disbursement data of the contract into its loan row.</summary>

@@ -381,31 +381,32 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum TipoDeActo
-        ActoHipotecario = 0
-        ActoNotarial = 1
-        ActoPersonalizadoCinco = 2
-        ActoPersonalizadoCuatro = 3
-        ActoPersonalizadoDos = 4
-        ActoPersonalizadoTres = 5
-        ActoPersonalizadoUno = 6
-        CartaDeRecuperación = 7
-        CartaDeRuta = 8
-        ConsentimientoSimple = 9
-        ContratoDeAlquiler = 10
-        ContratoDePrestamo = 11
-        ContratoPersonalizadoDos = 12
-        ContratoPersonalizadoTres = 13
-        ContratoPersonalizadoUno = 14
-        ContratoPrendario = 15
-        DocumentoPersonalizadoUno = 16
-        EntregaVoluntaria = 17
-        PagareNotarial = 18
-        PagaréSimple = 19
-        PagaréSimpleCapital = 20
+        ActoHipotecario = 4
+        ActoNotarial = 2
+        ActoPersonalizadoCinco = 7
+        ActoPersonalizadoCuatro = 8
+        ActoPersonalizadoDos = 9
+        ActoPersonalizadoTres = 10
+        ActoPersonalizadoUno = 11
+        CartaDeRecuperación = 12
+        CartaDeRuta = 13
+        ConsentimientoSimple = 14
+        ContratoDeAlquiler = 15
+        ContratoDePrestamo = 0
+        ContratoPersonalizadoDos = 16
+        ContratoPersonalizadoTres = 17
+        ContratoPersonalizadoUno = 18
+        ContratoPrendario = 5
+        DocumentoPersonalizadoUno = 19
+        EntregaVoluntaria = 20
+        PagareNotarial = 3
+        PagaréSimple = 6
+        PagaréSimpleCapital = 24
         Venta = 21
-        ' The names the loan editor's act combo gives (item text without spaces).
+        ' The names the loan editor's act combo gives (item text without spaces); the acts it lists
+        ' are numbered by their place in it, as the loan stores the combo's index.
         ContratoDePréstamo = ContratoDePrestamo
-        ContratoConTestigos = 22
+        ContratoConTestigos = 1
         PagaréNotarial = PagareNotarial
         ActoPrendario = ContratoPrendario
     End Enum
@@ -816,9 +817,9 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum tipoDeGestion
-        abrir = 3
+        abrir = EdiciónDePrestamo
         EdiciónDePrestamo = 1
-        Editar = 2
+        Editar = RevisionDePrestamo
         PrestamoNuevo = 0
         RevisionDePrestamo = 4
         SolicitudACrédito = 5

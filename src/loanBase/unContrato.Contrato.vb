@@ -15,13 +15,17 @@ Namespace Global.loanBase
             oCoreData = datos
         End Sub
 
-        ''' <summary>The contract of a stored loan, with the two employees who sign it as witnesses.</summary>
+        ''' <summary>The contract of a stored loan (with its client and co-debtor), with the two employees who sign it as witnesses.</summary>
         Public Sub New(ByVal datos As CoreDB.coreData, ByVal prestamo As CoreDB.prestamosDS.spPrestamosRow,
                        ByVal primerTestigo As CoreDB.RecursosHDS.spEmpleadosRow, ByVal segundoTestigo As CoreDB.RecursosHDS.spEmpleadosRow)
             oCoreData = datos
             PrestamoRow = prestamo
             curPrimerTestigo = primerTestigo
             curSegundoTestigo = segundoTestigo
+            SolicitudRow = New CoreDB.prestamosDS.spSolicitudesDataTable().NewspSolicitudesRow()
+            Dim clientes As New CoreDB.ClientesDSTableAdapters.spClientesTableAdapter
+            If Not prestamo.IsNull("ClienteID") Then curClienteRow = clientes.spClienteID(CInt(prestamo.ClienteID)).FindByClienteID(CInt(prestamo.ClienteID))
+            If Not prestamo.IsNull("GaranteID") Then curGaranteRow = clientes.spClienteID(CInt(prestamo.GaranteID)).FindByClienteID(CInt(prestamo.GaranteID))
         End Sub
     End Class
 End Namespace

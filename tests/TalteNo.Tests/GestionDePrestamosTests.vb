@@ -132,4 +132,22 @@ Public Class GestionDePrestamosTests
         End Using
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub UnPrestamoSometidoSeRevisaConOtrosTerminos()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION3")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using New Mensajes
+            Dim codigo As String = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(1000D, ventana.oConfig.toDecimal(pantalla.txtMontoAprobado.Text))
+            pantalla.txtCuotas.Text = "6"
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("El Préstamo " & codigo & " ha sido revisado.", ventana.statusText.Text)
+            Assert.Equal(6L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", codigo)))
+            Assert.Equal(6, CInt(accesoDatos.escalar("SELECT CantidadDeCuotas FROM prestamos WHERE PrestamoID = @p0", codigo)))
+        End Using
+        ventana.Dispose()
+    End Sub
 End Class
