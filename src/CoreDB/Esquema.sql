@@ -339,6 +339,13 @@ CREATE TABLE IF NOT EXISTS impuestos_prestamos (
     ImpuestoPorcentaje numeric NOT NULL,
     MontoMinimo numeric NOT NULL DEFAULT 0
 );
+-- How a loan is paid out (the editor's "Efectivo" link): 0 is cash, as the editor's default.
+CREATE TABLE IF NOT EXISTS tipos_de_cobros (
+    TipoDeCobroID integer PRIMARY KEY,
+    TipoDeCobro text NOT NULL,
+    anotarTransaccion boolean NOT NULL DEFAULT false
+);
+INSERT INTO tipos_de_cobros VALUES (0, 'Efectivo', false), (1, 'Cheque', true), (2, 'Transferencia', true) ON CONFLICT DO NOTHING;
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;
