@@ -346,6 +346,21 @@ CREATE TABLE IF NOT EXISTS tipos_de_cobros (
     anotarTransaccion boolean NOT NULL DEFAULT false
 );
 INSERT INTO tipos_de_cobros VALUES (0, 'Efectivo', false), (1, 'Cheque', true), (2, 'Transferencia', true) ON CONFLICT DO NOTHING;
+-- Loan applications: Estatus is a coreTypes.estadoDeSolicitud (0 approved, 1 pending).
+CREATE TABLE IF NOT EXISTS solicitudes (
+    SolicitudID integer PRIMARY KEY,
+    SolicitudCliente text,
+    clienteID integer,
+    Monto numeric NOT NULL DEFAULT 0,
+    TipoDePrestamo integer,
+    Fecha timestamp NOT NULL,
+    FechaProcesada timestamp,
+    Estatus integer NOT NULL,
+    SometidoPorEmpleadoID integer,
+    AprobadoPorEmpleadoID integer,
+    SolicitudGarante text,
+    Transaccion text
+);
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;

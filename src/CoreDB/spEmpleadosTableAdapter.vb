@@ -3,9 +3,6 @@ Namespace Global.CoreDB.RecursosHDSTableAdapters
         Public Function spEmpleadoNombre(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
-        Public Function spRecursosSucursalIDCargo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L13")
-        End Function
     End Class
 
 End Namespace

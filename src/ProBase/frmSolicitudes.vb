@@ -3,13 +3,6 @@ Namespace Global.ProBase
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("L12")
-        End Sub
-        Public Function destroy(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C6")
-        End Function
-        Public Property succesfulSelection As Object
     End Class
 
 End Namespace

@@ -26,6 +26,7 @@ Namespace Global.ProBase
             If fila.IsNull("EmitidoPorEID") Then fila.EmitidoPorEID = PTent.oConfig.curEmpleadoID
             If fila.IsNull("EmpleadoID") Then fila.EmpleadoID = PTent.oConfig.curEmpleadoID
             spPrestamosTA.Insert(fila)
+            guardarSolicitud(contrato)
             guardarImpuesto(contrato)
             createCuotas(fila, False)
             PTent.ManageLoan.addPrestamoToList(fila)
@@ -54,6 +55,18 @@ Namespace Global.ProBase
             PTent.ManageLoan.updatePrestamoList(CStr(fila.PrestamoID))
             PTent.statusText.Text = "El Préstamo " & CStr(fila.PrestamoID) & " ha sido " & accion & "."
             Debug.debugg.handleMessage(PTent.statusText.Text)
+        End Sub
+
+        ''' <summary>The loan's application, approved now that the loan is made from it.</summary>
+        Private Sub guardarSolicitud(ByVal contrato As loanBase.unContrato)
+            Dim solicitud As prestamosDS.spSolicitudesRow = contrato.SolicitudRow
+            If solicitud Is Nothing OrElse solicitud.IsNull("SolicitudID") Then Return
+            accesoDatos.ejecutar("INSERT INTO solicitudes (SolicitudID, SolicitudCliente, clienteID, Monto, TipoDePrestamo, Fecha, Estatus, SometidoPorEmpleadoID) " &
+                                 "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7) ON CONFLICT (SolicitudID) DO NOTHING",
+                                 CInt(solicitud.SolicitudID), Convert.ToString(solicitud("SolicitudCliente")), contrato.PrestamoRow.ClienteID, contrato.PrestamoRow.MontoAprobado,
+                                 contrato.PrestamoRow.TipoDePrestamo, currentDate, estadoDeSolicitud.aprobada, PTent.oConfig.curEmpleadoID)
+            accesoDatos.ejecutar("UPDATE solicitudes SET Estatus = @p1, FechaProcesada = @p2, AprobadoPorEmpleadoID = @p3 WHERE SolicitudID = @p0",
+                                 CInt(solicitud.SolicitudID), estadoDeSolicitud.aprobada, currentDate, PTent.oConfig.curEmpleadoID)
         End Sub
 
         ''' <summary>The tax the loan carries (type, rate as a fraction, minimum amount), when the editor applies one.</summary>
