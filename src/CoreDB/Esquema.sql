@@ -361,6 +361,12 @@ CREATE TABLE IF NOT EXISTS solicitudes (
     SolicitudGarante text,
     Transaccion text
 );
+-- Kinds of collateral (garantias.Tipo).
+CREATE TABLE IF NOT EXISTS garantias_tipos (
+    TipoID integer PRIMARY KEY,
+    Nombre text NOT NULL
+);
+INSERT INTO garantias_tipos VALUES (0, 'General') ON CONFLICT DO NOTHING;
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;

@@ -150,4 +150,81 @@ Public Class GestionDePrestamosTests
         End Using
         ventana.Dispose()
     End Sub
+
+    Private Shared Sub asignar(objeto As Object, campo As String, valor As Object)
+        objeto.GetType().GetField(campo, privado).SetValue(objeto, valor)
+    End Sub
+
+    ''' <summary>A control of a dialog by its field name (WithEvents fields are properties).</summary>
+    Private Shared Function control(Of T)(objeto As Object, nombre As String) As T
+        Dim propiedad = objeto.GetType().GetProperty(nombre, privado)
+        Dim valor As Object = If(propiedad IsNot Nothing, propiedad.GetValue(objeto), objeto.GetType().GetField(nombre, privado).GetValue(objeto))
+        If TypeOf objeto Is Form Then DirectCast(objeto, Form).Show()
+        Return DirectCast(valor, T)
+    End Function
+
+    <Fact>
+    Public Sub UnaSolicitudSometidaSeEligeParaUnPrestamoNuevo()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION4")
+        Dim solicitud As New CoreBase.frmSolicitud(ventana)
+        asignar(solicitud, "clienteID", 1)
+        control(Of TextBox)(solicitud, "txtMonto").Text = "2500"
+        llamar(solicitud, "cmdSometer_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(CInt(estadoDeSolicitud.pendiente), CInt(accesoDatos.escalar("SELECT Estatus FROM solicitudes WHERE clienteID = 1")))
+
+        ventana.aContract = New loanBase.unContrato(Nothing)
+        Dim solicitudes As New ProBase.frmSolicitudes(ventana, estadoDeSolicitud.pendiente, startSolicitudMode.newSOlicitudes)
+        control(Of ListView)(solicitudes, "lista").Items(0).Selected = True
+        llamar(solicitudes, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.True(solicitudes.succesfulSelection)
+        Assert.Equal(2500D, CDec(ventana.aContract.SolicitudRow.Monto))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SeEligenElTipoDePrestamoYLaFormaDeDesembolso()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION5")
+        Dim tipos As New CoreBase.frmTipoDePrestamos(ventana, ventana.oLoans.oLoans, True)
+        Dim lista = control(Of ListBox)(tipos, "lista")
+        lista.SelectedIndex = lista.Items.Count - 1
+        llamar(tipos, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.True(tipos.TipoDePrestamoSeleccionado)
+        Assert.Equal(lista.SelectedItem.ToString, CStr(ventana.oLoans.oLoans.spTiposDePrestamoRow("Nombre")))
+
+        Dim cobros As New CoreBase.frmTipoDeCobros(ventana, ventana.oLoans, True)
+        control(Of ListView)(cobros, "lista").Items(1).Selected = True
+        llamar(cobros, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("Cheque", CStr(ventana.oLoans.spTipoDeCobroRow.TipoDeCobro))
+        Assert.True(CBool(ventana.oLoans.spTipoDeCobroRow.anotarTransaccion))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaFormaDePagoRecalculaYLaGestionSeSuspende()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION6")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        accesoDatos.ejecutar("INSERT INTO garantias (ClienteID, Articulo, ValorUnidad) VALUES (1, 'Motor', 900)")
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            Assert.Equal(1, pantalla.garantiaList.Items.Count)
+            pantalla.txtMontoAprobado.Text = "700"
+            pantalla.txtIntereses.Text = "1%"
+            pantalla.txtCuotas.Text = "2"
+            llamar(pantalla, "FormaDePago_Click", pantalla.SemanalToolStripMenuItem1, EventArgs.Empty)
+            Assert.True(pantalla.SemanalToolStripMenuItem1.Checked)
+            Assert.Equal(2, pantalla.listCuotasNuevas.Items.Count)
+            Assert.Equal(Date.Today.AddDays(14).ToString(ventana.oConfig.dateFormat), pantalla.listCuotasNuevas.Items(1).SubItems(2).Text)
+
+            ' An asset worn out (Acabada) no longer backs the loan.
+            Dim tabla = pantalla.GetType().GetField("curClienteGarantiasTable", privado).GetValue(pantalla)
+            llamar(pantalla, "cambiarCondicion", GarantiaCondicion.Acabada, CLng(pantalla.garantiaList.Items(0).Text), tabla)
+            llamar(pantalla, "fillGarantia", 1, pantalla.garantiaList, False, True)
+            Assert.Equal(0, pantalla.garantiaList.Items.Count)
+
+            llamar(pantalla, "SuspenderToolStripButton_Click", Nothing, EventArgs.Empty)
+            Assert.EndsWith("ha sido suspendido y este código de Préstamo va a estar disponible para ser gestionado luego.", ventana.statusText.Text)
+        End Using
+        Assert.Equal(0L, CLng(accesoDatos.escalar("SELECT count(*) FROM prestamos")))
+        ventana.Dispose()
+    End Sub
 End Class
