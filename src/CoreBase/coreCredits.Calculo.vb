@@ -283,8 +283,6 @@ Namespace Global.CoreBase
                     If TypeOf item Is ToolStripMenuItem Then DirectCast(item, ToolStripMenuItem).Checked = frecuenciaDelMenu.ContainsKey(item.Text) AndAlso frecuenciaDelMenu(item.Text) = frecuencia
                 Next
             End If
-            Dim enlace = TryCast(miembro("lnkFormaDePago"), LinkLabel)
-            If enlace IsNot Nothing Then enlace.Text = "Forma de Pago: " & (From par In frecuenciaDelMenu Where par.Value = frecuencia Select par.Key).DefaultIfEmpty(frecuencia.ToString).First
             Dim fila As prestamosDS.spPrestamosRow = curContract.PrestamoRow
             fila.FrecuenciaDePagos = frecuencia
             If Not IsDBNull(fila.Fecha) Then
