@@ -84,4 +84,17 @@ Partial Public Class LoanControl
             debugg.debugLog(ex, True)
         End Try
     End Sub
+    ''' <summary>"Seguros": the insurance of the loan being built; its cost goes to txtSeguros.</summary>
+    Private Sub lnkSeguros_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkSeguros.LinkClicked
+        Try
+            If Not prestamoComenzado Then
+                debugg.handleMessage("Debe comenzar un nuevo Préstamo.")
+                Exit Sub
+            End If
+            oSeguros = New CoreBase.frmSeguro(PTent.aContract) With {.Owner = PTent}
+            If oSeguros.ShowDialog() = DialogResult.OK Then txtSeguros.Text = FormatCurrency(PTent.aContract.curSeguroRow.MontoCosto, oConfig.decimalPlaces)
+        Catch ex As Exception
+            debugg.debugLog(ex)
+        End Try
+    End Sub
 End Class

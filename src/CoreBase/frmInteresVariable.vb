@@ -3,9 +3,6 @@ Namespace Global.CoreBase
         Inherits System.Windows.Forms.Form
         Public Sub New()
         End Sub
-        Public Sub New(ParamArray args() As Object)
-            Throw New NotImplementedException("L15")
-        End Sub
     End Class
 
 End Namespace

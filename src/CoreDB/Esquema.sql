@@ -367,6 +367,13 @@ CREATE TABLE IF NOT EXISTS garantias_tipos (
     Nombre text NOT NULL
 );
 INSERT INTO garantias_tipos VALUES (0, 'General') ON CONFLICT DO NOTHING;
+-- Interest cycles of a loan: the monthly rate from a date on.
+CREATE TABLE IF NOT EXISTS intereses_variables (
+    PrestamoID text NOT NULL,
+    Desde date NOT NULL,
+    Interes numeric NOT NULL,
+    PRIMARY KEY (PrestamoID, Desde)
+);
 -- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;

@@ -28,6 +28,7 @@ Namespace Global.ProBase
             spPrestamosTA.Insert(fila)
             guardarSolicitud(contrato)
             guardarImpuesto(contrato)
+            guardarSeguro(contrato)
             createCuotas(fila, False)
             PTent.ManageLoan.addPrestamoToList(fila)
             PTent.statusText.Text = "El Préstamo " & codigo & " ha sido registrado y sometido para su aprobación."
@@ -67,6 +68,15 @@ Namespace Global.ProBase
                                  contrato.PrestamoRow.TipoDePrestamo, currentDate, estadoDeSolicitud.aprobada, PTent.oConfig.curEmpleadoID)
             accesoDatos.ejecutar("UPDATE solicitudes SET Estatus = @p1, FechaProcesada = @p2, AprobadoPorEmpleadoID = @p3 WHERE SolicitudID = @p0",
                                  CInt(solicitud.SolicitudID), estadoDeSolicitud.aprobada, currentDate, PTent.oConfig.curEmpleadoID)
+        End Sub
+
+        ''' <summary>The insurance given to the loan in the editor (frmSeguro); its installments come with the disbursement.</summary>
+        Private Sub guardarSeguro(ByVal contrato As loanBase.unContrato)
+            If contrato.curSeguroRow Is Nothing OrElse contrato.esNuevoSeguro Is Nothing OrElse Not CBool(contrato.esNuevoSeguro) Then Return
+            Dim seguro As prestamosDS.spSegurosRow = contrato.curSeguroRow
+            accesoDatos.ejecutar("INSERT INTO seguros (PrestamoID, Aseguradora, Poliza, MontoCosto) VALUES (@p0, @p1, @p2, @p3)", CStr(contrato.PrestamoRow.PrestamoID),
+                                 If(seguro.Table.Columns.Contains("Aseguradora"), seguro("Aseguradora"), Nothing), If(seguro.Table.Columns.Contains("Poliza"), seguro("Poliza"), Nothing), CDec(seguro.MontoCosto))
+            contrato.esNuevoSeguro = False
         End Sub
 
         ''' <summary>The tax the loan carries (type, rate as a fraction, minimum amount), when the editor applies one.</summary>

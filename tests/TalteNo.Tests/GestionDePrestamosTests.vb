@@ -213,7 +213,7 @@ Public Class GestionDePrestamosTests
             llamar(pantalla, "FormaDePago_Click", pantalla.SemanalToolStripMenuItem1, EventArgs.Empty)
             Assert.True(pantalla.SemanalToolStripMenuItem1.Checked)
             Assert.Equal(2, pantalla.listCuotasNuevas.Items.Count)
-            Assert.Equal(Date.Today.AddDays(14).ToString(ventana.oConfig.dateFormat), pantalla.listCuotasNuevas.Items(1).SubItems(2).Text)
+            Assert.Equal(Date.Today.AddDays(14).ToString(Config.curConf.dateFormat), pantalla.listCuotasNuevas.Items(1).SubItems(2).Text)
 
             ' An asset worn out (Acabada) no longer backs the loan.
             Dim tabla = pantalla.GetType().GetField("curClienteGarantiasTable", privado).GetValue(pantalla)
@@ -225,6 +225,23 @@ Public Class GestionDePrestamosTests
             Assert.EndsWith("ha sido suspendido y este código de Préstamo va a estar disponible para ser gestionado luego.", ventana.statusText.Text)
         End Using
         Assert.Equal(0L, CLng(accesoDatos.escalar("SELECT count(*) FROM prestamos")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElSeguroDelPrestamoSeGuardaConEl()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION7")
+        Using New Mensajes
+            ventana.ManageLoan.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            Dim seguro As New CoreBase.frmSeguro(ventana.aContract)
+            control(Of TextBox)(seguro, "txtMonto").Text = "120"
+            llamar(seguro, "cmdGuardar_Click", Nothing, EventArgs.Empty)
+            ventana.ManageLoan.txtMontoAprobado.Text = "1000"
+            ventana.ManageLoan.txtIntereses.Text = "2%"
+            ventana.ManageLoan.txtCuotas.Text = "3"
+            llamar(ventana.ManageLoan, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal(120D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = (SELECT max(PrestamoID) FROM prestamos)")))
         ventana.Dispose()
     End Sub
 End Class
