@@ -521,3 +521,54 @@ CREATE TABLE IF NOT EXISTS anotaciones (
     Fecha timestamp NOT NULL,
     Nota text NOT NULL
 );
+
+-- prestamos2
+CREATE TABLE IF NOT EXISTS impuestos_prestamos (
+    PrestamoID text PRIMARY KEY,
+    TipoDeImpuesto integer NOT NULL,
+    ImpuestoPorcentaje numeric NOT NULL,
+    MontoMinimo numeric NOT NULL DEFAULT 0
+);
+
+-- How a loan is paid out (the editor's "Efectivo" link): 0 is cash, as the editor's default.
+CREATE TABLE IF NOT EXISTS tipos_de_cobros (
+    TipoDeCobroID integer PRIMARY KEY,
+    TipoDeCobro text NOT NULL,
+    anotarTransaccion boolean NOT NULL DEFAULT false
+);
+INSERT INTO tipos_de_cobros VALUES (0, 'Efectivo', false), (1, 'Cheque', true), (2, 'Transferencia', true) ON CONFLICT DO NOTHING;
+
+-- Loan applications: Estatus is a coreTypes.estadoDeSolicitud (0 approved, 1 pending).
+CREATE TABLE IF NOT EXISTS solicitudes (
+    SolicitudID integer PRIMARY KEY,
+    SolicitudCliente text,
+    clienteID integer,
+    Monto numeric NOT NULL DEFAULT 0,
+    TipoDePrestamo integer,
+    Fecha timestamp NOT NULL,
+    FechaProcesada timestamp,
+    Estatus integer NOT NULL,
+    SometidoPorEmpleadoID integer,
+    AprobadoPorEmpleadoID integer,
+    SolicitudGarante text,
+    Transaccion text
+);
+
+-- Kinds of collateral (garantias.Tipo).
+CREATE TABLE IF NOT EXISTS garantias_tipos (
+    TipoID integer PRIMARY KEY,
+    Nombre text NOT NULL
+);
+INSERT INTO garantias_tipos VALUES (0, 'General') ON CONFLICT DO NOTHING;
+
+-- Interest cycles of a loan: the monthly rate from a date on.
+CREATE TABLE IF NOT EXISTS intereses_variables (
+    PrestamoID text NOT NULL,
+    Desde date NOT NULL,
+    Interes numeric NOT NULL,
+    PRIMARY KEY (PrestamoID, Desde)
+);
+
+-- Whether a co-debtor is chosen with the client (131, 132) and how many loans a co-debtor may back (39).
+INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
+    ON CONFLICT (ParametroID) DO NOTHING;

@@ -11,16 +11,7 @@ Namespace Global.ProBase
         Public Function crearDemanda(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L34")
         End Function
-        Public Function createCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Property curPrestamoID As Object
-        Public Function editarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L11")
-        End Function
-        Public Function emailEmpleado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
         Public Property empleadoID As Object
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
@@ -46,20 +37,11 @@ Namespace Global.ProBase
         Public Function ponerEnColeccion(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")
         End Function
-        Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L10")
-        End Function
-        Public Function recordPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L21")
-        End Function
         Public Function refecharCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L28")
         End Function
         Public Function retrieveTel(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L9")
-        End Function
-        Public Function revisarPrestamo(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L21")
         End Function
         Public Function saldarPrestamoEstado(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L31")

@@ -82,9 +82,9 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum Etapas
-        Aprobada = 0
-        Desembolsada = 1
-        Refinanciada = 2
+        Aprobada = 1
+        Desembolsada = 4
+        Refinanciada = 9
     End Enum
 
     Public Enum FTipoDeCuotas
@@ -138,6 +138,10 @@ Namespace Global.coreTypes
 
     Public Enum GarantiaCondicion
         Excelente = 0
+        MuyBuena = 1
+        Buena = 2
+        MediaBuena = 3
+        Acabada = 5
     End Enum
 
     Public Enum IDCardsTipo
@@ -156,7 +160,7 @@ Namespace Global.coreTypes
         CapitaMontoAcumuladoAlPrincipal = 8
         ClienteIdeal = 9
         FN_Flat_Front_Balance = 10
-        FRANCESA = 11
+        FRANCESA = 3
         INSOLUTOCAPIGINTDECR = 12
         IntercambieSuFavor = 13
         InteresAtrazado = 14
@@ -167,24 +171,24 @@ Namespace Global.coreTypes
         MontoTotalACapital = 19
         Personalizado = 20
         PrimerCuotaAFuturo = 21
-        SaldoInsoluto = 22
-        SinTermino = 23
-        SOLOINTERES = 24
+        SaldoInsoluto = 12
+        SinTermino = 7
+        SOLOINTERES = 5
         SUBSCRIPCIÓN = 25
     End Enum
 
     Public Enum IncurrimientoDePago
-        Amortizacion_Plazos = 0
-        amortizacionAdelantada = 1
-        CantidadDeAbonado = 2
-        FransAmericana = 3
-        Interes_Global = 4
-        interesSimple_con_plazo_fijo = 5
-        Ninguno = 6
-        onza_oro = 7
-        Pagos_Diferidos = 8
-        positivo = 9
-        varia_y_plazo_fijo = 10
+        Amortizacion_Plazos = 5
+        amortizacionAdelantada = 25
+        CantidadDeAbonado = 7
+        FransAmericana = 4
+        Interes_Global = 3
+        interesSimple_con_plazo_fijo = 2
+        Ninguno = 18
+        onza_oro = 26
+        Pagos_Diferidos = 6
+        positivo = 12
+        varia_y_plazo_fijo = 1
     End Enum
 
     Public Enum IndexType
@@ -377,30 +381,36 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum TipoDeActo
-        ActoHipotecario = 0
-        ActoNotarial = 1
-        ActoPersonalizadoCinco = 2
-        ActoPersonalizadoCuatro = 3
-        ActoPersonalizadoDos = 4
-        ActoPersonalizadoTres = 5
-        ActoPersonalizadoUno = 6
-        CartaDeRecuperación = 7
-        CartaDeRuta = 8
-        ConsentimientoSimple = 9
-        ContratoDeAlquiler = 10
-        ContratoDePrestamo = 11
-        ContratoPersonalizadoDos = 12
-        ContratoPersonalizadoTres = 13
-        ContratoPersonalizadoUno = 14
-        ContratoPrendario = 15
-        DocumentoPersonalizadoUno = 16
-        EntregaVoluntaria = 17
-        PagareNotarial = 18
-        PagaréSimple = 19
-        PagaréSimpleCapital = 20
+        ActoHipotecario = 4
+        ActoNotarial = 2
+        ActoPersonalizadoCinco = 7
+        ActoPersonalizadoCuatro = 8
+        ActoPersonalizadoDos = 9
+        ActoPersonalizadoTres = 10
+        ActoPersonalizadoUno = 11
+        CartaDeRecuperación = 12
+        CartaDeRuta = 13
+        ConsentimientoSimple = 14
+        ContratoDeAlquiler = 15
+        ContratoDePrestamo = 0
+        ContratoPersonalizadoDos = 16
+        ContratoPersonalizadoTres = 17
+        ContratoPersonalizadoUno = 18
+        ContratoPrendario = 5
+        DocumentoPersonalizadoUno = 19
+        EntregaVoluntaria = 20
+        PagareNotarial = 3
+        PagaréSimple = 6
+        PagaréSimpleCapital = 24
         Venta = 21
         DocumentoPersonalizadoDos = 22
         DocumentoPersonalizadoTres = 23
+        ' The names the loan editor's act combo gives (item text without spaces); the acts it lists
+        ' are numbered by their place in it, as the loan stores the combo's index.
+        ContratoDePréstamo = ContratoDePrestamo
+        ContratoConTestigos = 1
+        PagaréNotarial = PagareNotarial
+        ActoPrendario = ContratoPrendario
     End Enum
 
     Public Enum TipoDeCobro
@@ -535,8 +545,8 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum aprobacionEtapas
-        Completada = 0
-        None = 1
+        Completada = 1
+        None = 0
     End Enum
 
     Public Enum claseDeRecibo
@@ -564,7 +574,7 @@ Namespace Global.coreTypes
         Advertido = 2
         AdvertidoSaldado = 3
         Anulado = 4
-        Aprobado = 5
+        Aprobado = PrestamoPorDesembolsar
         Atrasado = 6
         Cancelado = 7
         Cerrado_por_dación_en_pago = 8
@@ -809,10 +819,10 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum tipoDeGestion
-        abrir = 0
+        abrir = EdiciónDePrestamo
         EdiciónDePrestamo = 1
-        Editar = 2
-        PrestamoNuevo = 3
+        Editar = RevisionDePrestamo
+        PrestamoNuevo = 0
         RevisionDePrestamo = 4
         SolicitudACrédito = 5
     End Enum

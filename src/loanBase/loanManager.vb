@@ -2,9 +2,6 @@ Namespace Global.loanBase
     Partial Public Class loanManager
         Public Property oConfig As Global.Config.curConf
         Public Property oSaldos As Global.loanBase.Saldos
-        Public Function proximoFechaCobrable(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L15")
-        End Function
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spImpuestosTA As New Global.CoreDB.PresTentDSTableAdapters.spImpuestosTableAdapter
         Public Property spMorasTA As New Global.CoreDB.prestamosDSTableAdapters.spMorasTableAdapter

@@ -1,0 +1,247 @@
+Imports System.Reflection
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>L10–L25, C6: a loan is started for a client, its terms calculated, recorded with its installments and approved.</summary>
+<Collection("BaseDeDatos")>
+Public Class GestionDePrestamosTests
+    Private ReadOnly fixture As BaseDeDatosFixture
+    Private Const privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+    End Sub
+
+    ''' <summary>The main window of a company with one client, its loan screen loaded.</summary>
+    Private Function ventanaConCliente(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos, Identificacion) VALUES ('Ana', 'Gómez', '001-0000001-1')")
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        llamar(ventana.ManageLoan, "LoanControl_Load", Nothing, EventArgs.Empty)
+        Return ventana
+    End Function
+
+    Private Shared Function llamar(objeto As Object, metodo As String, ParamArray argumentos() As Object) As Object
+        Return objeto.GetType().GetMethod(metodo, privado).Invoke(objeto, argumentos)
+    End Function
+
+    ''' <summary>Starts a loan for the client with the formula and frequency given, fills the terms and saves it.</summary>
+    Private Function guardarPrestamo(ventana As frmPresTent, formula As Incurrimiento, frecuencia As FrecuenciaDePagos, monto As String, interes As String, cuotas As String) As String
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Dim cliente = ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1)
+        pantalla.nuevoPrestamo(cliente)
+        llamar(pantalla, "adjustFormulaMenu", formula, False)
+        pantalla.marcarFormasDePagos(frecuencia, False)
+        pantalla.txtMontoAprobado.Text = monto
+        pantalla.txtIntereses.Text = interes
+        pantalla.txtCuotas.Text = cuotas
+        llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+        Return CStr(accesoDatos.escalar("SELECT max(PrestamoID) FROM prestamos"))
+    End Function
+
+    ''' <summary>The installments calculateTerms gives a loan of 1,200 at 2% a month, by formula (monthly) or by frequency.</summary>
+    Private Shared Function cuotasCalculadas(formula As Incurrimiento, frecuencia As FrecuenciaDePagos, cuotas As Integer, interes As String) As prestamosDS.spCuotasDataTable
+        Dim calculo As New CoreBase.coreCredits With {.formaDePagos = frecuencia}
+        calculo.curContract.PrestamoRow.Incurrimiento = formula
+        calculo.curContract.PrestamoRow.Fecha = New Date(2027, 1, 10)
+        Dim texto As String = ""
+        calculo.calculateTerms(New loanBase.loanManager, "1200", "0", interes, True, texto, cuotas.ToString, texto, texto, texto, texto, texto, texto, "10%", texto)
+        Return CoreBase.coreCredits.cuotasDe(calculo.curContract.PrestamoRow)
+    End Function
+
+    <Theory>
+    <InlineData(Incurrimiento.AMORTIZADO, 4, 315.15, 315.15, 1200)>
+    <InlineData(Incurrimiento.FRANCESA, 4, 315.15, 315.15, 1200)>
+    <InlineData(Incurrimiento.SOLOINTERES, 4, 24, 1224, 1200)>
+    <InlineData(Incurrimiento.LINEAL, 4, 324, 324, 1200)>
+    <InlineData(Incurrimiento.INSOLUTOCAPIGINTDECR, 4, 324, 306, 1200)>
+    <InlineData(Incurrimiento.CAPITALSINTERMINO, 1, 24, 1200, 1200)>
+    <InlineData(Incurrimiento.CAPITALPENDIENTE, 2, 624, 624, 1200)>
+    Public Sub CadaFormulaRepartePagoYCapital(formula As Incurrimiento, cuotas As Integer, primera As Decimal, ultima As Decimal, capital As Decimal)
+        Dim calculadas = cuotasCalculadas(formula, FrecuenciaDePagos.Mensual, cuotas, "2%")
+        Assert.Equal(primera, CDec(calculadas(0).Monto))
+        Assert.Equal(ultima, CDec(calculadas(calculadas.Count - 1).Monto))
+        Assert.Equal(capital, calculadas.Sum(Function(f) CDec(f.Principal)), 0)
+    End Sub
+
+    <Theory>
+    <InlineData(FrecuenciaDePagos.Diariamente, "2027-01-11", "2027-01-12")>
+    <InlineData(FrecuenciaDePagos.Semanalmente, "2027-01-17", "2027-01-24")>
+    <InlineData(FrecuenciaDePagos.Catorcenal, "2027-01-24", "2027-02-07")>
+    <InlineData(FrecuenciaDePagos.Quincenal, "2027-01-15", "2027-01-31")>
+    <InlineData(FrecuenciaDePagos.Mensual, "2027-02-10", "2027-03-10")>
+    <InlineData(FrecuenciaDePagos.Trimestrales, "2027-04-10", "2027-07-10")>
+    <InlineData(FrecuenciaDePagos.Anual, "2028-01-10", "2029-01-10")>
+    Public Sub CadaFrecuenciaFijaLasFechasYLaTasaDelPeriodo(frecuencia As FrecuenciaDePagos, primera As String, segunda As String)
+        Dim calculadas = cuotasCalculadas(Incurrimiento.INSOLUTOCAPIGINTDECR, frecuencia, 2, "3%")
+        Assert.Equal({CDate(primera), CDate(segunda)}, calculadas.Select(Function(f) CDate(f.Fecha)))
+        ' The first installment's interest is the monthly 3% over the periods of a month.
+        Assert.Equal(Decimal.Round(1200D * 0.03D / CoreBase.coreCredits.periodosPorMes(frecuencia), 2), CDec(calculadas(0).Monto) - 600D)
+    End Sub
+
+    <Fact>
+    Public Sub UnPrestamoNuevoSeGuardaConSusCuotas()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION1")
+        Dim textos As List(Of String)
+        Dim codigo As String
+        Using mensajes As New Mensajes
+            codigo = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
+            textos = mensajes.Textos
+        End Using
+        Assert.Equal({"El Préstamo " & codigo & " ha sido registrado y sometido para su aprobación."}, textos)
+        Dim cuotas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha, Monto, Principal FROM cuotas WHERE PrestamoID = @p0 ORDER BY Numero", codigo)
+        Assert.Equal(12, cuotas.Rows.Count)
+        Assert.Equal(ventana.ManageLoan.listCuotasNuevas.Items.Count, cuotas.Rows.Count)
+        Assert.Equal(94.56D, CDec(cuotas.Rows(0)("Monto")))
+        Assert.Equal(1000D, cuotas.AsEnumerable.Sum(Function(f) CDec(f("Principal"))), 0)
+        Assert.Equal(Date.Today.AddMonths(1), CDate(cuotas.Rows(0)("Fecha")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnPrestamoSeApruebaSeDesembolsaOSeDeclina()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION2")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Dim estado = Function(id As String) accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = @p0", id)(0)
+        ' Disbursed on the day it is done (the default asks for the date in a calendar).
+        ventana.oLoans.changeParametro(Parametros.FechaDeDesembolsos, fechaDeDesembolsos.FechaOperacion)
+        Using New Mensajes
+            Dim primero As String = guardarPrestamo(ventana, Incurrimiento.LINEAL, FrecuenciaDePagos.Semanalmente, "500", "4%", "4")
+            Dim segundo As String = guardarPrestamo(ventana, Incurrimiento.LINEAL, FrecuenciaDePagos.Semanalmente, "800", "4%", "4")
+            Assert.Equal(etapaDePrestamo.Cálculo, CType(CInt(estado(primero).Etapa), etapaDePrestamo))
+            Assert.Equal(estadoDePrestamo.SolicitudDePrestamo, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "AprobarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(estadoDePrestamo.PrestamoPorDesembolsar, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+            llamar(pantalla, "DesembolsarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("El Préstamo " & primero & " ha sido desembolsado.", ventana.statusText.Text)
+            Assert.Equal(estadoDePrestamo.Desembolsado, CType(CInt(estado(primero).Estado), estadoDePrestamo))
+            Assert.Equal(etapaDePrestamo.Activo, CType(CInt(estado(primero).Etapa), etapaDePrestamo))
+            ' The installments count again from the disbursement day: the first a week later.
+            Assert.Equal(Date.Today.AddDays(7), CDate(accesoDatos.escalar("SELECT min(Fecha) FROM cuotas WHERE PrestamoID = @p0", primero)))
+            Assert.Equal(4L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", primero)))
+
+            pantalla.ListPrestamos.Items(1).Focused = True
+            llamar(pantalla, "DeclinarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(estadoDePrestamo.Declinado, CType(CInt(estado(segundo).Estado), estadoDePrestamo))
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnPrestamoSometidoSeRevisaConOtrosTerminos()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION3")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using New Mensajes
+            Dim codigo As String = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(1000D, ventana.oConfig.toDecimal(pantalla.txtMontoAprobado.Text))
+            pantalla.txtCuotas.Text = "6"
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("El Préstamo " & codigo & " ha sido revisado.", ventana.statusText.Text)
+            Assert.Equal(6L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", codigo)))
+            Assert.Equal(6, CInt(accesoDatos.escalar("SELECT CantidadDeCuotas FROM prestamos WHERE PrestamoID = @p0", codigo)))
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    Private Shared Sub asignar(objeto As Object, campo As String, valor As Object)
+        objeto.GetType().GetField(campo, privado).SetValue(objeto, valor)
+    End Sub
+
+    ''' <summary>A control of a dialog by its field name (WithEvents fields are properties).</summary>
+    Private Shared Function control(Of T)(objeto As Object, nombre As String) As T
+        Dim propiedad = objeto.GetType().GetProperty(nombre, privado)
+        Dim valor As Object = If(propiedad IsNot Nothing, propiedad.GetValue(objeto), objeto.GetType().GetField(nombre, privado).GetValue(objeto))
+        If TypeOf objeto Is Form Then DirectCast(objeto, Form).Show()
+        Return DirectCast(valor, T)
+    End Function
+
+    <Fact>
+    Public Sub UnaSolicitudSometidaSeEligeParaUnPrestamoNuevo()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION4")
+        Dim solicitud As New CoreBase.frmSolicitud(ventana)
+        asignar(solicitud, "clienteID", 1)
+        control(Of TextBox)(solicitud, "txtMonto").Text = "2500"
+        llamar(solicitud, "cmdSometer_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(CInt(estadoDeSolicitud.pendiente), CInt(accesoDatos.escalar("SELECT Estatus FROM solicitudes WHERE clienteID = 1")))
+
+        ventana.aContract = New loanBase.unContrato(Nothing)
+        Dim solicitudes As New ProBase.frmSolicitudes(ventana, estadoDeSolicitud.pendiente, startSolicitudMode.newSOlicitudes)
+        control(Of ListView)(solicitudes, "lista").Items(0).Selected = True
+        llamar(solicitudes, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.True(solicitudes.succesfulSelection)
+        Assert.Equal(2500D, CDec(ventana.aContract.SolicitudRow.Monto))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub SeEligenElTipoDePrestamoYLaFormaDeDesembolso()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION5")
+        Dim tipos As New CoreBase.frmTipoDePrestamos(ventana, ventana.oLoans.oLoans, True)
+        Dim lista = control(Of ListBox)(tipos, "lista")
+        lista.SelectedIndex = lista.Items.Count - 1
+        llamar(tipos, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.True(tipos.TipoDePrestamoSeleccionado)
+        Assert.Equal(lista.SelectedItem.ToString, CStr(ventana.oLoans.oLoans.spTiposDePrestamoRow("Nombre")))
+
+        Dim cobros As New CoreBase.frmTipoDeCobros(ventana, ventana.oLoans, True)
+        control(Of ListView)(cobros, "lista").Items(1).Selected = True
+        llamar(cobros, "cmdElegir_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("Cheque", CStr(ventana.oLoans.spTipoDeCobroRow.TipoDeCobro))
+        Assert.True(CBool(ventana.oLoans.spTipoDeCobroRow.anotarTransaccion))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaFormaDePagoRecalculaYLaGestionSeSuspende()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION6")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        accesoDatos.ejecutar("INSERT INTO garantias (ClienteID, Articulo, ValorUnidad) VALUES (1, 'Motor', 900)")
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            Assert.Equal(1, pantalla.garantiaList.Items.Count)
+            pantalla.txtMontoAprobado.Text = "700"
+            pantalla.txtIntereses.Text = "1%"
+            pantalla.txtCuotas.Text = "2"
+            llamar(pantalla, "FormaDePago_Click", pantalla.SemanalToolStripMenuItem1, EventArgs.Empty)
+            Assert.True(pantalla.SemanalToolStripMenuItem1.Checked)
+            Assert.Equal(2, pantalla.listCuotasNuevas.Items.Count)
+            Assert.Equal(Date.Today.AddDays(14).ToString(Config.curConf.dateFormat), pantalla.listCuotasNuevas.Items(1).SubItems(2).Text)
+
+            ' An asset worn out (Acabada) no longer backs the loan.
+            Dim tabla = pantalla.GetType().GetField("curClienteGarantiasTable", privado).GetValue(pantalla)
+            llamar(pantalla, "cambiarCondicion", GarantiaCondicion.Acabada, CLng(pantalla.garantiaList.Items(0).Text), tabla)
+            llamar(pantalla, "fillGarantia", 1, pantalla.garantiaList, False, True)
+            Assert.Equal(0, pantalla.garantiaList.Items.Count)
+
+            llamar(pantalla, "SuspenderToolStripButton_Click", Nothing, EventArgs.Empty)
+            Assert.EndsWith("ha sido suspendido y este código de Préstamo va a estar disponible para ser gestionado luego.", ventana.statusText.Text)
+        End Using
+        Assert.Equal(0L, CLng(accesoDatos.escalar("SELECT count(*) FROM prestamos")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElSeguroDelPrestamoSeGuardaConEl()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION7")
+        Using New Mensajes
+            ventana.ManageLoan.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            Dim seguro As New CoreBase.frmSeguro(ventana.aContract)
+            control(Of TextBox)(seguro, "txtMonto").Text = "120"
+            llamar(seguro, "cmdGuardar_Click", Nothing, EventArgs.Empty)
+            ventana.ManageLoan.txtMontoAprobado.Text = "1000"
+            ventana.ManageLoan.txtIntereses.Text = "2%"
+            ventana.ManageLoan.txtCuotas.Text = "3"
+            llamar(ventana.ManageLoan, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal(120D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = (SELECT max(PrestamoID) FROM prestamos)")))
+        ventana.Dispose()
+    End Sub
+End Class
