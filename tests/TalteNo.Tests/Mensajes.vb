@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Closes the program's message boxes as they appear and keeps their text, so that tests can run
 ''' code that informs the user with MsgBox. A box that asks Yes/No is answered with the button
-''' closing gives (Cancel). A client picker shown modally is closed without a choice.
+''' closing gives (Cancel). A client picker or the notes window shown modally is closed without a choice.
 ''' </summary>
 Public Class Mensajes
     Implements IDisposable
@@ -19,7 +19,7 @@ Public Class Mensajes
             If ventana.GetType().Name = "MessageBoxForm" Then
                 Textos.Add(CStr(ventana.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana)))
                 ventana.Close()
-            ElseIf TypeOf ventana Is CoreBase.frmItemList AndAlso ventana.Modal Then
+            ElseIf (TypeOf ventana Is CoreBase.frmItemList OrElse TypeOf ventana Is CoreBase.frmAnotaciones) AndAlso ventana.Modal Then
                 ventana.Close()
             End If
         Next
