@@ -5,8 +5,8 @@ Namespace Global.coreTech
     ''' </summary>
     Public Class importarDatos
         Inherits Global.loanBase.importarDatos
-        Public Sub New(ParamArray args() As Object)
-            MyBase.New(args)
+        Public Sub New(ByVal oLoans As Global.loanBase.loanManager, ByVal owner As TalteNo.frmPresTent, ByVal nombreEmpresa As String)
+            MyBase.New(oLoans, owner, nombreEmpresa)
         End Sub
     End Class
 End Namespace

@@ -1,6 +1,0 @@
-Namespace Global.CoreDB
-    Public Module IOBase
-        Public Property templateDir As Object
-    End Module
-
-End Namespace
