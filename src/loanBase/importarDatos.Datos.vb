@@ -242,8 +242,8 @@ Namespace Global.loanBase
             If monto <= 0 Then Throw New Exception("el monto debe ser mayor que cero.")
             Dim cargos As DataTable = accesoDatos.llenar(New DataTable,
                 "SELECT v.PagoID, v.TipoDeCuota, v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.TipoDeAbono = v.TipoDeCuota AND a.Estado = @p2), 0) AS pendiente " &
-                "FROM pagos_view v WHERE v.PrestamoID = ANY(@p0) AND v.Estado <> @p1 AND (@p3 IS NULL OR (v.TipoDeCuota = @p3 AND v.Numero = @p4)) ORDER BY v.Fecha, v.TipoDeCuota, v.Numero",
-                prestamos, estados.Cancelado, estados.Adelantada, tipo, numero)
+                "FROM pagos_view v WHERE v.PrestamoID = ANY(@p0) AND v.Estado <> @p1 " & If(tipo.HasValue, "AND v.TipoDeCuota = @p3 AND v.Numero = @p4 ", "") & "ORDER BY v.Fecha, v.TipoDeCuota, v.Numero",
+                prestamos, estados.Cancelado, estados.Adelantada, tipo.GetValueOrDefault, numero)
             If cargos.Rows.Count = 0 Then Throw New Exception("no hay " & If(tipo.HasValue, "ese cargo pendiente", "cargos pendientes") & " en " & String.Join(", ", prestamos) & ".")
             If recibo Is Nothing Then recibo = CStr(owner.oLoans.processIndex(IndexesID.ReciboEmpresa, owner.oConfig.curEmpleadoID))
             Dim tablas As New Dictionary(Of Integer, String) From {{12, "cuotas SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE CuotaID"}, {13, "moras SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE MoraID"},
