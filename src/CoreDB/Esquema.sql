@@ -494,3 +494,21 @@ CREATE TABLE IF NOT EXISTS seguros (
     Fecha timestamp NOT NULL DEFAULT now(),
     Estado integer NOT NULL DEFAULT 0
 );
+
+-- importes
+-- Data imports (issue 12): contribution accounts of clients and their transactions (Importar Datos ›
+-- De Cuentas de Aportes / De Transacciones de Aportes). Monto: a contribution, or a withdrawal when negative.
+CREATE TABLE IF NOT EXISTS cuentas_aportes (
+    Cuenta text PRIMARY KEY,
+    ClienteID integer NOT NULL,
+    Fecha timestamp NOT NULL DEFAULT now(),
+    Estado integer NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS transacciones_aportes (
+    TransaccionID serial PRIMARY KEY,
+    Cuenta text NOT NULL REFERENCES cuentas_aportes,
+    Fecha timestamp NOT NULL,
+    Monto numeric NOT NULL,
+    Recibo text
+);

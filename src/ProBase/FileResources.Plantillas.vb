@@ -59,6 +59,16 @@ Namespace Global.ProBase
                 Return loanBase.importarDatos.plantilla("Pagos", loanBase.importarDatos.colPagosDesglose)
             End Get
         End Property
+        Public Shared ReadOnly Property CuentasAportes As Byte()
+            Get
+                Return loanBase.importarDatos.plantilla("Cuentas", loanBase.importarDatos.colCuentasAportes)
+            End Get
+        End Property
+        Public Shared ReadOnly Property TransaccionesAportes As Byte()
+            Get
+                Return loanBase.importarDatos.plantilla("Transacciones", loanBase.importarDatos.colTransaccionesAportes)
+            End Get
+        End Property
         Public Shared ReadOnly Property Garantias As Byte()
             Get
                 Return loanBase.importarDatos.plantilla("Garantias", loanBase.importarDatos.colGarantias)

@@ -43,6 +43,28 @@ Namespace Global.loanBase
                                   End Function)
         End Sub
 
+        ''' <summary>Contribution accounts of clients.</summary>
+        Public Sub ImportarCuentasAportes()
+            importar("Cuentas de aportes", Function(filas)
+                                               Dim f As fila = filas(0)
+                                               Dim cuenta As String = f.texto("Cuenta", True)
+                                               If accesoDatos.escalar("SELECT 1 FROM cuentas_aportes WHERE Cuenta = @p0", cuenta) IsNot Nothing Then Throw New Exception("la cuenta " & cuenta & " ya existe.")
+                                               accesoDatos.ejecutar("INSERT INTO cuentas_aportes (Cuenta, ClienteID, Fecha) VALUES (@p0, @p1, @p2)", cuenta, clienteID(f, "Cliente"), If(f.fecha("Fecha", False), Date.Today))
+                                               Return Nothing
+                                           End Function)
+        End Sub
+
+        ''' <summary>Contributions to (or, negative, withdrawals from) contribution accounts.</summary>
+        Public Sub ImportarTransaccionesAportes()
+            importar("Transacciones de aportes", Function(filas)
+                                                     Dim f As fila = filas(0)
+                                                     Dim cuenta As String = f.texto("Cuenta", True)
+                                                     If accesoDatos.escalar("SELECT 1 FROM cuentas_aportes WHERE Cuenta = @p0", cuenta) Is Nothing Then Throw New Exception("no hay una cuenta de aportes " & cuenta & ".")
+                                                     accesoDatos.ejecutar("INSERT INTO transacciones_aportes (Cuenta, Fecha, Monto, Recibo) VALUES (@p0, @p1, @p2, @p3)", cuenta, f.fecha("Fecha").Value, f.numero("Monto"), f.texto("Recibo"))
+                                                     Return Nothing
+                                                 End Function)
+        End Sub
+
         ''' <summary>The client a row names by identification, or by client number.</summary>
         Private Shared Function clienteID(ByVal f As fila, ByVal columna As String) As Integer
             Dim valor As String = f.texto(columna, True)

@@ -41,6 +41,8 @@ Namespace Global.loanBase
         Public Shared ReadOnly colPagos As String() = {"Préstamo", "Fecha", "Monto", "Recibo"}
         Public Shared ReadOnly colNomina As String() = {"Identificación", "Monto", "Recibo"}
         Public Shared ReadOnly colPagosDesglose As String() = {"Préstamo", "Tipo", "Número", "Fecha", "Monto", "Recibo"}
+        Public Shared ReadOnly colCuentasAportes As String() = {"Cuenta", "Cliente", "Fecha"}
+        Public Shared ReadOnly colTransaccionesAportes As String() = {"Cuenta", "Fecha", "Monto", "Recibo"}
         Public Shared ReadOnly colGarantias As String() = {"Cliente", "Artículo", "Descripción", "Marca", "Modelo", "Serie", "Tipo", "Cantidad", "Valor Unidad", "Condición"}
 
         ''' <summary>An empty template: an .xls workbook whose one sheet has the columns as its heading row.</summary>

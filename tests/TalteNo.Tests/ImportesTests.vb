@@ -155,6 +155,20 @@ Public Class ImportesTests
     End Sub
 
     <Fact>
+    Public Sub CuentasYTransaccionesDeAportes()
+        Dim v As frmPresTent = ventana("IMPORTES7", True)
+        Using mensajes As New Mensajes
+            v.GetType().GetMethod("ToolStripMenuItem35_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v, {Nothing, EventArgs.Empty})
+            Assert.Contains("requieren la licencia", String.Join("", mensajes.Textos))
+        End Using
+        importar(v, llenar(ProBase.FileResources.CuentasAportes, {"A-1", "001-1", #2026-01-05#}), Sub(i) i.ImportarCuentasAportes())
+        Dim texto As String = importar(v, llenar(ProBase.FileResources.TransaccionesAportes, {"A-1", #2026-02-01#, 500}, {"A-1", #2026-03-01#, -120, "R-2"}, {"A-2", #2026-03-01#, 10}), Sub(i) i.ImportarTransaccionesAportes())
+        Assert.Contains("Fila 4: no hay una cuenta de aportes A-2.", texto)
+        Assert.Equal({"1|380"}, filas("SELECT c.ClienteID, SUM(t.Monto) FROM cuentas_aportes c JOIN transacciones_aportes t ON t.Cuenta = c.Cuenta GROUP BY c.ClienteID"))
+        v.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LaListaDeCuotasSeExportaAExcel()
         Dim v As frmPresTent = ventana("IMPORTES6", True)
         Dim carpeta As String = ProBase.loanDocuments.carpetaDeDocumentos("Reportes")
