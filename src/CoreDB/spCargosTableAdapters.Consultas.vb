@@ -7,6 +7,11 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
     End Class
 
     Partial Public Class spCostosLegalesTableAdapter
+        ''' <summary>One cost of a loan by its ID (a table of one row, none when there is no such cost).</summary>
+        Public Function spCostoLegalID(ByVal costoID As Integer) As prestamosDS.spCostosLegalesDataTable
+            Return accesoDatos.llenar(New prestamosDS.spCostosLegalesDataTable, "SELECT * FROM costos_legales WHERE CostosLegalesID = @p0", costoID)
+        End Function
+
         ''' <summary>How many costs of a loan are in a state.</summary>
         Public Function spCostosPrestamoIDEstadoCount(ByVal prestamoID As String, ByVal estado As Integer) As Integer
             Return CInt(accesoDatos.escalar("SELECT count(*) FROM costos_legales WHERE PrestamoID = @p0 AND Estado = @p1", prestamoID, estado))
@@ -17,6 +22,13 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         ''' <summary>How many insurance charges of a loan are in a state.</summary>
         Public Function spSegurosPagosPrestamoIDEstadoCount(ByVal prestamoID As String, ByVal estado As Integer) As Integer
             Return CInt(accesoDatos.escalar("SELECT count(*) FROM seguros_pagos WHERE PrestamoID = @p0 AND Estado = @p1", prestamoID, estado))
+        End Function
+    End Class
+
+    Partial Public Class spSolicitudesTableAdapter
+        ''' <summary>One loan application by its ID (a table of one row, none when the loan has no application).</summary>
+        Public Function spSolicitudID(ByVal solicitudID As Object) As prestamosDS.spSolicitudesDataTable
+            Return accesoDatos.llenar(New prestamosDS.spSolicitudesDataTable, "SELECT * FROM solicitudes WHERE SolicitudID = @p0", If(IsDBNull(solicitudID), Nothing, solicitudID))
         End Function
     End Class
 

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.prestamosDSTableAdapters
     Partial Public Class spSolicitudesTableAdapter
-        Public Function spSolicitudID(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
     End Class
 
 End Namespace
