@@ -270,6 +270,7 @@ Partial Public Class frmPresTent
                 End Select
                 ' The enum member name is what appears in the status messages.
                 tipoLlamada = [Enum].GetName(GetType(LLamadas), destino)
+                telefono = numTipoLLamada
 
 
                 If Not telefono = Nothing Then

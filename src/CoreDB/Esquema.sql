@@ -521,3 +521,16 @@ CREATE TABLE IF NOT EXISTS anotaciones (
     Fecha timestamp NOT NULL,
     Nota text NOT NULL
 );
+
+-- seguimientos y llamadas (issue 14 leftovers): the calls made to debtors (registrarLLamada).
+CREATE TABLE IF NOT EXISTS llamadas (
+    LlamadaID bigint PRIMARY KEY,
+    FechaIniciada timestamp NOT NULL,
+    FechaTerminada timestamp,
+    EmpleadoID integer,
+    ClienteID integer,
+    PrestamoID text,
+    Destino text,
+    Revisada boolean NOT NULL DEFAULT false,
+    Resultado text
+);

@@ -1,8 +1,5 @@
 Namespace Global.CoreDB.ClientesDSTableAdapters
     Partial Public Class spLLamadasTableAdapter
-        Public Function Insert(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
     End Class
 
 End Namespace

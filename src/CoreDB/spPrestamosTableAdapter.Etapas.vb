@@ -14,6 +14,13 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
                                       ejecutivoID, e1, e2, e3, e4, e5, e6, e7, e8, moneda)
         End Function
 
+        ''' <summary>The loans an employee (loan officer) handles in any of the eight stages given, in the currency given.</summary>
+        Public Function spPrestamosEtapasEmpleadoIDMoneda(ByVal empleadoID As Integer, ByVal e1 As Integer, ByVal e2 As Integer, ByVal e3 As Integer, ByVal e4 As Integer,
+                                                          ByVal e5 As Integer, ByVal e6 As Integer, ByVal e7 As Integer, ByVal e8 As Integer, ByVal moneda As String) As prestamosDS.spPrestamosDataTable
+            Return accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE EmpleadoID = @p0 AND Etapa IN (@p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8) AND Moneda IS NOT DISTINCT FROM @p9 ORDER BY PrestamoID",
+                                      empleadoID, e1, e2, e3, e4, e5, e6, e7, e8, moneda)
+        End Function
+
         ''' <summary>All loans in any of the eight stages given, in the currency given.</summary>
         Public Function spPrestamosEtapasMoneda(ByVal e1 As Integer, ByVal e2 As Integer, ByVal e3 As Integer, ByVal e4 As Integer,
                                                 ByVal e5 As Integer, ByVal e6 As Integer, ByVal e7 As Integer, ByVal e8 As Integer, ByVal moneda As String) As prestamosDS.spPrestamosDataTable

@@ -6,9 +6,6 @@ Namespace Global.CoreDB.prestamosDSTableAdapters
         Public Function spPrestamosCountGaranteIDEtapas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("C6")
         End Function
-        Public Function spPrestamosEtapasEmpleadoIDMoneda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("M1")
-        End Function
         Public Function spUpdatePrestamoTipo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L24")
         End Function

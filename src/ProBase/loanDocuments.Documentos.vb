@@ -86,15 +86,13 @@ Namespace Global.ProBase
             End Try
         End Function
 
-        ''' <summary>Sends the notice to the client's e-mail (the latest recorded).</summary>
+        ''' <summary>Sends the notice to the client's e-mail (the latest recorded) through prepareEmail, the company's mail account when it has one.</summary>
         Private Sub enviarPorEmail(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal titulo As String, ByVal archivo As String)
             Dim email As String = Convert.ToString(accesoDatos.escalar("SELECT EmailAddress FROM email WHERE EntidadID = @p0 AND EntidadTipo = @p1 AND EmailAddress <> '' ORDER BY EmailID DESC LIMIT 1",
                                                                        CInt(prestamo.ClienteID), Entidades.Clientes))
             If email = "" Then Throw New Exception("El cliente del Préstamo " & CStr(prestamo.PrestamoID) & " no tiene un correo registrado.")
-            Using cliente As New Net.Mail.SmtpClient(Config.curConf.servidorSMTP, Config.curConf.puertoSMTP),
-                  mensaje As New Net.Mail.MailMessage(Config.curConf.remitenteSMTP, email, titulo & " - Préstamo " & CStr(prestamo.PrestamoID), File.ReadAllText(archivo)) With {.IsBodyHtml = True}
-                cliente.Send(mensaje)
-            End Using
+            prepareEmail(New Debug.emailBlock With {.recipient = {email}, .subject = titulo & " - Préstamo " & CStr(prestamo.PrestamoID), .body = File.ReadAllText(archivo),
+                                                    .empresa = Convert.ToString(downloadParametro(Parametros.NombreDeEmpresa, ""))})
             Debug.debugg.handleMessage("La " & titulo & " ha sido enviada a " & email & ".")
         End Sub
 

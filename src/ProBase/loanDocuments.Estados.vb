@@ -46,16 +46,20 @@ Namespace Global.ProBase
             Debug.debugg.handleMessage("El documento fue enviado a " & String.Join(", ", destinos.Rows.Cast(Of DataRow).Select(Function(f) CStr(f(0)))) & ".")
         End Sub
 
+        ''' <summary>The report writer; its rutaDocDeEstado is the statement procesarEstadoDePrestamos wrote last.</summary>
+        Public ReadOnly Property oReportes As New reporteArchivo
+
         ''' <summary>Estado de Préstamos: the balances of the loans at the date; the breakdown templates list their charges one by one.</summary>
         Public Function procesarEstadoDePrestamos(ByVal prestamos As Object, ByVal presTent As TalteNo.frmPresTent, ByVal mostrar As Boolean, ByVal plantilla As templateFiles,
                                                   ByVal fecha As Date, ByVal email As Boolean) As String
             Dim tabla As prestamosDS.spPrestamosDataTable = comoTabla(prestamos)
             Dim conDesglose As Boolean = {templateFiles.state3, templateFiles.state4, templateFiles.CarteraConDesglose, templateFiles.rptestadodecuentacliente}.Contains(plantilla)
-            Return documento(tabla, email, Function()
+            oReportes.rutaDocDeEstado = documento(tabla, email, Function()
                                                Dim q As New consulta
                                                If conDesglose Then Return desgloseDeCargos("Estado de Préstamo y Desglose", "Al " & fecha.ToShortDateString, prestamosDe(q, tabla), q, fecha)
                                                Return desgloseDePrestamos("Estado de Préstamos", "Al " & fecha.ToShortDateString, prestamosDe(q, tabla), q, fecha)
                                            End Function)
+            Return oReportes.rutaDocDeEstado
         End Function
 
         ''' <summary>Detalles de Saldos: what is pending of each charge of the loans at the date, shown (the item asks nothing about e-mail).</summary>

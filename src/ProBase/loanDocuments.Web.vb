@@ -79,6 +79,18 @@ Namespace Global.ProBase
             Return If(digitos = "", 0, CLng(digitos))
         End Function
 
+        ''' <summary>
+        ''' The entity's telephone numbers of a kind (tipoTelefonico, matched on the recorded Tipo), or
+        ''' all of them, each with its kind, for any other kind; "" when there is none.
+        ''' </summary>
+        Public Function retrieveTel(ByVal entidadID As Integer, ByVal entidad As coreTypes.Entidades, ByVal tipo As Integer, Optional ByVal a4 As Boolean = False, Optional ByVal a5 As Boolean = False) As String
+            Dim todos As Boolean = Not [Enum].IsDefined(GetType(coreTypes.tipoTelefonico), tipo)
+            Dim numeros As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(Tipo, '') AS Tipo, Numero FROM telefonia WHERE EntidadID = @p0 AND EntidadTipo = @p1 AND COALESCE(Numero, '') <> '' " &
+                                                          "AND (@p2 OR COALESCE(Tipo, '') ILIKE @p3) ORDER BY TelefonoID", entidadID, CInt(entidad), todos, If(todos, "", CType(tipo, coreTypes.tipoTelefonico).ToString & "%"))
+            If Not todos Then Return If(numeros.Rows.Count = 0, "", CStr(numeros.Rows(0)("Numero")))
+            Return String.Join(", ", numeros.Rows.Cast(Of DataRow).Select(Function(f) (CStr(f("Tipo")) & " " & CStr(f("Numero"))).Trim))
+        End Function
+
         ''' <summary>Sends a WhatsApp message to a number, with an image or document when archivo names one.</summary>
         Public Sub enviarMensajeEnWhatsApp(ByVal telefono As Long, ByVal texto As String, Optional ByVal archivo As String = Nothing)
             If telefono = 0 Then Throw New Exception("El cliente no tiene número de WhatsApp registrado.")
@@ -98,6 +110,14 @@ Namespace Global.ProBase
             enviarMensajeEnWhatsApp(telefono, IO.Path.GetFileNameWithoutExtension(archivo) & " - " & CStr(downloadParametro(coreTypes.Parametros.NombreDeEmpresa, "")), archivo)
             PTent.statusText.Text = "Enviado por WhatsApp al " & telefono & "."
         End Sub
+
+        ''' <summary>Writes a copy of the receipt, named with its client, among the documents of its kind; filePath names the file.</summary>
+        Public Function guardarDigitalCopia(ByVal recibo As String, ByVal cliente As String, ByVal tipo As coreTypes.DigitalFilesTypes) As String
+            Dim copia As String = New loanBase.Cobros(oLoans).printRecibo(recibo, coreTypes.claseDeRecibo.cuotasCobradas, coreTypes.claseDeRecibo.cuotasCobradas)
+            filePath = IO.Path.Combine(carpetaDeDocumentos(tipo.ToString), String.Concat((tipo.ToString & " " & recibo & " - " & cliente).Split(IO.Path.GetInvalidFileNameChars)) & ".html")
+            IO.File.Copy(copia, CStr(filePath), True)
+            Return CStr(filePath)
+        End Function
 
         ''' <summary>Sends the loan's overdue notice, from its figures in saldos, to the client's WhatsApp.</summary>
         Public Sub mensajeDeCobroPorWhatsApp(ByVal saldos As loanBase.Saldos, ByVal prestamos As TalteNo.LoanControl)

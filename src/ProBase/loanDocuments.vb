@@ -1,16 +1,10 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Function desactivarPendientes(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
             Throw New NotImplementedException("H7")
         End Function
         Public Property coreDataCopy As Object
-        Public Function crearDemanda(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L34")
-        End Function
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
@@ -29,46 +23,18 @@ Namespace Global.ProBase
             Throw New NotImplementedException("L28")
         End Function
         Public Property filePath As Object
-        Public Function guardarAnotaciones(Optional a1 As Object = Nothing, Optional a2 As Object = Nothing, Optional a3 As Object = Nothing, Optional a4 As Object = Nothing, Optional a5 As Object = Nothing, Optional a6 As Object = Nothing, Optional a7 As Object = Nothing, Optional a8 As Object = Nothing, Optional a9 As Object = Nothing, Optional a10 As Object = Nothing, Optional a11 As Object = Nothing, Optional a12 As Object = Nothing) As Object
-            Throw New NotImplementedException("L31")
-        End Function
-        Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Property isRegularLoan As Object
         Public Property loanBaseCopy As Object
-        Public Function modificarEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property oReportes As Object
         Public Property oSaldos As Global.loanBase.Saldos
-        Public Function ponerEnColeccion(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
         Public Function ProcesarCuotasDeSeguros(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")
         End Function
         Public Function recordPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
         End Function
-        Public Function refecharCuotas(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
-        Public Function retrieveTel(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function revisarPrestamo(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L21")
-        End Function
-        Public Function saldarPrestamoEstado(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L31")
-        End Function
-        Public Function saltarFecha(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
-        Public Function selectDoc(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L33")
         End Function
         Public Function servNitorConnect(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")
@@ -79,9 +45,6 @@ Namespace Global.ProBase
         Public Property spApoderadoRow As Global.CoreDB.RecursosHDS.spApoderadosRow
         Public Property spApoderadosTA As New Global.CoreDB.RecursosHDSTableAdapters.spApoderadosTableAdapter
         Public Property spApoderadosTable As New Global.CoreDB.RecursosHDS.spApoderadosDataTable
-        Public Function spClienteIDCount(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("C2")
-        End Function
         Public Property spCostosLegalesRow As Global.CoreDB.prestamosDS.spCostosLegalesRow
         Public Property spCostosLegalesTA As New Global.CoreDB.prestamosDSTableAdapters.spCostosLegalesTableAdapter
         Public Property spCostosLegalesTable As New Global.CoreDB.prestamosDS.spCostosLegalesDataTable

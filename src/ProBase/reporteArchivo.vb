@@ -11,6 +11,8 @@ Namespace Global.ProBase
     ''' </summary>
     Public Class reporteArchivo
         Private Shared contador As Integer
+        ''' <summary>The loan statement written last (sent by WhatsApp from the loan list).</summary>
+        Public Property rutaDocDeEstado As String
 
         Public Shared Function escribir(ByVal empresa As String, ByVal titulo As String, ByVal alcance As String, ByVal tabla As DataTable, ByVal excel As Boolean, Optional ByVal abrir As Boolean = True) As String
             Threading.Interlocked.Increment(contador)

@@ -1,0 +1,133 @@
+Imports System.Net
+Imports System.Reflection
+Imports coreTypes
+Imports CoreDB
+
+''' <summary>
+''' W9–W12 (follow-ups, statement and receipt by WhatsApp, notes, calls), L28's holidays and H7's
+''' voided insurance installment, on loan R-1 of Ana Gómez (WhatsApp 809-555-0041): two monthly
+''' installments of 110, the first overdue.
+''' </summary>
+<Collection("BaseDeDatos")>
+Public Class RestoTests
+    Implements IDisposable
+    Private ReadOnly fixture As BaseDeDatosFixture
+    Private ReadOnly procesos As New List(Of Process)
+    Private Const servicios As String = "http://127.0.0.1:18841/"
+
+    Public Sub New(fixture As BaseDeDatosFixture)
+        Me.fixture = fixture
+        Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
+        procesos.Add(Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18841 --datos " & IO.Path.Combine(IO.Path.GetTempPath, "resto-" & Guid.NewGuid.ToString("N"))) With {.UseShellExecute = False}))
+        Threading.Thread.Sleep(1500)
+        Config.curConf.servidorDeServicios = servicios
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        procesos.ForEach(Sub(p) If Not p.HasExited Then p.Kill())
+    End Sub
+
+    Private Function ventanaConPrestamo(codigo As String) As frmPresTent
+        fixture.crearEmpresa(codigo)
+        Dim login As New frmLogin
+        Dim credencial = login.oDataBase.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
+        login.oDataBase.oConfig.curEmpleadoCargo = credencial.mRecursoRol
+        login.oDataBase.oConfig.curEmpleadoID = credencial.EmpleadoID
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Ana', 'Gómez')")
+        accesoDatos.ejecutar("INSERT INTO telefonia (EntidadID, EntidadTipo, Numero, Tipo) VALUES (1, @p0, '809-555-0041', 'Celular')", Entidades.Clientes)
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, MontoPorPagos, FrecuenciaDePagos, Incurrimiento, Interes) " &
+                             "VALUES ('R-1', 1, @p0, 1, @p1, @p2, @p3, 200, 200, 2, 110, @p4, 0, 1)",
+                             credencial.EmpleadoID, etapaDePrestamo.Activo, estadoDePrestamo.Cumpliendo, Date.Today.AddMonths(-1), FrecuenciaDePagos.mensual)
+        For numero As Integer = 1 To 2
+            accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('R-1', @p0, @p1, 110, 100)", numero, Date.Today.AddMonths(numero - 1).AddDays(-5))
+        Next
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        invocar(ventana.ManageLoan, "LoanControl_Load")
+        accesoDatos.ejecutar("UPDATE prestamos SET Moneda = @p0", ventana.oConfig.curMoneda)
+        ventana.ManageLoan.downloadPrestamos("R-1", apartaciones.Todas, 0, True)
+        Assert.NotEqual(IntPtr.Zero, ventana.ManageLoan.ListPrestamos.Handle)
+        With ventana.ManageLoan.ListPrestamos.Items(0)
+            .Selected = True
+            .Focused = True
+        End With
+        Return ventana
+    End Function
+
+    ''' <summary>Calls a private handler (or any private method without arguments) of the object's class or its bases.</summary>
+    Private Shared Sub invocar(objeto As Object, metodo As String)
+        Dim tipo As Type = objeto.GetType()
+        While tipo.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) Is Nothing
+            tipo = tipo.BaseType
+        End While
+        Dim m As MethodInfo = tipo.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly)
+        m.Invoke(objeto, If(m.GetParameters.Length = 2, {Nothing, EventArgs.Empty}, Nothing))
+    End Sub
+
+    Private Shared Function whatsApp() As String
+        Return New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(servicios & "whatsapp/8095550041")
+    End Function
+
+    <Fact>
+    Public Sub LosSeguimientosPorWhatsAppDelMenuInformesLleganAlDeudor()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO1")
+        GetType(frmPresTent).GetField("progLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(ventana, True)
+        Using mensajes As New Mensajes
+            invocar(ventana, "SeguimientosPorWhatsAppToolStripMenuItem_Click")
+            Dim hilo = CType(GetType(frmPresTent).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana), Threading.Thread)
+            While hilo.IsAlive
+                Application.DoEvents()
+            End While
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal("Seguimientos por WhatsApp enviados: 1.", ventana.statusText.Text)
+        Assert.Contains("Ana Gómez. Le recordamos que su préstamo R-1", whatsApp())
+        Assert.Equal(1, CInt(accesoDatos.escalar("SELECT Envios FROM seguimientos WHERE PrestamoID = 'R-1'")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElEstadoDeCuentaYElReciboSeEnvianPorWhatsApp()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO2")
+        Dim recibo As String
+        Using mensajes As New Mensajes, cobro As New CoreBase.frmCobros(ventana, ventana.oLoans.retrievePrestamoRow("R-1"), False)
+            recibo = cobro.cobrar(110, Date.Today)
+            ventana.ManageLoan.distributeCuotas(ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("R-1"))
+            ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(9).Text = recibo).Focused = True
+            invocar(ventana.ManageLoan, "MnuEnviarReciboPorWhatsApp_Click")
+            invocar(ventana.ManageLoan, "MnuWhatsAppEstadoPrestamo_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Dim enviados As String = whatsApp()
+        Assert.Contains("""archivo"": ""Recibo " & recibo & " - Ana Gómez.html""", enviados)
+        Assert.Contains("""archivo"": ""Estado de Préstamos ", enviados)
+        Assert.Contains("R-1", IO.File.ReadAllText(ventana.oLoans.oReportes.rutaDocDeEstado))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LasAnotacionesDelBotonFlotanteSeGuardan()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO3")
+        invocar(ventana.ManageLoan, "cmdAnotaciones_Click")
+        Dim notas As CoreBase.frmAnotaciones = Application.OpenForms.OfType(Of CoreBase.frmAnotaciones).Single
+        Assert.Equal("Anotaciones del Préstamo R-1", notas.Text)
+        notas.txtNotas.Text = "Promete pagar el viernes."
+        notas.cmdGuardar.PerformClick()
+        Assert.True(notas.IsDisposed)
+        Assert.Equal("Promete pagar el viernes.", ventana.oLoans.retrieveAnotaciones("R-1").Rows(0)("Nota"))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaLlamadaAlDeudorBuscaSuNumeroYSeRegistra()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO4")
+        ventana.llamarDeudor("R-1", LLamadas.Trabajo, Destinatario.Deudor)
+        Assert.Equal("Ana Gómez no tiene número de Trabajo en nuestros archivos.", ventana.statusText.Text)
+        ventana.statusText.Text = ""
+        ventana.llamarDeudor("R-1", LLamadas.Celular, Destinatario.Deudor)
+        Assert.Equal("", ventana.statusText.Text)
+        ventana.registrarLLamada("R-1", 1, "809-555-0041", Date.Today.AddMinutes(600), Date.Today.AddMinutes(603))
+        Assert.Equal("R-1 1 809-555-0041 " & Date.Today.AddMinutes(600).ToString,
+                     CStr(accesoDatos.escalar("SELECT PrestamoID || ' ' || ClienteID || ' ' || Destino FROM llamadas")) & " " & CDate(accesoDatos.escalar("SELECT FechaIniciada FROM llamadas")).ToString)
+        ventana.Dispose()
+    End Sub
+End Class
