@@ -19,9 +19,6 @@ Namespace Global.ProBase
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
-        Public Function excluirDiasFestivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
         Public Property filePath As Object
         Public Property isRegularLoan As Object
         Public Property loanBaseCopy As Object

@@ -130,4 +130,20 @@ Public Class RestoTests
                      CStr(accesoDatos.escalar("SELECT PrestamoID || ' ' || ClienteID || ' ' || Destino FROM llamadas")) & " " & CDate(accesoDatos.escalar("SELECT FechaIniciada FROM llamadas")).ToString)
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ExcluirDiasFestivosMueveLasCuotasPendientesAlProximoDiaHabil()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO5")
+        Dim segunda As Date = Date.Today.AddDays(-5).AddMonths(1)
+        accesoDatos.ejecutar("INSERT INTO dias_feriados (Fecha) VALUES (@p0), (@p1), (@p2)", Date.Today.AddDays(-5), segunda, segunda.AddDays(1))
+        accesoDatos.ejecutar("UPDATE cuotas SET Estado = @p0 WHERE Numero = 1", estados.Cancelado)
+        ventana.ManageLoan.progLoaded = True
+        Using respuestas As New Respuestas
+            invocar(ventana.ManageLoan, "ExcluirDíasFeriadosToolStripMenuItem_Click")
+        End Using
+        Assert.Equal("Al Préstamo R-1 se le ha procesado los días festivos satisfactoriamente.", ventana.statusText.Text)
+        Assert.Equal({Date.Today.AddDays(-5), segunda.AddDays(2)}, accesoDatos.llenar(New DataTable, "SELECT Fecha FROM cuotas ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) CDate(f(0))))
+        Assert.True(CBool(accesoDatos.escalar("SELECT excluirDiasFestivos FROM prestamos")))
+        ventana.Dispose()
+    End Sub
 End Class
