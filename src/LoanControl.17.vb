@@ -764,6 +764,7 @@ Partial Public Class LoanControl
                             Else
                                 seguroBalance += PTent.oLoans.spPagosViewRow.Monto
                                 pendingTotal += PTent.oLoans.spPagosViewRow.Monto
+                                oCuotaViews.GetValue(segurosIndex).seguroCuotaID = PTent.oLoans.spPagosViewRow.PagoID
 
                                 If seguroNumeroSaldado > 0 Then
                                     If seguroNumeroSaldado <> PTent.oLoans.spPagosViewRow.PagoID Then

@@ -39,5 +39,16 @@ Namespace Global.ProBase
             Dim eliminados As Integer = accesoDatos.ejecutar("UPDATE seguros SET Estado = 1 WHERE PrestamoID = @p0 AND Estado = 0", prestamoID)
             Debug.debugg.handleMessage(eliminados & " seguros activos del préstamo " & prestamoID & " han sido eliminados.")
         End Sub
+
+        ''' <summary>Voids the pending insurance installment (a seguros_pagos row) shown on the focused installment.</summary>
+        Public Sub anularCuotaDeSeguro(ByVal prestamoID As String, ByVal cuotaNumero As Short, ByVal seguroPagoID As Long)
+            Dim numero As Object = accesoDatos.escalar("UPDATE seguros_pagos SET Estado = @p2 WHERE SeguroPagoID = @p0 AND PrestamoID = @p1 AND Estado NOT IN (@p2, @p3) RETURNING Numero",
+                                                       seguroPagoID, prestamoID, coreTypes.estados.Inhabilitado, coreTypes.estados.Cancelado)
+            If numero Is Nothing Then
+                Debug.debugg.handleMessage("La cuota seleccionada del préstamo " & prestamoID & " no tiene una cuota de seguro pendiente.")
+                Exit Sub
+            End If
+            PTent.statusText.Text = "La cuota de seguro " & CStr(numero) & " del préstamo " & prestamoID & " ha sido anulada."
+        End Sub
     End Class
 End Namespace

@@ -1,9 +1,6 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H7")
-        End Function
         Public Property coreDataCopy As Object
         Public Function createCuotas(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L10")

@@ -146,4 +146,20 @@ Public Class RestoTests
         Assert.True(CBool(accesoDatos.escalar("SELECT excluirDiasFestivos FROM prestamos")))
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub AnularCuotaDeSeguroInhabilitaElSeguroDeEsaCuota()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO6")
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) SELECT 'R-1', Numero, Fecha, 15 FROM cuotas ORDER BY Numero")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        pantalla.distributeCuotas(pantalla.curPrestamosTable.FindByPrestamoID("R-1"))
+        pantalla.ListCuotas.Items(1).Focused = True
+        Using mensajes As New Mensajes
+            invocar(pantalla, "AnularCuotaDeSeguroToolStripMenuItem_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal("La cuota de seguro 2 del préstamo R-1 ha sido anulada.", ventana.statusText.Text)
+        Assert.Equal({0, estados.Inhabilitado}, accesoDatos.llenar(New DataTable, "SELECT Estado FROM seguros_pagos ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) CInt(f(0))))
+        ventana.Dispose()
+    End Sub
 End Class
