@@ -58,14 +58,16 @@ Namespace Global.ProBase
         End Function
 
         ''' <summary>
-        ''' Moves each loan's pending installments due on a holiday (Empresa, Días Festivos) to the next
+        ''' Moves each loan's pending installments (with their insurance and taxes) due on a holiday (Empresa, Días Festivos) to the next
         ''' day that is not one, and marks the loan as excluding holidays. Returns how many loans were processed.
         ''' </summary>
         Public Function excluirDiasFestivos(ByVal prestamos As String(), ByVal tabla As prestamosDS.spPrestamosDataTable) As Integer
             For Each prestamoID As String In prestamos
-                accesoDatos.ejecutar("UPDATE cuotas c SET Fecha = (SELECT MIN(d) FROM generate_series(c.Fecha::date + 1, c.Fecha::date + 366, interval '1 day') d " &
-                                     "WHERE d::date NOT IN (SELECT Fecha FROM dias_feriados)) + (c.Fecha - c.Fecha::date) " &
-                                     "WHERE c.PrestamoID = @p0 AND c.Estado NOT IN (@p1, @p2) AND c.Fecha::date IN (SELECT Fecha FROM dias_feriados)", prestamoID, estados.Cancelado, estados.Inhabilitado)
+                For Each cargos As String In {"cuotas", "seguros_pagos", "impuestos"}
+                    accesoDatos.ejecutar("UPDATE " & cargos & " c SET Fecha = (SELECT MIN(d) FROM generate_series(c.Fecha::date + 1, c.Fecha::date + 366, interval '1 day') d " &
+                                         "WHERE d::date NOT IN (SELECT Fecha FROM dias_feriados)) + (c.Fecha - c.Fecha::date) " &
+                                         "WHERE c.PrestamoID = @p0 AND c.Estado NOT IN (@p1, @p2) AND c.Fecha::date IN (SELECT Fecha FROM dias_feriados)", prestamoID, estados.Cancelado, estados.Inhabilitado)
+                Next
                 accesoDatos.ejecutar("UPDATE prestamos SET excluirDiasFestivos = true WHERE PrestamoID = @p0", prestamoID)
                 Dim fila As prestamosDS.spPrestamosRow = tabla.FindByPrestamoID(prestamoID)
                 If fila IsNot Nothing Then

@@ -137,12 +137,14 @@ Public Class RestoTests
         Dim segunda As Date = Date.Today.AddDays(-5).AddMonths(1)
         accesoDatos.ejecutar("INSERT INTO dias_feriados (Fecha) VALUES (@p0), (@p1), (@p2)", Date.Today.AddDays(-5), segunda, segunda.AddDays(1))
         accesoDatos.ejecutar("UPDATE cuotas SET Estado = @p0 WHERE Numero = 1", estados.Cancelado)
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('R-1', 2, @p0, 15)", segunda)
         ventana.ManageLoan.progLoaded = True
         Using respuestas As New Respuestas
             invocar(ventana.ManageLoan, "ExcluirDíasFeriadosToolStripMenuItem_Click")
         End Using
         Assert.Equal("Al Préstamo R-1 se le ha procesado los días festivos satisfactoriamente.", ventana.statusText.Text)
         Assert.Equal({Date.Today.AddDays(-5), segunda.AddDays(2)}, accesoDatos.llenar(New DataTable, "SELECT Fecha FROM cuotas ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) CDate(f(0))))
+        Assert.Equal(segunda.AddDays(2), CDate(accesoDatos.escalar("SELECT Fecha FROM seguros_pagos")))
         Assert.True(CBool(accesoDatos.escalar("SELECT excluirDiasFestivos FROM prestamos")))
         ventana.Dispose()
     End Sub
