@@ -218,7 +218,7 @@ Partial Public Class frmPresTent
         End Try
     End Sub
 
-    Private Sub SegDeGruposComboBox_Click(sender As Object, e As EventArgs) Handles SegDeCarterasComboBox.Click
+    Private Sub SegDeGruposComboBox_Click(sender As Object, e As EventArgs) Handles SegDeCarterasComboBox.Click, SegDeCarterasComboBox.DropDown
         Try
             ' A user click clears updatingBoxes, so the DropDownClosed that follows counts as a
             ' user choice.

@@ -260,7 +260,7 @@ Partial Public Class frmPresTent
 #End Region
 
 #Region "Note"
-    Private Sub SegWhatsAppToolStripComboBox_Click(sender As Object, e As EventArgs) Handles SegWhatsAppToolStripComboBox.Click
+    Private Sub SegWhatsAppToolStripComboBox_Click(sender As Object, e As EventArgs) Handles SegWhatsAppToolStripComboBox.Click, SegWhatsAppToolStripComboBox.DropDown
         Try
             ManageLoan.updatingBoxes = False
         Catch ex As Exception
