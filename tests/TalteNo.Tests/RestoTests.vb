@@ -67,21 +67,31 @@ Public Class RestoTests
         Return New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(servicios & "whatsapp/8095550041")
     End Function
 
+    Private Shared Sub esperarSeguimientos(ventana As frmPresTent)
+        Dim hilo = CType(GetType(frmPresTent).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana), Threading.Thread)
+        While hilo.IsAlive
+            Application.DoEvents()
+        End While
+    End Sub
+
     <Fact>
     Public Sub LosSeguimientosPorWhatsAppDelMenuInformesLleganAlDeudor()
         Dim ventana As frmPresTent = ventanaConPrestamo("RESTO1")
         GetType(frmPresTent).GetField("progLoaded", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(ventana, True)
         Using mensajes As New Mensajes
             invocar(ventana, "SeguimientosPorWhatsAppToolStripMenuItem_Click")
-            Dim hilo = CType(GetType(frmPresTent).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana), Threading.Thread)
-            While hilo.IsAlive
-                Application.DoEvents()
-            End While
+            esperarSeguimientos(ventana)
+            Assert.Equal("Seguimientos por WhatsApp enviados: 1.", ventana.statusText.Text)
+            ' … en › [cartera]: the portfolio chosen in the combo (Mono raises DropDown, no Click).
+            accesoDatos.ejecutar("INSERT INTO carteras (Nombre, Tipo) VALUES ('Ruta', @p0); INSERT INTO carteras_prestamos VALUES (1, 'R-1')", tipoDeCarteras.Carteras)
+            ventana.ManageLoan.updateCarterasBox(ventana.ManageLoan.oCartera.retrieveCarteras(tipoDeCarteras.Carteras), True)
+            GetType(ToolStripComboBox).GetMethod("OnDropDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.SegWhatsAppToolStripComboBox, {EventArgs.Empty})
+            invocar(ventana, "SegWhatsAppToolStripComboBox_DropDownClosed")
+            esperarSeguimientos(ventana)
             Assert.Empty(mensajes.Textos)
         End Using
-        Assert.Equal("Seguimientos por WhatsApp enviados: 1.", ventana.statusText.Text)
         Assert.Contains("Ana Gómez. Le recordamos que su préstamo R-1", whatsApp())
-        Assert.Equal(1, CInt(accesoDatos.escalar("SELECT Envios FROM seguimientos WHERE PrestamoID = 'R-1'")))
+        Assert.Equal(2, CInt(accesoDatos.escalar("SELECT Envios FROM seguimientos WHERE PrestamoID = 'R-1'")))
         ventana.Dispose()
     End Sub
 
