@@ -1,30 +1,17 @@
 Namespace Global.ProBase
     Partial Public Class loanDocuments
         Inherits Global.CoreDB.coreData
-        Public Function anularCuotaDeSeguro(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("H7")
-        End Function
         Public Property coreDataCopy As Object
         Public Property curPrestamoID As Object
         Public Property empleadoID As Object
         Public Function esRefinanciable(ParamArray args() As Object) As Object
             Throw New NotImplementedException("L5")
         End Function
-        Public Function excluirDiasFestivos(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L28")
-        End Function
         Public Property filePath As Object
-        Public Function guardarDigitalCopia(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("W10")
-        End Function
         Public Property isRegularLoan As Object
         Public Property loanBaseCopy As Object
         Public Property oLoans As Global.loanBase.loanManager
-        Public Property oReportes As Object
         Public Property oSaldos As Global.loanBase.Saldos
-        Public Function retrieveTel(ParamArray args() As Object) As Object
-            Throw New NotImplementedException("L9")
-        End Function
         Public Function servNitorConnect(ParamArray args() As Object) As Object
             Throw New NotImplementedException("A9")
         End Function
