@@ -141,9 +141,11 @@ Namespace Global.ProBase
                 "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p4 THEN Principal ELSE 0 END) AS capital180 " &
                 "FROM cuotas WHERE PrestamoID = ANY(@p0) GROUP BY PrestamoID",
                 (From fila In tabla Select CStr(fila.PrestamoID)).ToArray, estados.Cancelado, hoy, hoy.AddDays(-90), hoy.AddDays(-180))
+            Dim sumasPorPrestamo As Dictionary(Of String, DataRow) = cuotas.Rows.Cast(Of DataRow).ToDictionary(Function(f) CStr(f("PrestamoID")))
             lista.BeginUpdate()
             For Each prestamo As prestamosDS.spPrestamosRow In tabla
-                Dim sumas As DataRow = cuotas.Rows.Cast(Of DataRow).FirstOrDefault(Function(f) CStr(f("PrestamoID")) = CStr(prestamo.PrestamoID))
+                Dim sumas As DataRow = Nothing
+                sumasPorPrestamo.TryGetValue(CStr(prestamo.PrestamoID), sumas)
                 Dim cifra = Function(nombre As String) If(sumas Is Nothing, 0D, Convert.ToDecimal(sumas(nombre)))
                 Dim item As ListViewItem = lista.Items.Add(CStr(prestamo.PrestamoID))
                 If cifra("pendiente") = 0 AndAlso sumas IsNot Nothing Then
