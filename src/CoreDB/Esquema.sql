@@ -354,7 +354,6 @@ CREATE TABLE IF NOT EXISTS indices (
     PRIMARY KEY (IndiceID, Ambito)
 );
 
--- web
 -- Web, e-mail, SMS, WhatsApp and follow-ups (issue 14).
 -- Follow-ups of loans with amounts overdue: DataBase.updateSeguimientos opens and closes them,
 -- DocPortes.Seguimientos reports the pending ones and records each one sent.
@@ -369,7 +368,6 @@ CREATE TABLE IF NOT EXISTS seguimientos (
     Estado integer NOT NULL DEFAULT 0
 );
 
--- reportes
 -- Reportes (issue 11): the tables the reports read that other areas fill, as those areas define
 -- them (loans placed in portfolios, currency exchanges, accounting entries).
 CREATE TABLE IF NOT EXISTS carteras_prestamos (
@@ -426,7 +424,7 @@ CREATE TABLE IF NOT EXISTS plantillas (
     PRIMARY KEY (Modo, Nombre)
 );
 
--- recursos
+-- Holidays, products, invoices and insurance policies (human resources, inventory and the Seguros tab).
 CREATE TABLE IF NOT EXISTS dias_feriados (
     Fecha date PRIMARY KEY,
     Descripcion text
@@ -495,7 +493,6 @@ CREATE TABLE IF NOT EXISTS seguros (
     Estado integer NOT NULL DEFAULT 0
 );
 
--- cobros
 -- Kinds of costs and charges (Tipo De Cargos) and of fiscal vouchers (Facturas Fiscales): the
 -- prefix and the next number a voucher of the kind takes.
 CREATE TABLE IF NOT EXISTS tipos_de_costos (
@@ -511,7 +508,7 @@ CREATE TABLE IF NOT EXISTS tipos_de_comprobantes (
 );
 ALTER TABLE recibos ADD COLUMN IF NOT EXISTS Concepto text;
 
--- acciones
+-- Notes on a loan (Anotaciones).
 CREATE TABLE IF NOT EXISTS anotaciones (
     AnotacionID serial PRIMARY KEY,
     PrestamoID text NOT NULL,
@@ -522,7 +519,7 @@ CREATE TABLE IF NOT EXISTS anotaciones (
     Nota text NOT NULL
 );
 
--- prestamos2
+-- A loan's tax settings (loan creation).
 CREATE TABLE IF NOT EXISTS impuestos_prestamos (
     PrestamoID text PRIMARY KEY,
     TipoDeImpuesto integer NOT NULL,
@@ -573,8 +570,6 @@ CREATE TABLE IF NOT EXISTS intereses_variables (
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;
 
--- importes
--- importes
 -- Data imports (issue 12): contribution accounts of clients and their transactions (Importar Datos ›
 -- De Cuentas de Aportes / De Transacciones de Aportes). Monto: a contribution, or a withdrawal when negative.
 CREATE TABLE IF NOT EXISTS cuentas_aportes (
@@ -592,7 +587,6 @@ CREATE TABLE IF NOT EXISTS transacciones_aportes (
     Recibo text
 );
 
--- resto
 -- seguimientos y llamadas (issue 14 leftovers): the calls made to debtors (registrarLLamada).
 CREATE TABLE IF NOT EXISTS llamadas (
     LlamadaID bigint PRIMARY KEY,
