@@ -3,11 +3,11 @@ Imports CoreDB
 
 ''' <summary>Starts the tests' own PostgreSQL cluster and points the configuration at it.</summary>
 Public Class BaseDeDatosFixture
-    Public Const Puerto As Integer = 55432
+    Public Shared ReadOnly Puerto As Integer = CInt(If(Environment.GetEnvironmentVariable("TALTENO_PG_PUERTO"), "55432"))
 
     Public Sub New()
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../scripts/db-start"))
-        Dim proceso As Process = Process.Start(New ProcessStartInfo("bash", """" & script & """ /tmp/talteno-tests/pg " & Puerto) With {.UseShellExecute = False})
+        Dim proceso As Process = Process.Start(New ProcessStartInfo("bash", """" & script & """ /tmp/talteno-tests/pg" & If(Puerto = 55432, "", CStr(Puerto)) & " " & Puerto) With {.UseShellExecute = False})
         proceso.WaitForExit()
         If proceso.ExitCode <> 0 Then Throw New InvalidOperationException("scripts/db-start falló")
         Dim configuracion As New Config.curConf
