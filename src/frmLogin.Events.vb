@@ -18,6 +18,14 @@ Partial Public Class frmLogin
         oDataBase.exportarConfiguracion()
     End Sub
 
+    Private Sub lnkGuardarEmpresa_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkGuardarEmpresa.LinkClicked
+        Try
+            ExportarConexion()
+        Catch ex As Exception
+            Debug.debugg.debugLog(ex, True)
+        End Try
+    End Sub
+
     ''' <summary>Reaches the help menu and the data-server menu, which the layout places on these controls.</summary>
     Private Sub frmLogin_Shown_menus(sender As Object, e As EventArgs) Handles Me.Shown
         cmdPreparar.ContextMenuStrip = ServerContextMenu

@@ -50,7 +50,7 @@ Partial Public Class frmPresTent
             Handles BorrarUsuarioToolStripMenuItem.Click
 
         Try
-            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig)
+            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig, coreTypes.loadingOption.usuarios)
             ' The privilege check runs before the list is shown, so an unauthorized user never
             ' sees it.
             If oLoans.estaAutorizado(coreTypes.Funciones.accesoControlEmpleados_empleadoDatosBorrar, oConfig.curEmpleadoCargo) Then

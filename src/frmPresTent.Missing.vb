@@ -5,6 +5,6 @@ Partial Public Class frmPresTent
         Throw New NotImplementedException("A9")
     End Function
     Public Property oFrmRegistro As Object
-    Public Property optRutasControlArmar As Object
+    Public Property optRutasControlArmar As Object = loadingOption.empleados
     Public Property presentationID As Object
 End Class

@@ -5,7 +5,7 @@ Namespace Global.CoreBase
     ''' <summary>
     ''' Picker of a client or, for the employee options, of an employee: the company's clients (or the
     ''' table given in curClienteTable with loadTableItems False) or its active employees (without a
-    ''' user for addUserForm; for NotariosAuthorized the witnesses of a notarial act), narrowed by a search box. Choosing one
+    ''' user for addUserForm, with one for usuarios; for NotariosAuthorized the witnesses of a notarial act), narrowed by a search box. Choosing one
     ''' fills individualID, individualName, curClienteRow or curEmpleadoRow and SelectedItem; closing
     ''' without one sets operacionCancelada.
     ''' </summary>
@@ -25,7 +25,7 @@ Namespace Global.CoreBase
 
         Public Sub New(ByVal datos As Object, ByVal oConfig As Config.curConf, Optional ByVal opcion As loadingOption = loadingOption.Individuales)
             Me.opcion = opcion
-            Text = If(esDeClientes, "Elegir " & Config.curConf.curConsumidor, If(opcion = loadingOption.addUserForm, "Empleado para el nuevo usuario", "Seleccionar Empleado"))
+            Text = If(esDeClientes, "Elegir " & Config.curConf.curConsumidor, If(opcion = loadingOption.addUserForm, "Empleado para el nuevo usuario", If(opcion = loadingOption.usuarios, "Seleccionar Usuario", "Seleccionar Empleado")))
             FormBorderStyle = FormBorderStyle.FixedDialog
             StartPosition = FormStartPosition.CenterParent
             ClientSize = New Size(560, 400)
@@ -53,6 +53,7 @@ Namespace Global.CoreBase
             If Not esDeClientes Then
                 Dim sql As String = "SELECT * FROM empleados WHERE Estado = @p0"
                 If opcion = loadingOption.addUserForm Then sql &= " AND EmpleadoID NOT IN (SELECT EmpleadoID FROM credenciales)"
+                If opcion = loadingOption.usuarios Then sql &= " AND EmpleadoID IN (SELECT EmpleadoID FROM credenciales)"
                 empleados = accesoDatos.llenar(New RecursosHDS.spEmpleadosDataTable, sql & " ORDER BY Nombres, Apellidos", empleadoEstado.activo)
             ElseIf loadTableItems Then
                 curClienteTable = New ClientesDSTableAdapters.spClientesTableAdapter().spClientesBuscar("")

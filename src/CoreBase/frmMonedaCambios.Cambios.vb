@@ -76,9 +76,10 @@ Namespace Global.CoreBase
                 End If
                 Dim monedaID As Integer = DirectCast(cbxMoneda.SelectedItem, KeyValuePair(Of Integer, String)).Key
                 Dim tasa As Decimal = CDec(CoreDB.accesoDatos.escalar("SELECT Tasa FROM monedas WHERE MonedaID = @p0", monedaID))
+                Dim equivalente As Decimal = Math.Round(monto * tasa, 2, MidpointRounding.AwayFromZero)
                 CoreDB.accesoDatos.ejecutar("INSERT INTO cambios_de_monedas (MonedaID, Monto, Tasa, Equivalente, EmpleadoID) VALUES (@p0, @p1, @p2, @p3, @p4)",
-                                            monedaID, monto, tasa, Math.Round(monto * tasa, 2), empleadoID)
-                lblEquivalente.Text = monto.ToString("N2") & " " & cbxMoneda.Text & " = " & (monto * tasa).ToString("N2") & " en moneda nacional."
+                                            monedaID, monto, tasa, equivalente, empleadoID)
+                lblEquivalente.Text = monto.ToString("N2") & " " & cbxMoneda.Text & " = " & equivalente.ToString("N2") & " en moneda nacional."
                 cargar()
             Catch ex As Exception
                 Debug.debugg.debugLog(ex, True)

@@ -140,6 +140,8 @@ Namespace Global.CoreDB
                 RaiseEvent updateProgress(90)
                 oConfig.dataBase = nombreBase
                 oConfig.InstalacionID = instalacionID.ToString
+                ' The PC that creates the company is its installation system (main PC).
+                Config.curConf.InstallationSystem = True
                 oConfig.curPais = CStr(d(13))
                 RaiseEvent updateProgress(100)
             Catch ex As Exception

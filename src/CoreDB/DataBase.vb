@@ -3,7 +3,12 @@ Namespace Global.CoreDB
         Public Function confirmarEmpresa(ParamArray args() As Object) As Object
             Throw New NotImplementedException("R1")
         End Function
-        Public Property curInstalationID As Object
+        ''' <summary>The company's installation ID, as the configuration keeps it (0 when there is none).</summary>
+        Public ReadOnly Property curInstalationID As Object
+            Get
+                Return CInt(Val(oConfig.InstalacionID))
+            End Get
+        End Property
         Public Event hideSplash()
         Public Event OnNuevaEmpresaError()
         Public Property presTentConnect As Object

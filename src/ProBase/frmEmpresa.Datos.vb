@@ -69,7 +69,7 @@ Namespace Global.ProBase
         End Sub
 
         Private Sub frmEmpresa_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-            For Each campo As TextBox In {txtCodigo, txtNombres, txtApellidos, txtIdentificacion, txtUsuario, txtClave}
+            For Each campo As TextBox In {txtCodigo, txtIdentificacion, txtUsuario, txtClave}
                 campo.Enabled = nuevaEmpresa
             Next
             If nuevaEmpresa Then Return
@@ -80,6 +80,8 @@ Namespace Global.ProBase
             txtDireccion.Text = CStr(accesoDatos.escalar("SELECT Direccion FROM oficinas ORDER BY OficinaID LIMIT 1"))
             txtCiudad.Text = CStr(DataBase.leerParametro(11, ""))
             txtTelefono.Text = CStr(DataBase.leerParametro(12, ""))
+            txtNombres.Text = CStr(DataBase.leerParametro(4, ""))
+            txtApellidos.Text = Convert.ToString(accesoDatos.escalar("SELECT Apellidos FROM empleados ORDER BY EmpleadoID LIMIT 1"))
         End Sub
 
         Private Sub lnkCrearEmpresa_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkCrearEmpresa.LinkClicked
@@ -104,6 +106,8 @@ Namespace Global.ProBase
                     DataBase.guardarParametro(Parametros.Pais, txtPais.Text)
                     DataBase.guardarParametro(11, txtCiudad.Text)
                     DataBase.guardarParametro(12, txtTelefono.Text)
+                    DataBase.guardarParametro(4, txtNombres.Text)
+                    accesoDatos.ejecutar("UPDATE empleados SET Nombres = @p0, Apellidos = @p1 WHERE EmpleadoID = (SELECT min(EmpleadoID) FROM empleados)", txtNombres.Text, txtApellidos.Text)
                     accesoDatos.ejecutar("UPDATE oficinas SET Direccion = @p0 WHERE OficinaID = (SELECT min(OficinaID) FROM oficinas)", txtDireccion.Text)
                 End If
                 Close()

@@ -663,10 +663,12 @@ Namespace Global.coreTypes
         solicitudes_requeridas = 3
     End Enum
 
-    Public Enum globalEnumerators
-        enumRecursoRoles = 0
-        rEstadoSuspendido = 1
-    End Enum
+    Public Class globalEnumerators
+        ''' <summary>Roles the dialogs test; a suspended or unknown credential has the role authenticateMember gives for bad credentials.</summary>
+        Public Enum enumRecursoRoles
+            rEstadoSuspendido = RecursoRol.fail
+        End Enum
+    End Class
 
     Public Enum loadingOption
         addUserForm = 0
@@ -679,6 +681,7 @@ Namespace Global.coreTypes
         ModoConClientes = 7
         NameIDDirIdentIDLimitado = 8
         NotariosAuthorized = 9
+        usuarios = 10
     End Enum
 
     Public Enum loanStages

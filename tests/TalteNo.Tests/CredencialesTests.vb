@@ -39,6 +39,10 @@ Public Class CredencialesTests
         Dim cambio As New frmManejarCredentials(ventana.oConfig, False, login.oDataBase)
         GetType(frmPresTent).GetProperty("oManejarCredenciales", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(ventana, cambio)
         cambio.txtUsuario.Text = "luis"
+        cambio.txtCurClave.Text = "mala"
+        llamar(cambio, "cargarUsuario")
+        Assert.Equal("Credenciales inválida.", cambio.lblStatus.Text)
+        Assert.Equal(credencial.EmpleadoID, ventana.oConfig.curEmpleadoID)
         cambio.txtCurClave.Text = "otra"
         llamar(cambio, "cargarUsuario")
         Assert.Equal(2, ventana.oConfig.curEmpleadoID)

@@ -46,12 +46,35 @@ Public Class EmpresaTests
         Dim conectada As New DataBase("CLAVE")
         Assert.Equal("talteno_prueba1", conectada.oConfig.dataBase)
         Assert.NotNull(conectada.oConfig.InstalacionID)
+        Assert.Equal(CInt(conectada.oConfig.InstalacionID), conectada.curInstalationID)
         Dim valida = conectada.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"})
         Assert.Equal(RecursoRol.Administrador, valida.mRecursoRol)
         Assert.True(valida.EmpleadoID > 0)
         Dim invalida = conectada.authenticateMember(New credentias With {.usuario = "admin", .clave = "otra"})
         Assert.Equal(RecursoRol.fail, invalida.mRecursoRol)
         Assert.Equal("Empresa PRUEBA1", conectada.downloadParametro(Parametros.NombreDeEmpresa, "Nombre de Empresa"))
+    End Sub
+
+    <Fact>
+    Public Sub ElNombreDelEncargadoCompletadoNoVuelveAPedirLosDatos()
+        fixture.crearEmpresa("PRUEBA11")
+        DataBase.guardarParametro(4, "Encargado Nombre")
+        Config.curConf.updatedInfo = False
+        Dim login As New frmLogin
+        Using mensajes As New Mensajes, reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each datos In Application.OpenForms.OfType(Of ProBase.frmEmpresa).Where(Function(f) f.Visible).ToList
+                                           If datos.txtEmpresa.Text = "" Then Continue For
+                                           If datos.txtNombres.Enabled AndAlso datos.txtNombres.Text = "Encargado Nombre" Then datos.txtNombres.Text = "Ana"
+                                           datos.GetType().GetMethod("lnkCrearEmpresa_LinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(datos, {Nothing, Nothing})
+                                       Next
+                                   End Sub
+            reloj.Start()
+            login.GetType().GetMethod("infoUpdate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(login, Nothing)
+        End Using
+        Assert.Equal("Ana", DataBase.leerParametro(4, ""))
+        Assert.True(Config.curConf.updatedInfo)
+        login.Dispose()
     End Sub
 End Class
 

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>S2/S3: the login window follows the company state and refuses a wrong password.</summary>
+''' <summary>S2/S3/S9: the login window follows the company state and refuses a wrong password.</summary>
 <Collection("BaseDeDatos")>
 Public Class LoginTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -24,11 +24,27 @@ Public Class LoginTests
         Finally
             Config.curConf.softwareRegRoot = ""
         End Try
+        ' A connection file loaded before cleared it: creating the company makes this PC the main PC again.
+        Config.curConf.InstallationSystem = False
         fixture.crearEmpresa("PRUEBA5")
         Dim conEmpresa As New frmLogin
         llamar(conEmpresa, "frmLogin_Load", Nothing, EventArgs.Empty)
         Assert.True(conEmpresa.cmdEntrar.Enabled)
-        Assert.False(conEmpresa.cmdPreparar.Enabled)
+        Assert.True(conEmpresa.cmdPreparar.Enabled)
+
+        ' Guardar Empresa opens the export of the connection file.
+        Dim titulo As String = Nothing
+        Using reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each ventana In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f IsNot conEmpresa).ToList
+                                           titulo = ventana.Text
+                                           ventana.Close()
+                                       Next
+                                   End Sub
+            reloj.Start()
+            llamar(conEmpresa, "lnkGuardarEmpresa_LinkClicked", Nothing, Nothing)
+        End Using
+        Assert.Equal("Exportar archivo de conexión", titulo)
     End Sub
 
     <Fact>

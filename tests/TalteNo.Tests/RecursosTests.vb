@@ -62,8 +62,22 @@ Public Class RecursosTests
         docs.spEmailTA.Update(fila)
         Assert.Equal("luis@example.com", CoreDB.accesoDatos.escalar("SELECT Email FROM credenciales WHERE Usuario = 'luis'"))
 
-        docs.spCredentialTA.spDeleteEmpleadoID(luis)
+        Dim recipiente As New CoreBase.frmEmailRecipient
+        recipiente.destroy()
+        Assert.True(recipiente.IsDisposed)
+
+        ' Usuario › Borrar Usuario lists the users and deletes the chosen one's login.
+        Dim login As New frmLogin
+        login.oDataBase.oConfig.curEmpleadoCargo = RecursoRol.Administrador
+        login.oDataBase.oConfig.curEmpleadoID = 1
+        Dim ventana As New frmPresTent(login.oDataBase.oConfig, login)
+        Using respuestas As New Respuestas With {.elegido = "Luis"}
+            pulsar(ventana, "BorrarUsuarioToolStripMenuItem_Click")
+        End Using
         Assert.Equal(RecursoRol.fail, rol("luis", "tres"))
+        Assert.Equal(RecursoRol.Administrador, rol("admin", "secreto"))
+        ventana.Dispose()
+        login.Dispose()
     End Sub
 
     <Fact>
@@ -139,12 +153,14 @@ Public Class RecursosTests
     <Fact>
     Public Sub UnCambioDeMonedaSeRegistraALaTasaDeLaMoneda()
         fixture.crearEmpresa("RRHH4")
-        CoreDB.accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Simbolo, Tasa) VALUES ('Dólar', 'US$', 58.5)")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO monedas (Nombre, Simbolo, Tasa) VALUES ('Dólar', 'US$', 64.25)")
         Dim cambios As New CoreBase.frmMonedaCambios(Nothing, 1, False, False, False, True, False, True)
-        cambios.txtMonto.Text = "100"
+        cambios.txtMonto.Text = "250.50"
         pulsar(cambios, "cmdCambiar_Click")
-        Assert.Equal(5850D, CDec(CoreDB.accesoDatos.escalar("SELECT Equivalente FROM cambios_de_monedas")))
-        Assert.Equal("5,850.00", cambios.lstCambios.Items(0).SubItems(5).Text)
+        ' 16,094.625 is shown, stored and listed rounded alike.
+        Assert.Equal(16094.63D, CDec(CoreDB.accesoDatos.escalar("SELECT Equivalente FROM cambios_de_monedas")))
+        Assert.Equal("16,094.63", cambios.lstCambios.Items(0).SubItems(5).Text)
+        Assert.Contains("= 16,094.63 ", cambios.lblEquivalente.Text)
         Assert.Equal(1, cambios.cbxMoneda.Items.Count)
     End Sub
 

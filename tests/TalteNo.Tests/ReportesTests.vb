@@ -163,6 +163,13 @@ Public Class ReportesTests
         ' Branch 1 up to 30 April: P-1's third installment; the collector's payroll sheet up to 31 May.
         Assert.Equal(n(300), totales(oLoans.InformeDeCobrosHasta(CShort(1), New Date(2026, 4, 30)))(6))
         Assert.Equal(n(925), totales(oLoans.InformeDeCarterasHasta("Admin", RecursoRol.Administrador, 1, New Date(2026, 5, 31))).Last)
+        ' Informes › Nóminas Hasta offers the employees, the administrator among them.
+        Using mensajes As New Mensajes
+            Dim empleados As New CoreBase.frmItemList(oLoans.coreDataCopy, ventana.oConfig, ventana.optRutasControlArmar)
+            empleados.Show()
+            empleados.elegir()
+            Assert.Equal(1, CInt(empleados.individualID))
+        End Using
         ventana.Dispose()
     End Sub
 

@@ -181,12 +181,13 @@ End Class
 
 ''' <summary>
 ''' Answers the program's dialogs as a user would: message boxes Yes (or closed), the e-mail
-''' prompt with correo, keeping the messages' text.
+''' prompt with correo, a list once with the item found by elegido (closed when none), keeping the messages' text.
 ''' </summary>
 Public Class Respuestas
     Implements IDisposable
     Public ReadOnly Textos As New List(Of String)
     Public correo As String
+    Public elegido As String
     Private WithEvents reloj As New Timer With {.Interval = 100}
 
     Public Sub New()
@@ -201,6 +202,11 @@ Public Class Respuestas
             ElseIf TypeOf ventana Is CoreBase.frmEmailRecipient Then
                 DirectCast(ventana, CoreBase.frmEmailRecipient).txtEmail.Text = correo
                 DirectCast(ventana, CoreBase.frmEmailRecipient).cmdAceptar.PerformClick()
+            ElseIf TypeOf ventana Is CoreBase.frmItemList AndAlso ventana.Visible AndAlso elegido IsNot Nothing Then
+                Dim lista = DirectCast(ventana, CoreBase.frmItemList)
+                lista.txtFiltro.Text = elegido
+                elegido = Nothing
+                If lista.lstItems.Items.Count = 0 Then lista.Close() Else lista.elegir()
             End If
         Next
     End Sub
