@@ -32,6 +32,20 @@ Partial Public Class LoanControl
             ' the outer Catch logs the error and rethrows it.
             Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo(oConfig.curMoneda)
 
+            ' The formulas the branches below have no case for show their installments as Guardar
+            ' stores them (coreCredits.cuotasDe), with their capital and interest.
+            If Not [Enum].IsDefined(GetType(IncurrimientoDePago), CInt(curContract.PrestamoRow.Incurrimiento)) Then
+                Dim total As Decimal = 0
+                For Each cuota As prestamosDS.spCuotasRow In cuotasDe(curContract.PrestamoRow, oLoans)
+                    listCuotasNuevas.Items.Add(New ListViewItem({CStr(cuota.Numero), FormatCurrency(cuota.Monto, oConfig.decimalPlaces), oConfig.readDate(cuota.Fecha),
+                        FormatCurrency(cuota.Principal, oConfig.decimalPlaces), FormatCurrency(cuota.Monto - cuota.Principal, oConfig.decimalPlaces), FormatCurrency(0, oConfig.decimalPlaces)}))
+                    total += CDec(cuota.Monto)
+                Next
+                cuotasNuevasBox.Text = listCuotasNuevas.Items.Count & " cuotas por un total de " & FormatCurrency(total, oConfig.decimalPlaces)
+                txtMontoTotal.Text = FormatCurrency(total, oConfig.decimalPlaces)
+                Return
+            End If
+
             Dim ncuota = 1
             Dim fechaActual As Date = Now
             Dim diasXCuotas = 0
@@ -257,7 +271,7 @@ Partial Public Class LoanControl
                         ' 0 when no partial period applies, since its Nothing initializer is 0 for
                         ' Decimal.
                         pagoTotal = curContract.cuotaPrincipal + pagoDeInteresParcial
-                        montoPrincipal = curContract.PrestamoRow.MontoPrestamo
+                        montoPrincipal = Decimal.Round(curContract.PrestamoRow.MontoPrestamo / curContract.PrestamoRow.CantidadDeCuotas, oConfig.decimalPlaces)
                         montoInteresPorCuota = curContract.interestTotal / curContract.PrestamoRow.CantidadDeCuotas
                         montoInteresPorCuota = Decimal.Round(montoInteresPorCuota, oConfig.decimalPlaces)
                     ElseIf curContract.PrestamoRow.Incurrimiento = coreTypes.IncurrimientoDePago.CantidadDeAbonado And (curContract.cuotaPrincipal > 0.0) Then
@@ -293,10 +307,12 @@ Partial Public Class LoanControl
                             ' interest from the previous row is kept.
                             montoPrincipal = curContract.PrestamoRow.MontoPorPagos() - Decimal.Round((curBalance * curContract.curInteres), 2)
                             montoPrincipal = Decimal.Round(montoPrincipal, 2)
+                            ' The last installment takes the rounding, so the capital adds up to the amount lent.
+                            If fechaPorCuota = curContract.PrestamoRow.CantidadDeCuotas Then pagoTotal += curBalance - montoPrincipal : montoPrincipal = curBalance
                             If montoPrincipal > 0 And fechaPorCuota <= curContract.PrestamoRow.CantidadDeCuotas Then
                                 curBalance -= montoPrincipal
                                 fechaPorCuota += 1
-                                montoInteresPorCuota = curContract.PrestamoRow.MontoPorPagos - montoPrincipal
+                                montoInteresPorCuota = pagoTotal - montoPrincipal
                             End If
                             montoInteresPorCuota = Decimal.Round(montoInteresPorCuota, 2)
                         End If
@@ -333,6 +349,11 @@ Partial Public Class LoanControl
                             recalcularIntereses = True
                         End If
                         pagoTotal = curContract.PrestamoRow.MontoPorPagos
+                        ' The last installment takes the rounding, so the capital adds up to the amount lent.
+                        If ncuota = CantidadDeCuotas Then
+                            pagoTotal += curContract.PrestamoRow.MontoPrestamo - montoPrincipal * curContract.PrestamoRow.CantidadDeCuotas
+                            montoPrincipal = curContract.PrestamoRow.MontoPrestamo - montoPrincipal * (curContract.PrestamoRow.CantidadDeCuotas - 1)
+                        End If
                         ' Each Ninguno row lowers the balance by the whole payment, principal and
                         ' interest together.
                         curBalance = curBalance - curContract.PrestamoRow.MontoPorPagos

@@ -16,8 +16,8 @@ Partial Public Class LoanControl
 
     ''' <summary>
     ''' Applies a calculation method: the screen is reset to its default state, then changed for the
-    ''' chosen method. The method is stored in curConf and both contract rows, after any
-    ''' recalculation.
+    ''' chosen method. The method is stored in curConf and both contract rows before any
+    ''' recalculation, so the schedule shown is the one of the method chosen.
     ''' </summary>
     Private Sub adjustFormulaMenu(ByVal oFormula As Incurrimiento, ByVal recalcularPagos As Boolean)
         Try
@@ -217,13 +217,13 @@ Partial Public Class LoanControl
                     txtTermino.BackColor = Drawing.Color.White
                     txtMontoTotal.BackColor = Drawing.Color.White
             End Select
+            curConf.IncurrimientoIndex = oIncurrimientos
+            PTent.aContract.PrestamoRow.Incurrimiento = oIncurrimientos
+            curContract.PrestamoRow.Incurrimiento = oIncurrimientos
             ' Pass False to update the menu and fields without recomputing the payment plan.
             If recalcularPagos Then
                 recalcularLosPagos(True)
             End If
-            curConf.IncurrimientoIndex = oIncurrimientos
-            PTent.aContract.PrestamoRow.Incurrimiento = oIncurrimientos
-            curContract.PrestamoRow.Incurrimiento = oIncurrimientos
         Catch ex As Exception
             debugg.handleMessage(ex.Message)
         End Try

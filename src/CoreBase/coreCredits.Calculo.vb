@@ -87,19 +87,19 @@ Namespace Global.CoreBase
                     pago = If(tasa = 0, monto / n, CDec(monto * tasa / (1 - Math.Pow(1 + tasa, -n))))
                     pago = Decimal.Round(pago, 2)
                     interesTotal = pago * n - monto
-                Case IncurrimientoDePago.positivo
+                Case IncurrimientoDePago.positivo, Incurrimiento.FN_Flat_Front_Balance
                     ' Equal capital, interest on the balance: the first payment is the largest.
                     interesTotal = Decimal.Round(monto * tasa * (n + 1) / 2D, 2)
                     pago = Decimal.Round(monto / n + monto * tasa, 2)
-                Case IncurrimientoDePago.Amortizacion_Plazos
-                    ' Interest every period, the capital with the last one.
+                Case IncurrimientoDePago.Amortizacion_Plazos, Incurrimiento.InteresCP
+                    ' Interest every period on the pending capital, the capital with the last one.
                     pago = Decimal.Round(monto * tasa, 2)
                     interesTotal = pago * n
                     cuotaPrincipal = monto + pago
-                Case IncurrimientoDePago.CantidadDeAbonado
-                    ' Interest, then the capital when the client pays it.
-                    interesTotal = Decimal.Round(monto * tasa * n, 2)
-                    pago = interesTotal
+                Case IncurrimientoDePago.CantidadDeAbonado, Incurrimiento.InteresCLargo
+                    ' Interest of each period on the capital, then the capital when the client pays it.
+                    pago = Decimal.Round(monto * tasa, 2)
+                    interesTotal = pago * n
                     cuotaPrincipal = monto
                 Case IncurrimientoDePago.Pagos_Diferidos
                     interesTotal = Decimal.Round(monto * tasa * n, 2)
@@ -152,20 +152,22 @@ Namespace Global.CoreBase
                 Select Case formula
                     Case IncurrimientoDePago.interesSimple_con_plazo_fijo, IncurrimientoDePago.Interes_Global
                         capital = pago - Decimal.Round(balance * tasa, 2)
-                    Case IncurrimientoDePago.positivo
+                    Case IncurrimientoDePago.positivo, Incurrimiento.FN_Flat_Front_Balance
                         capital = capitalIgual
                         total = capital + Decimal.Round(balance * tasa, 2)
-                    Case IncurrimientoDePago.Amortizacion_Plazos
+                    Case IncurrimientoDePago.Amortizacion_Plazos, Incurrimiento.InteresCP
                         capital = If(k = n, monto, 0D)
                         If k = n Then total = cuotaPrincipal
-                    Case IncurrimientoDePago.CantidadDeAbonado
+                    Case IncurrimientoDePago.CantidadDeAbonado, Incurrimiento.InteresCLargo
                         capital = 0
                     Case Else
                         capital = capitalIgual
                 End Select
+                ' The last installment takes the rounding, so the capital adds up to the amount lent.
+                If k = n AndAlso capital <> 0 Then total += balance - capital : capital = balance
                 balance -= capital
                 agregar(k, fecha, total + costo, capital + costo)
-                If formula = IncurrimientoDePago.CantidadDeAbonado AndAlso k = n Then agregar(n + 1, fecha, monto, monto)
+                If (formula = IncurrimientoDePago.CantidadDeAbonado OrElse formula = Incurrimiento.InteresCLargo) AndAlso k = n Then agregar(n + 1, fecha, monto, monto)
             Next
             Return cuotas
         End Function

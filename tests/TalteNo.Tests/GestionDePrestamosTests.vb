@@ -61,11 +61,46 @@ Public Class GestionDePrestamosTests
     <InlineData(Incurrimiento.INSOLUTOCAPIGINTDECR, 4, 324, 306, 1200)>
     <InlineData(Incurrimiento.CAPITALSINTERMINO, 1, 24, 1200, 1200)>
     <InlineData(Incurrimiento.CAPITALPENDIENTE, 2, 624, 624, 1200)>
+    <InlineData(Incurrimiento.FN_Flat_Front_Balance, 4, 324, 306, 1200)>
+    <InlineData(Incurrimiento.InteresCP, 4, 24, 1224, 1200)>
+    <InlineData(Incurrimiento.InteresCLargo, 4, 24, 1200, 1200)>
     Public Sub CadaFormulaRepartePagoYCapital(formula As Incurrimiento, cuotas As Integer, primera As Decimal, ultima As Decimal, capital As Decimal)
         Dim calculadas = cuotasCalculadas(formula, FrecuenciaDePagos.Mensual, cuotas, "2%")
         Assert.Equal(primera, CDec(calculadas(0).Monto))
         Assert.Equal(ultima, CDec(calculadas(calculadas.Count - 1).Monto))
         Assert.Equal(capital, calculadas.Sum(Function(f) CDec(f.Principal)), 0)
+    End Sub
+
+    <Theory>
+    <InlineData(Incurrimiento.AMORTIZADO)>
+    <InlineData(Incurrimiento.LINEAL)>
+    Public Sub ElCapitalSumaLoPrestado(formula As Incurrimiento)
+        ' 1,200 at 5% in 7: the rounded capital of each installment would add up to 1,199.97 or 1,200.01.
+        Assert.Equal(1200D, cuotasCalculadas(formula, FrecuenciaDePagos.Mensual, 7, "5%").Sum(Function(f) CDec(f.Principal)))
+    End Sub
+
+    <Theory>
+    <InlineData("LinearToolStripMenuItem_Click")>
+    <InlineData("SubscripcionToolStripMenuItem_Click")>
+    Public Sub LaVistaPreviaEsLaFormulaElegidaYLoQueSeGuarda(menu As String)
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION6" & menu.Length)
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            pantalla.marcarFormasDePagos(FrecuenciaDePagos.Mensual, False)
+            pantalla.txtMontoAprobado.Text = "20000"
+            pantalla.txtIntereses.Text = "3%"
+            pantalla.txtCuotas.Text = "8"
+            llamar(pantalla, "adjustFormulaMenu", Incurrimiento.AMORTIZADO, True)
+            llamar(pantalla, menu, Nothing, EventArgs.Empty)
+            Dim vista = pantalla.listCuotasNuevas.Items.Cast(Of ListViewItem).Select(Function(i) {i.SubItems(1).Text, i.SubItems(3).Text, i.SubItems(4).Text}).ToArray
+            ' 20,000 at 3% a month in 8, flat: 2,500 capital and 600 interest each month.
+            Assert.Equal({FormatCurrency(3100, 2), FormatCurrency(2500, 2), FormatCurrency(600, 2)}, vista(0))
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            Dim guardadas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Monto, Principal FROM cuotas ORDER BY Numero")
+            Assert.Equal(vista, guardadas.Rows.Cast(Of DataRow).Select(Function(f) {FormatCurrency(f(0), 2), FormatCurrency(f(1), 2), FormatCurrency(CDec(f(0)) - CDec(f(1)), 2)}).ToArray)
+        End Using
+        ventana.Dispose()
     End Sub
 
     <Theory>
@@ -244,4 +279,5 @@ Public Class GestionDePrestamosTests
         Assert.Equal(120D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = (SELECT max(PrestamoID) FROM prestamos)")))
         ventana.Dispose()
     End Sub
+
 End Class
