@@ -238,7 +238,8 @@ Namespace Global.CoreBase
 
         ''' <summary>
         ''' The late fee of one overdue installment (the late-fee percentage of the payment) and of a
-        ''' month of them, and the grace days, into curContract's loan and the boxes.
+        ''' month of them, the months of grace and the grace days per installment (FrecuenciaMoratoria),
+        ''' into curContract's loan and the boxes.
         ''' </summary>
         Public Sub calculatePorcionesMoratorias(ByVal loans As loanBase.loanManager, ByRef pagos As String, ByRef montoMesMoratorio As String, ByRef porcentajeMoratorio As String,
                                                 ByRef montoCuotaMoratoria As String, ByRef graciaMoratoria As String, ByRef graciaMoratoriaCuota As String)
@@ -249,7 +250,7 @@ Namespace Global.CoreBase
             Dim gracia As Integer = Config.curConf.toDigits(graciaMoratoria)
             fila.PorcentajeMoratorio = porcentaje
             fila.PorcionMoratoriaPorCuota = porCuota
-            fila.FrecuenciaMoratoria = formaDePagos
+            fila.FrecuenciaMoratoria = Config.curConf.toDigits(graciaMoratoriaCuota)
             fila.perdonMoratorioTermino = gracia
             porcentajeMoratorio = conf.smoothDecimals(porcentaje) & "%"
             montoCuotaMoratoria = FormatCurrency(porCuota, conf.decimalPlaces)

@@ -44,7 +44,7 @@ Namespace Global.CoreBase
             Dim cuota As DataRow = cuotas.Rows(cmbCuotas.SelectedIndex)
             txtMonto.Text = FormatNumber(ProBase.loanDocuments.calcularMora(Convert.ToDecimal(cuota("Monto")), CDate(cuota("Fecha")), PTent.oLoans.currentDate,
                                                                              If(prestamo.IsNull("PorcentajeMoratorio"), 0D, CDec(prestamo.PorcentajeMoratorio)),
-                                                                             If(prestamo.IsNull("perdonMoratorioTermino"), 0, CInt(prestamo.perdonMoratorioTermino))),
+                                                                             If(prestamo.IsNull("FrecuenciaMoratoria"), 0, CInt(prestamo.FrecuenciaMoratoria))),
                                          PTent.oConfig.decimalPlaces, TriState.True, TriState.False, TriState.False)
         End Sub
 

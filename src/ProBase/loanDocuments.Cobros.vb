@@ -70,7 +70,7 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' The late fee of an installment at a date: for each day past its due date and the loan's grace
-        ''' days (perdonMoratorioTermino), the loan's late-fee percentage (PorcentajeMoratorio, per 30
+        ''' days per installment (FrecuenciaMoratoria), the loan's late-fee percentage (PorcentajeMoratorio, per 30
         ''' days) of what is left of the installment.
         ''' </summary>
         Public Shared Function calcularMora(ByVal pendiente As Decimal, ByVal vence As Date, ByVal fecha As Date, ByVal porcentaje As Decimal, ByVal gracia As Integer) As Decimal
@@ -86,7 +86,7 @@ Namespace Global.ProBase
         ''' </summary>
         Public Function recalcularMora(ByVal prestamo As prestamosDS.spPrestamosRow) As Integer
             Dim porcentaje As Decimal = If(prestamo.IsNull("PorcentajeMoratorio"), 0D, Convert.ToDecimal(prestamo.PorcentajeMoratorio))
-            Dim gracia As Integer = If(prestamo.IsNull("perdonMoratorioTermino"), 0, CInt(prestamo.perdonMoratorioTermino))
+            Dim gracia As Integer = If(prestamo.IsNull("FrecuenciaMoratoria"), 0, CInt(prestamo.FrecuenciaMoratoria))
             Dim cuotas As DataTable = accesoDatos.llenar(New DataTable,
                 "SELECT c.CuotaID, c.Numero, c.Fecha, c.Monto - COALESCE(c.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = c.CuotaID AND a.TipoDeAbono = @p3 AND a.Estado = @p4), 0) AS pendiente, " &
                 "(SELECT m.MoraID FROM moras m WHERE m.CuotaID = c.CuotaID ORDER BY m.MoraID DESC LIMIT 1) AS MoraID, " &

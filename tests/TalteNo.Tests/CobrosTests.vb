@@ -20,7 +20,7 @@ Public Class CobrosTests
         fixture.crearEmpresa(codigo)
         Dim hoy As Date = Date.Today
         accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Ana', 'Gómez')")
-        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, FrecuenciaDePagos, MontoPorPagos, Incurrimiento, Interes, PorcentajeMoratorio, perdonMoratorioTermino) " &
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, FrecuenciaDePagos, MontoPorPagos, Incurrimiento, Interes, PorcentajeMoratorio, FrecuenciaMoratoria) " &
                              "VALUES ('C-1', 1, 1, 1, @p0, @p1, @p2, 300, 300, 3, @p3, 110, 0, 1, 10, 5)", etapaDePrestamo.Activo, estadoDePrestamo.Cumpliendo, hoy.AddDays(-70), FrecuenciaDePagos.mensual)
         For numero As Integer = 1 To 3
             accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('C-1', @p0, @p1, 110, 100)", numero, hoy.AddDays(60 * numero - 100))
@@ -108,6 +108,21 @@ Public Class CobrosTests
         ' After the fee is voided the recalculation leaves the installment alone.
         Assert.Contains("anulada", ventana.oLoans.anularMora(1, "C-1"))
         Assert.Equal(0, ventana.oLoans.recalcularMora(prestamo(ventana)))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaGraciaPorCuotaDelEditorSonDiasDeLaMora()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS9")
+        Dim fila As prestamosDS.spPrestamosRow = prestamo(ventana)
+        Dim calculo As New CoreBase.coreCredits
+        calculo.curContract.PrestamoRow = fila
+        Dim texto As String = ""
+        ' The editor's boxes: 2 months of grace, 3 days of grace per installment, late fees 10%.
+        calculo.calculateTerms(New loanBase.loanManager, "300", "0", "1%", True, texto, "3", "3", texto, texto, texto, "2", texto, "10%", texto)
+        ' Installment 1 is 40 days late, 37 past the grace: 110 x 10% x 37 / 30 = 13.57.
+        ventana.oLoans.recalcularMora(fila)
+        Assert.Equal(13.57D, CDec(accesoDatos.escalar("SELECT SUM(Monto) FROM moras")))
         ventana.Dispose()
     End Sub
 
