@@ -5,9 +5,9 @@ Namespace Global.ProBase
     Partial Public Class loanDocuments
         ''' <summary>
         ''' Moves the dates of a loan's pending installments. With cambiarFecha the loan's date has
-        ''' become fecha and its installments move by as many days as the loan did; otherwise the
-        ''' first pending installment falls on fecha and the later ones keep their spacing. False
-        ''' (and a message) when there is nothing pending.
+        ''' become fecha and its first pending installment moves by as many days as the loan did;
+        ''' otherwise the first pending installment falls on fecha. The later ones follow one period
+        ''' of the loan's frequency apart. False (and a message) when there is nothing pending.
         ''' </summary>
         Public Function refecharCuotas(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal cambiarFecha As Boolean, Optional ByVal a4 As Boolean = True,
                                        Optional ByVal a5 As Boolean = True, Optional ByVal a6 As Integer = 0, Optional ByVal a7 As Object = Nothing,
@@ -20,8 +20,14 @@ Namespace Global.ProBase
                 Return False
             End If
             Dim dias As Integer = (fecha.Date - CDate(desde).Date).Days
-            accesoDatos.ejecutar("UPDATE cuotas SET Fecha = Fecha + @p1 * interval '1 day', FechaInicio = FechaInicio + @p1 * interval '1 day' WHERE PrestamoID = @p0 AND Estado NOT IN (@p2, @p3)",
-                                 prestamoID, dias, estados.Cancelado, estados.Inhabilitado)
+            Dim frecuencia As FrecuenciaDePagos = CType(CInt(accesoDatos.escalar("SELECT FrecuenciaDePagos FROM prestamos WHERE PrestamoID = @p0", prestamoID)), FrecuenciaDePagos)
+            Dim pendientes As DataTable = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Fecha FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2) ORDER BY Numero",
+                                                             prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Dim primera As Date = CDate(pendientes.Rows(0)("Fecha")).AddDays(dias)
+            For i As Integer = 0 To pendientes.Rows.Count - 1
+                accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1, FechaInicio = FechaInicio + @p2 * interval '1 day' WHERE CuotaID = @p0",
+                                     pendientes.Rows(i)("CuotaID"), Config.curConf.sumarPeriodos(frecuencia, primera, i, False), dias)
+            Next
             If cambiarFecha Then
                 accesoDatos.ejecutar("UPDATE prestamos SET Fecha = @p1, FechaInicioDeIncurrimiento = FechaInicioDeIncurrimiento + @p2 * interval '1 day' WHERE PrestamoID = @p0", prestamoID, fecha, dias)
                 If Not prestamo.IsNull("FechaInicioDeIncurrimiento") Then prestamo.FechaInicioDeIncurrimiento = CDate(prestamo.FechaInicioDeIncurrimiento).AddDays(dias)
@@ -40,6 +46,7 @@ Namespace Global.ProBase
             For Each prestamoID As String In prestamos
                 Dim cuotas As prestamosDS.spCuotasDataTable = spCuotasTA.spCuotasPrestamoID(prestamoID)
                 Dim fechas As List(Of Date) = (From c In cuotas Select CDate(c.Fecha)).ToList
+                Dim frecuencia As FrecuenciaDePagos = CType(CInt(accesoDatos.escalar("SELECT FrecuenciaDePagos FROM prestamos WHERE PrestamoID = @p0", prestamoID)), FrecuenciaDePagos)
                 Dim primera As Integer = -1
                 For i As Integer = 0 To cuotas.Count - 1
                     If CInt(cuotas(i).Estado) <> estados.Cancelado AndAlso CInt(cuotas(i).Estado) <> estados.Inhabilitado AndAlso fechas(i) >= fecha.Date Then primera = i : Exit For
@@ -47,7 +54,7 @@ Namespace Global.ProBase
                 If primera < 0 Then Continue For
                 For i As Integer = primera To cuotas.Count - 1
                     If CInt(cuotas(i).Estado) = estados.Cancelado Then Continue For
-                    Dim siguiente As Date = If(i + 1 < fechas.Count, fechas(i + 1), If(i > 0, fechas(i).Add(fechas(i) - fechas(i - 1)), fechas(i).AddMonths(1)))
+                    Dim siguiente As Date = If(i + 1 < fechas.Count, fechas(i + 1), Config.curConf.sumarPeriodos(frecuencia, fechas(i), 1, False))
                     accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1 WHERE CuotaID = @p0", cuotas(i).CuotaID, siguiente)
                 Next
                 Dim fila As prestamosDS.spPrestamosRow = tabla.FindByPrestamoID(prestamoID)

@@ -225,14 +225,16 @@ Public Class AccionesTests
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES8")
         Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
         Dim fechas = Function() accesoDatos.llenar(New DataTable, "SELECT Fecha FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))).ToArray
+        ' The monthly installments 2 and 3 fall due on 20 January and 20 February next year.
+        Dim enero As New Date(Date.Today.Year + 1, 1, 20)
+        accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p0 + (Numero - 2) * interval '1 month' WHERE PrestamoID = 'P-1' AND Numero > 1", enero)
         Dim antes As Date() = fechas()
-        ' The first pending installment (2) now falls in ten days; the paid one stays.
-        Assert.True(ventana.oLoans.refecharCuotas(fila, Date.Today.AddDays(10), False, True, True, 0, Nothing, False, Nothing))
-        Dim despues As Date() = fechas()
-        Assert.Equal({antes(0), Date.Today.AddDays(10), antes(2).AddDays((Date.Today.AddDays(10) - antes(1)).Days)}, despues)
-        ' Skipping installment 2's date moves it to installment 3's, and 3 one period on.
-        Assert.Equal(1, ventana.oLoans.saltarFecha({"P-1"}, ventana.ManageLoan.curPrestamosTable, despues(1)))
-        Assert.Equal({antes(0), despues(2), despues(2).Add(despues(2) - despues(1))}, fechas())
+        ' The first pending installment now falls on 20 February and the next keeps the monthly 20th; the paid one stays.
+        Assert.True(ventana.oLoans.refecharCuotas(fila, enero.AddMonths(1), False, True, True, 0, Nothing, False, Nothing))
+        Assert.Equal({antes(0), enero.AddMonths(1), enero.AddMonths(2)}, fechas())
+        ' Skipping installment 2's date moves it to installment 3's, and 3 one month on.
+        Assert.Equal(1, ventana.oLoans.saltarFecha({"P-1"}, ventana.ManageLoan.curPrestamosTable, enero.AddMonths(1)))
+        Assert.Equal({antes(0), enero.AddMonths(2), enero.AddMonths(3)}, fechas())
 
         ventana.oLoans.calcularInteres(fila, Date.Today, True, 0, False, True)
         Assert.Equal(330D, CDec(prestamo("MontoEstimadoAlTermino")))
@@ -243,7 +245,7 @@ Public Class AccionesTests
         termino.nudCuotas.Value = 1
         clic(termino, "cmdAceptar_Click")
         Assert.Equal("El término del Préstamo P-1 ha sido cambiado a 1 cuotas pendientes de " & FormatCurrency(220, 2) & ".", ventana.statusText.Text)
-        Assert.Equal({antes(0), despues(2)}, fechas())
+        Assert.Equal({antes(0), enero.AddMonths(2)}, fechas())
         ventana.Dispose()
     End Sub
 
