@@ -12,7 +12,7 @@ Partial Public Class LoanControl
 
             DirectoresToolStrip.Visible = True
             curEstiloDeImporteEnLinea = PTent.oLoans.downloadParametro(Parametros.OpcionesEnLinea,
-                                                                       coreTypes.OpcionesEnLineaDeImportes.Automatico)
+                                                                       coreTypes.OpcionesEnLineaDeImportes.prestadoEnLinea)
 
             updateCarterasBox(oCartera.retrieveCarteras(tipoDeCarteras.cartera), True)
             busquedaComboBox.ComboBox.Items.Clear()

@@ -76,6 +76,16 @@ Public Class PrestamosTests
     End Sub
 
     <Fact>
+    Public Sub UnaEmpresaNuevaMuestraLaLineaDeTotales()
+        Dim ventana As frmPresTent = ventanaConPrestamos("PRESTAMOS9")
+        Using New Mensajes
+            ventana.ManageLoan.readPrestamos()
+        End Using
+        Assert.StartsWith("2 Préstamo por un total de ", ventana.ManageLoan.lnkDetallesDeImportes.Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub CadaTipoDeListaFiltraSusPrestamos()
         Dim ventana As frmPresTent = ventanaConPrestamos("PRESTAMOS2")
         Dim oLoans As ProBase.loanDocuments = ventana.oLoans
