@@ -606,7 +606,7 @@ Partial Public Class LoanControl
                         End If
                         If IsNothing(curMorasView) Then curMorasView = New cuotasView
                         ' For a cancelled mora, the collected cell of the installment grows by
-                        ' the mora amount.
+                        ' what was received of it: the mora amount less what was forgiven.
                         If PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then
                             interesCobrado = oConfig.toDecimal(ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text, False, False)
                             'numero cuota moratoria
@@ -624,7 +624,7 @@ Partial Public Class LoanControl
                             'total cobrado
                             curMorasView.totalCobrado += PTent.oLoans.spPagosViewRow.Monto
 
-                            interesCobrado += PTent.oLoans.spPagosViewRow.Monto
+                            interesCobrado += PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
                             paidCuotas += PTent.oLoans.spPagosViewRow.Monto
                             montoMoratorioPagadoTotal += PTent.oLoans.spPagosViewRow.Monto
                             ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)

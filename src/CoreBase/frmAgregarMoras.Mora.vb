@@ -4,7 +4,8 @@ Imports coreTypes
 Namespace Global.CoreBase
     ''' <summary>
     ''' Adds a late fee to one of the loan's overdue installments; the amount proposed is the fee the
-    ''' loan's terms give for the days it is late.
+    ''' loan's terms give for the days it is late on what is still owed of it, less the fees already
+    ''' charged on it (voided ones aside).
     ''' </summary>
     Partial Public Class frmAgregarMoras
         Private ReadOnly PTent As TalteNo.frmPresTent
@@ -32,8 +33,10 @@ Namespace Global.CoreBase
             Controls.AddRange(New Control() {lblCuota, cmbCuotas, lblMonto, txtMonto, btnAgregar, btnCancelar})
             AcceptButton = btnAgregar
             CancelButton = btnCancelar
-            cuotas = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Numero, Fecha, Monto FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2) AND Fecha < @p3 ORDER BY Numero",
-                                        CStr(prestamo.PrestamoID), estados.Cancelado, estados.Inhabilitado, PTent.oLoans.currentDate)
+            cuotas = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Numero, Fecha, Monto - COALESCE(Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = c.CuotaID AND a.TipoDeAbono = @p4 AND a.Estado = @p5), 0) AS Monto, " &
+                                        "COALESCE((SELECT SUM(m.Monto) FROM moras m WHERE m.CuotaID = c.CuotaID AND m.Estado <> @p2), 0) AS cargado " &
+                                        "FROM cuotas c WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2) AND Fecha < @p3 ORDER BY Numero",
+                                        CStr(prestamo.PrestamoID), estados.Cancelado, estados.Inhabilitado, PTent.oLoans.currentDate, tipoDeCuotas.PagoACuota, estados.Adelantada)
             For Each cuota As DataRow In cuotas.Rows
                 cmbCuotas.Items.Add("Cuota " & CStr(cuota("Numero")) & " vencida el " & CDate(cuota("Fecha")).ToShortDateString)
             Next
@@ -42,9 +45,9 @@ Namespace Global.CoreBase
 
         Private Sub cmbCuotas_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbCuotas.SelectedIndexChanged
             Dim cuota As DataRow = cuotas.Rows(cmbCuotas.SelectedIndex)
-            txtMonto.Text = FormatNumber(ProBase.loanDocuments.calcularMora(Convert.ToDecimal(cuota("Monto")), CDate(cuota("Fecha")), PTent.oLoans.currentDate,
+            txtMonto.Text = FormatNumber(Math.Max(0D, ProBase.loanDocuments.calcularMora(Convert.ToDecimal(cuota("Monto")), CDate(cuota("Fecha")), PTent.oLoans.currentDate,
                                                                              If(prestamo.IsNull("PorcentajeMoratorio"), 0D, CDec(prestamo.PorcentajeMoratorio)),
-                                                                             If(prestamo.IsNull("perdonMoratorioTermino"), 0, CInt(prestamo.perdonMoratorioTermino))),
+                                                                             If(prestamo.IsNull("perdonMoratorioTermino"), 0, CInt(prestamo.perdonMoratorioTermino))) - Convert.ToDecimal(cuota("cargado"))),
                                          PTent.oConfig.decimalPlaces, TriState.True, TriState.False, TriState.False)
         End Sub
 

@@ -142,7 +142,7 @@ Namespace Global.CoreBase
             _reciboAplicado = recibo
             PTent.oLoans.actualizarCuota(prestamo, PTent.oLoans.currentDate)
             Dim archivo As String = oCobros.printRecibo(recibo, claseDeRecibo.nuevoRecibo, claseDeRecibo.cuotasCobradas)
-            PTent.oLoans.guardarCopia(recibo, DigitalFilesTypes.spCobrosBlob, CType(DigitalFilesTypes.spCobrosBlob, Entidades), empleadoID, archivo)
+            PTent.oLoans.guardarCopia(recibo, DigitalFilesTypes.spCobrosBlob, Entidades.Prestamos, empleadoID, archivo)
             PTent.ManageLoan.distributeCuotas(prestamo)
             PTent.statusText.Text = "Recibo " & recibo & " por " & FormatCurrency(monto - sobrante, PTent.oConfig.decimalPlaces) & " aplicado al préstamo " & CStr(prestamo.PrestamoID) & "." &
                 If(sobrante > 0, " Sobran " & FormatCurrency(sobrante, PTent.oConfig.decimalPlaces) & ": el préstamo no debe más.", "")

@@ -89,7 +89,9 @@ Namespace Global.coreTypes
 
     Public Enum FTipoDeCuotas
         PagoACostosIDs = 0
-        PagoACuotaIDs = 1
+        ' An installment row of the installment list carries TipoDeCobro.cuota in its kind column,
+        ' the value its menus test (Manejar Moras, the hover's abonos).
+        PagoACuotaIDs = 4
     End Enum
 
     Public Enum FrecuenciaDePagos
@@ -446,7 +448,7 @@ Namespace Global.coreTypes
 
     Public Enum TipoDeCuota
         Costos = 0
-        Pagos = 1
+        Pagos = FTipoDeCuotas.PagoACuotaIDs
     End Enum
 
     Public Enum TipoDeEstado

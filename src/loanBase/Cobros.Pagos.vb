@@ -53,14 +53,16 @@ Namespace Global.loanBase
         ''' covers is marked paid (Cancelado) with the receipt's number and date, the one it reaches in
         ''' part gets an abono. Every charge touched becomes a line of the receipt; on an installment the
         ''' interest is paid before the capital and the interest paid is the line's Ingreso, on other
-        ''' charges the whole line is income. Returns what was left over after every charge was paid.
+        ''' charges the whole line is income. Given a kind and number (soloTipo, soloNumero), only that
+        ''' charge is paid. Returns what was left over after every charge was paid.
         ''' </summary>
         Public Function aplicarPago(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal monto As Decimal, ByVal fecha As Date, ByVal recibo As String,
-                                    ByVal empleadoID As Integer, Optional ByVal formaDeCobro As Integer = 0) As Decimal
+                                    ByVal empleadoID As Integer, Optional ByVal formaDeCobro As Integer = 0, Optional ByVal soloTipo As Integer? = Nothing, Optional ByVal soloNumero As Integer = 0) As Decimal
             Dim resto As Decimal = monto
             For Each cargo As DataRow In pendientes(CStr(prestamo.PrestamoID)).Rows
                 If resto <= 0 Then Exit For
                 Dim tipo As TipoDeCobro = CType(CInt(cargo("TipoDeCuota")), TipoDeCobro)
+                If soloTipo.HasValue AndAlso (tipo <> soloTipo.Value OrElse CInt(cargo("Numero")) <> soloNumero) Then Continue For
                 Dim debe As Decimal = Convert.ToDecimal(cargo("resto"))
                 If debe <= 0 OrElse Not tablaDeCargo.ContainsKey(tipo) Then Continue For
                 Dim pago As Decimal = Math.Min(resto, debe)

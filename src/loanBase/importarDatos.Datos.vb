@@ -256,37 +256,22 @@ Namespace Global.loanBase
 
         ''' <summary>
         ''' Applies a payment to the pending charges of the loans (only the one of the kind and number
-        ''' given, when given), oldest first: each charge it covers is marked paid with the date and
-        ''' receipt, the rest goes on account of the next charge. The loans' balances are refreshed.
-        ''' Returns a note of any amount left over.
+        ''' given, when given), oldest first, as the payment form does (Cobros.aplicarPago): each charge
+        ''' it covers is marked paid with the date and receipt, the rest goes on account of the next
+        ''' charge, and the receipt's lines and the loan's last payment are written. The loans' balances
+        ''' are refreshed. Returns a note of any amount left over.
         ''' </summary>
         Private Function pagar(ByVal prestamos As String(), ByVal monto As Decimal, ByVal fecha As Date, ByVal recibo As String, ByVal tipo As Integer?, ByVal numero As Integer) As String
             If monto <= 0 Then Throw New Exception("el monto debe ser mayor que cero.")
-            Dim cargos As DataTable = accesoDatos.llenar(New DataTable,
-                "SELECT v.PagoID, v.TipoDeCuota, v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.TipoDeAbono = v.TipoDeCuota AND a.Estado = @p2), 0) AS pendiente " &
-                "FROM pagos_view v WHERE v.PrestamoID = ANY(@p0) AND v.Estado <> @p1 " & If(tipo.HasValue, "AND v.TipoDeCuota = @p3 AND v.Numero = @p4 ", "") & "ORDER BY v.Fecha, v.TipoDeCuota, v.Numero",
-                prestamos, estados.Cancelado, estados.Adelantada, tipo.GetValueOrDefault, numero)
-            If cargos.Rows.Count = 0 Then Throw New Exception("no hay " & If(tipo.HasValue, "ese cargo pendiente", "cargos pendientes") & " en " & String.Join(", ", prestamos) & ".")
             If recibo Is Nothing Then recibo = CStr(owner.oLoans.processIndex(IndexesID.ReciboEmpresa, owner.oConfig.curEmpleadoID))
-            Dim tablas As New Dictionary(Of Integer, String) From {{12, "cuotas SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE CuotaID"}, {13, "moras SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE MoraID"},
-                {14, "seguros_pagos SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE SeguroPagoID"}, {8, "costos_legales SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE CostosLegalesID"},
-                {15, "impuestos SET Estado = @p0, FechaSaldada = @p1, Recibo = @p2 WHERE ImpuestoID"}}
+            Dim cobros As New Cobros(oLoans)
             Dim resto As Decimal = monto
-            For Each cargo As DataRow In cargos.Rows
-                If resto <= 0 Then Exit For
-                Dim pendiente As Decimal = CDec(cargo("pendiente"))
-                If resto >= pendiente Then
-                    accesoDatos.ejecutar("UPDATE " & tablas(CInt(cargo("TipoDeCuota"))) & " = @p3", estados.Cancelado, fecha, recibo, cargo("PagoID"))
-                    resto -= pendiente
-                Else
-                    accesoDatos.ejecutar("INSERT INTO abonos (CuotaID, TipoDeAbono, Abono, Estado, FechaTransaccion, Recibo) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                                         cargo("PagoID"), cargo("TipoDeCuota"), resto, estados.Adelantada, fecha, recibo)
-                    resto = 0
-                End If
-            Next
             For Each prestamoID As String In prestamos
-                refrescar(prestamoID)
+                Dim prestamo = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = @p0", prestamoID)(0)
+                resto = cobros.aplicarPago(prestamo, resto, fecha, recibo, CInt(owner.oConfig.curEmpleadoID), 0, tipo, numero)
+                owner.oLoans.actualizarCuota(prestamo, owner.oLoans.currentDate)
             Next
+            If resto = monto Then Throw New Exception("no hay " & If(tipo.HasValue, "ese cargo pendiente", "cargos pendientes") & " en " & String.Join(", ", prestamos) & ".")
             Return If(resto > 0, "quedan " & FormatNumber(resto, 2) & " sin aplicar (recibo " & recibo & ").", Nothing)
         End Function
 #End Region

@@ -68,7 +68,7 @@ Public Class CobrosTests
         Assert.True(IO.File.Exists(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"), "Recibo-" & recibo & ".html")))
         Assert.Equal(110D, CDec(prestamo(ventana).MontoCobrado))
         ' The installment list is repainted: installment 1 shows its receipt.
-        Assert.Contains(ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem), Function(i) i.Text = "1" AndAlso i.SubItems(3).Text = "1" AndAlso i.SubItems(9).Text = recibo)
+        Assert.Contains(ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem), Function(i) i.Text = "1" AndAlso i.SubItems(3).Text = "4" AndAlso i.SubItems(9).Text = recibo)
         ' The next receipt takes the next number.
         Assert.Equal(CStr(CLng(recibo) + 1), cobrar(ventana, 50))
         ventana.Dispose()
@@ -179,6 +179,59 @@ Public Class CobrosTests
         cobrar(ventana, 135)
         Assert.Contains("saldada", ventana.oLoans.modificarMontoCuota(1, 90, prestamo(ventana)))
         Assert.Equal({110D, 110D, 90D}, accesoDatos.llenar(New DataTable, "SELECT Monto FROM cuotas ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) CDec(f(0))))
+        ventana.Dispose()
+    End Sub
+
+    ''' <summary>The installment list's row of installment n (column 3 marks installments, column 4 holds the number).</summary>
+    Private Function filaDeCuota(ventana As frmPresTent, numero As Integer) As ListViewItem
+        Return ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(3).Text = CStr(FTipoDeCuotas.PagoACuotaIDs) AndAlso i.SubItems(4).Text = CStr(numero))
+    End Function
+
+    <Fact>
+    Public Sub LaMoraQuedaEnSuCuotaYLoPerdonadoNoSeCobra()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS21A")
+        ' The fee of 5 shows on installment 1, not on the charge GC-1 of the same number.
+        ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+        Assert.Equal(FormatCurrency(5, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(8).Text)
+        ' The fee is forgiven and 130 pays the charge and the installment: 110 was received on it.
+        ventana.oLoans.descontarMoras(prestamo(ventana), 0, Date.Today, RecursoRol.Oficinista, False)
+        cobrar(ventana, 130)
+        Assert.Equal(FormatCurrency(110, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(10).Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElMenuDeLaCuotaAbreSusMorasYLaCopiaDelRecibo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS21B")
+        Dim recibo As String = cobrar(ventana, 135)
+        accesoDatos.ejecutar("UPDATE prestamos SET Moneda = @p0", ventana.oConfig.curMoneda)
+        ventana.ManageLoan.downloadPrestamos("C-1", apartaciones.Todas, 0, True)
+        filaDeCuota(ventana, 1).Focused = True
+        Dim clic = Sub(metodo As String) GetType(LoanControl).GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        Using mensajes As New Mensajes
+            clic("DesgloseMoratorioToolStripMenuItem_Click")
+            Using moras As CoreBase.frmDesgloseMoratorio = Application.OpenForms.OfType(Of CoreBase.frmDesgloseMoratorio).Single
+                Assert.Equal({"1", "Saldada", recibo}, {0, 4, 5}.Select(Function(i) moras.lstMoras.Items(0).SubItems(i).Text))
+            End Using
+            clic("VerCopiaDeReciboToolStripMenuItem_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.True(IO.File.Exists(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos(ventana.oLoans.spClientesTA.spClienteRetrieveNombre(1)), "Recibo-" & recibo & ".html")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AgregarMorasProponeLaMoraDeLoQueSeDebeYNoLaYaCargada()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS21C")
+        ' Installment 1 is 35 days past the grace: 110 x 10% x 35 / 30 = 12.83, of which 5 is charged.
+        Using mora As New CoreBase.frmAgregarMoras(ventana, prestamo(ventana))
+            Assert.Equal(7.83D, CDec(mora.txtMonto.Text))
+        End Using
+        ' 80 pays the charge, the fee and 55 of the installment: 55 x 10% x 35 / 30 = 6.42, less the 5 charged.
+        cobrar(ventana, 80)
+        Using mora As New CoreBase.frmAgregarMoras(ventana, prestamo(ventana))
+            Assert.Equal(1.42D, CDec(mora.txtMonto.Text))
+        End Using
         ventana.Dispose()
     End Sub
 End Class
