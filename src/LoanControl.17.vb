@@ -287,8 +287,6 @@ Partial Public Class LoanControl
                             montoImpuesto = Decimal.Parse(impuestosArray.GetValue(impuestosTypeGastosIndex))
                             impuestosAGastosCobrado = Decimal.Parse(impuestosPagados.GetValue(impuestosTypeGastosIndex))
                             impuestosTypeGastosIndex += 1
-                        Else
-                            ListCuotas.Items(listedCuotas).SubItems.Add(FormatCurrency(0, oConfig.decimalPlaces))
                         End If
                         'Impuestos cobrados 
                         If PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then

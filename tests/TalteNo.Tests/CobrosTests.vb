@@ -197,6 +197,8 @@ Public Class CobrosTests
         ventana.oLoans.descontarMoras(prestamo(ventana), 0, Date.Today, RecursoRol.Oficinista, False)
         cobrar(ventana, 130)
         Assert.Equal(FormatCurrency(110, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(10).Text)
+        ' The charge's row shows its 20 under Cobrado too.
+        Assert.Equal(FormatCurrency(20, ventana.oConfig.decimalPlaces), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-1").SubItems(10).Text)
         ventana.Dispose()
     End Sub
 
