@@ -424,10 +424,6 @@ Partial Public Class frmPresTent
     End Sub
 
 
-    ''' <summary>
-    ''' This template is saved as Pagos.xls, the same name the payments template uses, so each one
-    ''' overwrites the other.
-    ''' </summary>
     Private Sub ToolStripMenuItem46_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem46.Click
 
         Dim fileName As String = Nothing
@@ -437,7 +433,7 @@ Partial Public Class frmPresTent
             If Directory.Exists(path) = False Then
                 Directory.CreateDirectory(path)
             End If
-            fileName = path & "\" & "Pagos.xls"
+            fileName = path & "\" & "PagosEnDesglose.xls"
             Call File.WriteAllBytes(fileName, FileResources.PagosEnDesglose)
             Call Shell("Explorer.exe " & fileName, vbNormalFocus)
         Catch ex As Exception

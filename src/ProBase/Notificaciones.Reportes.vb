@@ -29,7 +29,7 @@ Namespace Global.ProBase
                 For Each fila As DataRow In tabla.Rows
                     texto.AppendLine(String.Join(";", (From i In Enumerable.Range(0, columnas) Select reporteArchivo.texto(fila(i)).Replace(";", ","))))
                 Next
-                Dim proveedor As String = Convert.ToString(If(curProveedor, "general"))
+                Dim proveedor As String = If(String.IsNullOrEmpty(Convert.ToString(curProveedor)), "general", Convert.ToString(curProveedor))
                 Using cliente As New WebClient With {.Encoding = Text.Encoding.UTF8}
                     cliente.UploadString(New Uri(New Uri(Config.curConf.servidorDeServicios), "reportes-crediticios/" & Uri.EscapeDataString(proveedor)), "POST", texto.ToString)
                 End Using
