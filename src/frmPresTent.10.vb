@@ -370,7 +370,9 @@ Partial Public Class frmPresTent
                 If Wp2021.Contains("https://") Or Wp2021.Contains(".com") Or Wp2021.Contains(".net") Then
                     webArray = "<a href=" & ControlChars.Quote & Wp2021 & ControlChars.Quote & ">Web</a>"
                 Else
-                    webArray = "<a href=" & ControlChars.Quote & curConf.servidorDeServicios & "paginas/" & Wp2021 & ControlChars.Quote & ">" & oLoans.downloadParametro(Parametros.Web, "Web") & "</a>"
+                    Dim textoDelEnlace As String = Convert.ToString(oLoans.downloadParametro(Parametros.Web, "Web"))
+                    If textoDelEnlace = "" Then textoDelEnlace = curConf.servidorDeServicios & "paginas/" & Wp2021
+                    webArray = "<a href=" & ControlChars.Quote & curConf.servidorDeServicios & "paginas/" & Wp2021 & ControlChars.Quote & ">" & textoDelEnlace & "</a>"
                 End If
                 newContacts = New frmEmailRecipient()
                 newContacts.Owner = Me

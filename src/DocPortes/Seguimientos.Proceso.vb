@@ -47,7 +47,7 @@ Namespace Global.DocPortes
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
                     Dim datos As DataTable = accesoDatos.llenar(New DataTable,
                         "SELECT (SELECT c.Nombres || ' ' || c.Apellidos FROM clientes c WHERE c.ClienteID = @p1) AS Cliente, " &
-                        "(SELECT t.Numero FROM telefonia t WHERE t.EntidadID = @p1 AND t.EntidadTipo = @p2 ORDER BY t.TelefonoID LIMIT 1) AS Telefono, " &
+                        "COALESCE((SELECT t.Numero FROM telefonia t WHERE t.EntidadID = @p1 AND t.EntidadTipo = @p2 ORDER BY t.TelefonoID LIMIT 1), (SELECT c.Telefono FROM clientes c WHERE c.ClienteID = @p1)) AS Telefono, " &
                         "(SELECT s.Fecha FROM seguimientos s WHERE s.PrestamoID = @p0 AND s.Estado = 0 LIMIT 1) AS Desde", prestamo.PrestamoID, prestamo.ClienteID, CInt(coreTypes.Entidades.Clientes))
                     Dim fila As DataRow = datos.Rows(0)
                     Dim envios As Integer = registrarEnvio(prestamo)

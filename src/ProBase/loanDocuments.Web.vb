@@ -71,10 +71,10 @@ Namespace Global.ProBase
             If boleta.displaymessage Then Debug.debugg.handleMessage("El correo fue enviado a " & String.Join(", ", boleta.recipient.Where(Function(d) Not String.IsNullOrWhiteSpace(d)).Distinct) & ".")
         End Sub
 
-        ''' <summary>The client's WhatsApp number: a telephone recorded as WhatsApp, else a mobile, else any; 0 when none.</summary>
+        ''' <summary>The client's WhatsApp number: a telephone recorded as WhatsApp, else a mobile, else any, else the one entered with the client; 0 when none.</summary>
         Public Function retrieveWhatsAPPphoneNumber(ByVal clienteID As Integer) As Long
-            Dim numero As String = Convert.ToString(accesoDatos.escalar("SELECT Numero FROM telefonia WHERE EntidadID = @p0 AND EntidadTipo = @p1 ORDER BY (COALESCE(Tipo, '') ILIKE '%whats%') DESC, (COALESCE(Tipo, '') ILIKE '%cel%' OR COALESCE(Tipo, '') ILIKE '%móvil%') DESC, TelefonoID LIMIT 1",
-                                                                        clienteID, CInt(coreTypes.Entidades.Clientes)))
+            Dim numero As String = Convert.ToString(accesoDatos.escalar("SELECT COALESCE((SELECT Numero FROM telefonia WHERE EntidadID = @p0 AND EntidadTipo = @p1 ORDER BY (COALESCE(Tipo, '') ILIKE '%whats%') DESC, (COALESCE(Tipo, '') ILIKE '%cel%' OR COALESCE(Tipo, '') ILIKE '%móvil%') DESC, TelefonoID LIMIT 1), " &
+                                                                        "(SELECT Telefono FROM clientes WHERE ClienteID = @p0))", clienteID, CInt(coreTypes.Entidades.Clientes)))
             Dim digitos As String = New String(numero.Where(Function(c) Char.IsDigit(c)).ToArray)
             Return If(digitos = "", 0, CLng(digitos))
         End Function

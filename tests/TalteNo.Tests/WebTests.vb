@@ -90,6 +90,7 @@ Public Class WebTests
             ventana.oLoans.spParametrosTA.spActualizarParametro(If(parametro = 63, "007", If(parametro = 57, "000", "00")), parametro)
         Next
         ventana.oLoans.spParametrosTA.spActualizarParametro("pagina0000000007.html", 72)
+        ventana.oLoans.changeParametro(Parametros.Web, "")
         Using respuestas As New Respuestas With {.correo = "cliente@example.com"}
             invocar(ventana, "enviarWebPorEmail")
             Assert.Contains("El enlace para el formulario web de la solicitud fue enviado satisfactoriamente.", respuestas.Textos)
@@ -98,7 +99,8 @@ Public Class WebTests
         Dim correo As String = catcher.StandardOutput.ReadToEnd
         Assert.Contains("To: cliente@example.com", correo)
         Dim cuerpo As String = correo.Substring(correo.IndexOf(vbLf & vbLf)).Split({"-----"}, StringSplitOptions.None)(0).Replace(vbLf, "")
-        Assert.Contains(servicios & "paginas/pagina0000000007.html", Text.Encoding.UTF8.GetString(Convert.FromBase64String(cuerpo)))
+        ' W3: with parameter 181 empty the link shows the page's address.
+        Assert.Contains(servicios & "paginas/pagina0000000007.html</a>", Text.Encoding.UTF8.GetString(Convert.FromBase64String(cuerpo)))
     End Sub
 
     <Fact>
@@ -162,11 +164,15 @@ Public Class WebTests
         Dim ventana As frmPresTent = abrirVentana("WEB6")
         prestamoAtrasado("P-WEB6", ventana.oConfig.curEmpleadoID, "809-555-0006")
         prestamoAtrasado("P-WEB6B", ventana.oConfig.curEmpleadoID, Nothing)
+        ' The phone typed on the Cliente tab (clientes.Telefono) serves when telefonia has none.
+        prestamoAtrasado("P-WEB6C", ventana.oConfig.curEmpleadoID, Nothing)
+        CoreDB.accesoDatos.ejecutar("UPDATE clientes SET Telefono = '809-555-0066' WHERE ClienteID = (SELECT ClienteID FROM prestamos WHERE PrestamoID = 'P-WEB6C')")
         Dim seguimientos As New DocPortes.Seguimientos(ventana, ventana.nombreEmpresa)
         seguimientos.curPrestamoTable = CoreDB.accesoDatos.llenar(New CoreDB.prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos ORDER BY PrestamoID")
         seguimientos.procesarSeguimientosWhatsApp()
-        Assert.Equal(1, seguimientos.enviados)
+        Assert.Equal(2, seguimientos.enviados)
         Assert.Equal(1, seguimientos.sinNumero)
+        Assert.Contains("P-WEB6C", New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(servicios & "whatsapp/8095550066"))
         Dim recibidos As String = New WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString(servicios & "whatsapp/8095550006")
         Assert.Contains("P-WEB6", recibidos)
         Assert.Contains("1,500.00", recibidos)
