@@ -72,6 +72,11 @@ Partial Public Class frmLogin
                 oDataBase.oConfig.curEmpleadoID = credential.EmpleadoID
                 oDataBase.oConfig.dbConnect = oDataBase.curConection
                 oDataBase.oConfig.curPresTentCon = oDataBase.curPresTentConection
+                ' From here on amounts and dates follow the company's currency culture, also on the
+                ' threads that write documents and e-mails, whatever the machine's locale.
+                oDataBase.oConfig.curMoneda = curConf.getCultureInfo(oDataBase.downloadParametro(Parametros.moneda, oDataBase.downloadParametro(Parametros.Pais, oDataBase.oConfig.curPais)))
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(oDataBase.oConfig.curMoneda)
+                Globalization.CultureInfo.DefaultThreadCurrentCulture = Threading.Thread.CurrentThread.CurrentCulture
                 debugg.handleMessage("Loaded Debug", "Loading", curConf.developingMachine, curConf.developingMachine)
 
                 ' DocLoader starts only if it sits beside the executable. Shell is called with

@@ -48,4 +48,29 @@ Public Class LoginTests
             Assert.Null(login.PTent)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AlEntrarLosMontosYFechasSiguenLaMonedaDeLaEmpresa()
+        fixture.crearEmpresa("PRUEBA7")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Try
+            Using mensajes As New Mensajes
+                Dim login As New frmLogin
+                login.txtUserName.Text = "admin"
+                login.txtPassWord.Text = "secreto"
+                llamar(login, "authenticate")
+                Assert.NotNull(login.PTent)
+                Assert.Equal("RD$10,000.00", FormatCurrency(10000))
+                Dim enHilo As String = Nothing
+                Dim hilo As New Threading.Thread(Sub() enHilo = New Date(2026, 12, 15).ToLongDateString)
+                hilo.Start()
+                hilo.Join()
+                Assert.Equal("martes, 15 de diciembre de 2026", enHilo)
+                login.PTent.Dispose()
+            End Using
+        Finally
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+            Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        End Try
+    End Sub
 End Class
