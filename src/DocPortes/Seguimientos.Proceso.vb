@@ -63,7 +63,7 @@ Namespace Global.DocPortes
                 IO.File.WriteAllText(rutaDocumento, html.ToString)
                 avanzar(n, "Documento de seguimientos: " & rutaDocumento, n)
                 Try
-                    Process.Start(rutaDocumento)
+                    Process.Start("Explorer.exe", """" & rutaDocumento & """")
                 Catch exAbrir As Exception
                     ' Without a program for HTML files the document stays where the status bar says.
                     Debug.debugg.debugLog(exAbrir)

@@ -61,7 +61,7 @@ Namespace Global.ProBase
 
         Private Shared Sub abrir(ByVal archivo As String)
             Try
-                Process.Start(archivo)
+                Process.Start("Explorer.exe", """" & archivo & """")
             Catch ex As Exception
                 Debug.debugg.debugLog(ex, False, archivo)
             End Try

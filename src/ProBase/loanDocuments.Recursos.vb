@@ -31,7 +31,7 @@ Namespace Global.ProBase
             Next
             Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath, "EstadoDeEmpleados.html")
             IO.File.WriteAllText(archivo, html.Append("</table></body></html>").ToString)
-            Process.Start(archivo)
+            Process.Start("Explorer.exe", """" & archivo & """")
         End Sub
 
         ''' <summary>Removes the active insurance of a loan (it stays listed as removed).</summary>

@@ -30,7 +30,7 @@ Namespace Global.ProBase
                 Return Nothing
             End If
             PTent.statusText.Text = "Página de Internet: " & direccion
-            Process.Start(direccion)
+            Process.Start("Explorer.exe", direccion)
             Return direccion
         End Function
 

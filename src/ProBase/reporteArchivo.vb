@@ -25,7 +25,7 @@ Namespace Global.ProBase
             End If
             If abrir Then
                 Try
-                    Process.Start(archivo)
+                    Process.Start("Explorer.exe", """" & archivo & """")
                 Catch ex As Exception
                     Debug.debugg.debugLog(ex, False, archivo)
                 End Try

@@ -162,7 +162,7 @@ Namespace Global.loanBase
                                                  "Recibo-" & String.Concat(recibo.Split(Path.GetInvalidFileNameChars)) & If(clase = claseDeRecibo.nuevoRecibo, "", "-copia") & ".html")
             File.WriteAllText(archivo, html.ToString)
             Try
-                Process.Start(archivo)
+                Process.Start("Explorer.exe", """" & archivo & """")
             Catch ex As Exception
                 ' No program to open pages with: the receipt stays written in its folder.
                 Debug.debugg.debugLog(ex, False, archivo)
