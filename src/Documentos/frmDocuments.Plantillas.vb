@@ -4,8 +4,8 @@ Namespace Global.Documentos
     ''' <summary>
     ''' The template editor: the company's document templates (DocumentMode.Reserved), receipt
     ''' templates (Template) or the template of one act of a loan (app, opened on that act). A
-    ''' template is a named text kept in the plantillas table; Nuevo names a new one, Guardar stores
-    ''' the text shown.
+    ''' template is a named text kept in the plantillas table, where the documents and receipts are
+    ''' written from (the shipped ones included); Nuevo names a new one, Guardar stores the text shown.
     ''' </summary>
     Partial Public Class frmDocuments
         Private ReadOnly modo As Integer
@@ -31,6 +31,7 @@ Namespace Global.Documentos
 
         Private Sub llenar()
             lstPlantillas.Items.Clear()
+            ProBase.loanDocuments.guardarPlantillasDelPrograma()
             Dim nombres As DataTable = accesoDatos.llenar(New DataTable, "SELECT Nombre FROM plantillas WHERE Modo = @p0 ORDER BY Nombre", modo)
             lstPlantillas.Items.AddRange(nombres.Rows.Cast(Of DataRow).Select(Function(f) CObj(f(0))).ToArray)
         End Sub

@@ -45,6 +45,31 @@ Namespace Global.ProBase
         End Property
 
         ''' <summary>
+        ''' The text of the first model stored among those named: the company's document models
+        ''' (Empresa › Documentos) or, for DocumentMode.Template, its receipt models (Empresa ›
+        ''' Recibos). The models shipped with the program are stored first, so the editor shows them
+        ''' and an edited one is the one used. Nothing when none is stored.
+        ''' </summary>
+        Public Shared Function plantilla(ByVal modo As DocumentMode, ByVal nombres As String()) As String
+            guardarPlantillasDelPrograma()
+            For Each nombre As String In nombres
+                Dim texto As Object = accesoDatos.escalar("SELECT Contenido FROM plantillas WHERE Modo = @p0 AND Nombre = @p1", CInt(modo), nombre)
+                If texto IsNot Nothing Then Return CStr(texto)
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>Stores each model of carpetaDePlantillas not stored yet: Recibo as the receipt model, the rest as document models.</summary>
+        Public Shared Sub guardarPlantillasDelPrograma()
+            If Not Directory.Exists(carpetaDePlantillas) Then Return
+            For Each archivo As String In Directory.GetFiles(carpetaDePlantillas, "*.html")
+                Dim nombre As String = Path.GetFileNameWithoutExtension(archivo)
+                accesoDatos.ejecutar("INSERT INTO plantillas (Modo, Nombre, Contenido) VALUES (@p0, @p1, @p2) ON CONFLICT (Modo, Nombre) DO NOTHING",
+                                     CInt(If(nombre = "Recibo", DocumentMode.Template, DocumentMode.Reserved)), nombre, File.ReadAllText(archivo))
+            Next
+        End Sub
+
+        ''' <summary>
         ''' Draws up a document of the loan the loan screen holds (or of the contract given) from
         ''' its template, writes it under the user's documents and opens it; returns its file. A
         ''' notice or legal act puts the loan in the state it starts; an act whose data was not
@@ -127,11 +152,11 @@ Namespace Global.ProBase
             Return archivo
         End Function
 
-        ''' <summary>Fills the first template found among those named with the loan's data and writes the document.</summary>
+        ''' <summary>Fills the first model stored among those named with the loan's data and writes the document.</summary>
         Private Function escribirDocumento(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal titulo As String, ByVal plantillas As String(), ByVal detalle As String,
                                            ByVal contrato As loanBase.unContrato) As String
-            Dim ruta As String = plantillas.Select(Function(p) Path.Combine(carpetaDePlantillas, p & ".html")).FirstOrDefault(AddressOf File.Exists)
-            If ruta Is Nothing Then Throw New FileNotFoundException("No se encontró el modelo del documento " & titulo & " en " & carpetaDePlantillas)
+            Dim texto As String = plantilla(DocumentMode.Reserved, plantillas)
+            If texto Is Nothing Then Throw New FileNotFoundException("No se encontró el modelo del documento " & titulo & " en Empresa › Documentos.")
             Dim prestamoID As String = CStr(prestamo.PrestamoID)
             Dim cargos As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto), 0) AS pendiente, COALESCE(SUM(CASE WHEN Fecha < @p2 THEN Monto ELSE 0 END), 0) AS vencido, " &
                                                          "count(CASE WHEN Fecha < @p2 AND TipoDeCuota = 12 THEN 1 END) AS cuotasVencidas FROM pagos_view WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p3)",
@@ -150,7 +175,6 @@ Namespace Global.ProBase
                 {"Pendiente", moneda(cargos.Rows(0)("pendiente"))}, {"Vencido", moneda(cargos.Rows(0)("vencido"))}, {"CuotasVencidas", Convert.ToString(cargos.Rows(0)("cuotasVencidas"))},
                 {"Notario", nombre("NotarioID")}, {"Abogado", nombre("FirmaLegalID")}, {"Alguacil", nombre("AlguacilID")},
                 {"Testigo1", If(contrato Is Nothing, "", testigo(contrato.curPrimerTestigo))}, {"Testigo2", If(contrato Is Nothing, "", testigo(contrato.curSegundoTestigo))}}
-            Dim texto As String = File.ReadAllText(ruta)
             For Each campo In campos
                 texto = texto.Replace("{{" & campo.Key & "}}", html(campo.Value))
             Next

@@ -144,11 +144,6 @@ Namespace Global.loanBase
             Dim primera As DataRow = lineas.Rows(0)
             Dim texto = Function(valor As Object) WebUtility.HtmlEncode(Convert.ToString(valor))
             Dim html As New Text.StringBuilder
-            html.Append("<html><head><meta charset=""utf-8""><title>Recibo " & texto(recibo) & "</title></head><body>")
-            html.Append("<h2>Recibo de pago No. " & texto(recibo) & If(clase = claseDeRecibo.nuevoRecibo, "", " (copia)") & "</h2>")
-            If CInt(primera("Estado")) = estados.Inhabilitado Then html.Append("<h3>ANULADO</h3>")
-            html.Append("<p>Préstamo: " & texto(primera("PrestamoID")) & "<br>Cliente: " & texto(primera("Cliente")) & "<br>Fecha: " & texto(CDate(primera("Fecha")).ToShortDateString) & "</p>")
-            html.Append("<table border=""1"" cellpadding=""4""><tr><th>Concepto</th><th>Cuota</th><th>Capital</th><th>Intereses / cargos</th><th>Monto</th></tr>")
             Dim total As Decimal = 0
             For Each linea As DataRow In lineas.Rows
                 Dim monto As Decimal = Convert.ToDecimal(linea("Monto"))
@@ -157,7 +152,12 @@ Namespace Global.loanBase
                             "</td><td>" & texto(FormatCurrency(monto - ingreso, 2)) & "</td><td>" & texto(FormatCurrency(ingreso, 2)) & "</td><td>" & texto(FormatCurrency(monto, 2)) & "</td></tr>")
                 total += monto
             Next
-            html.Append("<tr><th colspan=""4"">Total</th><th>" & texto(FormatCurrency(total, 2)) & "</th></tr></table></body></html>")
+            ' The receipt model of Empresa › Recibos (Plantillas/Recibo.html until edited).
+            Dim modelo As String = ProBase.loanDocuments.plantilla(DocumentMode.Template, {"Recibo"})
+            If modelo Is Nothing Then Throw New FileNotFoundException("No se encontró el modelo Recibo en Empresa › Recibos.")
+            html = New Text.StringBuilder(modelo.Replace("{{Recibo}}", texto(recibo)).Replace("{{Copia}}", If(clase = claseDeRecibo.nuevoRecibo, "", " (copia)")).
+                Replace("{{Anulado}}", If(CInt(primera("Estado")) = estados.Inhabilitado, "<h3>ANULADO</h3>", "")).Replace("{{PrestamoID}}", texto(primera("PrestamoID"))).Replace("{{Cliente}}", texto(primera("Cliente"))).
+                Replace("{{Fecha}}", texto(CDate(primera("Fecha")).ToShortDateString)).Replace("{{Total}}", texto(FormatCurrency(total, 2))).Replace("{{Lineas}}", html.ToString))
             Dim archivo As String = Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"),
                                                  "Recibo-" & String.Concat(recibo.Split(Path.GetInvalidFileNameChars)) & If(clase = claseDeRecibo.nuevoRecibo, "", "-copia") & ".html")
             File.WriteAllText(archivo, html.ToString)

@@ -66,6 +66,13 @@ Public Class AccionesTests
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES1")
         ventana.oLoans.changeParametro(Parametros.ContratoPersonalizado1, "Contrato de Arrendamiento")
         ventana.oLoans.changeParametro(Parametros.DocumentoPersonalizado2, "Carta de Cobro Amistosa")
+        ' R20: the shipped contract model, edited in Empresa › Documentos, is the one the contract is written from.
+        Dim editor As New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Reserved, "Contrato")
+        Dim contenido = DirectCast(editor.GetType().GetProperty("txtContenido", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(editor), TextBox)
+        contenido.Text = contenido.Text.Replace("EL ACREEDOR", "LA PRESTAMISTA")
+        Using mensajes As New Mensajes
+            clic(editor, "cmdGuardar_Click")
+        End Using
         Using mensajes As New Mensajes
             clic(ventana.ManageLoan, "ContratoPersonalizadoUnoToolStripMenuItem44_Click")
             clic(ventana.ManageLoan, "DocumentoPersonalizadoDosToolStripMenuItem44_Click")
@@ -74,6 +81,7 @@ Public Class AccionesTests
         End Using
         Assert.Contains("Ana Gómez", documento("P-1 Contrato de Arrendamiento"))
         Assert.Contains("Luis Mota", documento("P-1 Contrato de Arrendamiento"))
+        Assert.Contains("LA PRESTAMISTA", documento("P-1 Contrato de Arrendamiento"))
         Assert.Equal(CInt(TipoDeActo.DocumentoPersonalizadoDos), CInt(prestamo("TipoDeActo")))
         Assert.Contains("<h1>Carta de Cobro Amistosa</h1>", documento("P-1 Carta de Cobro Amistosa"))
         Assert.Contains(FormatCurrency(220, 2), documento("P-1 Carta de Saldo y Paz"))

@@ -254,8 +254,8 @@ Public Class ReportesTests
             Assert.Equal({"El modelo Recibo fue guardado."}, mensajes.Textos)
         End Using
         editor.destroy()
-        ' A document template of the same name is another template; the receipt opens with its text.
-        Assert.Empty(CType(control(New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Reserved, Nothing), "lstPlantillas"), ListBox).Items)
+        ' The document models (the shipped ones listed) are others; the receipt opens with its text.
+        Assert.DoesNotContain("Recibo", CType(control(New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Reserved, Nothing), "lstPlantillas"), ListBox).Items.Cast(Of String))
         editor = New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Template, "Recibo")
         Assert.Equal("Recibo No. {Recibo}", CType(control(editor, "txtContenido"), TextBox).Text)
         editor.destroy()
