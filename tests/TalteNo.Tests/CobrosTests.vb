@@ -55,7 +55,24 @@ Public Class CobrosTests
     <Fact>
     Public Sub ElPagoSaldaCargosMoraYCuotaYAbonaLaSiguiente()
         Dim ventana As frmPresTent = ventanaConPrestamo("COBROS1")
-        Dim recibo As String = cobrar(ventana, 140)
+        ' The receipt opens on the desktop: Explorer.exe (stubs/bin on PATH) hands it to xdg-open, here one that notes it.
+        Dim escritorio As String = IO.Path.Combine(IO.Path.GetTempPath, "escritorio-" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(escritorio)
+        IO.File.WriteAllText(IO.Path.Combine(escritorio, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > """ & escritorio & "/abierto""" & vbLf)
+        Process.Start("chmod", "+x " & escritorio & "/xdg-open").WaitForExit()
+        Dim ruta As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/bin")) & ":" & escritorio & ":" & ruta)
+        Dim recibo As String
+        Try
+            recibo = cobrar(ventana, 140)
+        Finally
+            Environment.SetEnvironmentVariable("PATH", ruta)
+        End Try
+        Dim limite As Date = Now.AddSeconds(10)
+        While Not IO.File.Exists(IO.Path.Combine(escritorio, "abierto")) AndAlso Now < limite
+            Threading.Thread.Sleep(100)
+        End While
+        Assert.Equal(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"), "Recibo-" & recibo & ".html"), IO.File.ReadAllText(IO.Path.Combine(escritorio, "abierto")))
         Assert.Equal(estados.Cancelado, estado("costos_legales", "CostosLegalesID", 1))
         Assert.Equal(estados.Cancelado, estado("moras", "MoraID", 1))
         Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))

@@ -130,6 +130,13 @@ Public Class ImportesTests
     Public Sub LosPagosSaldanLosCargosPendientesYAbonanElResto()
         Dim v As frmPresTent = ventana("IMPORTES4", True)
         Dim hoy As Date = Date.Today
+        ' X4: Pagos Excel and Pagos por Desglose Excel each write their own template.
+        For Each menu In {"ToolStripMenuItem40_Click", "ToolStripMenuItem46_Click"}
+            v.GetType().GetMethod(menu, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v, {Nothing, EventArgs.Empty})
+        Next
+        Dim columnas = Function(archivo As String) WorkbookFactory.Create(New MemoryStream(File.ReadAllBytes(IOBase.templateDir & "\Imports\" & archivo))).GetSheetAt(0).GetRow(0).Cells.Select(Function(c) c.StringCellValue)
+        Assert.Equal(loanBase.importarDatos.colPagos, columnas("Pagos.xls"))
+        Assert.Equal(loanBase.importarDatos.colPagosDesglose, columnas("PagosEnDesglose.xls"))
         ' 150 pays installment 1 and puts 50 on account of installment 2.
         Dim texto As String = importar(v, llenar(ProBase.FileResources.Pagos, {"P-1", hoy, 150, "E-1"}, {"P-1", hoy, "cien"}), Sub(i) i.ImportarPagos())
         Assert.Contains("Fila 3: Monto ""cien"" no es un número.", texto)
