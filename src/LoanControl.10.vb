@@ -315,9 +315,10 @@ Partial Public Class LoanControl
         Try
             If progLoaded And prestamoComenzado Then
                 ' The notary is stored only while the list has items and is enabled, which holds
-                ' for contract types 2 to 5.
+                ' for contract types 2 to 5. Both the contract's notary and the row's ID are set.
                 If cbxNotario.Items.Count > 0 And cbxNotario.Enabled Then
                     PTent.aContract.curNotario = cbxNotario.SelectedItem.EmpleadoRow
+                    PTent.aContract.PrestamoRow.NotarioID = cbxNotario.SelectedItem.EmpleadoRow.EmpleadoID
                 End If
             End If
         Catch ex As Exception

@@ -107,18 +107,18 @@ Partial Public Class LoanControl
             If Not curPrestamo.IsTipoDeCargoNull Then
                 PTent.aContract.modoCostoDeCierre = curPrestamo.TipoDeCargo
             End If
-            ' A null check number gives disbursement type 0.
+            ' CheckNumber keeps the disbursement type; null gives type 0.
             If curPrestamo.IsCheckNumberNull Then
                 PTent.aContract.curTipoDeDesembolsoID = 0
             Else
                 PTent.aContract.curTipoDeDesembolsoID = curPrestamo.CheckNumber
             End If
-            ' The transaction field and its link text are shown only when the loan has a
-            ' disbursement transaction.
+            lnkFormaDesembolso.Text = CStr(accesoDatos.escalar("SELECT TipoDeCobro FROM tipos_de_cobros WHERE TipoDeCobroID = @p0", CInt(PTent.aContract.curTipoDeDesembolsoID)))
+            ' The transaction field is shown only when the loan has a disbursement transaction.
             Me.txtDesembolsoTrans.Visible = Not curPrestamo.IsdesembolsoTransNull
 
             If txtDesembolsoTrans.Visible = True Then
-                lnkFormaDesembolso.Text = curPrestamo.desembolsoTrans
+                txtDesembolsoTrans.Text = curPrestamo.desembolsoTrans
             End If
 
             '------------------------------------------------------
@@ -153,6 +153,7 @@ Partial Public Class LoanControl
             ' Conseguir el notario:
 
             If Not curPrestamo.IsNotarioIDNull Then
+                notarioLoad(curPrestamo.OficinaID)
                 ' ownerEmpleado is reused as the loop variable in every search below. A notary
                 ' missing from the list leaves the combo's selection unchanged.
                 For Each ownerEmpleado In cbxNotario.Items
@@ -163,6 +164,7 @@ Partial Public Class LoanControl
             End If
 
             If Not curPrestamo.IsTestigoUnoIDNull Then
+                testigosLoad(curPrestamo.OficinaID)
                 For Each ownerEmpleado In cbxTestigoPrimero.Items
                     If ownerEmpleado.EmpleadoID = curPrestamo.TestigoUnoID Then
                         cbxTestigoPrimero.SelectedItem = ownerEmpleado

@@ -340,6 +340,16 @@ Partial Public Class LoanControl
         End Try
     End Sub
 
+    Private Sub AñoToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AñoToolStripMenuItem1.Click
+        Try
+            ' The loans dated in the focused loan's year, from its first to its last day.
+            Dim año As Integer = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text).Fecha.Year
+            Me.downloadPrestamos(New Date(año, 1, 1), apartaciones.fechaDeAprobación, New Date(año, 12, 31), True)
+        Catch ex As Exception
+            debugLog(ex, True, Nothing)
+        End Try
+    End Sub
+
     Private Sub EnNotificaciónToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnNotificaciónToolStripMenuItem.Click
         Try
             ' The status filters pass a fixed estadoDePrestamo value instead of reading the
@@ -458,7 +468,7 @@ Partial Public Class LoanControl
 
     Private Sub IncumpliendoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles IncumpliendoToolStripMenuItem.Click
         Try
-            Me.downloadPrestamos(estadoDePrestamo.Atrasado, apartaciones.estado, 0, True)
+            Me.downloadPrestamos(estadoDePrestamo.Incumpliendo, apartaciones.estado, 0, True)
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try
@@ -466,7 +476,7 @@ Partial Public Class LoanControl
 
     Private Sub AtrasadoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AtrasadoToolStripMenuItem.Click
         Try
-            Me.downloadPrestamos(estadoDePrestamo.Incumpliendo, apartaciones.estado, 0, True)
+            Me.downloadPrestamos(estadoDePrestamo.Atrasado, apartaciones.estado, 0, True)
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try

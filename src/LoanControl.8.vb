@@ -44,19 +44,10 @@ Partial Public Class LoanControl
             cbxPresRepresentante.SelectedIndex = 0
 
             If loadOtrosRecursos Then
-                cbxNotario.DataSource = PTent.oLoans.retrieveteam(empleadoEstado.Operativo, RecursoRol.Empleado, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno).Clone
-                cbxNotario.SelectedIndex = 0
-                cbxNotario.Refresh()
-
-                ' Keep both witness boxes on separate list instances. WinForms moves the selection
-                ' of every control bound to one list together.
-                cbxTestigoPrimero.DataSource = PTent.oLoans.retrieveteam(empleadoEstado.Testigos, RecursoRol.Testigo, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno).Clone
-                cbxTestigoPrimero.SelectedIndex = 0
-                cbxTestigoPrimero.Refresh()
-
-                cbxTestigoSegundo.DataSource = PTent.oLoans.retrieveteam(empleadoEstado.Testigos, RecursoRol.Testigo, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno, RecursoRol.Ninguno).Clone
-                cbxTestigoSegundo.SelectedIndex = 0
-                cbxTestigoSegundo.Refresh()
+                ' The branch's notaries and witnesses, as the act type loads them (each witness box
+                ' on its own copy of the list).
+                notarioLoad(cbxSucursal.SelectedItem.SucursalID)
+                testigosLoad(cbxSucursal.SelectedItem.SucursalID)
 
 
             End If
@@ -103,8 +94,9 @@ Partial Public Class LoanControl
     Private Sub TabIssueLoan_Enter(sender As Object, e As System.EventArgs) Handles TabCrearPrestamo.Enter
 
         Try
-            ' Reloads every list without touching the contract, since nuevoPrestamo is False.
-            cargarRecursos(False, True)
+            ' Reloads every list without touching the contract, since nuevoPrestamo is False. A loan
+            ' being built or reopened keeps the header it shows.
+            If Not prestamoComenzado Then cargarRecursos(False, True)
             If Not IsNothing(PTent) Then
                 PTent.txtStatusLog.Height = 581 + 6
             End If
@@ -356,7 +348,7 @@ Partial Public Class LoanControl
                     ' The index is stored as modoDePrestamo, so the item order in the box must
                     ' match the enum values.
                     PTent.aContract.PrestamoRow.modoDePrestamo = cbxModoDePrestamo.SelectedIndex
-                    If cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Renovación Or cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Reversa Or cbxModoDePrestamo.SelectedIndex = modoDePrestamo.AbonoAPrestamo Then
+                    If cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Refinanciamiento Or cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Renegociación Or cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Cambio Then
                         registrarPrestamoAnterior()
                         ' This runs even when the code dialog was cancelled.
                         updatePrestamoIDDisplay(PTent, TerminosBox.Text, cbxModoDePrestamo.SelectedIndex)

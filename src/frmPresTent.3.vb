@@ -274,11 +274,11 @@ Partial Public Class frmPresTent
                 ' CByte throws OverflowException when no mode is selected (index -1).
                 modoDePrest = CByte(ManageLoan.cbxModoDePrestamo.SelectedIndex)
             Else
-                ' Loans that are not regular are always group loans, so the related-loan row below
-                ' only appears for regular loans.
-                modoDePrest = modoDePrestamo.EnGrupo
+                ' Loans that are not regular are always group loans (Integración), so the related-loan
+                ' row below only appears for regular loans.
+                modoDePrest = modoDePrestamo.Integración
             End If
-            If (modoDePrest = modoDePrestamo.PorReferido Or modoDePrest = modoDePrestamo.Solidario) Then
+            If (modoDePrest = modoDePrestamo.Refinanciamiento Or modoDePrest = modoDePrestamo.Renegociación Or modoDePrest = modoDePrestamo.Cambio) Then
                 If Not aContract.PrestamoRow.IsPrestamoRelacionadoNull Then
                     countRows = countRows + 1
                     With confirmGData.itemListView

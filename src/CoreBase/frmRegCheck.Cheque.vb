@@ -1,7 +1,7 @@
 Imports CoreDB
 
 Namespace Global.CoreBase
-    ''' <summary>The number of the cheque a loan was disbursed with (prestamos.CheckNumber).</summary>
+    ''' <summary>The number of the cheque or transaction a loan was disbursed with (prestamos.desembolsoTrans; CheckNumber keeps the disbursement type).</summary>
     Partial Public Class frmRegCheck
         Private ReadOnly prestamo As prestamosDS.spPrestamosRow
         Private ReadOnly txtCheque As New TextBox With {.Left = 12, .Top = 32, .Width = 296}
@@ -17,12 +17,12 @@ Namespace Global.CoreBase
             Controls.AddRange(New Control() {New Label With {.Text = "Número de cheque o transacción:", .Left = 12, .Top = 12, .Width = 296}, txtCheque, cmdGuardar, cmdCerrar})
             AcceptButton = cmdGuardar
             CancelButton = cmdCerrar
-            txtCheque.Text = If(prestamo.IsNull("CheckNumber"), "", CStr(prestamo.CheckNumber))
+            txtCheque.Text = If(prestamo.IsdesembolsoTransNull, "", CStr(prestamo.desembolsoTrans))
         End Sub
 
         Private Sub cmdGuardar_Click(sender As Object, e As EventArgs) Handles cmdGuardar.Click
-            prestamo.CheckNumber = txtCheque.Text.Trim
-            accesoDatos.ejecutar("UPDATE prestamos SET CheckNumber = @p0 WHERE PrestamoID = @p1", txtCheque.Text.Trim, CStr(prestamo.PrestamoID))
+            prestamo.desembolsoTrans = txtCheque.Text.Trim
+            accesoDatos.ejecutar("UPDATE prestamos SET desembolsoTrans = @p0 WHERE PrestamoID = @p1", txtCheque.Text.Trim, CStr(prestamo.PrestamoID))
             DialogResult = DialogResult.OK
         End Sub
 

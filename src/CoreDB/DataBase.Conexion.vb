@@ -214,9 +214,10 @@ Namespace Global.CoreDB
 
         ''' <summary>
         ''' The value of a company parameter, in the type of predeterminado. A parameter not stored
-        ''' yet is stored with predeterminado.
+        ''' yet is stored with predeterminado. Until a company exists (a new PC) predeterminado serves.
         ''' </summary>
         Public Function downloadParametro(ByVal parametro As Parametros, ByVal predeterminado As Object) As Object
+            If String.IsNullOrEmpty(oConfig.dataBase) Then Return predeterminado
             Return leerParametro(parametro, predeterminado)
         End Function
 

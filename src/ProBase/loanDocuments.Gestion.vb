@@ -86,12 +86,13 @@ Namespace Global.ProBase
                                          CDec(If(contrato.ImpuestosMontoMinimo, 0D)))
         End Sub
 
-        ''' <summary>The client, co-debtor and disbursement data of the contract into its loan row.</summary>
+        ''' <summary>The client, co-debtor and disbursement data (transaction, and type in CheckNumber, where editarPrestamo reads it) of the contract into its loan row.</summary>
         Private Sub llenarContrato(ByVal contrato As loanBase.unContrato)
             Dim fila As prestamosDS.spPrestamosRow = contrato.PrestamoRow
             If contrato.ClienteRow IsNot Nothing Then fila.ClienteID = contrato.ClienteRow.ClienteID
             If contrato.GaranteRow IsNot Nothing Then fila.GaranteID = contrato.GaranteRow.ClienteID
             If contrato.curDesembolsoTrans IsNot Nothing Then fila.desembolsoTrans = CStr(contrato.curDesembolsoTrans)
+            If contrato.curTipoDeDesembolsoID IsNot Nothing Then fila.CheckNumber = CStr(contrato.curTipoDeDesembolsoID)
             If contrato.excluirDiasFestivos IsNot Nothing Then fila.excluirDiasFestivos = CBool(contrato.excluirDiasFestivos)
             If fila.IsNull("Moneda") Then fila.Moneda = PTent.oConfig.curMoneda
         End Sub

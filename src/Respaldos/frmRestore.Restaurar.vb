@@ -29,6 +29,16 @@ Namespace Global.Respaldos
                 Dim conexion As String = CoreDB.accesoDatos.cadenaPara(New Config.curConf, baseDeDatos)
                 backuPTent.ejecutarHerramienta("pg_restore", conexion, "--clean --if-exists --no-owner --dbname=""" & baseDeDatos & """ """ & archivo & """")
                 Npgsql.NpgsqlConnection.ClearAllPools()
+                ' The configuration keeps the installation of the company restored, which a backup
+                ' from another PC brings with it.
+                Using restaurada As New Npgsql.NpgsqlConnection(conexion)
+                    restaurada.Open()
+                    Dim instalacion As Object = New Npgsql.NpgsqlCommand("SELECT InstalacionID FROM instalacion ORDER BY Fecha LIMIT 1", restaurada).ExecuteScalar
+                    If instalacion IsNot Nothing Then
+                        Dim configuracion As New Config.curConf
+                        configuracion.InstalacionID = CStr(instalacion)
+                    End If
+                End Using
                 MsgBox("Los datos de " & baseDeDatos & " han sido restaurados desde " & IO.Path.GetFileName(archivo) & ".", MsgBoxStyle.Information, "Restaurar Datos")
             Catch ex As Exception
                 MsgBox("Los datos no se pudieron restaurar: " & ex.Message, MsgBoxStyle.Exclamation, "Restaurar Datos")

@@ -693,13 +693,14 @@ Namespace Global.coreTypes
         Reinstalacion = 0
     End Enum
 
+    ''' <summary>Numbered as the loan editor's mode box (cbxModoDePrestamo), which stores its position.</summary>
     Public Enum modoDePrestamo
-        AbonoAPrestamo = 0
-        EnGrupo = 1
-        PorReferido = 2
-        Renovación = 3
-        Reversa = 4
-        Solidario = 5
+        Nuevo = 0
+        Refinanciamiento = 1
+        Renegociación = 2
+        Cambio = 3
+        Compra = 4
+        Integración = 5
     End Enum
 
     Public Enum modoDeUsos
