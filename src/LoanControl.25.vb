@@ -117,7 +117,7 @@ Partial Public Class LoanControl
             ' The transaction field is shown only when the loan has a disbursement transaction.
             Me.txtDesembolsoTrans.Visible = Not curPrestamo.IsdesembolsoTransNull
 
-            If txtDesembolsoTrans.Visible = True Then
+            If Not curPrestamo.IsdesembolsoTransNull Then
                 txtDesembolsoTrans.Text = curPrestamo.desembolsoTrans
             End If
 

@@ -45,7 +45,7 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private showPrestamosTotals As Boolean = False
     Private storedPrestamoTable As New CoreDB.prestamosDS.spPrestamosDataTable
     Private refilterTable As Boolean = True
-    Private varfilterTwo As Integer = 0
+    Private varfilterTwo As Object = 0
     ''' <summary>
     ''' These start as zero-length arrays, not Nothing, so loops and Length checks work before any
     ''' view is added.

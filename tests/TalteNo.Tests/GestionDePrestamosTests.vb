@@ -199,6 +199,44 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
+    ''' <summary>L14/L20: a loan saved with its notary, witnesses, mode and disbursement type shows them again when reopened, and re-entering the tab keeps them.</summary>
+    <Fact>
+    Public Sub UnPrestamoReabiertoMuestraSuNotarioModoYDesembolso()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION8")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        accesoDatos.ejecutar("INSERT INTO empleados (Nombres, Apellidos, Cargo, OficinaID) VALUES ('Nora', 'Notaria', @p0, 1), ('Tina', 'Testigo', @p1, 1), ('Tito', 'Testigo', @p1, 1)",
+                             RecursoRol.Notario, RecursoRol.Testigo)
+        Dim codigo As String
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            pantalla.cbxTipoActo.SelectedIndex = TipoDeActo.PagaréNotarial
+            llamar(pantalla, "cbxTipoActo_DropDownClosed", Nothing, EventArgs.Empty)
+            pantalla.cbxTestigoSegundo.SelectedIndex = 1
+            pantalla.cbxModoDePrestamo.SelectedIndex = modoDePrestamo.Compra
+            pantalla.curContract.curTipoDeDesembolsoID = 2
+            pantalla.txtDesembolsoTrans.Text = "TR-77"
+            llamar(pantalla, "txtDesembolsoTrans_LostFocus", Nothing, EventArgs.Empty)
+            pantalla.txtMontoAprobado.Text = "1000"
+            pantalla.txtIntereses.Text = "2%"
+            pantalla.txtCuotas.Text = "3"
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            codigo = CStr(accesoDatos.escalar("SELECT max(PrestamoID) FROM prestamos"))
+        End Using
+        Using mensajes As New Mensajes
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            llamar(pantalla, "TabIssueLoan_Enter", Nothing, EventArgs.Empty)
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal("Nora Notaria", control(Of ComboBox)(pantalla, "cbxNotario").Text)
+        Assert.Equal({"Tina Testigo", "Tito Testigo"}, {pantalla.cbxTestigoPrimero.Text, pantalla.cbxTestigoSegundo.Text})
+        Assert.Equal(CInt(modoDePrestamo.Compra), pantalla.cbxModoDePrestamo.SelectedIndex)
+        Assert.EndsWith(" (Compra)", control(Of GroupBox)(pantalla, "TerminosBox").Text)
+        Assert.Equal("Transferencia", pantalla.lnkFormaDesembolso.Text)
+        Assert.Equal("TR-77", pantalla.txtDesembolsoTrans.Text)
+        ventana.Dispose()
+    End Sub
+
     <Fact>
     Public Sub LaFormaDePagoRecalculaYLaGestionSeSuspende()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION6")

@@ -99,6 +99,28 @@ Public Class PrestamosTests
         ventana.Dispose()
     End Sub
 
+    ''' <summary>L6: Apartar Este › Año Gestionado lists the loans of the focused loan's year; Incumpliendo and Atrasado each list their state.</summary>
+    <Fact>
+    Public Sub ElAnoGestionadoYLosEstadosApartanSusPrestamos()
+        Dim ventana As frmPresTent = ventanaConPrestamos("PRESTAMOS5")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        accesoDatos.ejecutar("UPDATE prestamos SET Fecha = @p0, Estado = @p1 WHERE PrestamoID = 'P-1'", Date.Today.AddYears(-1), estadoDePrestamo.Incumpliendo)
+        accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p0 WHERE PrestamoID = 'P-2'", estadoDePrestamo.Atrasado)
+        Dim apartar = Function(item As String) As String()
+                          pantalla.GetType().GetMethod(item & "_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(pantalla, {Nothing, EventArgs.Empty})
+                          Return pantalla.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray
+                      End Function
+        Using mensajes As New Mensajes
+            pantalla.readPrestamos()
+            pantalla.ListPrestamos.Items(1).Focused = True
+            Assert.Equal({"P-2"}, apartar("AñoToolStripMenuItem1"))
+            Assert.Equal({"P-1"}, apartar("IncumpliendoToolStripMenuItem"))
+            Assert.Equal({"P-2"}, apartar("AtrasadoToolStripMenuItem"))
+            Assert.Empty(mensajes.Textos)
+        End Using
+        ventana.Dispose()
+    End Sub
+
     <Fact>
     Public Sub ElSaldoALaFechaCuentaLoVencidoYLoCobrado()
         Dim ventana As frmPresTent = ventanaConPrestamos("PRESTAMOS3")
