@@ -55,7 +55,7 @@ Public Class EmpresaTests
     End Sub
 End Class
 
-''' <summary>S9: the connection file carries the company to another PC's configuration.</summary>
+''' <summary>S9 and S7: the connection file, or a backup, carries the company to another PC.</summary>
 <Collection("BaseDeDatos")>
 Public Class ArchivoDeConexionTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -77,6 +77,35 @@ Public Class ArchivoDeConexionTests
             destino.cargarConfiguracion(texto)
             Assert.Equal("talteno_prueba3", New Config.curConf().dataBase)
             Assert.Equal(RecursoRol.Administrador, New DataBase("CLAVE").authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"}).mRecursoRol)
+        Finally
+            Config.curConf.softwareRegRoot = ""
+        End Try
+    End Sub
+
+    ''' <summary>S7: a backup made on one PC is imported, as the wizard does it, on a PC with no company yet, which then signs in with its data and installation.</summary>
+    <Fact>
+    Public Sub OtraPCSinEmpresaImportaUnRespaldo()
+        Dim origen As DataBase = fixture.crearEmpresa("PRUEBA4")
+        Dim instalacion As String = origen.oConfig.InstalacionID
+        Dim carpeta As String = IO.Path.Combine(IO.Path.GetTempPath, "talteno-importar-" & Guid.NewGuid.ToString("N"))
+        Call New Respaldos.backuPTent(origen.curConection, "talteno_prueba4", carpeta).backupDatabase()
+        Dim archivo As String = Assert.Single(IO.Directory.GetFiles(carpeta, "*.ptbk"))
+        Try
+            Config.curConf.softwareRegRoot = "OtraPC" & Guid.NewGuid.ToString("N")
+            accesoDatos.cadenaDeConexion = Nothing
+            Dim nueva As New DataBase("CLAVE", True)
+            nueva.oConfig.puertoDB = BaseDeDatosFixture.Puerto
+            Assert.Equal("C:\0Respaldos", nueva.downloadParametro(Parametros.ParameterFolderForLocalBackup, "C:\0Respaldos"))
+            nueva.prepareDataBase("PRUEBA5", "Empresa Demo SRL", "Direccion Demo", "1", "Encargado", "Apellidos", "1", "1", RecursoRol.Administrador, "demo@example.com",
+                                  "undemo", "undemo", "Ciudad", "País", "Ciudad", "Cédula", "cédula", "000-1234567-1", Nothing, "País", Nothing, False)
+            nueva.crearEmpresa()
+            Using New Mensajes
+                Call New Respaldos.frmRestore(nueva.retrieveDataBase, archivo).restoreBackup()
+            End Using
+            Assert.Equal(instalacion, New Config.curConf().InstalacionID)
+            Dim conectada As New DataBase("CLAVE")
+            Assert.Equal("Empresa PRUEBA4", conectada.downloadParametro(Parametros.NombreDeEmpresa, ""))
+            Assert.Equal(RecursoRol.Administrador, conectada.authenticateMember(New credentias With {.usuario = "admin", .clave = "secreto"}).mRecursoRol)
         Finally
             Config.curConf.softwareRegRoot = ""
         End Try
