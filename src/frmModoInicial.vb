@@ -163,8 +163,8 @@ Public Class frmModoInicial
                         If oFile.ShowDialog() = DialogResult.OK Then
                             If Not oFile.FileName = Nothing Then
                                 Dim oFrmRespaldo As Respaldos.frmRestore = New Respaldos.frmRestore(oDatabase.retrieveDataBase, oFile.FileName)
-                                respaldoThread = New Thread(AddressOf oFrmRespaldo.ShowDialog)
-                                respaldoThread.Start()
+                                ' The restore ends before the wizard closes for the restart.
+                                oFrmRespaldo.ShowDialog()
                             Else
                                 Throw New Exception("Ningún archivo fue seleccionado.")
                             End If
