@@ -20,6 +20,7 @@ Namespace Global.loanBase
                        ByVal primerTestigo As CoreDB.RecursosHDS.spEmpleadosRow, ByVal segundoTestigo As CoreDB.RecursosHDS.spEmpleadosRow)
             oCoreData = datos
             PrestamoRow = prestamo
+            curPrestamoID = prestamo.PrestamoID
             curPrimerTestigo = primerTestigo
             curSegundoTestigo = segundoTestigo
             SolicitudRow = New CoreDB.prestamosDS.spSolicitudesDataTable().NewspSolicitudesRow()

@@ -231,7 +231,7 @@ Public Class GestionDePrestamosTests
         Assert.Equal("Nora Notaria", control(Of ComboBox)(pantalla, "cbxNotario").Text)
         Assert.Equal({"Tina Testigo", "Tito Testigo"}, {pantalla.cbxTestigoPrimero.Text, pantalla.cbxTestigoSegundo.Text})
         Assert.Equal(CInt(modoDePrestamo.Compra), pantalla.cbxModoDePrestamo.SelectedIndex)
-        Assert.EndsWith(" (Compra)", control(Of GroupBox)(pantalla, "TerminosBox").Text)
+        Assert.Equal("Parámetros - " & codigo & " (Compra)", control(Of GroupBox)(pantalla, "TerminosBox").Text)
         Assert.Equal("Transferencia", pantalla.lnkFormaDesembolso.Text)
         Assert.Equal("TR-77", pantalla.txtDesembolsoTrans.Text)
         ventana.Dispose()
