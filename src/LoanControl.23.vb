@@ -72,7 +72,7 @@ Partial Public Class LoanControl
     End Sub
 
 
-    Private Sub ManejarMorasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManejarMorasToolStripMenuItem.Click
+    Private Sub ManejarMorasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManejarMorasToolStripMenuItem.Click, ModificarMorasToolStripMenuItem.Click
         Try
 
             Dim manejarMoraForm As Form

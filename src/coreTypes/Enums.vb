@@ -568,35 +568,36 @@ Namespace Global.coreTypes
         saldadoAdministrativo = 0
     End Enum
 
+    ' The notices and the embargo in course are 5, 7, 17, 18 and 9: the numbers frmPresTent.updateStatus compares Estado with.
     Public Enum estadoDePrestamo
         AdvertenciaAnulada = 0
-        AdvertenciaEnCurso = 1
+        AdvertenciaEnCurso = 7
         Advertido = 2
         AdvertidoSaldado = 3
         Anulado = 4
         Aprobado = PrestamoPorDesembolsar
         Atrasado = 6
-        Cancelado = 7
+        Cancelado = 1
         Cerrado_por_dación_en_pago = 8
-        Cumpliendo = 9
+        Cumpliendo = 14
         Declinado = 10
         DemandaAnulada = 11
         Demandado = 12
         DemandadoSaldado = 13
-        DemandaEnCurso = 14
+        DemandaEnCurso = 17
         Desembolsado = 15
         Embargado = 16
-        EmbargoEnCurso = 17
-        enEdicto = 18
+        EmbargoEnCurso = 9
+        enEdicto = 22
         enSubasta = 19
         Incumpliendo = 20
         Indefinido = 21
-        IntimacionEnCurso = 22
+        IntimacionEnCurso = 18
         IntimaciónAnulada = 23
         Intimado = 24
         IntimadoSaldado = 25
         NotificaciónAnulada = 26
-        NotificaciónenCurso = 27
+        NotificaciónenCurso = 5
         Notificado = 28
         NotificadoSaldado = 29
         permanentementeSaldadoEmbargo = 30

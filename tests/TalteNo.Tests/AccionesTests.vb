@@ -53,6 +53,32 @@ Public Class AccionesTests
         tipo.GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(objeto, {Nothing, EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Clicks an item of the loan menu as the program joins it, while a user answers what it opens:
+    ''' Yes to its questions (their texts are returned) and, once each, its other dialogs through responder
+    ''' (after the tick, so that a box the answer opens is answered in turn).
+    ''' </summary>
+    Private Shared Function menu(item As ToolStripMenuItem, responder As Action(Of Form)) As List(Of String)
+        Dim textos As New List(Of String), respondidos As New HashSet(Of Form)
+        Using reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub()
+                                       For Each ventana As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f.Modal).ToList
+                                           If ventana.GetType().Name = "MessageBoxForm" Then
+                                               textos.Add(CStr(ventana.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana)))
+                                               Dim si As Button = ventana.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes")
+                                               If si Is Nothing Then ventana.Close() Else si.PerformClick()
+                                           ElseIf respondidos.Add(ventana) Then
+                                               ventana.BeginInvoke(responder, ventana)
+                                           End If
+                                       Next
+                                   End Sub
+            reloj.Start()
+            item.Enabled = True : item.Available = True
+            item.PerformClick()
+        End Using
+        Return textos
+    End Function
+
     Private Shared Function prestamo(columna As String, Optional id As String = "P-1") As Object
         Return accesoDatos.escalar("SELECT " & columna & " FROM prestamos WHERE PrestamoID = @p0", id)
     End Function
@@ -295,6 +321,92 @@ Public Class AccionesTests
         Assert.Equal({55D, 50D}, {CDec(cuotas.Rows(4)("Monto")), CDec(cuotas.Rows(4)("Principal"))})
         Assert.Equal(CInt(estadoDePrestamo.Renegociado), CInt(prestamo("Estado")))
         Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RefinanciarYModificarPagosRehacenLasCuotasPendientes()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES11")
+        Dim cuotas = Function() accesoDatos.llenar(New DataTable, "SELECT Monto FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray
+        ' Modificar Pagos: every pending installment takes the amount given; the paid one stays.
+        Assert.Empty(menu(ventana.ManageLoan.ModificarPagosToolStripMenuItem, Sub(dialogo)
+                                                                                 CType(dialogo, CoreBase.frmInput).txtMonto.Text = "150"
+                                                                                 CType(dialogo, CoreBase.frmInput).cmdAceptar.PerformClick()
+                                                                             End Sub))
+        Assert.Equal({110D, 150D, 150D}, cuotas())
+        Assert.Equal(300D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(FormatCurrency(150, 2), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Last.SubItems(5).Text)
+
+        ' Refinanciar Préstamo: the debt is spread over new installments and the loan is refinanced.
+        Dim textos = menu(ventana.ManageLoan.RefinanciarToolStripMenuItem, Sub(dialogo)
+                                                                              CType(dialogo, CoreBase.frmRefinanciar).nudCuotas.Value = 4
+                                                                              clic(dialogo, "cmdAceptar_Click")
+                                                                          End Sub)
+        Assert.Equal(1, textos.Count)
+        Assert.StartsWith("El Préstamo P-1 ha sido refinanciado en 4 cuotas de " & FormatCurrency(75, 2), textos(0))
+        Assert.Equal({110D, 75D, 75D, 75D, 75D}, cuotas())
+        Assert.Equal(CInt(estadoDePrestamo.Refinanciado), CInt(prestamo("Estado")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AgregarCuotasYSeguroAlarganLasCuotasDelPrestamo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES12")
+        Dim ultima As Date = CDate(accesoDatos.escalar("SELECT Fecha FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 3"))
+        Assert.Empty(menu(ventana.ManageLoan.AgregarCuotasToolStripMenuItem, Sub(dialogo)
+                                                                                CType(dialogo, CoreBase.frmInput).txtMonto.Text = "2"
+                                                                                CType(dialogo, CoreBase.frmInput).cmdAceptar.PerformClick()
+                                                                            End Sub))
+        Dim cuotas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha, Monto FROM cuotas WHERE PrestamoID = 'P-1' AND Numero > 3 ORDER BY Numero")
+        Assert.Equal({ultima.AddMonths(1), ultima.AddMonths(2)}, cuotas.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("Fecha"))))
+        Assert.Equal({110D, 110D}, cuotas.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("Monto"))))
+        Assert.Equal(5, CInt(prestamo("CantidadDeCuotas")))
+        Assert.Equal(5, ventana.ManageLoan.ListCuotas.Items.Count)
+
+        ' Agregar Seguro: its cost is spread over the pending installments 2 to 5.
+        Assert.Empty(menu(ventana.ManageLoan.AgregarSeguroToolStripMenuItem, Sub(dialogo)
+                                                                                Dim monto As TextBox = CType(dialogo.GetType().GetField("txtMonto", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogo), TextBox)
+                                                                                monto.Text = "80"
+                                                                                clic(dialogo, "cmdGuardar_Click")
+                                                                            End Sub))
+        Assert.Equal(80D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = 'P-1'")))
+        Assert.Equal({2, 3, 4, 5}, accesoDatos.llenar(New DataTable, "SELECT Numero, Monto FROM seguros_pagos WHERE PrestamoID = 'P-1' AND Monto = 20 ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ModificarMorasAbreLasMorasDelPrestamo()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES13")
+        menu(ventana.ManageLoan.ModificarMorasToolStripMenuItem, Sub(dialogo)
+                                                                 End Sub)
+        Dim moras As Form = Application.OpenForms.OfType(Of CoreBase.frmDesgloseMoratorio).Single
+        Assert.Same(ventana, moras.Owner)
+        moras.Close()
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmarUnaNotificacionEnCursoPideSuCostoYAnularlaAbreSuNota()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES14")
+        clic(ventana.ManageLoan, "NotificacionDeCobroToolStripMenuItem_Click")
+        menu(ventana.ManageLoan.ConfirmarNotificaciónToolStripMenuItem, Sub(dialogo)
+                                                                           If TypeOf dialogo Is CoreBase.frmCalendar Then
+                                                                               CType(dialogo, CoreBase.frmCalendar).cmdAceptar.PerformClick()
+                                                                           Else
+                                                                               CType(dialogo, CoreBase.frmInput).txtMonto.Text = "750"
+                                                                               CType(dialogo, CoreBase.frmInput).cmdAceptar.PerformClick()
+                                                                           End If
+                                                                       End Sub)
+        Assert.Equal(CInt(estadoDePrestamo.Notificado), CInt(prestamo("Estado")))
+        Assert.Equal(750D, CDec(accesoDatos.escalar("SELECT Costo FROM costos_legales WHERE PrestamoID = 'P-1'")))
+
+        clic(ventana.ManageLoan, "AdvertenciaLegalToolStripMenuItem_Click")
+        Assert.Equal({"Desea continuar con la anulación de la notificación"}, menu(ventana.ManageLoan.AnularNotificaciónToolStripMenuItem, Sub(dialogo)
+                                                                                                                                           End Sub))
+        Assert.Equal(CInt(estadoDePrestamo.AdvertenciaAnulada), CInt(prestamo("Estado")))
+        Dim nota As CoreBase.frmAnotaciones = Application.OpenForms.OfType(Of CoreBase.frmAnotaciones).Single
+        Assert.Equal("Anotaciones del Préstamo P-1", nota.Text)
+        nota.Close()
         ventana.Dispose()
     End Sub
 End Class
