@@ -514,8 +514,9 @@ Partial Public Class frmPresTent
             ' The loan list is reloaded even when the user answers No.
             ManageLoan.readPrestamos()
             ' The reload leaves no focused item; the same loan is focused again for the caller.
-            Dim item As ListViewItem = ManageLoan.ListPrestamos.FindItemWithText(prestamoID, False, 0, False)
-            If item IsNot Nothing Then item.Selected = True : item.Focused = True
+            For Each item As ListViewItem In ManageLoan.ListPrestamos.Items
+                If item.Text = prestamoID Then item.Selected = True : item.Focused = True
+            Next
         Catch ex As Exception
             debugLog(ex, Config.curConf.displayMessages)
         End Try
