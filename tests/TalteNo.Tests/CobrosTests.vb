@@ -96,6 +96,19 @@ Public Class CobrosTests
     End Sub
 
     <Fact>
+    Public Sub LosTotalesDelPrestamoCuentanElAbono()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS10")
+        ' 140 pays the cost, the late fee and installment 1, and 5 of installment 2's interest.
+        cobrar(ventana, 140)
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Assert.Equal(FormatCurrency(140, 2), pantalla.lblTotalCobradoTop.Text)
+        Assert.Equal(FormatCurrency(15, 2), pantalla.lblPagosAIntereses.Text)
+        Assert.Equal(FormatCurrency(200, 2), pantalla.lblCapitalPendiente.Text)
+        Assert.Equal(FormatCurrency(105 + 110, 2), pantalla.lblBalanceAlTermino.Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LaMoraCuentaLosDiasDeAtrasoPasadaLaGracia()
         Assert.Equal(0D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/15/2026#, 10, 5))
         Assert.Equal(0.37D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/16/2026#, 10, 5))
