@@ -88,7 +88,9 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum FTipoDeCuotas
-        PagoACostosIDs = 0
+        ' A cost or charge row carries 6 in its kind column, the value Desactivar Gasto tests and
+        ' Eliminar Costo (TipoDeCuota.Costos) and the hover's cost (TipoDeCobro.CostoLegal) read.
+        PagoACostosIDs = 6
         ' An installment row of the installment list carries TipoDeCobro.cuota in its kind column,
         ' the value its menus test (Manejar Moras, the hover's abonos).
         PagoACuotaIDs = 4
@@ -418,11 +420,11 @@ Namespace Global.coreTypes
     Public Enum TipoDeCobro
         AbonoProximaCuota = 0
         Apartado = 1
-        CostoLegal = 2
+        CostoLegal = FTipoDeCuotas.PagoACostosIDs
         CoutaSinAmortizacion = 3
         cuota = 4
         DescuentoMensual = 5
-        DescuentoQuincenal = 6
+        DescuentoQuincenal = 18
         DescuentoSemanal = 7
         Gastos = 8
         GastosDeCobranza = 9
@@ -447,7 +449,7 @@ Namespace Global.coreTypes
     End Enum
 
     Public Enum TipoDeCuota
-        Costos = 0
+        Costos = FTipoDeCuotas.PagoACostosIDs
         Pagos = FTipoDeCuotas.PagoACuotaIDs
     End Enum
 

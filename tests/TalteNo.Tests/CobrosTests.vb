@@ -268,4 +268,25 @@ Public Class CobrosTests
         End Using
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LaFilaDeUnCargoMuestraSuCostoYSeDesactiva()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS26A")
+        ventana.oLoans.costosLegales("C-1", 30, Date.MinValue, criterioDeApartacion.CostosLegales)
+        accesoDatos.ejecutar("UPDATE prestamos SET Moneda = @p0", ventana.oConfig.curMoneda)
+        ventana.ManageLoan.downloadPrestamos("C-1", apartaciones.Todas, 0, True)
+        Dim cargo As ListViewItem = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-2")
+        ' The list gets its window, as on screen, so that it keeps a selection.
+        ventana.ManageLoan.ListCuotas.Handle.ToString()
+        cargo.Selected = True
+        cargo.Focused = True
+        ' Hovering the charge's row titles the tooltip with its cost; Desactivar Gasto, answered Yes, disables it.
+        GetType(LoanControl).GetMethod("ListCuotas_ItemMouseHover", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {ventana.ManageLoan.ListCuotas, New ListViewItemMouseHoverEventArgs(cargo)})
+        Assert.Equal("Costos para el préstamo C-1", ventana.descriptionTip.ToolTipTitle)
+        Using respuestas As New Respuestas
+            GetType(LoanControl).GetMethod("DesactivarGastoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 2))
+        ventana.Dispose()
+    End Sub
 End Class
