@@ -289,4 +289,23 @@ Public Class CobrosTests
         Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 2))
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub ConUnSeguroNumeroCeroCadaMoraQuedaEnSuCuota()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS26B")
+        ' The loan editor's insurance of 30 (10 on each installment), a premium numbered 0 and a fee of 7 on installment 2.
+        accesoDatos.ejecutar("INSERT INTO seguros (PrestamoID, MontoCosto) VALUES ('C-1', 30)")
+        ventana.oLoans.ProcesarCuotasDeSeguros(ventana.oLoans.spSegurosTA.spSegurosPrestamoID("C-1")(0), Date.Today, True, 1, False)
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('C-1', 0, @p0, 15)", Date.Today.AddDays(-70))
+        ventana.oLoans.agregarMora("C-1", 2, 7)
+        Using mensajes As New Mensajes
+            ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Dim filas = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).ToList
+        Assert.Equal({"0", "1", "2", "3", "GC-1"}, filas.Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal({15D, 10D, 10D, 10D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(14).Text, False, False)))
+        Assert.Equal({0D, 5D, 7D, 0D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(8).Text, False, False)))
+        ventana.Dispose()
+    End Sub
 End Class
