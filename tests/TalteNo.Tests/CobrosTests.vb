@@ -281,4 +281,44 @@ Public Class CobrosTests
         End Using
         ventana.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LaFilaDeUnCargoMuestraSuCostoYSeDesactiva()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS26A")
+        ventana.oLoans.costosLegales("C-1", 30, Date.MinValue, criterioDeApartacion.CostosLegales)
+        accesoDatos.ejecutar("UPDATE prestamos SET Moneda = @p0", ventana.oConfig.curMoneda)
+        ventana.ManageLoan.downloadPrestamos("C-1", apartaciones.Todas, 0, True)
+        Dim cargo As ListViewItem = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-2")
+        ' The list gets its window, as on screen, so that it keeps a selection.
+        ventana.ManageLoan.ListCuotas.Handle.ToString()
+        cargo.Selected = True
+        cargo.Focused = True
+        ' Hovering the charge's row titles the tooltip with its cost; Desactivar Gasto, answered Yes, disables it.
+        GetType(LoanControl).GetMethod("ListCuotas_ItemMouseHover", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {ventana.ManageLoan.ListCuotas, New ListViewItemMouseHoverEventArgs(cargo)})
+        Assert.Equal("Costos para el préstamo C-1", ventana.descriptionTip.ToolTipTitle)
+        Using respuestas As New Respuestas
+            GetType(LoanControl).GetMethod("DesactivarGastoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 2))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ConUnSeguroNumeroCeroCadaMoraQuedaEnSuCuota()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS26B")
+        ' The loan editor's insurance of 30 (10 on each installment), a premium numbered 0 and a fee of 7 on installment 2.
+        accesoDatos.ejecutar("INSERT INTO seguros (PrestamoID, MontoCosto) VALUES ('C-1', 30)")
+        ventana.oLoans.ProcesarCuotasDeSeguros(ventana.oLoans.spSegurosTA.spSegurosPrestamoID("C-1")(0), Date.Today, True, 1, False)
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('C-1', 0, @p0, 15)", Date.Today.AddDays(-70))
+        ventana.oLoans.agregarMora("C-1", 2, 7)
+        Using mensajes As New Mensajes
+            ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Dim filas = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).ToList
+        Assert.Equal({"0", "1", "2", "3", "GC-1"}, filas.Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal({15D, 10D, 10D, 10D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(14).Text, False, False)))
+        Assert.Equal({0D, 5D, 7D, 0D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(8).Text, False, False)))
+        ventana.Dispose()
+    End Sub
 End Class
