@@ -216,11 +216,13 @@ Partial Public Class LoanControl
                             curCuotaView = New cuotasView
                             curCuotaView.costoCuotaID = PTent.oLoans.spPagosViewRow.PagoID
                             curCuotaView.abonoACosto = paidSegurosAControl
-                            ' gastosPagados sums what is still owed on non-cancelled expenses,
+                            ' gastosPagados sums what is still owed on expenses neither cancelled nor disabled,
                             ' and the summary shows it as Gastos. For example, Monto 500 with
                             ' 200 abonado adds 300.
-                            gastosPagados += PTent.oLoans.spPagosViewRow.Monto
-                            gastosPagados -= paidSegurosAControl
+                            If PTent.oLoans.spPagosViewRow.Estado <> estados.Inhabilitado Then
+                                gastosPagados += PTent.oLoans.spPagosViewRow.Monto
+                                gastosPagados -= paidSegurosAControl
+                            End If
                         End If
                         ListCuotas.Items(listedCuotas).SubItems.Add("GC-" & PTent.oLoans.spPagosViewRow.Numero)
                         If PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then
@@ -830,7 +832,7 @@ Partial Public Class LoanControl
                             dataRowCuota.Text = PTent.oLoans.spPagosViewRow.PagoID
                             dataRowCuota.SubItems.Add(0)
                             dataRowCuota.SubItems.Add(curPrestamoCuotas.PrestamoID)
-                            dataRowCuota.SubItems.Add(FTipoDeCuotas.PagoACuotaIDs)
+                            dataRowCuota.SubItems.Add(TipoDeCobro.pagoASeguro)
                             dataRowCuota.SubItems.Add(PTent.oLoans.spPagosViewRow.Numero)
                             ' The partial payment is looked up whatever the row's state is.
                             paidSegurosAControl = PTent.oLoans.spAbonosTA.spAbonosCuotaIDMonto(PTent.oLoans.spPagosViewRow.PagoID, estados.Adelantada, tipoDeCuotas.PagoADeducidosIDs, 251, 251)
@@ -879,7 +881,7 @@ Partial Public Class LoanControl
                             oCuotaViews.SetValue(curCuotaView, segurosIndex)
                             If PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then
                                 If Not PTent.oLoans.spPagosViewRow.IsReciboNull Then
-                                    dataRowCuota.SubItems.Add(PTent.oLoans.spPagosViewRow.Recibo)
+                                    dataRowCuota.SubItems.Insert(listRecibo.Index, New ListViewItem.ListViewSubItem(dataRowCuota, PTent.oLoans.spPagosViewRow.Recibo))
                                 End If
                                 interesCobrado = oConfig.toDecimal(PTent.oLoans.spPagosViewRow.Monto, False, False)
                                 If seguroNumeroSaldado <> PTent.oLoans.spPagosViewRow.PagoID Then
@@ -900,7 +902,7 @@ Partial Public Class LoanControl
                                 dataRowCuota.SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)
                                 oCuotaViews.SetValue(curCuotaView, segurosIndex)
                             Else
-                                dataRowCuota.SubItems.Add("Ninguno")
+                                dataRowCuota.SubItems.Insert(listRecibo.Index, New ListViewItem.ListViewSubItem(dataRowCuota, "Ninguno"))
                                 seguroBalance += PTent.oLoans.spPagosViewRow.Monto
                                 pendingTotal += PTent.oLoans.spPagosViewRow.Monto
 
@@ -911,7 +913,7 @@ Partial Public Class LoanControl
                                     End If
                                 End If
                                 If paidSegurosAControl > 0 Then
-                                    interesCobrado = oConfig.toDecimal(ListCuotas.Items(segurosIndex).SubItems(listCuotaCobrado.Index).Text, False, False)
+                                    interesCobrado = oConfig.toDecimal(dataRowCuota.SubItems(listCuotaCobrado.Index).Text, False, False)
                                     curSegurosView = oCuotaViews.GetValue(segurosIndex)
                                     'montopago 
                                     curSegurosView.cuotaAbono += paidSegurosAControl

@@ -300,6 +300,18 @@ Public Class CobrosTests
             GetType(LoanControl).GetMethod("DesactivarGastoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
         End Using
         Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 2))
+        ' The summary's Gastos counts only GC-1's 20, not the disabled 30.
+        Assert.Contains("Gastos= " & FormatCurrency(20, ventana.oConfig.decimalPlaces) & ",", ventana.ManageLoan.cuotasBox.Text)
+        ' GC-1 was stored without a kind of cost: its tooltip shows it all the same.
+        Dim sinTipo As ListViewItem = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-1")
+        sinTipo.Selected = True
+        sinTipo.Focused = True
+        ventana.descriptionTip.ToolTipTitle = ""
+        Using mensajes As New Mensajes
+            GetType(LoanControl).GetMethod("ListCuotas_ItemMouseHover", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {ventana.ManageLoan.ListCuotas, New ListViewItemMouseHoverEventArgs(sinTipo)})
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal("Costos para el préstamo C-1", ventana.descriptionTip.ToolTipTitle)
         ventana.Dispose()
     End Sub
 
@@ -319,6 +331,25 @@ Public Class CobrosTests
         Assert.Equal({"0", "1", "2", "3", "GC-1"}, filas.Select(Function(i) i.SubItems(4).Text))
         Assert.Equal({15D, 10D, 10D, 10D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(14).Text, False, False)))
         Assert.Equal({0D, 5D, 7D, 0D, 0D}, filas.Select(Function(i) ventana.oConfig.toDecimal(i.SubItems(8).Text, False, False)))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub LaFilaDelSeguroNumeroCeroEsDeSeguroYMuestraSuAbono()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS28A")
+        ' A premium of 15 numbered 0 (its ID is 1, as installment 1's); 30 pays the charge (20), the fee (5) and 5 of the premium.
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('C-1', 0, @p0, 15)", Date.Today.AddDays(-40))
+        cobrar(ventana, 30)
+        Using mensajes As New Mensajes
+            ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Dim fila As ListViewItem = ventana.ManageLoan.ListCuotas.Items(0)
+        ' The row is the premium's, not an installment the installment menus (Eliminar Pago, Modificar Monto) would act on.
+        Assert.Equal(CStr(TipoDeCobro.pagoASeguro), fila.SubItems(3).Text)
+        ' Under Recibo, Cobrado (the 5 taken on it), Seguro and Total, as on the installments' rows.
+        Assert.Equal({"Ninguno", FormatCurrency(5, ventana.oConfig.decimalPlaces), FormatCurrency(15, ventana.oConfig.decimalPlaces), FormatCurrency(15, ventana.oConfig.decimalPlaces)},
+                     {fila.SubItems(9).Text, fila.SubItems(10).Text, fila.SubItems(14).Text, fila.SubItems(15).Text})
         ventana.Dispose()
     End Sub
 End Class
