@@ -265,7 +265,7 @@ Partial Public Class LoanControl
                         ListCuotas.Items(listedCuotas).SubItems.Add(FormatCurrency(0, oConfig.decimalPlaces))
                         If PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then
                             ' A cancelled expense counts its full Monto as paid. A pending one
-                            ' adds its full Monto to the pending total and its partial payment
+                            ' adds its full Monto (unless disabled) to the pending total and its partial payment
                             ' to the paid total.
                             paidCuotas += PTent.oLoans.spPagosViewRow.Monto
                             paidCuotasNumber += 1
@@ -273,7 +273,7 @@ Partial Public Class LoanControl
                              ListCuotas.Items(listedCuotas).SubItems.Add(PTent.oLoans.spPagosViewRow.Recibo)
                         Else
                             ListCuotas.Items(listedCuotas).SubItems.Add("Ninguno")
-                            pendingTotal += PTent.oLoans.spPagosViewRow.Monto
+                            If PTent.oLoans.spPagosViewRow.Estado <> estados.Inhabilitado Then pendingTotal += PTent.oLoans.spPagosViewRow.Monto
                             paidCuotas += paidSegurosAControl
                             pendingCuotas += 1
                         End If

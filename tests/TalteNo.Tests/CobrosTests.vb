@@ -300,8 +300,9 @@ Public Class CobrosTests
             GetType(LoanControl).GetMethod("DesactivarGastoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
         End Using
         Assert.Equal(estados.Inhabilitado, estado("costos_legales", "CostosLegalesID", 2))
-        ' The summary's Gastos counts only GC-1's 20, not the disabled 30.
+        ' The summary counts only GC-1's 20, not the disabled 30: under Gastos, and in Pendiente with the installments (330) and the fee (5).
         Assert.Contains("Gastos= " & FormatCurrency(20, ventana.oConfig.decimalPlaces) & ",", ventana.ManageLoan.cuotasBox.Text)
+        Assert.Contains("Pendiente = " & FormatCurrency(355, ventana.oConfig.decimalPlaces) & " ", ventana.ManageLoan.cuotasBox.Text)
         ' GC-1 was stored without a kind of cost: its tooltip shows it all the same.
         Dim sinTipo As ListViewItem = ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-1")
         sinTipo.Selected = True
