@@ -120,6 +120,8 @@ Namespace Global.ProBase
             If fechas.Rows.Count = 0 Then Return
             Dim porCuota As Decimal = Decimal.Round(CDec(seguro.MontoCosto) / fechas.Rows.Count, 2)
             For Each cuota As DataRow In fechas.Rows
+                ' The last one takes the rounding, so the installments add up to the insurance's cost.
+                If cuota Is fechas.Rows(fechas.Rows.Count - 1) Then porCuota = CDec(seguro.MontoCosto) - porCuota * (fechas.Rows.Count - 1)
                 accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES (@p0, @p1, @p2, @p3)", prestamoID, cuota("Numero"), cuota("Fecha"), porCuota)
             Next
         End Sub

@@ -373,14 +373,16 @@ Public Class AccionesTests
         Assert.Equal(5, CInt(prestamo("CantidadDeCuotas")))
         Assert.Equal(5, ventana.ManageLoan.ListCuotas.Items.Count)
 
-        ' Agregar Seguro: its cost is spread over the pending installments 2 to 5.
+        ' Agregar Seguro: its cost is spread over the pending installments 2 to 5, the last one taking the rounding.
         Assert.Empty(menu(ventana.ManageLoan.AgregarSeguroToolStripMenuItem, Sub(dialogo)
                                                                                 Dim monto As TextBox = CType(dialogo.GetType().GetField("txtMonto", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dialogo), TextBox)
-                                                                                monto.Text = "80"
+                                                                                monto.Text = "80.10"
                                                                                 clic(dialogo, "cmdGuardar_Click")
                                                                             End Sub))
-        Assert.Equal(80D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = 'P-1'")))
-        Assert.Equal({2, 3, 4, 5}, accesoDatos.llenar(New DataTable, "SELECT Numero, Monto FROM seguros_pagos WHERE PrestamoID = 'P-1' AND Monto = 20 ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
+        Assert.Equal(80.1D, CDec(accesoDatos.escalar("SELECT MontoCosto FROM seguros WHERE PrestamoID = 'P-1'")))
+        Dim seguros As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Monto FROM seguros_pagos WHERE PrestamoID = 'P-1' ORDER BY Numero")
+        Assert.Equal({2, 3, 4, 5}, seguros.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
+        Assert.Equal({20.02D, 20.02D, 20.02D, 20.04D}, seguros.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("Monto"))))
         ventana.Dispose()
     End Sub
 
