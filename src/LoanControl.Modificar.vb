@@ -23,6 +23,8 @@ Partial Public Class LoanControl
                     PTent.statusText.Text = PTent.oLoans.modificarMontoCuota(cuota.CuotaID, monto.Value, curPrestamoRow)
                 End If
             Next
+            ' The loan's payment amount follows, so Agregar Cuotas and this dialog use the new one.
+            CoreDB.accesoDatos.ejecutar("UPDATE prestamos SET MontoPorPagos = @p1 WHERE PrestamoID = @p0", CStr(curPrestamoRow.PrestamoID), monto.Value)
             updatePrestamoList(CStr(curPrestamoRow.PrestamoID))
             distributeCuotas(curPrestamoRow)
         Catch ex As Exception

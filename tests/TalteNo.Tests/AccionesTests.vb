@@ -345,6 +345,7 @@ Public Class AccionesTests
                                                                              End Sub))
         Assert.Equal({110D, 150D, 150D}, cuotas())
         Assert.Equal(300D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(150D, CDec(prestamo("MontoPorPagos")))
         Assert.Equal(FormatCurrency(150, 2), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Last.SubItems(5).Text)
 
         ' Refinanciar Préstamo: the debt is spread over new installments and the loan is refinanced.
