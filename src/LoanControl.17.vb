@@ -709,9 +709,10 @@ Partial Public Class LoanControl
                             End If
                             ' prima is 1 once a Numero-0 seguro row sits at the top, because
                             ' every installment row has then moved down by one. For example,
-                            ' Numero 3 with prima 1 targets row 3. A Numero of 9999 targets
-                            ' the last installment's row.
-                            If PTent.oLoans.spPagosViewRow.Numero = 9999 Then
+                            ' Numero 3 with prima 1 targets row 3. A Numero of 9999, or one past
+                            ' the last installment (the term was shortened), targets the last
+                            ' installment's row.
+                            If PTent.oLoans.spPagosViewRow.Numero = 9999 OrElse PTent.oLoans.spPagosViewRow.Numero > curPrestamoCuotas.CantidadDeCuotas Then
                                 segurosIndex = curPrestamoCuotas.CantidadDeCuotas - 1 + prima
                             Else
                                 segurosIndex = PTent.oLoans.spPagosViewRow.Numero - 1 + prima

@@ -28,6 +28,11 @@ Namespace Global.ProBase
                 accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1, FechaInicio = FechaInicio + @p2 * interval '1 day' WHERE CuotaID = @p0",
                                      pendientes.Rows(i)("CuotaID"), Config.curConf.sumarPeriodos(frecuencia, primera, i, False), dias)
             Next
+            ' The insurance and taxes of each pending installment stay due with it.
+            For Each cargos As String In {"seguros_pagos", "impuestos"}
+                accesoDatos.ejecutar("UPDATE " & cargos & " s SET Fecha = c.Fecha FROM cuotas c WHERE s.PrestamoID = @p0 AND c.PrestamoID = s.PrestamoID AND c.Numero = s.Numero " &
+                                     "AND s.Estado NOT IN (@p1, @p2) AND c.Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Next
             If cambiarFecha Then
                 accesoDatos.ejecutar("UPDATE prestamos SET Fecha = @p1, FechaInicioDeIncurrimiento = FechaInicioDeIncurrimiento + @p2 * interval '1 day' WHERE PrestamoID = @p0", prestamoID, fecha, dias)
                 If Not prestamo.IsNull("FechaInicioDeIncurrimiento") Then prestamo.FechaInicioDeIncurrimiento = CDate(prestamo.FechaInicioDeIncurrimiento).AddDays(dias)
@@ -56,6 +61,11 @@ Namespace Global.ProBase
                     If CInt(cuotas(i).Estado) = estados.Cancelado Then Continue For
                     Dim siguiente As Date = If(i + 1 < fechas.Count, fechas(i + 1), Config.curConf.sumarPeriodos(frecuencia, fechas(i), 1, False))
                     accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1 WHERE CuotaID = @p0", cuotas(i).CuotaID, siguiente)
+                Next
+                ' The insurance and taxes of each pending installment stay due with it.
+                For Each cargos As String In {"seguros_pagos", "impuestos"}
+                    accesoDatos.ejecutar("UPDATE " & cargos & " s SET Fecha = c.Fecha FROM cuotas c WHERE s.PrestamoID = @p0 AND c.PrestamoID = s.PrestamoID AND c.Numero = s.Numero " &
+                                         "AND s.Estado NOT IN (@p1, @p2) AND c.Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
                 Next
                 Dim fila As prestamosDS.spPrestamosRow = tabla.FindByPrestamoID(prestamoID)
                 If fila IsNot Nothing Then actualizarCuota(fila, currentDate)

@@ -263,21 +263,29 @@ Public Class AccionesTests
         Dim enero As New Date(Date.Today.Year + 1, 1, 20)
         accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p0 + (Numero - 2) * interval '1 month' WHERE PrestamoID = 'P-1' AND Numero > 1", enero)
         Dim antes As Date() = fechas()
+        ' Installments 2 and 3 carry insurance, due with them.
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) SELECT PrestamoID, Numero, Fecha, 5 FROM cuotas WHERE PrestamoID = 'P-1' AND Numero > 1")
         ' The first pending installment now falls on 20 February and the next keeps the monthly 20th; the paid one stays.
         Assert.True(ventana.oLoans.refecharCuotas(fila, enero.AddMonths(1), False, True, True, 0, Nothing, False, Nothing))
         Assert.Equal({antes(0), enero.AddMonths(1), enero.AddMonths(2)}, fechas())
         ' Skipping installment 2's date moves it to installment 3's, and 3 one month on.
         Assert.Equal(1, ventana.oLoans.saltarFecha({"P-1"}, ventana.ManageLoan.curPrestamosTable, enero.AddMonths(1)))
         Assert.Equal({antes(0), enero.AddMonths(2), enero.AddMonths(3)}, fechas())
+        Assert.Equal({enero.AddMonths(2), enero.AddMonths(3)}, accesoDatos.llenar(New DataTable, "SELECT Fecha FROM seguros_pagos WHERE PrestamoID = 'P-1' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0))))
 
         ventana.oLoans.calcularInteres(fila, Date.Today, True, 0, False, True)
         Assert.Equal(330D, CDec(prestamo("MontoEstimadoAlTermino")))
         Assert.Equal(10D, CDec(prestamo("GananciaCobrada")))
         Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
-        ' Modificar Término: what is pending is paid in one installment from the first pending date.
+        ' Modificar Término: what is pending is paid in one installment from the first pending date; the
+        ' insurance of installment 3, now past the last one, is listed on the last one's row.
         Dim termino As New CoreBase.frmModificarTermino(ventana, fila)
         termino.nudCuotas.Value = 1
-        clic(termino, "cmdAceptar_Click")
+        Using mensajes As New Mensajes
+            clic(termino, "cmdAceptar_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
+        Assert.Equal(FormatCurrency(5, 2), ventana.ManageLoan.ListCuotas.Items(1).SubItems(ventana.ManageLoan.listCuotaSeguro.Index).Text)
         Assert.Equal("El término del Préstamo P-1 ha sido cambiado a 1 cuotas pendientes de " & FormatCurrency(220, 2) & ".", ventana.statusText.Text)
         Assert.Equal({antes(0), enero.AddMonths(2)}, fechas())
         ventana.Dispose()
