@@ -3,7 +3,7 @@ Imports CoreDB
 Namespace Global.Documentos
     ''' <summary>
     ''' The template editor: the company's document templates (DocumentMode.Reserved), receipt
-    ''' templates (Template) or the template of one act of a loan (app, opened on that act). A
+    ''' templates (Template) or, opened from the loan screen (app), the document template of its act. A
     ''' template is a named text kept in the plantillas table, where the documents and receipts are
     ''' written from (the shipped ones included); Nuevo names a new one, Guardar stores the text shown.
     ''' </summary>
@@ -17,7 +17,11 @@ Namespace Global.Documentos
         Friend WithEvents cmdCerrar As New Button With {.Text = "Cerrar", .Location = New Point(599, 402), .Size = New Size(75, 26)}
 
         Public Sub New(ByVal datos As Object, ByVal ventana As Object, ByVal modo As Object, ByVal plantilla As String)
-            Me.modo = CInt(modo)
+            ' The loan screen's act editor (app) names the act as its box does ("Acto Notarial"); that act's
+            ' contract is written from the document model named after its TipoDeActo, else from Contrato.
+            Dim acto As coreTypes.TipoDeActo
+            If CInt(modo) = coreTypes.DocumentMode.app Then plantilla = If([Enum].TryParse(Replace(plantilla, " ", ""), acto), acto.ToString, "Contrato")
+            Me.modo = If(CInt(modo) = coreTypes.DocumentMode.app, coreTypes.DocumentMode.Reserved, CInt(modo))
             Text = If(Me.modo = coreTypes.DocumentMode.Template, "Modelos de Recibos", "Modelos de Documentos")
             ClientSize = New Size(686, 440)
             Controls.AddRange(New Control() {lstPlantillas, txtContenido, txtNombre, cmdNuevo, cmdGuardar, cmdCerrar})
@@ -26,6 +30,7 @@ Namespace Global.Documentos
             If Not String.IsNullOrEmpty(plantilla) Then
                 If Not lstPlantillas.Items.Contains(plantilla) Then lstPlantillas.Items.Add(plantilla)
                 lstPlantillas.SelectedItem = plantilla
+                If txtContenido.Text = "" AndAlso Me.modo = coreTypes.DocumentMode.Reserved Then txtContenido.Text = ProBase.loanDocuments.plantilla(coreTypes.DocumentMode.Reserved, {"Contrato"})
             End If
         End Sub
 

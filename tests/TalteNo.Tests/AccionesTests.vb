@@ -115,6 +115,21 @@ Public Class AccionesTests
     End Sub
 
     <Fact>
+    Public Sub ElModeloDelActoEditadoDesdeElPrestamoEsElDeSuContrato()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES29")
+        ' The loan screen's Actos link opens the act as its box names it; what is saved there writes that act's next contract.
+        Dim editor As New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.app, "Pagaré Simple")
+        Dim contenido = DirectCast(editor.GetType().GetProperty("txtContenido", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(editor), TextBox)
+        contenido.Text = contenido.Text.Replace("EL ACREEDOR", "LA PRESTAMISTA")
+        Using mensajes As New Mensajes
+            clic(editor, "cmdGuardar_Click")
+            clic(ventana.ManageLoan, "PagaréSimpleToolStripMenuItem_Click")
+        End Using
+        Assert.Contains("LA PRESTAMISTA", documento("P-1 Pagaré Simple"))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub UnaNotificacionPoneElPrestamoEnCursoYSeConfirmaOSeAnula()
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES2")
         clic(ventana.ManageLoan, "NotificacionDeCobroToolStripMenuItem_Click")
