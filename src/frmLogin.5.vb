@@ -297,6 +297,9 @@ Partial Public Class frmLogin
                     End If
 
 
+                Else
+                    ' The data are already complete (a company brought from another PC): nothing more to ask.
+                    curConf.updatedInfo = True
                 End If
 
             End If

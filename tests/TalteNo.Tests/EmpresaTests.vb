@@ -74,6 +74,12 @@ Public Class EmpresaTests
         End Using
         Assert.Equal("Ana", DataBase.leerParametro(4, ""))
         Assert.True(Config.curConf.updatedInfo)
+        ' On a PC whose company data are already complete (one imported from another PC) the check passes without the form.
+        Config.curConf.updatedInfo = False
+        Using New Mensajes
+            login.GetType().GetMethod("infoUpdate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(login, Nothing)
+        End Using
+        Assert.True(Config.curConf.updatedInfo)
         login.Dispose()
     End Sub
 End Class
