@@ -168,6 +168,27 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
+    ''' <summary>L2, L5: a request just saved is listed by Todos and En Gestión › Sometidos; once approved, by Aprobados and no longer by Sometidos.</summary>
+    <Fact>
+    Public Sub UnaSolicitudGuardadaSeListaEnGestionHastaAprobarse()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION9")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Dim lista = Function(item As String) As String()
+                        llamar(pantalla, item & "_Click", Nothing, EventArgs.Empty)
+                        Return pantalla.ListPrestamos.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray
+                    End Function
+        Using New Mensajes
+            Dim codigo As String = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
+            Assert.Equal({codigo}, lista("SometidosToolStripMenuItem"))
+            Assert.Equal({codigo}, lista("TodoConToolStripB"))
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "AprobarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({codigo}, lista("AprobadosToolStripMenuItem"))
+            Assert.Empty(lista("SometidosToolStripMenuItem"))
+        End Using
+        ventana.Dispose()
+    End Sub
+
     <Fact>
     Public Sub UnPrestamoSometidoSeRevisaConOtrosTerminos()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION3")
