@@ -20,7 +20,7 @@ Namespace Global.ProBase
                 Return False
             End If
             Dim dias As Integer = (fecha.Date - CDate(desde).Date).Days
-            Dim frecuencia As FrecuenciaDePagos = CType(CInt(accesoDatos.escalar("SELECT FrecuenciaDePagos FROM prestamos WHERE PrestamoID = @p0", prestamoID)), FrecuenciaDePagos)
+            Dim frecuencia As FrecuenciaDePagos = frecuenciaDe(prestamoID)
             Dim pendientes As DataTable = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Fecha FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2) ORDER BY Numero",
                                                              prestamoID, estados.Cancelado, estados.Inhabilitado)
             Dim primera As Date = CDate(pendientes.Rows(0)("Fecha")).AddDays(dias)
@@ -28,11 +28,7 @@ Namespace Global.ProBase
                 accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1, FechaInicio = FechaInicio + @p2 * interval '1 day' WHERE CuotaID = @p0",
                                      pendientes.Rows(i)("CuotaID"), Config.curConf.sumarPeriodos(frecuencia, primera, i, False), dias)
             Next
-            ' The insurance and taxes of each pending installment stay due with it.
-            For Each cargos As String In {"seguros_pagos", "impuestos"}
-                accesoDatos.ejecutar("UPDATE " & cargos & " s SET Fecha = c.Fecha FROM cuotas c WHERE s.PrestamoID = @p0 AND c.PrestamoID = s.PrestamoID AND c.Numero = s.Numero " &
-                                     "AND s.Estado NOT IN (@p1, @p2) AND c.Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
-            Next
+            moverCargosConSusCuotas(prestamoID)
             If cambiarFecha Then
                 accesoDatos.ejecutar("UPDATE prestamos SET Fecha = @p1, FechaInicioDeIncurrimiento = FechaInicioDeIncurrimiento + @p2 * interval '1 day' WHERE PrestamoID = @p0", prestamoID, fecha, dias)
                 If Not prestamo.IsNull("FechaInicioDeIncurrimiento") Then prestamo.FechaInicioDeIncurrimiento = CDate(prestamo.FechaInicioDeIncurrimiento).AddDays(dias)
@@ -51,7 +47,7 @@ Namespace Global.ProBase
             For Each prestamoID As String In prestamos
                 Dim cuotas As prestamosDS.spCuotasDataTable = spCuotasTA.spCuotasPrestamoID(prestamoID)
                 Dim fechas As List(Of Date) = (From c In cuotas Select CDate(c.Fecha)).ToList
-                Dim frecuencia As FrecuenciaDePagos = CType(CInt(accesoDatos.escalar("SELECT FrecuenciaDePagos FROM prestamos WHERE PrestamoID = @p0", prestamoID)), FrecuenciaDePagos)
+                Dim frecuencia As FrecuenciaDePagos = frecuenciaDe(prestamoID)
                 Dim primera As Integer = -1
                 For i As Integer = 0 To cuotas.Count - 1
                     If CInt(cuotas(i).Estado) <> estados.Cancelado AndAlso CInt(cuotas(i).Estado) <> estados.Inhabilitado AndAlso fechas(i) >= fecha.Date Then primera = i : Exit For
@@ -62,11 +58,7 @@ Namespace Global.ProBase
                     Dim siguiente As Date = If(i + 1 < fechas.Count, fechas(i + 1), Config.curConf.sumarPeriodos(frecuencia, fechas(i), 1, False))
                     accesoDatos.ejecutar("UPDATE cuotas SET Fecha = @p1 WHERE CuotaID = @p0", cuotas(i).CuotaID, siguiente)
                 Next
-                ' The insurance and taxes of each pending installment stay due with it.
-                For Each cargos As String In {"seguros_pagos", "impuestos"}
-                    accesoDatos.ejecutar("UPDATE " & cargos & " s SET Fecha = c.Fecha FROM cuotas c WHERE s.PrestamoID = @p0 AND c.PrestamoID = s.PrestamoID AND c.Numero = s.Numero " &
-                                         "AND s.Estado NOT IN (@p1, @p2) AND c.Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
-                Next
+                moverCargosConSusCuotas(prestamoID)
                 Dim fila As prestamosDS.spPrestamosRow = tabla.FindByPrestamoID(prestamoID)
                 If fila IsNot Nothing Then actualizarCuota(fila, currentDate)
                 cambiados += 1
@@ -111,6 +103,19 @@ Namespace Global.ProBase
             prestamo.GananciaCobrada = sumas.Rows(0)("cobrada")
             accesoDatos.ejecutar("UPDATE prestamos SET MontoEstimadoAlTermino = @p1, GananciaIncurrida = @p2, GananciaCobrada = @p3 WHERE PrestamoID = @p0",
                                  CStr(prestamo.PrestamoID), prestamo.MontoEstimadoAlTermino, prestamo.GananciaIncurrida, prestamo.GananciaCobrada)
+        End Sub
+
+        ''' <summary>The loan's payment frequency, as stored.</summary>
+        Private Shared Function frecuenciaDe(ByVal prestamoID As String) As FrecuenciaDePagos
+            Return CType(CInt(accesoDatos.escalar("SELECT FrecuenciaDePagos FROM prestamos WHERE PrestamoID = @p0", prestamoID)), FrecuenciaDePagos)
+        End Function
+
+        ''' <summary>The insurance and taxes of each pending installment of the loan stay due with it.</summary>
+        Private Shared Sub moverCargosConSusCuotas(ByVal prestamoID As String)
+            For Each cargos As String In {"seguros_pagos", "impuestos"}
+                accesoDatos.ejecutar("UPDATE " & cargos & " s SET Fecha = c.Fecha FROM cuotas c WHERE s.PrestamoID = @p0 AND c.PrestamoID = s.PrestamoID AND c.Numero = s.Numero " &
+                                     "AND s.Estado NOT IN (@p1, @p2) AND c.Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Next
         End Sub
     End Class
 End Namespace

@@ -160,8 +160,7 @@ Namespace Global.loanBase
 
         ''' <summary>Brings the loan's balances up to date after its charges changed.</summary>
         Private Sub refrescar(ByVal prestamoID As String)
-            Dim prestamo = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = @p0", prestamoID)(0)
-            owner.oLoans.actualizarCuota(prestamo, owner.oLoans.currentDate)
+            owner.oLoans.actualizarCuota(owner.oLoans.retrievePrestamoRow(prestamoID), owner.oLoans.currentDate)
         End Sub
 #End Region
 
@@ -267,7 +266,7 @@ Namespace Global.loanBase
             Dim cobros As New Cobros(oLoans)
             Dim resto As Decimal = monto
             For Each prestamoID As String In prestamos
-                Dim prestamo = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = @p0", prestamoID)(0)
+                Dim prestamo = owner.oLoans.retrievePrestamoRow(prestamoID)
                 resto = cobros.aplicarPago(prestamo, resto, fecha, recibo, CInt(owner.oConfig.curEmpleadoID), 0, tipo, numero)
                 owner.oLoans.actualizarCuota(prestamo, owner.oLoans.currentDate)
             Next
