@@ -634,7 +634,6 @@ Partial Public Class LoanControl
                             ' no two-row cap here.
                             paidSegurosAControl = PTent.oLoans.spAbonosTA.spAbonosCuotaIDMonto(PTent.oLoans.spPagosViewRow.PagoID, estados.Adelantada, tipoDeCuotas.PagoAMora, 251, 251)
                             interesCobrado = oConfig.toDecimal(ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text, False, False)
-                            ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)
                             curMorasView.moraCuotaID = PTent.oLoans.spPagosViewRow.PagoID
                             curMorasView.cuotaAbono += paidSegurosAControl
                             curMorasView.cuotaNumero = PTent.oLoans.spPagosViewRow.Numero
@@ -646,6 +645,7 @@ Partial Public Class LoanControl
                             'total cobrado
                             curMorasView.totalCobrado += paidSegurosAControl
                             interesCobrado += paidSegurosAControl
+                            ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)
                             paidCuotas += paidSegurosAControl 'cuota pagada con abono
                             montoMoratorioPagadoTotal += paidSegurosAControl
                         End If

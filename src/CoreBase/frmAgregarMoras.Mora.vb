@@ -34,9 +34,9 @@ Namespace Global.CoreBase
             AcceptButton = btnAgregar
             CancelButton = btnCancelar
             cuotas = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Numero, Fecha, Monto - COALESCE(Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = c.CuotaID AND a.TipoDeAbono = @p4 AND a.Estado = @p5), 0) AS Monto, " &
-                                        "COALESCE((SELECT SUM(m.Monto) FROM moras m WHERE m.CuotaID = c.CuotaID AND m.Estado <> @p2), 0) AS cargado " &
+                                        "COALESCE((SELECT SUM(m.Monto) FROM moras m WHERE m.CuotaID = c.CuotaID AND m.Estado NOT IN (@p2, @p6)), 0) AS cargado " &
                                         "FROM cuotas c WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2) AND Fecha < @p3 ORDER BY Numero",
-                                        CStr(prestamo.PrestamoID), estados.Cancelado, estados.Inhabilitado, PTent.oLoans.currentDate, tipoDeCuotas.PagoACuota, estados.Adelantada)
+                                        CStr(prestamo.PrestamoID), estados.Cancelado, estados.Inhabilitado, PTent.oLoans.currentDate, tipoDeCuotas.PagoACuota, estados.Adelantada, estados.Anulado)
             For Each cuota As DataRow In cuotas.Rows
                 cmbCuotas.Items.Add("Cuota " & CStr(cuota("Numero")) & " vencida el " & CDate(cuota("Fecha")).ToShortDateString)
             Next

@@ -51,7 +51,7 @@ Namespace Global.CoreBase
                 item.SubItems.Add(FormatCurrency(mora("Monto"), PTent.oConfig.decimalPlaces))
                 item.SubItems.Add(FormatCurrency(mora("Descuento"), PTent.oConfig.decimalPlaces))
                 Dim estado As estados = CType(CInt(mora("Estado")), estados)
-                item.SubItems.Add(If(estado = estados.Cancelado, "Saldada", If(estado = estados.Inhabilitado, "Anulada", "Pendiente")))
+                item.SubItems.Add(If(estado = estados.Cancelado, "Saldada", If(estado = estados.Adelantada, "Pendiente", "Anulada")))
                 item.SubItems.Add(If(IsDBNull(mora("Recibo")), "Ninguno", CStr(mora("Recibo"))))
                 If estado = estados.Adelantada Then pendiente += Convert.ToDecimal(mora("Monto")) - Convert.ToDecimal(mora("Descuento"))
             Next

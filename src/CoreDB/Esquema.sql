@@ -290,11 +290,12 @@ CREATE TABLE IF NOT EXISTS abonos (
 );
 
 -- What is charged on a loan, one row per charge, TipoDeCuota as TipoDeCobro: 12 installment
--- (pagoACuota), 13 late fee (PagoAMora), 14 insurance (pagoASeguro), 8 cost (Gastos), 15 tax.
+-- (pagoACuota), 13 late fee (PagoAMora), 14 insurance (pagoASeguro), 8 cost (Gastos), 15 tax. A voided
+-- late fee (Estado 5, estados.Anulado) is not charged and is left out.
 CREATE OR REPLACE VIEW pagos_view AS
     SELECT CuotaID AS PagoID, PrestamoID, Numero, Monto, Principal, Descuento, Fecha, FechaSaldada, Estado, Recibo,
            0 AS Tipo, 12 AS TipoDeCuota FROM cuotas
-    UNION ALL SELECT MoraID, PrestamoID, Numero, Monto, 0, Descuento, Fecha, FechaSaldada, Estado, Recibo, 0, 13 FROM moras
+    UNION ALL SELECT MoraID, PrestamoID, Numero, Monto, 0, Descuento, Fecha, FechaSaldada, Estado, Recibo, 0, 13 FROM moras WHERE Estado <> 5
     UNION ALL SELECT SeguroPagoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, 0, 14 FROM seguros_pagos
     UNION ALL SELECT CostosLegalesID, PrestamoID, Numero, Costo, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, TipoDeCosto, 8 FROM costos_legales
     UNION ALL SELECT ImpuestoID, PrestamoID, Numero, Monto, 0, NULL, Fecha, FechaSaldada, Estado, Recibo, Tipo, 15 FROM impuestos;

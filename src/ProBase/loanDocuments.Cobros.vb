@@ -133,7 +133,7 @@ Namespace Global.ProBase
         ''' <summary>Voids the pending late fees of an installment of a loan; returns the status-bar sentence.</summary>
         Public Function anularMora(ByVal cuotaID As Long, ByVal prestamoID As String) As String
             Dim anuladas As Integer = accesoDatos.ejecutar("UPDATE moras SET Estado = @p2 WHERE CuotaID = @p0 AND PrestamoID = @p1 AND Estado = @p3",
-                                                           cuotaID, prestamoID, estados.Inhabilitado, estados.Adelantada)
+                                                           cuotaID, prestamoID, estados.Anulado, estados.Adelantada)
             actualizarCuota(retrievePrestamoRow(prestamoID), currentDate)
             Return If(anuladas = 0, "La cuota no tiene moras pendientes.", anuladas & " mora(s) del préstamo " & prestamoID & " anulada(s).")
         End Function

@@ -637,6 +637,7 @@ Namespace Global.coreTypes
         Adelantada = 0
         Cancelado = 1
         Inhabilitado = 2
+        Anulado = 5
     End Enum
 
     Public Enum etapaDePrestamo

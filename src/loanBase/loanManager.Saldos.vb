@@ -5,10 +5,10 @@ Namespace Global.loanBase
     Partial Public Class loanManager
         ''' <summary>
         ''' Works out a loan's balances at a date into saldos from its installments and other charges:
-        ''' paid (Cancelado) ones and the abonos on the others are collected (on an installment the
-        ''' interest before the capital, as aplicarPago takes them), what is left of unpaid ones due
-        ''' before the date is overdue. Returns the current debt: the capital still owed plus the
-        ''' overdue interest and charges.
+        ''' paid (Cancelado) ones, less what was forgiven of them (Descuento), and the abonos on the others
+        ''' are collected (on an installment the interest before the capital, as aplicarPago takes them),
+        ''' what is left of unpaid ones due before the date is overdue. Returns the current debt: the
+        ''' capital still owed plus the overdue interest and charges.
         ''' </summary>
         Public Function calcularSaldo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal soloCuotas As Boolean, ByVal conCargos As Boolean,
                                       ByVal saldos As Saldos, ByVal actualizar As Boolean) As Decimal
@@ -16,7 +16,7 @@ Namespace Global.loanBase
                 "WITH v AS (SELECT v.*, CASE WHEN v.Estado = @p1 THEN 0 ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.Estado = @p3 AND a.TipoDeAbono = " &
                 "CASE v.TipoDeCuota WHEN 12 THEN @p4 WHEN 13 THEN @p5 WHEN 8 THEN @p6 ELSE @p7 END), 0) END AS abonado FROM pagos_view v WHERE v.PrestamoID = @p0), " &
                 "c AS (SELECT TipoDeCuota, Estado = @p1 AS pagado, Estado <> @p1 AND Fecha < @p2 AS vencido, Fecha <= @p2 AS incurrido, 1 AS cantidad, " &
-                "Monto - abonado AS monto, Principal - GREATEST(abonado - Monto + Principal, 0) AS capital FROM v UNION ALL " &
+                "Monto - COALESCE(Descuento, 0) - abonado AS monto, Principal - GREATEST(abonado - Monto + Principal, 0) AS capital FROM v UNION ALL " &
                 "SELECT TipoDeCuota, true, false, Fecha <= @p2, 0, abonado, GREATEST(abonado - Monto + Principal, 0) FROM v WHERE abonado > 0) " &
                 "SELECT TipoDeCuota, pagado, vencido, incurrido, SUM(cantidad) AS cantidad, SUM(monto) AS monto, SUM(capital) AS capital FROM c GROUP BY 1, 2, 3, 4",
                 CStr(prestamo.PrestamoID), estados.Cancelado, fecha, estados.Adelantada, tipoDeCuotas.PagoACuota, tipoDeCuotas.PagoAMora, tipoDeCuotas.PagoACostosIDs, tipoDeCuotas.PagoADeducidosIDs)

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>P1–P3, P9, P11, R13: payments over a loan's charges, receipts, annulling and late fees.</summary>
+''' <summary>P1–P3, P8, P9, P11, R13: payments over a loan's charges, receipts, annulling and late fees.</summary>
 <Collection("BaseDeDatos")>
 Public Class CobrosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -244,6 +244,39 @@ Public Class CobrosTests
         Assert.Equal(FormatCurrency(110, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(10).Text)
         ' The charge's row shows its 20 under Cobrado too.
         Assert.Equal(FormatCurrency(20, ventana.oConfig.decimalPlaces), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-1").SubItems(10).Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub UnaMoraAnuladaNoSeDebe()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS28B")
+        ventana.oLoans.anularMora(1, "C-1")
+        ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+        ' The voided fee of 5 is neither on installment 1, nor in the summary's Moras, nor overdue.
+        Assert.Equal(0D, ventana.oConfig.toDecimal(filaDeCuota(ventana, 1).SubItems(8).Text, False, False))
+        Assert.Contains("Moras= " & FormatCurrency(0, ventana.oConfig.decimalPlaces), ventana.ManageLoan.cuotasBox.Text)
+        Assert.Equal(FormatCurrency(0, 2), ventana.ManageLoan.lblAtrassadoMoras.Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DeUnaMoraPagadaSeCobraLoQueNoSePerdono()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS28C")
+        ' Of the fee of 5, 3 is forgiven; 132 pays the charge (20), the 2 left of the fee and installment 1 (110).
+        ventana.oLoans.descontarMoras(prestamo(ventana), 2, Date.Today, RecursoRol.Oficinista, False)
+        cobrar(ventana, 132)
+        Assert.Equal(FormatCurrency(2, 2), ventana.ManageLoan.lblMorasCobradas.Text)
+        Assert.Equal(FormatCurrency(132, 2), ventana.ManageLoan.lblTotalCobradoTop.Text)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElAbonoAUnaMoraSeVeEnElCobradoDeSuCuota()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS28D")
+        ' 22 pays the charge (20) and 2 on account of installment 1's fee of 5.
+        cobrar(ventana, 22)
+        ventana.ManageLoan.distributeCuotas(prestamo(ventana))
+        Assert.Equal(FormatCurrency(2, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(10).Text)
         ventana.Dispose()
     End Sub
 
