@@ -85,7 +85,7 @@ Namespace Global.loanBase
                                      empleadoID, estados.Cancelado, formaDeCobro, tipo, fecha)
                 resto -= pago
             Next
-            If resto < monto Then accesoDatos.ejecutar("UPDATE prestamos SET ultimoPago = @p1 WHERE PrestamoID = @p0", CStr(prestamo.PrestamoID), fecha)
+            If resto < monto Then accesoDatos.ejecutar("UPDATE prestamos SET ultimoPago = GREATEST(ultimoPago, @p1) WHERE PrestamoID = @p0", CStr(prestamo.PrestamoID), fecha)
             Return resto
         End Function
 

@@ -162,6 +162,15 @@ Public Class ImportesTests
     End Sub
 
     <Fact>
+    Public Sub UnPagoImportadoMasAntiguoNoAtrasaElUltimoPago()
+        Dim v As frmPresTent = ventana("IMPORTES28", True)
+        importar(v, llenar(ProBase.FileResources.Pagos, {"P-1", Date.Today.AddDays(-1), 100, "E-3"}), Sub(i) i.ImportarPagos())
+        importar(v, llenar(ProBase.FileResources.Pagos, {"P-1", Date.Today.AddDays(-3), 100, "E-4"}), Sub(i) i.ImportarPagos())
+        Assert.Equal({Date.Today.AddDays(-1).ToString("yyyy-MM-dd")}, filas("SELECT ultimoPago FROM prestamos"))
+        v.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LasGarantiasSeImportanParaSusClientes()
         Dim v As frmPresTent = ventana("IMPORTES5", True)
         Dim texto As String = importar(v, llenar(ProBase.FileResources.Garantias, {"001-1", "Motor", "Honda 2019", "Honda", "CG", "S-1", 1, 1, 45000}, {"001-1"}), Sub(i) i.ImportarGarantias())
