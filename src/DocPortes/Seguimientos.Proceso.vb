@@ -73,14 +73,16 @@ Namespace Global.DocPortes
             End Try
         End Sub
 
-        ''' <summary>Sends each loan's overdue notice to its client's WhatsApp, with the progress on the status bar.</summary>
+        ''' <summary>Sends the overdue notice of each loan with amounts overdue to its client's WhatsApp, with the progress on the status bar.</summary>
         Public Sub procesarSeguimientosWhatsApp()
             Dim n As Integer = 0
             Try
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
                     n += 1
                     Dim telefono As Long = pTent.oLoans.retrieveWhatsAPPphoneNumber(CInt(prestamo.ClienteID))
-                    If telefono = 0 Then
+                    If IsDBNull(prestamo.MontoVencido) OrElse CDec(prestamo.MontoVencido) <= 0 Then
+                        ' Nothing overdue: no notice.
+                    ElseIf telefono = 0 Then
                         sinNumero += 1
                     Else
                         pTent.oLoans.enviarMensajeEnWhatsApp(telefono, pTent.oLoans.textoDeCobro(prestamo, Nothing))

@@ -96,6 +96,29 @@ Public Class RestoTests
     End Sub
 
     <Fact>
+    Public Sub LosSeguimientosPorWhatsAppDeLaListaSoloVanALosAtrasados()
+        Dim ventana As frmPresTent = ventanaConPrestamo("RESTO28")
+        ' R-2 of Luis Paz (WhatsApp 809-555-0042): one installment due next month, nothing overdue.
+        accesoDatos.ejecutar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Luis', 'Paz')")
+        accesoDatos.ejecutar("INSERT INTO telefonia (EntidadID, EntidadTipo, Numero, Tipo) VALUES (2, @p0, '809-555-0042', 'Celular')", Entidades.Clientes)
+        accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, OficinaID, Etapa, Estado, Fecha, MontoPrestamo, MontoAprobado, CantidadDeCuotas, MontoPorPagos, FrecuenciaDePagos, Incurrimiento, Interes, Moneda) " &
+                             "SELECT 'R-2', 2, EmpleadoID, OficinaID, Etapa, Estado, @p0, 100, 100, 1, 110, FrecuenciaDePagos, 0, 1, Moneda FROM prestamos", Date.Today)
+        accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES ('R-2', 1, @p0, 110, 100)", Date.Today.AddMonths(1))
+        ventana.ManageLoan.downloadPrestamos(Nothing, apartaciones.Todas, 0, True)
+        Assert.Equal(2, ventana.ManageLoan.curPrestamosTable.Count)
+        ventana.ManageLoan.progLoaded = True
+        invocar(ventana.ManageLoan, "SeguimientosPorWhatsAppToolStripMenuItem_Click")
+        Dim hilo = CType(GetType(LoanControl).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana.ManageLoan), Threading.Thread)
+        While hilo.IsAlive
+            Application.DoEvents()
+        End While
+        Assert.Equal("Seguimientos por WhatsApp enviados: 1.", ventana.statusText.Text)
+        Assert.Contains("tiene 110.00 en pagos atrasados", whatsApp())
+        Assert.Equal("[]", New WebClient().DownloadString(servicios & "whatsapp/8095550042").Trim)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ElEstadoDeCuentaYElReciboSeEnvianPorWhatsApp()
         Dim ventana As frmPresTent = ventanaConPrestamo("RESTO2")
         Dim recibo As String
