@@ -625,7 +625,7 @@ Partial Public Class LoanControl
                             curMorasView.totalCobrado += PTent.oLoans.spPagosViewRow.Monto
 
                             interesCobrado += PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
-                            paidCuotas += PTent.oLoans.spPagosViewRow.Monto
+                            paidCuotas += PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
                             montoMoratorioPagadoTotal += PTent.oLoans.spPagosViewRow.Monto
                             ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)
                         Else

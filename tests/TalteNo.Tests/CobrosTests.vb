@@ -267,6 +267,7 @@ Public Class CobrosTests
         cobrar(ventana, 132)
         Assert.Equal(FormatCurrency(2, 2), ventana.ManageLoan.lblMorasCobradas.Text)
         Assert.Equal(FormatCurrency(132, 2), ventana.ManageLoan.lblTotalCobradoTop.Text)
+        Assert.Contains("Pagado = " & FormatCurrency(132, 2) & " ", ventana.ManageLoan.cuotasBox.Text)
         ventana.Dispose()
     End Sub
 
