@@ -43,7 +43,7 @@ Partial Public Class LoanControl
 
     Private Sub lnkCalcular_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkCalcular.LinkClicked
         Try
-            recalcularLosPagos(True)
+            calculateTerms(PTent.oLoans.oLoans, txtMontoAprobado.Text, txtCostoDeCierre.Text, txtIntereses.Text, True, txtTermino.Text, txtCuotas.Text, txtGraciaMoratoriaCuota.Text, txtMontoPrestamo.Text, txtPagos.Text, txtMontoTotal.Text, txtGraciaMoratoria.Text, txtMontoMesMoratorio.Text, txtPorcentageMoratorio.Text, txtMontoCuotaMoratoria.Text) : distributeCuotasNuevas()
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try

@@ -433,12 +433,15 @@ Partial Public Class LoanControl
             PTent.Activate()
             'Here we create a new contract and prepare it so that it can be used to create the document
             'First of all we need to save the document so that the loan has a tipoDeActo 
+            Dim actoDelPrestamo As Object = curPrestamoRow.TipoDeActo
             curPrestamoRow.TipoDeActo = tipoDeContrato
             ' TipoDeActo is set on the row just before this, so unContrato sees the chosen type.
             ' Non-notarial types arrive here with Nothing for both witness rows.
             Dim curContract As unContrato = New unContrato(PTent.oLoans.coreDataCopy, curPrestamoRow, EmpleadoRow, segEmpleadoRow)
             If Config.curConf.developingMachine Then Debug.handleMessage("Entereing PTent.oLoans.selectDoc ...0", "createContratoDePrestamo", Config.curConf.developingMachine, Config.curConf.developingMachine)
             PTent.oLoans.selectDoc(tipoDeDocumento.Contrato, curContract, 0D)
+            ' A letter or custom document (past the editor's seven acts) does not replace the loan's act.
+            If tipoDeContrato > coreTypes.TipoDeActo.PagaréSimple Then curPrestamoRow.TipoDeActo = actoDelPrestamo : PTent.oLoans.actualizarPrestamo(curPrestamoRow)
 #End Region
 #If Not developerFlag Then
         Catch ex As Exception

@@ -99,7 +99,7 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' Writes the installments the loan's terms give; with reemplazar the unpaid ones stored
-        ''' before are replaced (the dates move with the disbursement date). Refreshes the balances.
+        ''' before are replaced (the dates move with the disbursement date). Refreshes the balances and the total at term.
         ''' </summary>
         Public Sub createCuotas(ByVal fila As prestamosDS.spPrestamosRow, ByVal reemplazar As Boolean)
             If reemplazar Then
@@ -109,7 +109,7 @@ Namespace Global.ProBase
                 accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, FechaInicio, Fecha, Monto, Principal, Estado) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6)",
                                      fila.PrestamoID, cuota.Numero, fila.Fecha, cuota.Fecha, cuota.Monto, cuota.Principal, cuota.Estado)
             Next
-            actualizarCuota(fila, currentDate)
+            calcularInteres(fila, currentDate)
         End Sub
 
         ''' <summary>The insurance installments of a loan: its cost spread over the loan's installments, due with them.</summary>

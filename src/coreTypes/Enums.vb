@@ -159,13 +159,13 @@ Namespace Global.coreTypes
         AmortizadoComp = 3
         Arrendamiento = 4
         CapitalAlTernino = 5
-        CAPITALPENDIENTE = 6
-        CAPITALSINTERMINO = 7
+        CAPITALPENDIENTE = InteresCP
+        CAPITALSINTERMINO = InteresCLargo
         CapitaMontoAcumuladoAlPrincipal = 8
         ClienteIdeal = 9
         FN_Flat_Front_Balance = 10
         FRANCESA = 3
-        INSOLUTOCAPIGINTDECR = 12
+        INSOLUTOCAPIGINTDECR = FN_Flat_Front_Balance
         IntercambieSuFavor = 13
         InteresAtrazado = 14
         InteresCLargo = 15
@@ -175,8 +175,8 @@ Namespace Global.coreTypes
         MontoTotalACapital = 19
         Personalizado = 20
         PrimerCuotaAFuturo = 21
-        SaldoInsoluto = 12
-        SinTermino = 7
+        SaldoInsoluto = INSOLUTOCAPIGINTDECR
+        SinTermino = CAPITALSINTERMINO
         SOLOINTERES = 5
         SUBSCRIPCIÓN = 25
     End Enum

@@ -108,7 +108,6 @@ Public Class AccionesTests
         Assert.Contains("Ana Gómez", documento("P-1 Contrato de Arrendamiento"))
         Assert.Contains("Luis Mota", documento("P-1 Contrato de Arrendamiento"))
         Assert.Contains("LA PRESTAMISTA", documento("P-1 Contrato de Arrendamiento"))
-        Assert.Equal(CInt(TipoDeActo.DocumentoPersonalizadoDos), CInt(prestamo("TipoDeActo")))
         Assert.Contains("<h1>Carta de Cobro Amistosa</h1>", documento("P-1 Carta de Cobro Amistosa"))
         Assert.Contains(FormatCurrency(220, 2), documento("P-1 Carta de Saldo y Paz"))
         ventana.Dispose()

@@ -60,10 +60,7 @@ Public Class GestionDePrestamosTests
     <InlineData(Incurrimiento.LINEAL, 4, 324, 324, 1200)>
     <InlineData(Incurrimiento.INSOLUTOCAPIGINTDECR, 4, 324, 306, 1200)>
     <InlineData(Incurrimiento.CAPITALSINTERMINO, 1, 24, 1200, 1200)>
-    <InlineData(Incurrimiento.CAPITALPENDIENTE, 2, 624, 624, 1200)>
-    <InlineData(Incurrimiento.FN_Flat_Front_Balance, 4, 324, 306, 1200)>
-    <InlineData(Incurrimiento.InteresCP, 4, 24, 1224, 1200)>
-    <InlineData(Incurrimiento.InteresCLargo, 4, 24, 1200, 1200)>
+    <InlineData(Incurrimiento.CAPITALPENDIENTE, 2, 24, 1224, 1200)>
     Public Sub CadaFormulaRepartePagoYCapital(formula As Incurrimiento, cuotas As Integer, primera As Decimal, ultima As Decimal, capital As Decimal)
         Dim calculadas = cuotasCalculadas(formula, FrecuenciaDePagos.Mensual, cuotas, "2%")
         Assert.Equal(primera, CDec(calculadas(0).Monto))
@@ -100,6 +97,60 @@ Public Class GestionDePrestamosTests
             Dim guardadas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Monto, Principal FROM cuotas ORDER BY Numero")
             Assert.Equal(vista, guardadas.Rows.Cast(Of DataRow).Select(Function(f) {FormatCurrency(f(0), 2), FormatCurrency(f(1), 2), FormatCurrency(CDec(f(0)) - CDec(f(1)), 2)}).ToArray)
         End Using
+        ventana.Dispose()
+    End Sub
+
+    ''' <summary>L16: each of these formula items ticks itself, fixes its installments and previews what is stored (20,000 at 3% a month, 8 asked).</summary>
+    <Theory>
+    <InlineData("InsolutoCapitalIgualInterésDescendienteToolStripMenuItem", 8, 3100)>
+    <InlineData("CapitalPendienteToolStripMenuItem", 2, 600)>
+    <InlineData("CapitalSinTérminoToolStripMenuItem", 1, 600)>
+    Public Sub CadaFormulaDelMenuSeMarcaYDaSusCuotas(item As String, cuotas As Integer, primera As Decimal)
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION10" & cuotas)
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            pantalla.marcarFormasDePagos(FrecuenciaDePagos.Mensual, False)
+            pantalla.txtMontoAprobado.Text = "20000"
+            pantalla.txtIntereses.Text = "3%"
+            pantalla.txtCuotas.Text = "8"
+            llamar(pantalla, item & "_Click", Nothing, EventArgs.Empty)
+            Assert.True(DirectCast(CallByName(pantalla, item, CallType.Get), ToolStripMenuItem).Checked)
+            Assert.Equal(cuotas.ToString, pantalla.txtCuotas.Text)
+            Assert.Equal(FormatCurrency(primera, 2), pantalla.listCuotasNuevas.Items(0).SubItems(1).Text)
+            Dim vista As Integer = pantalla.listCuotasNuevas.Items.Count
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(CLng(vista), CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas")))
+            llamar(pantalla, "adjustFormulaMenu", Incurrimiento.AMORTIZADO, False)
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    ''' <summary>L15: Calcular with no amount says what is missing.</summary>
+    <Fact>
+    Public Sub CalcularSinMontoDiceLoQueFalta()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION11")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using mensajes As New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            pantalla.txtMontoAprobado.Text = ""
+            pantalla.txtCuotas.Text = "12"
+            llamar(pantalla, "lnkCalcular_LinkClicked", Nothing, Nothing)
+            Assert.Contains("Debe indicar el monto aprobado.", mensajes.Textos)
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    ''' <summary>L15: the loan's total at term is what its installments add up to (10,000 at 5% in 12: 11 of 1,128.25 and one of 1,128.33).</summary>
+    <Fact>
+    Public Sub ElTotalAlTerminoEsLaSumaDeLasCuotas()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION12")
+        Dim codigo As String
+        Using New Mensajes
+            codigo = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "10000", "5%", "12")
+        End Using
+        Assert.Equal(13539.08D, CDec(accesoDatos.escalar("SELECT sum(Monto) FROM cuotas WHERE PrestamoID = @p0", codigo)))
+        Assert.Equal(13539.08D, CDec(accesoDatos.escalar("SELECT MontoEstimadoAlTermino FROM prestamos WHERE PrestamoID = @p0", codigo)))
         ventana.Dispose()
     End Sub
 
@@ -204,6 +255,29 @@ Public Class GestionDePrestamosTests
             Assert.Equal(6L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = @p0", codigo)))
             Assert.Equal(6, CInt(accesoDatos.escalar("SELECT CantidadDeCuotas FROM prestamos WHERE PrestamoID = @p0", codigo)))
         End Using
+        ventana.Dispose()
+    End Sub
+
+    ''' <summary>L11: a letter or custom document printed for a loan leaves it its act, with which the editor opens it.</summary>
+    <Fact>
+    Public Sub UnaCartaODocumentoImpresoNoCambiaElActoDelPrestamo()
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION13")
+        Dim pantalla As LoanControl = ventana.ManageLoan
+        Using New Mensajes
+            pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
+            pantalla.cbxTipoActo.SelectedIndex = TipoDeActo.PagaréSimple
+            llamar(pantalla, "cbxTipoActo_DropDownClosed", Nothing, EventArgs.Empty)
+            pantalla.txtMontoAprobado.Text = "1000"
+            pantalla.txtIntereses.Text = "2%"
+            pantalla.txtCuotas.Text = "3"
+            llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)
+            pantalla.ListPrestamos.Items(0).Focused = True
+            llamar(pantalla, "CartaDeRutaToolStripMenuItem44_Click", Nothing, EventArgs.Empty)
+            llamar(pantalla, "DocumentoPersonalizadoToolStripMenuItem44_Click", Nothing, EventArgs.Empty)
+            llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        End Using
+        Assert.Equal(CInt(TipoDeActo.PagaréSimple), pantalla.cbxTipoActo.SelectedIndex)
+        Assert.Equal(CInt(TipoDeActo.PagaréSimple), CInt(accesoDatos.escalar("SELECT TipoDeActo FROM prestamos")))
         ventana.Dispose()
     End Sub
 
