@@ -41,6 +41,16 @@ Partial Public Class LoanControl
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a list refilled with fewer rows keeps the row it last hot-tracked and reads it when
+    ''' the pointer then moves where there is no row (after raising MouseMove), so hot tracking is on
+    ''' only while the pointer is over a row.
+    ''' </summary>
+    Private Sub listas_MouseMove(sender As Object, e As MouseEventArgs) Handles ListCuotas.MouseMove, ListPrestamos.MouseMove, garantiaListGarante.MouseMove, listCuotasNuevas.MouseMove, garantiaList.MouseMove
+        Dim lista As ListView = sender
+        lista.HotTracking = lista.GetItemAt(e.X, e.Y) IsNot Nothing
+    End Sub
+
     Private Sub lnkCalcular_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkCalcular.LinkClicked
         Try
             calculateTerms(PTent.oLoans.oLoans, txtMontoAprobado.Text, txtCostoDeCierre.Text, txtIntereses.Text, True, txtTermino.Text, txtCuotas.Text, txtGraciaMoratoriaCuota.Text, txtMontoPrestamo.Text, txtPagos.Text, txtMontoTotal.Text, txtGraciaMoratoria.Text, txtMontoMesMoratorio.Text, txtPorcentageMoratorio.Text, txtMontoCuotaMoratoria.Text) : distributeCuotasNuevas()
