@@ -315,7 +315,7 @@ Public Class AccionesTests
         Dim servicios As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18808 --datos " & datos) With {.UseShellExecute = False})
         Dim correo As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:18825") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18808, 18825)
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18808/"
             Config.curConf.servidorSMTP = "127.0.0.1"
             Config.curConf.puertoSMTP = 18825

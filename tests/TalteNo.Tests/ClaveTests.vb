@@ -15,7 +15,7 @@ Public Class ClaveTests
         Dim correo As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:2525") With {
                                                    .UseShellExecute = False, .RedirectStandardOutput = True})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(2525)
             Config.curConf.servidorSMTP = "127.0.0.1"
             Config.curConf.puertoSMTP = 2525
             Using mensajes As New Mensajes

@@ -14,6 +14,22 @@ Public Class BaseDeDatosFixture
         configuracion.puertoDB = Puerto
     End Sub
 
+    ''' <summary>Waits until a server started by a test listens on each port (up to 20 s each).</summary>
+    Public Shared Sub esperarPuerto(ParamArray puertos() As Integer)
+        For Each numero As Integer In puertos
+            Dim limite As Date = Now.AddSeconds(20)
+            Do
+                Try
+                    Using cliente As New Net.Sockets.TcpClient("127.0.0.1", numero)
+                    End Using
+                    Exit Do
+                Catch ex As Net.Sockets.SocketException When Now < limite
+                    Threading.Thread.Sleep(100)
+                End Try
+            Loop
+        Next
+    End Sub
+
     ''' <summary>Creates a company as the first-run wizard does and returns its database object.</summary>
     Public Function crearEmpresa(codigo As String) As DataBase
         Dim db As New DataBase("CLAVE", True)

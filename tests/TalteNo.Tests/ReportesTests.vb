@@ -197,7 +197,7 @@ Public Class ReportesTests
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
         Dim servicios As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18811 --datos " & datos) With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18811)
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18811/"
             ventana.oLoans.changeParametro(Parametros.ProveedorReportesCrediticios, "Buro")
             Using mensajes As New Mensajes
@@ -243,7 +243,7 @@ Public Class ReportesTests
         accesoDatos.ejecutar("INSERT INTO email (EntidadID, EntidadTipo, EmailAddress) VALUES (1, @p0, 'ana@example.com')", Entidades.Clientes)
         Dim correo As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m aiosmtpd -n -l 127.0.0.1:2539") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(2539)
             Config.curConf.servidorSMTP = "127.0.0.1"
             Config.curConf.puertoSMTP = 2539
             Using mensajes As New Mensajes

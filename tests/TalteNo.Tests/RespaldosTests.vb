@@ -46,7 +46,7 @@ Public Class RespaldosTests
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
         Dim servicios As Process = Process.Start(New ProcessStartInfo("python3", """" & script & """ --puerto 18766 --datos " & datos) With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18766)
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18766/"
             Config.curConf.doUPdates = True
             For Each servicio As String In {"soporte/", "hospedaje/"}
@@ -99,7 +99,7 @@ Public Class RespaldosTests
         Dim remota As String = IO.Directory.CreateDirectory(carpeta & "-ftp").FullName
         Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -w -i 127.0.0.1 -p 18722 -d " & remota & " -u respaldos -P clave") With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18722)
             Config.curConf.servidorRespaldosFTP = "ftp://respaldos:clave@127.0.0.1:18722/respaldos/"
             ' B6 with remote backups: every company database is copied to the folder and to the FTP server.
             Dim empresas As Integer = CInt(CoreDB.accesoDatos.escalar("SELECT COUNT(*) FROM pg_database WHERE datname LIKE 'talteno\_%'"))

@@ -19,7 +19,7 @@ Public Class RestoTests
         Me.fixture = fixture
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
         procesos.Add(Process.Start(New ProcessStartInfo("/usr/bin/python3", """" & script & """ --puerto 18841 --datos " & IO.Path.Combine(IO.Path.GetTempPath, "resto-" & Guid.NewGuid.ToString("N"))) With {.UseShellExecute = False}))
-        Threading.Thread.Sleep(1500)
+        BaseDeDatosFixture.esperarPuerto(18841)
         Config.curConf.servidorDeServicios = servicios
     End Sub
 

@@ -17,7 +17,7 @@ Public Class ServiciosTests
         Me.fixture = fixture
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
         servicios = Process.Start(New ProcessStartInfo("python3", """" & script & """ --puerto 18865 --datos " & datos) With {.UseShellExecute = False})
-        Threading.Thread.Sleep(1500)
+        BaseDeDatosFixture.esperarPuerto(18865)
         Config.curConf.servidorDeServicios = "http://127.0.0.1:18865/"
     End Sub
 
@@ -153,7 +153,7 @@ Public Class ServiciosTests
         IO.File.WriteAllText(IO.Path.Combine(publicado, "SistemaParche.exe"), "parche 101")
         Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 18822 -d " & publicado & " -u FTP_USER_PLACEHOLDER -P FTP_PASSWORD_PLACEHOLDER") With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18822)
             Config.curConf.servidorFTP = "ftp://127.0.0.1:18822/"
             Config.curConf.isCurDataBaseLocal = True
             Config.curConf.EvrifenParcheDir = IO.Path.Combine(datos, "Parche")

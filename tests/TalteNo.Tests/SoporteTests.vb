@@ -20,7 +20,7 @@ Public Class SoporteTests
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
         Dim servicios As Process = Process.Start(New ProcessStartInfo("python3", """" & script & """ --puerto 18765 --datos " & datos) With {.UseShellExecute = False})
         Try
-            Threading.Thread.Sleep(1500)
+            BaseDeDatosFixture.esperarPuerto(18765)
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18765/"
             Dim asistencia As New CoreBase.frmAsistencia(New loanBase.loanManager, "Empresa PRUEBA8", "no imprime")
             asistencia.checkSupport()
@@ -40,7 +40,7 @@ Public Class SoporteTests
             IO.File.WriteAllText(IO.Path.Combine(publicado, "SistemaParche.exe"), "parche 2")
             Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 18721 -d " & publicado & " -u <FTP_USER> -P <FTP_PASSWORD>") With {.UseShellExecute = False})
             Try
-                Threading.Thread.Sleep(1500)
+                BaseDeDatosFixture.esperarPuerto(18721)
                 Config.curConf.servidorFTP = "ftp://127.0.0.1:18721/"
                 Config.curConf.EvrifenParcheDir = IO.Path.Combine(datos, "Parche")
                 Using mensajes As New Mensajes

@@ -18,14 +18,14 @@ Public Class WebTests
         Me.fixture = fixture
         IO.Directory.CreateDirectory(IO.Path.Combine(datos, "paginas"))
         Dim script As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/servicios.py"))
-        iniciar("""" & script & """ --puerto 18805 --datos " & datos)
+        iniciar("""" & script & """ --puerto 18805 --datos " & datos, 18805)
         Config.curConf.servidorDeServicios = servicios
     End Sub
 
-    Private Function iniciar(argumentos As String) As Process
+    Private Function iniciar(argumentos As String, puerto As Integer) As Process
         Dim proceso As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-u " & argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         procesos.Add(proceso)
-        Threading.Thread.Sleep(1500)
+        BaseDeDatosFixture.esperarPuerto(puerto)
         Return proceso
     End Function
 
@@ -60,7 +60,7 @@ Public Class WebTests
     <Fact>
     Public Sub LaPaginaSePublicaSeVisitaSeCambiaYSeBorraPorFTP()
         Dim ventana As frmPresTent = abrirVentana("WEB1")
-        iniciar("-m pyftpdlib -i 127.0.0.1 -p 18821 -d " & IO.Path.Combine(datos, "paginas") & " -w -u FTP_USER_PLACEHOLDER -P FTP_PASSWORD_PLACEHOLDER")
+        iniciar("-m pyftpdlib -i 127.0.0.1 -p 18821 -d " & IO.Path.Combine(datos, "paginas") & " -w -u FTP_USER_PLACEHOLDER -P FTP_PASSWORD_PLACEHOLDER", 18821)
         Config.curConf.servidorFTPPaginas = "ftp://127.0.0.1:18821/"
         Dim pagina As New CoreBase.frmWebPage(ventana)
         pagina.txtDescripcion.Text = "Prestamos personales"
@@ -83,7 +83,7 @@ Public Class WebTests
     <Fact>
     Public Sub ElEnlaceDeLaPaginaLlegaPorCorreo()
         Dim ventana As frmPresTent = abrirVentana("WEB2")
-        Dim catcher As Process = iniciar("-m aiosmtpd -n -l 127.0.0.1:18825")
+        Dim catcher As Process = iniciar("-m aiosmtpd -n -l 127.0.0.1:18825", 18825)
         Config.curConf.servidorSMTP = "127.0.0.1"
         Config.curConf.puertoSMTP = 18825
         For Each parametro In {57, 74, 61, 63}
