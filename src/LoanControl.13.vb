@@ -441,7 +441,7 @@ Partial Public Class LoanControl
             If Config.curConf.developingMachine Then Debug.handleMessage("Entereing PTent.oLoans.selectDoc ...0", "createContratoDePrestamo", Config.curConf.developingMachine, Config.curConf.developingMachine)
             PTent.oLoans.selectDoc(tipoDeDocumento.Contrato, curContract, 0D)
             ' A letter or custom document (past the editor's seven acts) does not replace the loan's act.
-            If tipoDeContrato > coreTypes.TipoDeActo.PagaréSimple Then curPrestamoRow.TipoDeActo = actoDelPrestamo : PTent.oLoans.actualizarPrestamo(curPrestamoRow)
+            If tipoDeContrato > coreTypes.TipoDeActo.PagaréSimple Then curPrestamoRow.TipoDeActo = actoDelPrestamo
 #End Region
 #If Not developerFlag Then
         Catch ex As Exception

@@ -624,8 +624,9 @@ Partial Public Class LoanControl
                             'total cobrado
                             curMorasView.totalCobrado += PTent.oLoans.spPagosViewRow.Monto
 
-                            interesCobrado += PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
-                            paidCuotas += PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
+                            Dim recibido As Decimal = PTent.oLoans.spPagosViewRow.Monto - If(PTent.oLoans.spPagosViewRow.IsDescuentoNull, 0, PTent.oLoans.spPagosViewRow.Descuento)
+                            interesCobrado += recibido
+                            paidCuotas += recibido
                             montoMoratorioPagadoTotal += PTent.oLoans.spPagosViewRow.Monto
                             ListCuotas.Items(cuotaIDModificada).SubItems(listCuotaCobrado.Index).Text = FormatCurrency(interesCobrado, oConfig.decimalPlaces)
                         Else

@@ -79,15 +79,16 @@ Namespace Global.DocPortes
             Try
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
                     n += 1
-                    Dim telefono As Long = pTent.oLoans.retrieveWhatsAPPphoneNumber(CInt(prestamo.ClienteID))
-                    If IsDBNull(prestamo.MontoVencido) OrElse CDec(prestamo.MontoVencido) <= 0 Then
-                        ' Nothing overdue: no notice.
-                    ElseIf telefono = 0 Then
-                        sinNumero += 1
-                    Else
-                        pTent.oLoans.enviarMensajeEnWhatsApp(telefono, pTent.oLoans.textoDeCobro(prestamo, Nothing))
-                        registrarEnvio(prestamo)
-                        enviados += 1
+                    ' Only a loan with an amount overdue gets a notice.
+                    If Not IsDBNull(prestamo.MontoVencido) AndAlso CDec(prestamo.MontoVencido) > 0 Then
+                        Dim telefono As Long = pTent.oLoans.retrieveWhatsAPPphoneNumber(CInt(prestamo.ClienteID))
+                        If telefono = 0 Then
+                            sinNumero += 1
+                        Else
+                            pTent.oLoans.enviarMensajeEnWhatsApp(telefono, pTent.oLoans.textoDeCobro(prestamo, Nothing))
+                            registrarEnvio(prestamo)
+                            enviados += 1
+                        End If
                     End If
                     avanzar(n, "Seguimiento por WhatsApp " & n & " de " & curPrestamoTable.Count & ": " & CStr(prestamo.PrestamoID), curPrestamoTable.Count)
                 Next

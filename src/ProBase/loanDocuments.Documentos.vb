@@ -84,7 +84,8 @@ Namespace Global.ProBase
                     titulo = If(titulosDeContratos.ContainsKey(acto), titulosDeContratos(acto), Config.curConf.toPhrase(acto.ToString))
                     If titulosPersonalizados.ContainsKey(acto) Then titulo = Convert.ToString(downloadParametro(titulosPersonalizados(acto), titulo))
                     plantilla = acto.ToString
-                    actualizarPrestamo(prestamo)
+                    ' The loan keeps the act drawn up; a letter or custom document (past the editor's seven acts) is not stored as its act.
+                    If acto <= TipoDeActo.PagaréSimple Then actualizarPrestamo(prestamo)
                 Else
                     titulo = documentos(tipo)(0)
                     plantilla = documentos(tipo)(1)
