@@ -7,7 +7,9 @@ Namespace Global.ProBase
     ''' hands the table to reporteArchivo, which writes the file (HTML, or an Excel workbook for the
     ''' Excel kind) and opens it; each returns the file written. Charges are the rows of pagos_view
     ''' (TipoDeCuota: 12 installment, 13 late fee, 14 insurance, 8 cost, 15 tax); paid is Estado 1
-    ''' (estados.Cancelado), voided 2 (estados.Inhabilitado), anything else pending.
+    ''' (estados.Cancelado), disabled 2 (estados.Inhabilitado: a disabled cost or insurance installment, the
+    ''' pending charges of a closed loan), anything else pending; a voided late fee (Estado 5, estados.Anulado,
+    ''' as anularMora leaves it) is not in pagos_view. A voided receipt's abonos are Estado 2.
     ''' </summary>
     Partial Public Class loanDocuments
         Public Property oNotificaciones As New Notificaciones
@@ -26,11 +28,20 @@ Namespace Global.ProBase
         Private Const unirSQL As String = " LEFT JOIN clientes cl ON cl.ClienteID = p.ClienteID LEFT JOIN empleados e ON e.EmpleadoID = p.EmpleadoID "
         Private Const conceptoSQL As String = "CASE v.TipoDeCuota WHEN 12 THEN 'Cuota' WHEN 13 THEN 'Mora' WHEN 14 THEN 'Seguro' WHEN 8 THEN 'Gasto' ELSE 'Impuesto' END"
 
-        ''' <summary>What was collected: the paid charges, on their date of payment, and the payments on account of charges still pending.</summary>
-        Private Const cobrosSQL As String = "WITH cobros AS (SELECT PrestamoID, Recibo, FechaSaldada AS FechaCobro, TipoDeCuota, Monto - COALESCE(Descuento, 0) AS Cobrado, " &
-            "CASE WHEN TipoDeCuota = 12 THEN Principal ELSE 0 END AS Capital FROM pagos_view WHERE Estado = 1 " &
-            "UNION ALL SELECT v.PrestamoID, a.Recibo, a.FechaTransaccion, v.TipoDeCuota, a.Abono, 0 FROM abonos a " &
-            "JOIN pagos_view v ON v.PagoID = a.CuotaID AND v.TipoDeCuota = a.TipoDeAbono WHERE a.Estado <> 2 AND v.Estado <> 1) "
+        ''' <summary>The payments on account (abonos, alias a) of a charge (alias v): an abono holds the tipoDeCuotas kind (1 installment, 3 late fee, 0 cost, 2 insurance or tax), as Cobros.aplicarPago writes it.</summary>
+        Private Const abonosDeSQL As String = "a.CuotaID = v.PagoID AND a.TipoDeAbono = CASE v.TipoDeCuota WHEN 12 THEN 1 WHEN 13 THEN 3 WHEN 8 THEN 0 ELSE 2 END"
+
+        ''' <summary>
+        ''' What was collected: each payment on account on its date (of an installment the interest before the capital, as
+        ''' Cobros.aplicarPago takes them), and each paid charge on its date of payment, less what was forgiven and paid on account of it.
+        ''' </summary>
+        Private Const cobrosSQL As String = "WITH abonados AS (SELECT v.PrestamoID, v.PagoID, v.TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono, " &
+            "GREATEST(SUM(a.Abono) OVER w - v.Monto + v.Principal, 0) - GREATEST(SUM(a.Abono) OVER w - a.Abono - v.Monto + v.Principal, 0) AS Capital FROM abonos a " &
+            "JOIN pagos_view v ON " & abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID)), " &
+            "cobros AS (SELECT PrestamoID, Recibo, FechaSaldada AS FechaCobro, TipoDeCuota, Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) AS Cobrado, " &
+            "CASE WHEN TipoDeCuota = 12 THEN Principal - COALESCE(b.Capital, 0) ELSE 0 END AS Capital FROM pagos_view LEFT JOIN (SELECT TipoDeCuota, PagoID, " &
+            "SUM(Abono) AS Abono, SUM(Capital) AS Capital FROM abonados GROUP BY 1, 2) b USING (TipoDeCuota, PagoID) WHERE Estado = 1 " &
+            "UNION ALL SELECT PrestamoID, Recibo, FechaTransaccion, TipoDeCuota, Abono, Capital FROM abonados) "
         Private Const montosCobradosSQL As String = "SUM(CASE WHEN c.TipoDeCuota = 12 THEN c.Capital ELSE 0 END) AS ""Capital"", " &
             "SUM(CASE WHEN c.TipoDeCuota = 12 THEN c.Cobrado - c.Capital ELSE 0 END) AS ""Interés"", SUM(CASE WHEN c.TipoDeCuota = 13 THEN c.Cobrado ELSE 0 END) AS ""Moras"", " &
             "SUM(CASE WHEN c.TipoDeCuota = 14 THEN c.Cobrado ELSE 0 END) AS ""Seguros"", SUM(CASE WHEN c.TipoDeCuota = 8 THEN c.Cobrado ELSE 0 END) AS ""Gastos"", " &
@@ -67,6 +78,20 @@ Namespace Global.ProBase
             Return "(v.Estado = 1 AND COALESCE(v.FechaSaldada, v.Fecha) < " & q.p(corte.Date.AddDays(1)) & ")"
         End Function
 
+        ''' <summary>
+        ''' What a charge (alias v) had received: when it stood paid (pagada) its amount less what was forgiven (Descuento),
+        ''' else its payments on account up to the end of the day of the cut (all of them without one).
+        ''' </summary>
+        Private Shared Function recibidoAl(ByVal q As consulta, ByVal pagada As String, Optional ByVal corte As Date? = Nothing) As String
+            Return "(CASE WHEN " & pagada & " THEN v.Monto - COALESCE(v.Descuento, 0) ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL &
+                " AND a.Estado <> " & q.p(CInt(estados.Inhabilitado)) & If(corte.HasValue, " AND a.FechaTransaccion < " & q.p(corte.Value.Date.AddDays(1)), "") & "), 0) END)"
+        End Function
+
+        ''' <summary>What is left of a charge (alias v) that received recibido: its amount less what was forgiven and received.</summary>
+        Private Shared Function restoDe(ByVal recibido As String) As String
+            Return "(v.Monto - COALESCE(v.Descuento, 0) - " & recibido & ")"
+        End Function
+
         ''' <summary>Set while a document is written to be sent by e-mail rather than opened.</summary>
         Private paraEnviar As Boolean
 
@@ -97,10 +122,11 @@ Namespace Global.ProBase
         ''' <summary>Loans with what their installments had collected, left pending and overdue at a date.</summary>
         Private Function desgloseDePrestamos(ByVal titulo As String, ByVal alcance As String, ByVal filtro As String, ByVal q As consulta, ByVal corte As Date, Optional ByVal excel As Boolean = False) As String
             Dim pagada As String = pagadaAl(q, corte)
+            Dim recibido As String = recibidoAl(q, pagada, corte)
             Dim sql As String = "SELECT p.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", " & encargadoSQL & " AS ""Encargado"", p.Fecha::date AS ""Fecha"", " &
                 "COALESCE(p.MontoPrestamo, 0) AS ""Prestado"", COALESCE(s.cobrado, 0) AS ""Cobrado"", COALESCE(s.balance, 0) AS ""Balance"", COALESCE(s.vencido, 0) AS ""Vencido"" " &
-                "FROM prestamos p" & unirSQL & "LEFT JOIN (SELECT v.PrestamoID, SUM(CASE WHEN " & pagada & " THEN v.Monto ELSE 0 END) AS cobrado, " &
-                "SUM(CASE WHEN " & pagada & " THEN 0 ELSE v.Monto END) AS balance, SUM(CASE WHEN NOT " & pagada & " AND v.Fecha < " & q.p(corte.Date) & " THEN v.Monto ELSE 0 END) AS vencido " &
+                "FROM prestamos p" & unirSQL & "LEFT JOIN (SELECT v.PrestamoID, SUM(" & recibido & ") AS cobrado, " &
+                "SUM(" & restoDe(recibido) & ") AS balance, SUM(CASE WHEN NOT " & pagada & " AND v.Fecha < " & q.p(corte.Date) & " THEN " & restoDe(recibido) & " ELSE 0 END) AS vencido " &
                 "FROM pagos_view v WHERE v.TipoDeCuota = 12 AND v.Estado <> 2 GROUP BY v.PrestamoID) s ON s.PrestamoID = p.PrestamoID WHERE TRUE" & filtro & " ORDER BY p.Fecha, p.PrestamoID"
             Return emitir(titulo, alcance, sql, q, excel)
         End Function
@@ -108,9 +134,10 @@ Namespace Global.ProBase
         ''' <summary>Charges one by one, as they stood at a date.</summary>
         Private Function desgloseDeCargos(ByVal titulo As String, ByVal alcance As String, ByVal filtro As String, ByVal q As consulta, ByVal corte As Date, Optional ByVal excel As Boolean = False) As String
             Dim pagada As String = pagadaAl(q, corte)
+            Dim recibido As String = recibidoAl(q, pagada, corte)
             Dim dia As String = "CAST(" & q.p(corte.Date) & " AS date)"
             Dim sql As String = "SELECT v.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", " & conceptoSQL & " AS ""Concepto"", v.Numero AS ""Número"", v.Fecha::date AS ""Vence"", " &
-                "v.Monto AS ""Monto"", CASE WHEN " & pagada & " THEN v.Monto ELSE 0 END AS ""Cobrado"", CASE WHEN " & pagada & " THEN 0 ELSE v.Monto END AS ""Pendiente"", " &
+                "v.Monto AS ""Monto"", " & recibido & " AS ""Cobrado"", " & restoDe(recibido) & " AS ""Pendiente"", " &
                 "CASE WHEN NOT " & pagada & " AND v.Fecha::date < " & dia & " THEN " & dia & " - v.Fecha::date ELSE 0 END AS ""Días de atraso"" " &
                 "FROM pagos_view v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE v.Estado <> 2" & filtro.Replace("{pagada}", pagada) & " ORDER BY v.PrestamoID, v.Fecha, v.TipoDeCuota, v.Numero"
             Return emitir(titulo, alcance, sql, q, excel)
@@ -119,7 +146,7 @@ Namespace Global.ProBase
         ''' <summary>A collection sheet: per loan, the charges pending and due before a date, with where to find the client.</summary>
         Private Function hojaDeCobros(ByVal titulo As String, ByVal alcance As String, ByVal filtro As String, ByVal q As consulta, ByVal antesDe As Date) As String
             Dim sql As String = "SELECT p.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", cl.Telefono AS ""Teléfono"", cl.Direccion AS ""Dirección"", " &
-                "COUNT(*) AS ""Cargos"", MIN(v.Fecha)::date AS ""Desde"", SUM(v.Monto) AS ""Por cobrar"", '' AS ""Cobrado"" " &
+                "COUNT(*) AS ""Cargos"", MIN(v.Fecha)::date AS ""Desde"", SUM" & restoDe(recibidoAl(q, "FALSE")) & " AS ""Por cobrar"", '' AS ""Cobrado"" " &
                 "FROM pagos_view v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE v.Estado NOT IN (1, 2) AND v.Fecha < " & q.p(antesDe) & filtro &
                 " GROUP BY p.PrestamoID, cl.Nombres, cl.Apellidos, cl.Telefono, cl.Direccion ORDER BY 2, 1"
             Return emitir(titulo, alcance, sql, q)
@@ -128,7 +155,7 @@ Namespace Global.ProBase
         ''' <summary>A payroll (nómina) sheet: per client and employer, what is to be deducted up to a date.</summary>
         Private Function hojaDeNomina(ByVal titulo As String, ByVal alcance As String, ByVal filtro As String, ByVal q As consulta, ByVal antesDe As Date, Optional ByVal excel As Boolean = False) As String
             Dim sql As String = "SELECT cl.Identificacion AS ""Identificación"", " & clienteSQL & " AS ""Cliente"", " &
-                "(SELECT MIN(Empresa) FROM empleo WHERE empleo.ClienteID = p.ClienteID) AS ""Empresa"", p.PrestamoID AS ""Préstamo"", SUM(v.Monto) AS ""Descuento"" " &
+                "(SELECT MIN(Empresa) FROM empleo WHERE empleo.ClienteID = p.ClienteID) AS ""Empresa"", p.PrestamoID AS ""Préstamo"", SUM" & restoDe(recibidoAl(q, "FALSE")) & " AS ""Descuento"" " &
                 "FROM pagos_view v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE v.Estado NOT IN (1, 2) AND v.Fecha < " & q.p(antesDe) & filtro &
                 " GROUP BY p.PrestamoID, p.ClienteID, cl.Identificacion, cl.Nombres, cl.Apellidos ORDER BY 2, 4"
             Return emitir(titulo, alcance, sql, q, excel)
@@ -315,7 +342,7 @@ Namespace Global.ProBase
         Public Function DesgloseDeCobrosAnulados(ByVal desde As Date, ByVal hasta As Date, ByVal cargo As Object, ByVal empleadoID As Object) As String
             Dim q As New consulta
             Dim sql As String = "WITH anulados AS (SELECT PrestamoID, Recibo, FechaSaldada AS Fecha, TipoDeCuota, Monto FROM pagos_view WHERE Estado = 2 AND Recibo IS NOT NULL " &
-                "UNION ALL SELECT v.PrestamoID, a.Recibo, a.FechaTransaccion, v.TipoDeCuota, a.Abono FROM abonos a JOIN pagos_view v ON v.PagoID = a.CuotaID AND v.TipoDeCuota = a.TipoDeAbono WHERE a.Estado = 2) " &
+                "UNION ALL SELECT v.PrestamoID, a.Recibo, a.FechaTransaccion, v.TipoDeCuota, a.Abono FROM abonos a JOIN pagos_view v ON " & abonosDeSQL & " WHERE a.Estado = 2) " &
                 "SELECT v.Recibo AS ""Recibo"", v.Fecha::date AS ""Fecha"", p.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", " & conceptoSQL & " AS ""Concepto"", v.Monto AS ""Monto"" " &
                 "FROM anulados v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE TRUE" & entre(q, "v.Fecha", desde, hasta) & porCargo(q, cargo, empleadoID) & " ORDER BY 2, 1"
             Return emitir("Cobros Anulados", rango(desde, hasta), sql, q)
@@ -380,9 +407,13 @@ Namespace Global.ProBase
 #Region "Perfiles y garantías (R7)"
         Private Function perfiles(ByVal titulo As String, ByVal desde As Date, ByVal hasta As Date, ByVal cargo As Object, ByVal empleadoID As Object, ByVal conCapital As Boolean) As String
             Dim q As New consulta
-            Dim capital As String = If(conCapital, ", SUM(v.Principal) AS ""Capital atrasado"", (SELECT COALESCE(SUM(Principal), 0) FROM cuotas WHERE cuotas.PrestamoID = p.PrestamoID AND Estado NOT IN (1, 2)) AS ""Capital pendiente""", "")
+            Dim recibido As String = recibidoAl(q, "FALSE")
+            ' What is left of an installment's capital: its payments on account pay the interest first.
+            Dim resto As String = "v.Principal - GREATEST(" & recibido & " - v.Monto + v.Principal, 0)"
+            Dim capital As String = If(conCapital, ", SUM(" & resto & ") AS ""Capital atrasado"", (SELECT COALESCE(SUM(" & resto & "), 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID " &
+                                       "AND v.TipoDeCuota = 12 AND v.Estado NOT IN (1, 2)) AS ""Capital pendiente""", "")
             Dim sql As String = "SELECT " & clienteSQL & " AS ""Cliente"", cl.Identificacion AS ""Identificación"", cl.Telefono AS ""Teléfono"", p.PrestamoID AS ""Préstamo"", " &
-                "COUNT(*) AS ""Cuotas atrasadas"", SUM(v.Monto) AS ""Monto atrasado""" & capital & ", MAX(CAST(" & q.p(hasta.Date) & " AS date) - v.Fecha::date) AS ""Días de atraso"" " &
+                "COUNT(*) AS ""Cuotas atrasadas"", SUM" & restoDe(recibido) & " AS ""Monto atrasado""" & capital & ", MAX(CAST(" & q.p(hasta.Date) & " AS date) - v.Fecha::date) AS ""Días de atraso"" " &
                 "FROM pagos_view v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE v.TipoDeCuota = 12 AND v.Estado NOT IN (1, 2) AND v.Fecha >= " & q.p(desde.Date) &
                 " AND v.Fecha < " & q.p(hasta.Date) & porCargo(q, cargo, empleadoID) & " GROUP BY p.PrestamoID, cl.Nombres, cl.Apellidos, cl.Identificacion, cl.Telefono ORDER BY 1, 4"
             Return emitir(titulo, rango(desde, hasta), sql, q, True)

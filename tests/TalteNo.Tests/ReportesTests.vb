@@ -116,6 +116,38 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub UnAbonoSeCobraEnSuFechaComoCuotaYSeAnulaConSuRecibo()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES9")
+        Dim cobros As New loanBase.Cobros(ventana.oLoans.oLoans)
+        ' 120 on 5 April pays on account of P-1's third installment (its 50 of interest first), 180 on 20 April the rest.
+        cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-1"), 120, New Date(2026, 4, 5), "R4", 1)
+        cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-1"), 180, New Date(2026, 4, 20), "R5", 1)
+        Assert.Equal({"Total (1)", "", "", "", n(70), n(50), n(0), n(0), n(0), n(0), n(120)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 10))))
+        Assert.Equal({"Total (2)", "", "", "", n(250), n(50), n(0), n(0), n(0), n(0), n(300)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 30))))
+        cobros.anularRecibo("R4")
+        Assert.Equal(n(120), totales(ventana.oLoans.DesgloseDeCobrosAnulados(New Date(2026, 4, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1)).Last)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElDesgloseDelPrestamoRestaLoAbonadoYLoPerdonado()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES10")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        ' P-1: of a late fee of 40 on its third installment 30 is forgiven; 130 on 6 April pays the 10 left of it and 120 on account of the installment.
+        oLoans.agregarMora("P-1", 3, 40)
+        oLoans.descontarMoras(oLoans.retrievePrestamoRow("P-1"), 10, New Date(2026, 4, 6), RecursoRol.Oficinista, False)
+        Call New loanBase.Cobros(oLoans.oLoans).aplicarPago(oLoans.retrievePrestamoRow("P-1"), 130, New Date(2026, 4, 6), "R4", 1)
+        Dim prestamos As prestamosDS.spPrestamosDataTable = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = 'P-1'")
+        ' Estado de Préstamo y Desglose at 30 April: received 300 + 300 + 20 + 10 + 120, left 180 + 300; the totals are Info Corriente's.
+        Dim linea As String() = totales(oLoans.procesarEstadoDePrestamos(prestamos, ventana, True, templateFiles.state3, New Date(2026, 4, 30), False))
+        Assert.Equal({"Total (6)", "", "", "", "", n(1260), n(750), n(480), ""}, linea)
+        Dim saldos As New loanBase.Saldos
+        oLoans.oLoans.calcularSaldo(prestamos(0), New Date(2026, 4, 30), False, True, saldos, False)
+        Assert.Equal({n(saldos.rTotalCobrado), n(saldos.deudaAlTermino)}, linea.Skip(6).Take(2))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LosPrestamosMuestranLoCobradoPendienteYVencidoAlCorte()
         Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES2")
         Dim oLoans As ProBase.loanDocuments = ventana.oLoans
