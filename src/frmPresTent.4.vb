@@ -297,7 +297,7 @@ Partial Public Class frmPresTent
                     ' A fresh Saldos is used for each calculation so the breakdown from an earlier
                     ' loan or date is never reused.
                     oLoans.oSaldos = New Saldos
-                    saldo = oLoans.calcularSaldo(ManageLoan.curPrestamosTable.FindByPrestamoID(prestamoID), oConfig.selectedDate, False, True, oLoans.oSaldos, True)
+                    saldo = oLoans.calcularSaldo(ManageLoan.curPrestamosTable.FindByPrestamoID(prestamoID), oConfig.selectedDate, False, True, oLoans.oSaldos, False)
 
                     statusText.Text = "Deuda corriente a la fecha de " & oConfig.selectedDate.ToLongDateString & " para el préstamo " & prestamoID _
                         & " es equivalente a " & FormatCurrency(saldo, oConfig.decimalPlaces)

@@ -79,7 +79,8 @@ Namespace Global.DocPortes
             Try
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
                     n += 1
-                    ' Only a loan with an amount overdue gets a notice.
+                    ' Only a loan with an amount overdue today gets a notice.
+                    pTent.oLoans.actualizarCuota(prestamo, pTent.oLoans.currentDate)
                     If Not IsDBNull(prestamo.MontoVencido) AndAlso CDec(prestamo.MontoVencido) > 0 Then
                         Dim telefono As Long = pTent.oLoans.retrieveWhatsAPPphoneNumber(CInt(prestamo.ClienteID))
                         If telefono = 0 Then

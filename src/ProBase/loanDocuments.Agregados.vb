@@ -24,7 +24,7 @@ Namespace Global.ProBase
             Next
             prestamo.CantidadDeCuotas = numero + cantidad
             accesoDatos.ejecutar("UPDATE prestamos SET CantidadDeCuotas = @p1 WHERE PrestamoID = @p0", prestamoID, prestamo.CantidadDeCuotas)
-            actualizarCuota(prestamo, currentDate)
+            calcularInteres(prestamo, currentDate)
             Return cantidad & " cuotas de " & FormatCurrency(monto, 2) & " han sido agregadas al Préstamo " & prestamoID & "."
         End Function
 

@@ -86,7 +86,7 @@ Namespace Global.ProBase
             If accesoDatos.ejecutar("UPDATE cuotas SET Monto = @p1 WHERE CuotaID = @p0 AND Estado <> @p2", cuotaID, monto, estados.Cancelado) = 0 Then
                 Return "La cuota ya está saldada; su monto no cambia."
             End If
-            actualizarCuota(prestamo, currentDate)
+            calcularInteres(prestamo, currentDate)
             Return "La cuota tiene ahora un monto de " & FormatCurrency(monto, 2) & "."
         End Function
 

@@ -111,8 +111,8 @@ Namespace Global.ProBase
         End Function
 
         ''' <summary>
-        ''' Recalculates the late fees of every active loan ("Recalcular Moras"), on its own thread:
-        ''' progress goes to updateProgress and the count of fees to the log.
+        ''' Recalculates the late fees of every active loan ("Recalcular Moras"), on its own thread, and
+        ''' brings its stored balances up to date: progress goes to updateProgress and the count of fees to the log.
         ''' </summary>
         Public Sub recalcularMoras()
             Try
@@ -121,6 +121,7 @@ Namespace Global.ProBase
                 Dim escritas As Integer = 0, hechos As Integer = 0
                 For Each prestamo As prestamosDS.spPrestamosRow In prestamos
                     escritas += recalcularMora(prestamo)
+                    actualizarCuota(prestamo, currentDate)
                     hechos += 1
                     RaiseEvent updateProgress(hechos, "Recalculando moras del préstamo " & CStr(prestamo.PrestamoID))
                 Next

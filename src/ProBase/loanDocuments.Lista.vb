@@ -223,20 +223,9 @@ Namespace Global.ProBase
             Return oLoans.calcularSaldo(prestamo, fecha, soloCuotas, conCargos, saldos, actualizar)
         End Function
 
-        ''' <summary>Brings a loan's balance up to a date: what is pending, what is overdue and what was collected.</summary>
+        ''' <summary>Brings a loan's stored balances up to a date, as the loan engine works them out: what is owed, what is overdue and what was collected.</summary>
         Public Sub actualizarCuota(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date)
-            Dim sumas As DataTable = accesoDatos.llenar(New DataTable,
-                "SELECT COALESCE(SUM(CASE WHEN Estado <> @p1 THEN Monto END), 0) AS pendiente, " &
-                "COALESCE(SUM(CASE WHEN Estado <> @p1 AND Fecha < @p2 THEN Monto END), 0) AS vencido, " &
-                "COALESCE(SUM(CASE WHEN Estado = @p1 THEN Monto END), 0) AS cobrado, " &
-                "COALESCE(SUM(CASE WHEN Estado = @p1 THEN Principal END), 0) AS capitalCobrado FROM cuotas WHERE PrestamoID = @p0",
-                CStr(prestamo.PrestamoID), estados.Cancelado, fecha)
-            prestamo.BalanceCorriente = sumas.Rows(0)("pendiente")
-            prestamo.MontoVencido = sumas.Rows(0)("vencido")
-            prestamo.MontoCobrado = sumas.Rows(0)("cobrado")
-            prestamo.CapitalCobrado = sumas.Rows(0)("capitalCobrado")
-            accesoDatos.ejecutar("UPDATE prestamos SET BalanceCorriente = @p1, MontoVencido = @p2, MontoCobrado = @p3, CapitalCobrado = @p4 WHERE PrestamoID = @p0",
-                                 CStr(prestamo.PrestamoID), prestamo.BalanceCorriente, prestamo.MontoVencido, prestamo.MontoCobrado, prestamo.CapitalCobrado)
+            calcularSaldo(prestamo, fecha, False, True, New loanBase.Saldos, True)
         End Sub
     End Class
 End Namespace

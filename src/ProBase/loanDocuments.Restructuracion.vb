@@ -48,7 +48,7 @@ Namespace Global.ProBase
             If adicional <> 0 Then prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
             accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, MontoAprobado = @p3 WHERE PrestamoID = @p0",
                                  prestamoID, estado, prestamo.EstadoModificado, prestamo.MontoAprobado)
-            actualizarCuota(prestamo, currentDate)
+            calcularInteres(prestamo, currentDate)
             Dim texto As String = "El Préstamo " & prestamoID & " ha sido " & Config.curConf.toPhrase(estado.ToString).ToLower & " en " & cuotas & " cuotas de " & FormatCurrency(monto, 2) &
                                   " a partir del " & primeraFecha.ToLongDateString & "."
             guardarAnotaciones(texto & " Deuda reestructurada: " & FormatCurrency(total, 2) & ".", prestamoID, empleadoID, CInt(prestamo.ClienteID), currentTime, False, tipoDeSeguimientos.Prestamo)
@@ -88,7 +88,7 @@ Namespace Global.ProBase
             If primera Is Nothing Then Throw New Exception("El Préstamo " & CStr(prestamo.PrestamoID) & " no tiene cuotas pendientes.")
             Dim deuda As Decimal() = deudaPendiente(CStr(prestamo.PrestamoID))
             Dim monto As Decimal = repartirCuotas(prestamo, cuotas, CDate(primera), deuda(0), deuda(1))
-            actualizarCuota(prestamo, currentDate)
+            calcularInteres(prestamo, currentDate)
             Return "El término del Préstamo " & CStr(prestamo.PrestamoID) & " ha sido cambiado a " & cuotas & " cuotas pendientes de " & FormatCurrency(monto, 2) & "."
         End Function
 

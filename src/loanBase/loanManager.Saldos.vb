@@ -8,7 +8,9 @@ Namespace Global.loanBase
         ''' paid (Cancelado) ones, less what was forgiven of them (Descuento), and the abonos on the others
         ''' are collected (on an installment the interest before the capital, as aplicarPago takes them),
         ''' what is left of unpaid ones due before the date is overdue. Returns the current debt: the
-        ''' capital still owed plus the overdue interest and charges.
+        ''' capital still owed plus the overdue interest and charges. With actualizar the loan's stored
+        ''' balances take these figures: BalanceCorriente the current debt, MontoVencido what is overdue
+        ''' of its installments, MontoCobrado and CapitalCobrado what its installments collected.
         ''' </summary>
         Public Function calcularSaldo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal soloCuotas As Boolean, ByVal conCargos As Boolean,
                                       ByVal saldos As Saldos, ByVal actualizar As Boolean) As Decimal
@@ -55,6 +57,14 @@ Namespace Global.loanBase
                 .rCapitalPendiente = suma(TipoDeCobro.pagoACuota, pendiente, "capital")
                 .curBalance = .rCapitalPendiente + .retInteresesAtrasados + .totalPagosAtrasados - .montoEnPagosAtrasados
                 .deudaAlTermino = (From f As DataRow In cargos.Rows Where pendiente(f) Select Convert.ToDecimal(f("monto"))).Sum()
+                If actualizar Then
+                    prestamo.BalanceCorriente = .curBalance
+                    prestamo.MontoVencido = .montoEnPagosAtrasados
+                    prestamo.MontoCobrado = .rCapitalCobrado + .rInteresCobrado
+                    prestamo.CapitalCobrado = .rCapitalCobrado
+                    accesoDatos.ejecutar("UPDATE prestamos SET BalanceCorriente = @p1, MontoVencido = @p2, MontoCobrado = @p3, CapitalCobrado = @p4 WHERE PrestamoID = @p0",
+                                         CStr(prestamo.PrestamoID), prestamo.BalanceCorriente, prestamo.MontoVencido, prestamo.MontoCobrado, prestamo.CapitalCobrado)
+                End If
                 Return .curBalance
             End With
         End Function

@@ -290,7 +290,7 @@ Public Class AccionesTests
         ventana.oLoans.calcularInteres(fila, Date.Today, True, 0, False, True)
         Assert.Equal(330D, CDec(prestamo("MontoEstimadoAlTermino")))
         Assert.Equal(10D, CDec(prestamo("GananciaCobrada")))
-        Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(200D, CDec(prestamo("BalanceCorriente")))
         ' Modificar Término: what is pending is paid in one installment from the first pending date; the
         ' insurance of installment 3, now past the last one, is listed on the last one's row.
         Dim termino As New CoreBase.frmModificarTermino(ventana, fila)
@@ -352,7 +352,7 @@ Public Class AccionesTests
         Assert.Equal(Date.Today.AddDays(30).AddMonths(3), CDate(cuotas.Rows(4)("Fecha")))
         Assert.Equal({55D, 50D}, {CDec(cuotas.Rows(4)("Monto")), CDec(cuotas.Rows(4)("Principal"))})
         Assert.Equal(CInt(estadoDePrestamo.Renegociado), CInt(prestamo("Estado")))
-        Assert.Equal(220D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(200D, CDec(prestamo("BalanceCorriente")))
         ventana.Dispose()
     End Sub
 
@@ -366,7 +366,8 @@ Public Class AccionesTests
                                                                                  CType(dialogo, CoreBase.frmInput).cmdAceptar.PerformClick()
                                                                              End Sub))
         Assert.Equal({110D, 150D, 150D}, cuotas())
-        Assert.Equal(300D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(250D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal(410D, CDec(prestamo("MontoEstimadoAlTermino")))
         Assert.Equal(150D, CDec(prestamo("MontoPorPagos")))
         Assert.Equal(FormatCurrency(150, 2), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Last.SubItems(5).Text)
 

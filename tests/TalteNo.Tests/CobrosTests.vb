@@ -83,7 +83,7 @@ Public Class CobrosTests
         Assert.Equal({"12:110:10", "12:5:5", "13:5:5", "8:20:20"},
                      lineas.Rows.Cast(Of DataRow).Select(Function(f) f(0) & ":" & CDec(f(1)).ToString("0") & ":" & CDec(f(2)).ToString("0")).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray)
         Assert.True(IO.File.Exists(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Recibos"), "Recibo-" & recibo & ".html")))
-        Assert.Equal(110D, CDec(prestamo(ventana).MontoCobrado))
+        Assert.Equal(115D, CDec(prestamo(ventana).MontoCobrado))
         ' The installment list is repainted: installment 1 shows its receipt.
         Assert.Contains(ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem), Function(i) i.Text = "1" AndAlso i.SubItems(3).Text = "4" AndAlso i.SubItems(9).Text = recibo)
         ' The next receipt takes the next number.
@@ -126,6 +126,17 @@ Public Class CobrosTests
     End Sub
 
     <Fact>
+    Public Sub LasCifrasGuardadasDelPrestamoCuentanElAbono()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS31")
+        ' 80 pays the charge, the fee and 55 on account of installment 1 (its 10 of interest and 45 of capital):
+        ' 255 of capital is owed, 55 of it overdue, and 55 collected on the installments, 45 of it capital.
+        cobrar(ventana, 80)
+        Dim fila As prestamosDS.spPrestamosRow = prestamo(ventana)
+        Assert.Equal({255D, 55D, 55D, 45D}, {fila.BalanceCorriente, fila.MontoVencido, fila.MontoCobrado, fila.CapitalCobrado}.Select(Function(v) CDec(v)))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LaMoraCuentaLosDiasDeAtrasoPasadaLaGracia()
         Assert.Equal(0D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/15/2026#, 10, 5))
         Assert.Equal(0.37D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/16/2026#, 10, 5))
@@ -135,6 +146,9 @@ Public Class CobrosTests
         Assert.Equal(1, ventana.oLoans.recalcularMora(prestamo(ventana)))
         Assert.Equal(1, ventana.oLoans.recalcularMora(prestamo(ventana)))
         Assert.Equal(12.83D, CDec(accesoDatos.escalar("SELECT SUM(Monto) FROM moras")))
+        ' Recalcular Moras leaves the loan's stored figures at today's: 110 overdue, and 300 of capital, 10 of interest, 20 of charges and 12.83 of fees owed.
+        ventana.oLoans.recalcularMoras()
+        Assert.Equal({342.83D, 110D}, {CDec(prestamo(ventana).BalanceCorriente), CDec(prestamo(ventana).MontoVencido)})
         ' After the fee is voided the recalculation leaves the installment alone.
         Assert.Contains("anulada", ventana.oLoans.anularMora(1, "C-1"))
         Assert.Equal(0, ventana.oLoans.recalcularMora(prestamo(ventana)))

@@ -99,7 +99,7 @@ Public Class ImportesTests
         Assert.Contains("Fila 3: no hay un cliente con la identificación ""999"".", texto)
         Assert.Equal({"1|270|250|" & hoy.AddDays(15).ToString("yyyy-MM-dd"), "4|270|250|" & hoy.AddDays(60).ToString("yyyy-MM-dd")},
                      filas("SELECT Numero, Monto, Principal, Fecha FROM cuotas WHERE PrestamoID = 'P-2' AND Numero IN (1, 4) ORDER BY Numero"))
-        Assert.Equal({"1080|4"}, filas("SELECT BalanceCorriente, CantidadDeCuotas FROM prestamos WHERE PrestamoID = 'P-2'"))
+        Assert.Equal({"1000|4"}, filas("SELECT BalanceCorriente, CantidadDeCuotas FROM prestamos WHERE PrestamoID = 'P-2'"))
 
         ' Procesar Préstamo: the loan and its installments from the sheet, one of them already paid.
         texto = importar(v, llenar(ProBase.FileResources.procesarPrestamos,
@@ -107,7 +107,7 @@ Public Class ImportesTests
                                    {"P-4", "", "", "", "", "", 2, hoy.AddMonths(1), 110, 100}), Sub(i) i.procesarPrestamo())
         Assert.Contains("1 de 1 importados", texto)
         Assert.Equal({"1|1|R-9", "2|0|"}, filas("SELECT Numero, Estado, Recibo FROM cuotas WHERE PrestamoID = 'P-4' ORDER BY Numero"))
-        Assert.Equal({"110|110|100"}, filas("SELECT BalanceCorriente, MontoCobrado, CapitalCobrado FROM prestamos WHERE PrestamoID = 'P-4'"))
+        Assert.Equal({"100|110|100"}, filas("SELECT BalanceCorriente, MontoCobrado, CapitalCobrado FROM prestamos WHERE PrestamoID = 'P-4'"))
         v.Dispose()
     End Sub
 
@@ -117,7 +117,7 @@ Public Class ImportesTests
         Dim hoy As Date = Date.Today
         Dim texto As String = importar(v, llenar(ProBase.FileResources.Cuotas, {"P-1", 4, hoy.AddMonths(2), 100, 90}, {"P-1", 2, hoy, 100}), Sub(i) i.ImportarCuotas())
         Assert.Contains("Fila 3: la cuota 2 del préstamo P-1 ya existe.", texto)
-        Assert.Equal({"400|4"}, filas("SELECT BalanceCorriente, CantidadDeCuotas FROM prestamos"))
+        Assert.Equal({"370|4"}, filas("SELECT BalanceCorriente, CantidadDeCuotas FROM prestamos"))
         texto = importar(v, llenar(ProBase.FileResources.Moras, {"P-1", 1, hoy, 15}, {"P-9", 1, hoy, 15}), Sub(i) i.ImportarMoras())
         Assert.Contains("Fila 3: no hay un préstamo P-9.", texto)
         importar(v, llenar(ProBase.FileResources.Costos, {"P-1", 0, 2, hoy, "25.50"}), Sub(i) i.ImportarCostos())

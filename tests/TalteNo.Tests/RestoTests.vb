@@ -107,14 +107,23 @@ Public Class RestoTests
         ventana.ManageLoan.downloadPrestamos(Nothing, apartaciones.Todas, 0, True)
         Assert.Equal(2, ventana.ManageLoan.curPrestamosTable.Count)
         ventana.ManageLoan.progLoaded = True
-        invocar(ventana.ManageLoan, "SeguimientosPorWhatsAppToolStripMenuItem_Click")
-        Dim hilo = CType(GetType(LoanControl).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana.ManageLoan), Threading.Thread)
-        While hilo.IsAlive
-            Application.DoEvents()
-        End While
+        Dim seguir = Sub()
+                         invocar(ventana.ManageLoan, "SeguimientosPorWhatsAppToolStripMenuItem_Click")
+                         Dim hilo = CType(GetType(LoanControl).GetField("seguimientosThread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ventana.ManageLoan), Threading.Thread)
+                         While hilo.IsAlive
+                             Application.DoEvents()
+                         End While
+                     End Sub
+        seguir()
         Assert.Equal("Seguimientos por WhatsApp enviados: 1.", ventana.statusText.Text)
         Assert.Contains("tiene 110.00 en pagos atrasados", whatsApp())
         Assert.Equal("[]", New WebClient().DownloadString(servicios & "whatsapp/8095550042").Trim)
+        ' 40 days on, the loans not opened again: R-1 owes both its installments and R-2 its one.
+        accesoDatos.ejecutar("UPDATE cuotas SET Fecha = Fecha - interval '40 days'")
+        seguir()
+        Assert.Equal("Seguimientos por WhatsApp enviados: 2.", ventana.statusText.Text)
+        Assert.Contains("tiene 220.00 en pagos atrasados", whatsApp())
+        Assert.Contains("tiene 110.00 en pagos atrasados", New WebClient().DownloadString(servicios & "whatsapp/8095550042"))
         ventana.Dispose()
     End Sub
 

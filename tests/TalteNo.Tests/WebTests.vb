@@ -50,10 +50,11 @@ Public Class WebTests
         objeto.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(objeto, If(metodo.EndsWith("_Click"), {Nothing, EventArgs.Empty}, Nothing))
     End Sub
 
-    ''' <summary>A loan of client Ana (with a mobile number when given) owing an overdue amount.</summary>
+    ''' <summary>An active loan of client Ana (with a mobile number when given) with an installment of 1,500 overdue, its stored figures not yet worked out.</summary>
     Private Sub prestamoAtrasado(prestamoID As String, empleadoID As Integer, celular As String)
         Dim clienteID As Integer = CInt(CoreDB.accesoDatos.escalar("INSERT INTO clientes (Nombres, Apellidos) VALUES ('Ana', 'Gómez') RETURNING ClienteID"))
-        CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, MontoVencido, BalanceCorriente) VALUES (@p0, @p1, @p2, 1500, 9000)", prestamoID, clienteID, empleadoID)
+        CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, ClienteID, EmpleadoID, Etapa) VALUES (@p0, @p1, @p2, @p3)", prestamoID, clienteID, empleadoID, etapaDePrestamo.Activo)
+        CoreDB.accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal) VALUES (@p0, 1, @p1, 1500, 1400)", prestamoID, Date.Today.AddDays(-10))
         If celular IsNot Nothing Then CoreDB.accesoDatos.ejecutar("INSERT INTO telefonia (EntidadID, EntidadTipo, Tipo, Numero) VALUES (@p0, 1, 'Celular', @p1)", clienteID, celular)
     End Sub
 
