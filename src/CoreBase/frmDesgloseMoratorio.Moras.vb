@@ -40,8 +40,10 @@ Namespace Global.CoreBase
         End Sub
 
         Private Sub cargarMoras()
-            Dim moras As DataTable = accesoDatos.llenar(New DataTable, "SELECT CuotaID, Numero, Fecha, Monto, COALESCE(Descuento, 0) AS Descuento, Estado, Recibo FROM moras " &
+            Dim moras As DataTable = accesoDatos.llenar(New DataTable, "SELECT MoraID, CuotaID, Numero, Fecha, Monto, COALESCE(Descuento, 0) AS Descuento, Estado, Recibo FROM moras " &
                                                         "WHERE PrestamoID = @p0 AND (@p1 = 0 OR Numero = @p1) ORDER BY Numero, MoraID", CStr(prestamo.PrestamoID), CInt(numero))
+            ' What is left of each pending fee, as the payment form owes it: less its discount and its abonos.
+            Dim restos = PTent.oLoans.morasPendientes(CStr(prestamo.PrestamoID)).Rows.Cast(Of DataRow).ToDictionary(Function(f) CLng(f("MoraID")), Function(f) Convert.ToDecimal(f("resto")))
             Dim pendiente As Decimal = 0
             lstMoras.Items.Clear()
             For Each mora As DataRow In moras.Rows
@@ -53,7 +55,7 @@ Namespace Global.CoreBase
                 Dim estado As estados = CType(CInt(mora("Estado")), estados)
                 item.SubItems.Add(If(estado = estados.Cancelado, "Saldada", If(estado = estados.Adelantada, "Pendiente", "Anulada")))
                 item.SubItems.Add(If(IsDBNull(mora("Recibo")), "Ninguno", CStr(mora("Recibo"))))
-                If estado = estados.Adelantada Then pendiente += Convert.ToDecimal(mora("Monto")) - Convert.ToDecimal(mora("Descuento"))
+                If estado = estados.Adelantada Then pendiente += restos(CLng(mora("MoraID")))
             Next
             lblTotal.Text = "Moras pendientes: " & FormatCurrency(pendiente, PTent.oConfig.decimalPlaces)
         End Sub

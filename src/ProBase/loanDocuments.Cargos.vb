@@ -38,7 +38,7 @@ Namespace Global.ProBase
         End Sub
 
         ''' <summary>What is left to collect of the loan's pending late fees, one row per fee in the order they fell due.</summary>
-        Private Function morasPendientes(ByVal prestamoID As String) As DataTable
+        Friend Function morasPendientes(ByVal prestamoID As String) As DataTable
             Return accesoDatos.llenar(New DataTable,
                 "SELECT m.MoraID, m.Monto - COALESCE(m.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = m.MoraID AND a.TipoDeAbono = @p2 AND a.Estado = @p3), 0) AS resto " &
                 "FROM moras m WHERE m.PrestamoID = @p0 AND m.Estado = @p1 ORDER BY m.Fecha, m.MoraID", prestamoID, estados.Adelantada, tipoDeCuotas.PagoAMora, estados.Adelantada)

@@ -178,7 +178,7 @@ Namespace Global.coreTypes
         SaldoInsoluto = INSOLUTOCAPIGINTDECR
         SinTermino = CAPITALSINTERMINO
         SOLOINTERES = 5
-        SUBSCRIPCIÓN = 25
+        SUBSCRIPCIÓN = InteresSuscripcion
     End Enum
 
     Public Enum IncurrimientoDePago

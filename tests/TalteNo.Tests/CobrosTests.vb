@@ -282,6 +282,17 @@ Public Class CobrosTests
     End Sub
 
     <Fact>
+    Public Sub ManejarMorasCuentaLoQueQuedaDeUnaMoraAbonada()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS31")
+        ' 22 pays the charge (20) and 2 on account of the fee of 5: 3 of it is left.
+        cobrar(ventana, 22)
+        Using moras As New CoreBase.frmDesgloseMoratorio(ventana, True, prestamo(ventana), ventana.oConfig.curEmpleadoID)
+            Assert.Equal("Moras pendientes: " & FormatCurrency(3, ventana.oConfig.decimalPlaces), moras.lblTotal.Text)
+        End Using
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ElMenuDeLaCuotaAbreSusMorasYLaCopiaDelRecibo()
         Dim ventana As frmPresTent = ventanaConPrestamo("COBROS21B")
         Dim recibo As String = cobrar(ventana, 135)

@@ -78,7 +78,6 @@ Public Class GestionDePrestamosTests
 
     <Theory>
     <InlineData("LinearToolStripMenuItem_Click")>
-    <InlineData("SubscripcionToolStripMenuItem_Click")>
     Public Sub LaVistaPreviaEsLaFormulaElegidaYLoQueSeGuarda(menu As String)
         Dim ventana As frmPresTent = ventanaConCliente("GESTION6" & menu.Length)
         Dim pantalla As LoanControl = ventana.ManageLoan
@@ -100,13 +99,15 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L16: each of these formula items ticks itself, fixes its installments and previews what is stored (20,000 at 3% a month, 8 asked).</summary>
+    ''' <summary>L16: each of these formula items ticks itself alone, fixes its installments and previews what is stored (20,000 at 3% a month, 8 asked); Subscripción locks the rate at 0.</summary>
     <Theory>
     <InlineData("InsolutoCapitalIgualInterésDescendienteToolStripMenuItem", 8, 3100)>
     <InlineData("CapitalPendienteToolStripMenuItem", 2, 600)>
     <InlineData("CapitalSinTérminoToolStripMenuItem", 1, 600)>
+    <InlineData("SubscripcionToolStripMenuItem", 8, 2500)>
     Public Sub CadaFormulaDelMenuSeMarcaYDaSusCuotas(item As String, cuotas As Integer, primera As Decimal)
-        Dim ventana As frmPresTent = ventanaConCliente("GESTION10" & cuotas)
+        Dim ventana As frmPresTent = ventanaConCliente("GESTION10" & item.Length)
+        ventana.ImplementarAutorizaciones()
         Dim pantalla As LoanControl = ventana.ManageLoan
         Using New Mensajes
             pantalla.nuevoPrestamo(ventana.oLoans.spClientesTA.spClienteID(1).FindByClienteID(1))
@@ -115,7 +116,8 @@ Public Class GestionDePrestamosTests
             pantalla.txtIntereses.Text = "3%"
             pantalla.txtCuotas.Text = "8"
             llamar(pantalla, item & "_Click", Nothing, EventArgs.Empty)
-            Assert.True(DirectCast(CallByName(pantalla, item, CallType.Get), ToolStripMenuItem).Checked)
+            Assert.Equal(item, pantalla.FormulasContextMenu.Items.OfType(Of ToolStripMenuItem).Single(Function(i) i.Checked).Name)
+            Assert.Equal(item <> "SubscripcionToolStripMenuItem", pantalla.txtIntereses.Enabled)
             Assert.Equal(cuotas.ToString, pantalla.txtCuotas.Text)
             Assert.Equal(FormatCurrency(primera, 2), pantalla.listCuotasNuevas.Items(0).SubItems(1).Text)
             Dim vista As Integer = pantalla.listCuotasNuevas.Items.Count
