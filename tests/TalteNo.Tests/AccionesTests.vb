@@ -180,6 +180,8 @@ Public Class AccionesTests
         Assert.Equal(CInt(estadoDePrestamo.Cerrado_por_dación_en_pago), CInt(prestamo("Estado")))
         Assert.Equal("El estado del Préstamo P-1 es ahora Cerrado por dación en pago.", ventana.statusText.Text)
         Assert.Equal(2L, CLng(accesoDatos.escalar("SELECT count(*) FROM cuotas WHERE PrestamoID = 'P-1' AND Estado = @p0", estados.Inhabilitado)))
+        ' Disabled charges are no longer owed, as the payment form leaves them out.
+        Assert.Equal(0D, ventana.oLoans.calcularSaldo(fila, Date.Today, False, True, New loanBase.Saldos, False))
         Assert.Equal(estadoDePrestamo.NotificadoSaldado, ventana.oLoans.saldarPrestamoEstado(estadoDePrestamo.Notificado, enumCCD.saldadoAdministrativo))
 
         ventana.oLoans.guardarAnotaciones("Cerrado por dación", "P-1", 1, 1, Now, False, tipoDeSeguimientos.Ninguno, False, Date.MinValue, Nothing, True)
