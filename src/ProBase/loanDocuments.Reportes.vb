@@ -338,11 +338,10 @@ Namespace Global.ProBase
             Return desgloseDeCobros("Ingresos Al Corte", rango(desde, hasta), entre(q, "c.FechaCobro", desde, hasta) & porCargo(q, cargo, empleadoID), q, True)
         End Function
 
-        ''' <summary>Voided collections: paid charges and payments on account that were voided.</summary>
+        ''' <summary>Voided collections: the lines of the voided receipts (anularRecibo puts their charges back to pending), full payments and payments on account alike.</summary>
         Public Function DesgloseDeCobrosAnulados(ByVal desde As Date, ByVal hasta As Date, ByVal cargo As Object, ByVal empleadoID As Object) As String
             Dim q As New consulta
-            Dim sql As String = "WITH anulados AS (SELECT PrestamoID, Recibo, FechaSaldada AS Fecha, TipoDeCuota, Monto FROM pagos_view WHERE Estado = 2 AND Recibo IS NOT NULL " &
-                "UNION ALL SELECT v.PrestamoID, a.Recibo, a.FechaTransaccion, v.TipoDeCuota, a.Abono FROM abonos a JOIN pagos_view v ON " & abonosDeSQL & " WHERE a.Estado = 2) " &
+            Dim sql As String = "WITH anulados AS (SELECT PrestamoID, Recibo, Fecha, TipoDeCobro AS TipoDeCuota, Monto FROM recibos WHERE Estado = " & q.p(CInt(estados.Inhabilitado)) & ") " &
                 "SELECT v.Recibo AS ""Recibo"", v.Fecha::date AS ""Fecha"", p.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", " & conceptoSQL & " AS ""Concepto"", v.Monto AS ""Monto"" " &
                 "FROM anulados v JOIN prestamos p ON p.PrestamoID = v.PrestamoID" & unirSQL & "WHERE TRUE" & entre(q, "v.Fecha", desde, hasta) & porCargo(q, cargo, empleadoID) & " ORDER BY 2, 1"
             Return emitir("Cobros Anulados", rango(desde, hasta), sql, q)

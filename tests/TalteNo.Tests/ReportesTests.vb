@@ -124,8 +124,9 @@ Public Class ReportesTests
         cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-1"), 180, New Date(2026, 4, 20), "R5", 1)
         Assert.Equal({"Total (1)", "", "", "", n(70), n(50), n(0), n(0), n(0), n(0), n(120)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 10))))
         Assert.Equal({"Total (2)", "", "", "", n(250), n(50), n(0), n(0), n(0), n(0), n(300)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 30))))
+        cobros.anularRecibo("R5")
         cobros.anularRecibo("R4")
-        Assert.Equal(n(120), totales(ventana.oLoans.DesgloseDeCobrosAnulados(New Date(2026, 4, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1)).Last)
+        Assert.Equal(n(300), totales(ventana.oLoans.DesgloseDeCobrosAnulados(New Date(2026, 4, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1)).Last)
         ventana.Dispose()
     End Sub
 
