@@ -28,16 +28,13 @@ Namespace Global.ProBase
         Private Const unirSQL As String = " LEFT JOIN clientes cl ON cl.ClienteID = p.ClienteID LEFT JOIN empleados e ON e.EmpleadoID = p.EmpleadoID "
         Private Const conceptoSQL As String = "CASE v.TipoDeCuota WHEN 12 THEN 'Cuota' WHEN 13 THEN 'Mora' WHEN 14 THEN 'Seguro' WHEN 8 THEN 'Gasto' ELSE 'Impuesto' END"
 
-        ''' <summary>The payments on account (abonos, alias a) of a charge (alias v): an abono holds the tipoDeCuotas kind (1 installment, 3 late fee, 0 cost, 2 insurance or tax), as Cobros.aplicarPago writes it.</summary>
-        Private Const abonosDeSQL As String = "a.CuotaID = v.PagoID AND a.TipoDeAbono = CASE v.TipoDeCuota WHEN 12 THEN 1 WHEN 13 THEN 3 WHEN 8 THEN 0 ELSE 2 END"
-
         ''' <summary>
         ''' What was collected: each payment on account on its date (of an installment the interest before the capital, as
         ''' Cobros.aplicarPago takes them), and each paid charge on its date of payment, less what was forgiven and paid on account of it.
         ''' </summary>
-        Private Const cobrosSQL As String = "WITH abonados AS (SELECT v.PrestamoID, v.PagoID, v.TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono, " &
+        Private Shared ReadOnly cobrosSQL As String = "WITH abonados AS (SELECT v.PrestamoID, v.PagoID, v.TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono, " &
             "GREATEST(SUM(a.Abono) OVER w - v.Monto + v.Principal, 0) - GREATEST(SUM(a.Abono) OVER w - a.Abono - v.Monto + v.Principal, 0) AS Capital FROM abonos a " &
-            "JOIN pagos_view v ON " & abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID)), " &
+            "JOIN pagos_view v ON " & loanBase.Cobros.abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID)), " &
             "cobros AS (SELECT PrestamoID, Recibo, FechaSaldada AS FechaCobro, TipoDeCuota, Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) AS Cobrado, " &
             "CASE WHEN TipoDeCuota = 12 THEN Principal - COALESCE(b.Capital, 0) ELSE 0 END AS Capital FROM pagos_view LEFT JOIN (SELECT TipoDeCuota, PagoID, " &
             "SUM(Abono) AS Abono, SUM(Capital) AS Capital FROM abonados GROUP BY 1, 2) b USING (TipoDeCuota, PagoID) WHERE Estado = 1 " &
@@ -83,7 +80,7 @@ Namespace Global.ProBase
         ''' else its payments on account up to the end of the day of the cut (all of them without one).
         ''' </summary>
         Private Shared Function recibidoAl(ByVal q As consulta, ByVal pagada As String, Optional ByVal corte As Date? = Nothing) As String
-            Return "(CASE WHEN " & pagada & " THEN v.Monto - COALESCE(v.Descuento, 0) ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL &
+            Return "(CASE WHEN " & pagada & " THEN v.Monto - COALESCE(v.Descuento, 0) ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & loanBase.Cobros.abonosDeSQL &
                 " AND a.Estado <> " & q.p(CInt(estados.Inhabilitado)) & If(corte.HasValue, " AND a.FechaTransaccion < " & q.p(corte.Value.Date.AddDays(1)), "") & "), 0) END)"
         End Function
 

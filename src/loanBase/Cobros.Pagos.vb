@@ -17,6 +17,10 @@ Namespace Global.loanBase
             {TipoDeCobro.pagoASeguro, tipoDeCuotas.PagoADeducidosIDs}, {TipoDeCobro.Gastos, tipoDeCuotas.PagoACostosIDs},
             {TipoDeCobro.PagosAImpuestosACuotas, tipoDeCuotas.PagoADeducidosIDs}}
 
+        ''' <summary>The abonos (alias a) made on a charge of pagos_view (alias v): its id and the kind tipoDeAbono gives its TipoDeCuota.</summary>
+        Friend Shared ReadOnly abonosDeSQL As String = "a.CuotaID = v.PagoID AND a.TipoDeAbono = CASE v.TipoDeCuota" &
+            String.Concat(From t In tipoDeAbono Select " WHEN " & CInt(t.Key) & " THEN " & CInt(t.Value)) & " END"
+
         ''' <summary>What each kind of charge is called on the payment form and the receipt.</summary>
         Private Shared ReadOnly nombreDeCargo As New Dictionary(Of TipoDeCobro, String) From {
             {TipoDeCobro.pagoACuota, "Cuota"}, {TipoDeCobro.PagoAMora, "Mora"}, {TipoDeCobro.pagoASeguro, "Seguro"},
@@ -40,12 +44,10 @@ Namespace Global.loanBase
         Public Function pendientes(ByVal prestamoID As String) As DataTable
             Return accesoDatos.llenar(New DataTable,
                 "SELECT v.PagoID, v.TipoDeCuota, v.Numero, v.Fecha, v.Monto, v.Principal, " &
-                "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.Estado = @p1 AND a.TipoDeAbono = " &
-                "CASE v.TipoDeCuota WHEN 12 THEN @p3 WHEN 13 THEN @p4 WHEN 8 THEN @p5 ELSE @p6 END), 0) AS resto " &
-                "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado NOT IN (@p2, @p7) " &
+                "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL & " AND a.Estado = @p1), 0) AS resto " &
+                "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado NOT IN (@p2, @p3) " &
                 "ORDER BY v.Fecha, CASE v.TipoDeCuota WHEN 8 THEN 0 WHEN 13 THEN 1 WHEN 14 THEN 2 WHEN 15 THEN 3 ELSE 4 END, v.Numero, v.PagoID",
-                prestamoID, estados.Adelantada, estados.Cancelado, tipoDeCuotas.PagoACuota, tipoDeCuotas.PagoAMora, tipoDeCuotas.PagoACostosIDs,
-                tipoDeCuotas.PagoADeducidosIDs, estados.Inhabilitado)
+                prestamoID, estados.Adelantada, estados.Cancelado, estados.Inhabilitado)
         End Function
 
         ''' <summary>

@@ -15,13 +15,13 @@ Namespace Global.loanBase
         Public Function calcularSaldo(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal fecha As Date, ByVal soloCuotas As Boolean, ByVal conCargos As Boolean,
                                       ByVal saldos As Saldos, ByVal actualizar As Boolean) As Decimal
             Dim cargos As DataTable = accesoDatos.llenar(New DataTable,
-                "WITH v AS (SELECT v.*, CASE WHEN v.Estado = @p1 THEN 0 ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.CuotaID = v.PagoID AND a.Estado = @p3 AND a.TipoDeAbono = " &
-                "CASE v.TipoDeCuota WHEN 12 THEN @p4 WHEN 13 THEN @p5 WHEN 8 THEN @p6 ELSE @p7 END), 0) END AS abonado FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado <> @p8), " &
+                "WITH v AS (SELECT v.*, CASE WHEN v.Estado = @p1 THEN 0 ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & Cobros.abonosDeSQL & " AND a.Estado = @p3), 0) END AS abonado " &
+                "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado <> @p4), " &
                 "c AS (SELECT TipoDeCuota, Estado = @p1 AS pagado, Estado <> @p1 AND Fecha < @p2 AS vencido, Fecha <= @p2 AS incurrido, 1 AS cantidad, " &
                 "Monto - COALESCE(Descuento, 0) - abonado AS monto, Principal - GREATEST(abonado - Monto + Principal, 0) AS capital FROM v UNION ALL " &
                 "SELECT TipoDeCuota, true, false, Fecha <= @p2, 0, abonado, GREATEST(abonado - Monto + Principal, 0) FROM v WHERE abonado > 0) " &
                 "SELECT TipoDeCuota, pagado, vencido, incurrido, SUM(cantidad) AS cantidad, SUM(monto) AS monto, SUM(capital) AS capital FROM c GROUP BY 1, 2, 3, 4",
-                CStr(prestamo.PrestamoID), estados.Cancelado, fecha, estados.Adelantada, tipoDeCuotas.PagoACuota, tipoDeCuotas.PagoAMora, tipoDeCuotas.PagoACostosIDs, tipoDeCuotas.PagoADeducidosIDs, estados.Inhabilitado)
+                CStr(prestamo.PrestamoID), estados.Cancelado, fecha, estados.Adelantada, estados.Inhabilitado)
             Dim suma = Function(tipo As TipoDeCobro, condicion As Func(Of DataRow, Boolean), columna As String) _
                 (From f As DataRow In cargos.Rows Where CInt(f("TipoDeCuota")) = tipo AndAlso condicion(f) Select Convert.ToDecimal(f(columna))).Sum()
             Dim pagado As Func(Of DataRow, Boolean) = Function(f) CBool(f("pagado"))
