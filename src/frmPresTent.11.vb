@@ -431,7 +431,7 @@ Partial Public Class frmPresTent
 
     Private Sub EmpleadoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EmpleadoToolStripMenuItem.Click
         Try
-            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig)
+            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig, coreTypes.loadingOption.empleados)
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
             Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
@@ -568,7 +568,7 @@ Partial Public Class frmPresTent
 
     Private Sub EmpleadoToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles EmpleadoToolStripMenuItem1.Click
         Try
-            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig)
+            Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig, coreTypes.loadingOption.empleados)
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
             Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)

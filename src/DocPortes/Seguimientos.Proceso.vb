@@ -34,7 +34,7 @@ Namespace Global.DocPortes
             procesarSeguimientosSeleccion()
         End Sub
 
-        ''' <summary>Writes the follow-up document of the loans in curPrestamoTable and opens it.</summary>
+        ''' <summary>Writes the follow-up document of the loans in curPrestamoTable, with their figures brought to today, and opens it.</summary>
         Public Sub procesarSeguimientosSeleccion()
             Try
                 Dim html As New System.Text.StringBuilder
@@ -45,6 +45,7 @@ Namespace Global.DocPortes
                 html.AppendLine("<table border=""1"" cellpadding=""4""><tr><th>Préstamo</th><th>Cliente</th><th>Teléfono</th><th>Vencido</th><th>Balance</th><th>Último pago</th><th>Seguimiento desde</th><th>Envíos</th></tr>")
                 Dim n As Integer = 0
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
+                    pTent.oLoans.actualizarCuota(prestamo, pTent.oLoans.currentDate)
                     Dim datos As DataTable = accesoDatos.llenar(New DataTable,
                         "SELECT (SELECT c.Nombres || ' ' || c.Apellidos FROM clientes c WHERE c.ClienteID = @p1) AS Cliente, " &
                         "COALESCE((SELECT t.Numero FROM telefonia t WHERE t.EntidadID = @p1 AND t.EntidadTipo = @p2 ORDER BY t.TelefonoID LIMIT 1), (SELECT c.Telefono FROM clientes c WHERE c.ClienteID = @p1)) AS Telefono, " &

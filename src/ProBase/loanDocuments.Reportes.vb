@@ -30,14 +30,14 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' What was collected: each payment on account on its date (of an installment the interest before the capital, as
-        ''' Cobros.aplicarPago takes them), and each paid charge on its date of payment, less what was forgiven and paid on account of it.
+        ''' Cobros.aplicarPago takes them), and each paid charge on its date of payment, less what was forgiven and paid on account of it (one that brought nothing is left out).
         ''' </summary>
         Private Shared ReadOnly cobrosSQL As String = "WITH abonados AS (SELECT v.PrestamoID, v.PagoID, v.TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono, " &
             "GREATEST(SUM(a.Abono) OVER w - v.Monto + v.Principal, 0) - GREATEST(SUM(a.Abono) OVER w - a.Abono - v.Monto + v.Principal, 0) AS Capital FROM abonos a " &
             "JOIN pagos_view v ON " & loanBase.Cobros.abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID)), " &
             "cobros AS (SELECT PrestamoID, Recibo, FechaSaldada AS FechaCobro, TipoDeCuota, Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) AS Cobrado, " &
             "CASE WHEN TipoDeCuota = 12 THEN Principal - COALESCE(b.Capital, 0) ELSE 0 END AS Capital FROM pagos_view LEFT JOIN (SELECT TipoDeCuota, PagoID, " &
-            "SUM(Abono) AS Abono, SUM(Capital) AS Capital FROM abonados GROUP BY 1, 2) b USING (TipoDeCuota, PagoID) WHERE Estado = 1 " &
+            "SUM(Abono) AS Abono, SUM(Capital) AS Capital FROM abonados GROUP BY 1, 2) b USING (TipoDeCuota, PagoID) WHERE Estado = 1 AND Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) <> 0 " &
             "UNION ALL SELECT PrestamoID, Recibo, FechaTransaccion, TipoDeCuota, Abono, Capital FROM abonados) "
         Private Const montosCobradosSQL As String = "SUM(CASE WHEN c.TipoDeCuota = 12 THEN c.Capital ELSE 0 END) AS ""Capital"", " &
             "SUM(CASE WHEN c.TipoDeCuota = 12 THEN c.Cobrado - c.Capital ELSE 0 END) AS ""Interés"", SUM(CASE WHEN c.TipoDeCuota = 13 THEN c.Cobrado ELSE 0 END) AS ""Moras"", " &

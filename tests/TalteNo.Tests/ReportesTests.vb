@@ -131,6 +131,33 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub UnCargoQueSeCierraSinCobroNoEsUnRecibo()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES11")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        ' A late fee of 40: 25 paid on account on 6 April, the 15 left forgiven, which closes it without a receipt.
+        oLoans.agregarMora("P-1", 3, 40)
+        Call New loanBase.Cobros(oLoans.oLoans).aplicarPago(oLoans.retrievePrestamoRow("P-1"), 25, New Date(2026, 4, 6), "R4", 1)
+        oLoans.descontarMoras(oLoans.retrievePrestamoRow("P-1"), 0, New Date(2026, 4, 7), RecursoRol.Administrador, False)
+        Assert.Equal({"Total (1)", "", "", "", n(0), n(0), n(25), n(0), n(0), n(0), n(25)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 30))))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ElDesgloseDeCobrosPorEmpleadoOfreceLosEmpleados()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES12")
+        Dim carpeta As String = ProBase.loanDocuments.carpetaDeDocumentos("Reportes")
+        Dim antes As New HashSet(Of String)(IO.Directory.GetFiles(carpeta))
+        ' Reportes › Desglose de Cobros › Empleado, February to March: Ana Pérez, the administrator, manages both loans.
+        Using respuestas As New Respuestas With {.elegido = "Pérez"}, dialogos As New Dialogos("", New Date(2026, 2, 1), New Date(2026, 3, 31))
+            ventana.GetType().GetMethod("EmpleadoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana, {Nothing, EventArgs.Empty})
+        End Using
+        Dim archivo As String = IO.Directory.GetFiles(carpeta).Single(Function(f) Not antes.Contains(f))
+        Assert.Contains("Desglose de Cobros de Ana Pérez", Net.WebUtility.HtmlDecode(IO.File.ReadAllText(archivo)))
+        Assert.Equal(n(895), totales(archivo).Last)
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ElDesgloseDelPrestamoRestaLoAbonadoYLoPerdonado()
         Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES10")
         Dim oLoans As ProBase.loanDocuments = ventana.oLoans

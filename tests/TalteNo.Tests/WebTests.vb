@@ -161,6 +161,17 @@ Public Class WebTests
     End Sub
 
     <Fact>
+    Public Sub LosSeguimientosDeLosPrestamosElegidosLlevanSusCifrasDeHoy()
+        Dim ventana As frmPresTent = abrirVentana("WEB7")
+        ' Chosen in the loan list without being opened: nothing is stored as overdue yet.
+        prestamoAtrasado("P-WEB7", ventana.oConfig.curEmpleadoID, Nothing)
+        Dim seguimientos As New DocPortes.Seguimientos(ventana, ventana.nombreEmpresa)
+        seguimientos.curPrestamoTable = CoreDB.accesoDatos.llenar(New CoreDB.prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos")
+        seguimientos.procesarSeguimientosSeleccion()
+        Assert.Contains("<td align=""right"">1,500.00</td><td align=""right"">1,500.00</td>", IO.File.ReadAllText(seguimientos.rutaDocumento))
+    End Sub
+
+    <Fact>
     Public Sub LosSeguimientosYElEstadoSeEnvianPorWhatsApp()
         Dim ventana As frmPresTent = abrirVentana("WEB6")
         prestamoAtrasado("P-WEB6", ventana.oConfig.curEmpleadoID, "809-555-0006")
