@@ -20,15 +20,20 @@ Namespace Global.ProBase
             End Select
         End Function
 
-        ''' <summary>What a loan still owes in installments, and the capital among it.</summary>
+        ''' <summary>
+        ''' What a loan still owes in installments, after what was forgiven and paid on account of them, and the
+        ''' capital among it (the abonos pay the interest first, as Cobros.aplicarPago takes them).
+        ''' </summary>
         Public Function deudaPendiente(ByVal prestamoID As String) As Decimal()
-            Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto), 0) AS total, COALESCE(SUM(Principal), 0) AS capital FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)",
-                                                        prestamoID, estados.Cancelado, estados.Inhabilitado)
+            Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto - COALESCE(Descuento, 0) - abonado), 0) AS total, " &
+                "COALESCE(SUM(Principal - GREATEST(abonado - Monto + Principal, 0)), 0) AS capital FROM (SELECT v.*, COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " &
+                loanBase.Cobros.abonosDeSQL & " AND a.Estado = @p3), 0) AS abonado FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.TipoDeCuota = @p4 AND v.Estado NOT IN (@p1, @p2)) v",
+                prestamoID, estados.Cancelado, estados.Inhabilitado, estados.Adelantada, TipoDeCobro.pagoACuota)
             Return {CDec(sumas.Rows(0)("total")), CDec(sumas.Rows(0)("capital"))}
         End Function
 
         ''' <summary>
-        ''' Restructures a loan: what its pending installments owe (plus, when re-crediting, the
+        ''' Restructures a loan: what its pending installments still owe (plus, when re-crediting, the
         ''' amount lent again) is spread over new installments from the date given at the loan's
         ''' frequency, which replace them; the loan is marked renegotiated, refinanced or renewed.
         ''' Returns the status text.
@@ -62,7 +67,13 @@ Namespace Global.ProBase
         ''' </summary>
         Private Function repartirCuotas(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal cuotas As Integer, ByVal primeraFecha As Date, ByVal total As Decimal, ByVal capital As Decimal) As Decimal
             Dim prestamoID As String = CStr(prestamo.PrestamoID)
-            ' The pending installments give way to the new ones; paid ones and other charges stay.
+            ' The pending installments give way to the new ones; paid ones and other charges stay. One with payments on
+            ' account stays as what they paid (its capital part as calcularSaldo takes it), paid on the last one's date, so
+            ' that they stay collected with it.
+            accesoDatos.ejecutar("UPDATE cuotas c SET Monto = b.abonado, Principal = GREATEST(b.abonado - c.Monto + c.Principal, 0), Descuento = NULL, Estado = @p1, FechaSaldada = b.fecha " &
+                                 "FROM (SELECT v.PagoID, SUM(a.Abono) AS abonado, MAX(a.FechaTransaccion) AS fecha FROM pagos_view v JOIN abonos a ON " & loanBase.Cobros.abonosDeSQL &
+                                 " WHERE v.PrestamoID = @p0 AND v.TipoDeCuota = @p4 AND v.Estado NOT IN (@p1, @p2) AND a.Estado = @p3 GROUP BY v.PagoID) b WHERE c.CuotaID = b.PagoID",
+                                 prestamoID, estados.Cancelado, estados.Inhabilitado, estados.Adelantada, TipoDeCobro.pagoACuota)
             accesoDatos.ejecutar("DELETE FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)
             Dim numero As Integer = CInt(accesoDatos.escalar("SELECT COALESCE(MAX(Numero), 0) FROM cuotas WHERE PrestamoID = @p0", prestamoID))
             Dim periodo = periodoDePago(If(prestamo.IsNull("FrecuenciaDePagos"), FrecuenciaDePagos.Mensual, CType(CInt(prestamo.FrecuenciaDePagos), FrecuenciaDePagos)))

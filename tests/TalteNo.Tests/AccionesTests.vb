@@ -341,20 +341,24 @@ Public Class AccionesTests
     Public Sub RenegociarReparteLoPendienteEnNuevasCuotas()
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES10")
         Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        ' 30 paid on account of installment 2 (its 10 of interest, 20 of capital) is not spread again and stays collected with it.
+        Call New loanBase.Cobros(ventana.oLoans.oLoans).aplicarPago(fila, 30, Date.Today, "R1", 1)
         Dim dialogo As New CoreBase.frmRefinanciar(ventana, fila, tipoDeRestructuracion.Refinanciación, ventana.ManageLoan.oCoreCredit())
         Assert.Equal(2D, dialogo.nudCuotas.Value)
+        Assert.Equal("Pendiente: " & FormatCurrency(190, 2) & "   Capital pendiente: " & FormatCurrency(180, 2), dialogo.lblDeuda.Text)
         dialogo.nudCuotas.Value = 4
         dialogo.dtpPrimera.Value = Date.Today.AddDays(30)
         Using mensajes As New Mensajes
             clic(dialogo, "cmdAceptar_Click")
-            Assert.Equal({"El Préstamo P-1 ha sido renegociado en 4 cuotas de " & FormatCurrency(55, 2) & " a partir del " & Date.Today.AddDays(30).ToLongDateString & "."}, mensajes.Textos)
+            Assert.Equal({"El Préstamo P-1 ha sido renegociado en 4 cuotas de " & FormatCurrency(47.5, 2) & " a partir del " & Date.Today.AddDays(30).ToLongDateString & "."}, mensajes.Textos)
         End Using
         Dim cuotas As DataTable = accesoDatos.llenar(New DataTable, "SELECT Numero, Fecha, Monto, Principal, Estado FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero")
-        Assert.Equal({1, 2, 3, 4, 5}, cuotas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
-        Assert.Equal(Date.Today.AddDays(30).AddMonths(3), CDate(cuotas.Rows(4)("Fecha")))
-        Assert.Equal({55D, 50D}, {CDec(cuotas.Rows(4)("Monto")), CDec(cuotas.Rows(4)("Principal"))})
+        Assert.Equal({1, 2, 3, 4, 5, 6}, cuotas.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Numero"))))
+        Assert.Equal({30D, 20D, CInt(estados.Cancelado)}, {CDec(cuotas.Rows(1)("Monto")), CDec(cuotas.Rows(1)("Principal")), CInt(cuotas.Rows(1)("Estado"))})
+        Assert.Equal(Date.Today.AddDays(30).AddMonths(3), CDate(cuotas.Rows(5)("Fecha")))
+        Assert.Equal({47.5D, 45D}, {CDec(cuotas.Rows(5)("Monto")), CDec(cuotas.Rows(5)("Principal"))})
         Assert.Equal(CInt(estadoDePrestamo.Renegociado), CInt(prestamo("Estado")))
-        Assert.Equal(200D, CDec(prestamo("BalanceCorriente")))
+        Assert.Equal({180D, 140D}, {CDec(prestamo("BalanceCorriente")), CDec(prestamo("MontoCobrado"))})
         ventana.Dispose()
     End Sub
 
