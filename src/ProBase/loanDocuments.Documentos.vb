@@ -159,9 +159,13 @@ Namespace Global.ProBase
             Dim texto As String = plantilla(DocumentMode.Reserved, plantillas)
             If texto Is Nothing Then Throw New FileNotFoundException("No se encontró el modelo del documento " & titulo & " en Empresa › Documentos.")
             Dim prestamoID As String = CStr(prestamo.PrestamoID)
-            Dim cargos As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto), 0) AS pendiente, COALESCE(SUM(CASE WHEN Fecha < @p2 THEN Monto ELSE 0 END), 0) AS vencido, " &
-                                                         "count(CASE WHEN Fecha < @p2 AND TipoDeCuota = 12 THEN 1 END) AS cuotasVencidas FROM pagos_view WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p3)",
-                                                         prestamoID, estados.Cancelado, currentDate, estados.Inhabilitado)
+            ' What is left of the pending charges: less what was paid on account of them and forgiven.
+            Dim q As New consulta
+            Dim resto As String = restoDe(recibidoAl(q, "FALSE"))
+            Dim hoy As String = q.p(currentDate)
+            Dim cargos As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM" & resto & ", 0) AS pendiente, COALESCE(SUM(CASE WHEN v.Fecha < " & hoy & " THEN " & resto & " ELSE 0 END), 0) AS vencido, " &
+                                                         "count(CASE WHEN v.Fecha < " & hoy & " AND v.TipoDeCuota = 12 THEN 1 END) AS cuotasVencidas FROM pagos_view v WHERE v.PrestamoID = " & q.p(prestamoID) &
+                                                         " AND v.Estado NOT IN (" & q.p(estados.Cancelado) & ", " & q.p(estados.Inhabilitado) & ")", q.valores.ToArray)
             Dim nombre = Function(columna As String) If(prestamo.IsNull(columna), "", spEmpleadosTA.spEmpleadoNombre(CInt(prestamo(columna))))
             Dim testigo = Function(fila As RecursosHDS.spEmpleadosRow) If(fila Is Nothing, "", (Convert.ToString(fila.Nombres) & " " & Convert.ToString(fila.Apellidos)).Trim)
             Dim moneda = Function(valor As Object) FormatCurrency(If(IsDBNull(valor) OrElse valor Is Nothing, 0D, Convert.ToDecimal(valor)), 2)

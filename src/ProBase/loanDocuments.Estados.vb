@@ -93,15 +93,16 @@ Namespace Global.ProBase
             Return desgloseDePrestamos("Resumen de Préstamos", "Al " & currentDate.ToShortDateString, prestamosDe(q, prestamos), q, currentDate)
         End Function
 
-        ''' <summary>Perfil: the client of each loan with the loan's terms and standing today.</summary>
+        ''' <summary>Perfil: the client of each loan with the loan's terms and standing today (what is left of its charges).</summary>
         Public Function procesarPerfilDePrestamos(ByVal prestamos As prestamosDS.spPrestamosDataTable, Optional ByVal email As Boolean = False) As String
             Return documento(prestamos, email, Function()
                                                    Dim q As New consulta
                                                    Dim hoy As String = q.p(currentDate)
+                                                   Dim resto As String = restoDe(recibidoAl(q, "FALSE"))
                                                    Dim sql As String = "SELECT " & clienteSQL & " AS ""Cliente"", cl.Identificacion AS ""Identificación"", cl.Telefono AS ""Teléfono"", cl.Direccion AS ""Dirección"", " &
                                                        "p.PrestamoID AS ""Préstamo"", p.Fecha::date AS ""Fecha"", p.CantidadDeCuotas AS ""Cuotas"", COALESCE(p.MontoPrestamo, 0) AS ""Prestado"", " &
-                                                       "(SELECT COALESCE(SUM(Monto), 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2)) AS ""Balance"", " &
-                                                       "(SELECT COALESCE(SUM(Monto), 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2) AND v.Fecha < " & hoy & ") AS ""Vencido"" " &
+                                                       "(SELECT COALESCE(SUM" & resto & ", 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2)) AS ""Balance"", " &
+                                                       "(SELECT COALESCE(SUM" & resto & ", 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2) AND v.Fecha < " & hoy & ") AS ""Vencido"" " &
                                                        "FROM prestamos p" & unirSQL & "WHERE TRUE" & prestamosDe(q, prestamos) & " ORDER BY 1, 5"
                                                    Return emitir("Perfil de Préstamos", "Al " & currentDate.ToShortDateString, sql, q)
                                                End Function)

@@ -423,12 +423,12 @@ Namespace Global.ProBase
             Return perfiles("Relación de Perfiles y Capital", desde, hasta, cargo, empleadoID, True)
         End Function
 
-        ''' <summary>The installment values of the active loans: how many, paid and pending.</summary>
+        ''' <summary>The installment values of the active loans: how many, paid and pending (what is left of them).</summary>
         Public Function reporteRelacionValoresDeCuotas() As String
             Dim q As New consulta
             Dim sql As String = "SELECT p.PrestamoID AS ""Préstamo"", " & clienteSQL & " AS ""Cliente"", p.CantidadDeCuotas AS ""Cuotas"", COALESCE(p.MontoPorPagos, 0) AS ""Valor de cuota"", " &
                 "(SELECT COUNT(*) FROM cuotas WHERE cuotas.PrestamoID = p.PrestamoID AND Estado = 1) AS ""Pagadas"", " &
-                "(SELECT COALESCE(SUM(Monto), 0) FROM cuotas WHERE cuotas.PrestamoID = p.PrestamoID AND Estado NOT IN (1, 2)) AS ""Pendiente"" " &
+                "(SELECT COALESCE(SUM" & restoDe(recibidoAl(q, "FALSE")) & ", 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.TipoDeCuota = 12 AND v.Estado NOT IN (1, 2)) AS ""Pendiente"" " &
                 "FROM prestamos p" & unirSQL & "WHERE p.Etapa = " & q.p(CInt(etapaDePrestamo.Activo)) & porCargo(q, PTent.oConfig.curEmpleadoCargo, PTent.oConfig.curEmpleadoID) & " ORDER BY 1"
             Return emitir("Relación de Valores De Cuotas", "Al " & currentDate.ToShortDateString, sql, q, True)
         End Function
@@ -444,14 +444,14 @@ Namespace Global.ProBase
             Return emitir("Garantías" & If(tipo = reportesDeCobros.PorSucursal, " de la Sucursal " & Convert.ToString(sucursalID), ""), "Al " & hasta.ToShortDateString, sql, q)
         End Function
 
-        ''' <summary>Per client with active loans made since the date: what is pending, overdue and guaranteed.</summary>
+        ''' <summary>Per client with active loans made since the date: what is left of the installments, overdue and guaranteed.</summary>
         Public Function relacionDePerfilesGarantias(ByVal desde As Date, ByVal hasta As Date, ByVal cargo As Object, ByVal empleadoID As Object, ByVal tipo As reportesDeCobros, ByVal cuenta As TipoDeCuenta,
                                                     Optional ByVal a1 As Object = Nothing, Optional ByVal a2 As Object = Nothing) As String
             Dim q As New consulta
             Dim hoy As String = q.p(hasta.Date)
+            Dim cuotas As String = "SELECT COALESCE(SUM" & restoDe(recibidoAl(q, "FALSE")) & ", 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID AND v.TipoDeCuota = 12 AND v.Estado NOT IN (1, 2)"
             Dim sql As String = "SELECT " & clienteSQL & " AS ""Cliente"", cl.Identificacion AS ""Identificación"", COUNT(*) AS ""Préstamos"", " &
-                "SUM((SELECT COALESCE(SUM(Monto), 0) FROM cuotas WHERE cuotas.PrestamoID = p.PrestamoID AND Estado NOT IN (1, 2))) AS ""Balance"", " &
-                "SUM((SELECT COALESCE(SUM(Monto), 0) FROM cuotas WHERE cuotas.PrestamoID = p.PrestamoID AND Estado NOT IN (1, 2) AND Fecha < " & hoy & ")) AS ""Vencido"", " &
+                "SUM((" & cuotas & ")) AS ""Balance"", SUM((" & cuotas & " AND v.Fecha < " & hoy & ")) AS ""Vencido"", " &
                 "(SELECT COALESCE(SUM(Cantidad * ValorUnidad), 0) FROM garantias WHERE garantias.ClienteID = p.ClienteID) AS ""Garantías"" " &
                 "FROM prestamos p" & unirSQL & "WHERE p.Etapa = " & q.p(CInt(etapaDePrestamo.Activo)) & " AND p.Fecha >= " & q.p(desde.Date) & porCargo(q, cargo, empleadoID) &
                 " GROUP BY p.ClienteID, cl.Nombres, cl.Apellidos, cl.Identificacion ORDER BY 1"
@@ -590,13 +590,14 @@ Namespace Global.ProBase
             Return emitir("Indice De Eficiencia", rango(desde, hasta), sql, q)
         End Function
 
-        ''' <summary>Lista De Clientes: the clients with active loans, with what they owe and have overdue.</summary>
+        ''' <summary>Lista De Clientes: the clients with active loans, with what they owe and have overdue (less what was paid on account and forgiven).</summary>
         Public Sub listaDeClientes()
             Try
                 Dim q As New consulta
                 Dim hoy As String = q.p(currentDate)
+                Dim resto As String = restoDe(recibidoAl(q, "FALSE"))
                 Dim sql As String = "SELECT cl.Identificacion AS ""Identificación"", " & clienteSQL & " AS ""Cliente"", cl.Telefono AS ""Teléfono"", COUNT(DISTINCT p.PrestamoID) AS ""Préstamos"", " &
-                    "COALESCE(SUM(v.Monto), 0) AS ""Balance"", COALESCE(SUM(CASE WHEN v.Fecha < " & hoy & " THEN v.Monto END), 0) AS ""Vencido"" " &
+                    "COALESCE(SUM" & resto & ", 0) AS ""Balance"", COALESCE(SUM(CASE WHEN v.Fecha < " & hoy & " THEN " & resto & " END), 0) AS ""Vencido"" " &
                     "FROM prestamos p" & unirSQL & "LEFT JOIN pagos_view v ON v.PrestamoID = p.PrestamoID AND v.Estado NOT IN (1, 2) WHERE p.Etapa = " & q.p(CInt(etapaDePrestamo.Activo)) &
                     porCargo(q, PTent.oConfig.curEmpleadoCargo, PTent.oConfig.curEmpleadoID) & " GROUP BY p.ClienteID, cl.Identificacion, cl.Nombres, cl.Apellidos, cl.Telefono ORDER BY 2"
                 emitir("Lista De Clientes", "Al " & currentDate.ToShortDateString, sql, q)

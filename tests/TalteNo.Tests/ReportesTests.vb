@@ -149,6 +149,33 @@ Public Class ReportesTests
     End Sub
 
     <Fact>
+    Public Sub LosSaldosDeReportesYCartasRestanLoAbonadoYLoPerdonado()
+        Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES11")
+        Dim oLoans As ProBase.loanDocuments = ventana.oLoans
+        ' P-1: 120 on 3 April on account of its third installment; of a late fee of 40 on it 30 is forgiven. Left 180 + 300 and 10 of the fee.
+        Call New loanBase.Cobros(oLoans.oLoans).aplicarPago(oLoans.retrievePrestamoRow("P-1"), 120, New Date(2026, 4, 3), "R4", 1)
+        oLoans.agregarMora("P-1", 3, 40)
+        oLoans.descontarMoras(oLoans.retrievePrestamoRow("P-1"), 10, New Date(2026, 4, 6), RecursoRol.Oficinista, False)
+        Dim prestamos As prestamosDS.spPrestamosDataTable = accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = 'P-1'")
+        ' Perfil de Préstamos and the Carta de Saldo today give Info Corriente's figures: 490 owed, all of it overdue.
+        Dim saldos As New loanBase.Saldos
+        oLoans.oLoans.calcularSaldo(prestamos(0), oLoans.currentDate, False, True, saldos, False)
+        Assert.Equal({n(490), n(490)}, {n(saldos.deudaAlTermino), n(saldos.totalPagosAtrasados)})
+        Assert.Equal({n(490), n(490)}, totales(oLoans.procesarPerfilDePrestamos(prestamos)).Skip(8))
+        oLoans.CertificacionDeSaldo(prestamos(0), ventana)
+        Assert.Contains(FormatCurrency(490, 2), IO.File.ReadAllText(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Documentos"), "P-1 Carta de Saldo y Paz.html")))
+        ' Perfiles y Garantías at 30 April and Relación de Valores De Cuotas: the installments of P-1 (480, 180 overdue) and of P-2 (275).
+        Assert.Equal({n(755), n(455)}, totales(oLoans.relacionDePerfilesGarantias(New Date(2026, 1, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1, reportesDeCobros.general, TipoDeCuenta.Normal)).Skip(3).Take(2))
+        Assert.Equal(n(755), totales(oLoans.reporteRelacionValoresDeCuotas()).Last)
+        ' Lista De Clientes: with P-2's cost, 815 owed and overdue.
+        Dim carpeta As String = ProBase.loanDocuments.carpetaDeDocumentos("Reportes")
+        Dim antes As New HashSet(Of String)(IO.Directory.GetFiles(carpeta))
+        oLoans.listaDeClientes()
+        Assert.Equal({n(815), n(815)}, totales(IO.Directory.GetFiles(carpeta, "Lista De Clientes*").Single(Function(f) Not antes.Contains(f))).Skip(4))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub LosPrestamosMuestranLoCobradoPendienteYVencidoAlCorte()
         Dim ventana As frmPresTent = ventanaConPrestamos("REPORTES2")
         Dim oLoans As ProBase.loanDocuments = ventana.oLoans
