@@ -120,8 +120,12 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' Lists the loans as icons named by their code (overdue ones in red, settled ones grey) and
-        ''' adds up the figures of the totals line from their installments: lent, pending, collected,
-        ''' current, overdue (and over 90 and 180 days), pending capital and the overdue shares.
+        ''' adds up the figures of the totals line as calcularSaldo (Info Corriente) works them out at
+        ''' today's date: lent; what is owed, current and overdue (and over 90 and 180 days) of the
+        ''' installments, and their capital, less what was forgiven and paid on account of them; what
+        ''' the installments collected, payments on account included (cobrado), and the fees (moras),
+        ''' costs (gastosPagados) and insurance and taxes (cargosAlDia) collected; the costs owed
+        ''' (gastosPendiente) and the overdue shares.
         ''' </summary>
         Public Sub renderFill(ByVal lista As ListView, ByVal tabla As prestamosDS.spPrestamosDataTable, ByRef alDia As Integer, ByRef vencidos As Integer, ByRef saldados As Integer,
                               ByRef moras As Decimal, ByRef totalPendiente As Decimal, ByRef saldo As Decimal, ByRef cobrado As Decimal, ByRef recordcount As Integer,
@@ -131,16 +135,25 @@ Namespace Global.ProBase
                               ByRef curCapitalAtrasado90 As Decimal, ByRef curCapitalAtrasado180 As Decimal, ByRef curCapitalPendiente As Decimal)
             Dim hoy As Date = currentDate
             Dim cuotas As DataTable = accesoDatos.llenar(New DataTable,
+                "WITH v AS (SELECT v.*, CASE WHEN v.Estado = @p1 THEN 0 ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & loanBase.Cobros.abonosDeSQL & " AND a.Estado = @p5), 0) END AS abonado " &
+                "FROM pagos_view v WHERE v.PrestamoID = ANY(@p0) AND v.Estado <> @p6), " &
+                "c AS (SELECT PrestamoID, TipoDeCuota, TipoDeCuota = @p7 AS cuota, Estado <> @p1 AS pendiente, Fecha, Monto - COALESCE(Descuento, 0) - abonado AS resto, " &
+                "Principal - GREATEST(abonado - Monto + Principal, 0) AS capital, CASE WHEN Estado = @p1 THEN Monto - COALESCE(Descuento, 0) ELSE abonado END AS pagado FROM v) " &
                 "SELECT PrestamoID, " &
-                "SUM(CASE WHEN Estado <> @p1 THEN Monto ELSE 0 END) AS pendiente, " &
-                "SUM(CASE WHEN Estado <> @p1 THEN Principal ELSE 0 END) AS capitalPendiente, " &
-                "SUM(CASE WHEN Estado = @p1 THEN Monto ELSE 0 END) AS cobrado, " &
-                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p2 THEN Monto ELSE 0 END) AS atrasado, " &
-                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p3 THEN Monto ELSE 0 END) AS atrasado90, " &
-                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p3 THEN Principal ELSE 0 END) AS capital90, " &
-                "SUM(CASE WHEN Estado <> @p1 AND Fecha < @p4 THEN Principal ELSE 0 END) AS capital180 " &
-                "FROM cuotas WHERE PrestamoID = ANY(@p0) GROUP BY PrestamoID",
-                (From fila In tabla Select CStr(fila.PrestamoID)).ToArray, estados.Cancelado, hoy, hoy.AddDays(-90), hoy.AddDays(-180))
+                "SUM(CASE WHEN cuota AND pendiente THEN resto ELSE 0 END) AS pendiente, " &
+                "SUM(CASE WHEN cuota AND pendiente THEN capital ELSE 0 END) AS capitalPendiente, " &
+                "SUM(CASE WHEN cuota THEN pagado ELSE 0 END) AS cobrado, " &
+                "SUM(CASE WHEN TipoDeCuota = @p8 THEN pagado ELSE 0 END) AS moras, " &
+                "SUM(CASE WHEN TipoDeCuota = @p9 THEN pagado ELSE 0 END) AS gastosPagados, " &
+                "SUM(CASE WHEN TipoDeCuota IN (@p10, @p11) THEN pagado ELSE 0 END) AS cargosAlDia, " &
+                "SUM(CASE WHEN TipoDeCuota = @p9 AND pendiente THEN resto ELSE 0 END) AS gastosPendiente, " &
+                "SUM(CASE WHEN cuota AND pendiente AND Fecha < @p2 THEN resto ELSE 0 END) AS atrasado, " &
+                "SUM(CASE WHEN cuota AND pendiente AND Fecha < @p3 THEN resto ELSE 0 END) AS atrasado90, " &
+                "SUM(CASE WHEN cuota AND pendiente AND Fecha < @p3 THEN capital ELSE 0 END) AS capital90, " &
+                "SUM(CASE WHEN cuota AND pendiente AND Fecha < @p4 THEN capital ELSE 0 END) AS capital180 " &
+                "FROM c GROUP BY PrestamoID",
+                (From fila In tabla Select CStr(fila.PrestamoID)).ToArray, estados.Cancelado, hoy, hoy.AddDays(-90), hoy.AddDays(-180), estados.Adelantada, estados.Inhabilitado,
+                TipoDeCobro.pagoACuota, TipoDeCobro.PagoAMora, TipoDeCobro.Gastos, TipoDeCobro.pagoASeguro, TipoDeCobro.PagosAImpuestosACuotas)
             Dim sumasPorPrestamo As Dictionary(Of String, DataRow) = cuotas.Rows.Cast(Of DataRow).ToDictionary(Function(f) CStr(f("PrestamoID")))
             lista.BeginUpdate()
             For Each prestamo As prestamosDS.spPrestamosRow In tabla
@@ -159,9 +172,12 @@ Namespace Global.ProBase
                 End If
                 recordcount += 1
                 saldo += If(prestamo.IsNull("MontoPrestamo"), 0D, CDec(prestamo.MontoPrestamo))
-                moras += If(prestamo.IsNull("MorasCobradas"), 0D, CDec(prestamo.MorasCobradas))
+                moras += cifra("moras")
                 totalPendiente += cifra("pendiente")
                 cobrado += cifra("cobrado")
+                gastosPagados += cifra("gastosPagados")
+                cargosAlDia += cifra("cargosAlDia")
+                gastosPendiente += cifra("gastosPendiente")
                 totalCorriente += cifra("pendiente") - cifra("atrasado")
                 atrasado += cifra("atrasado")
                 atrasado90 += cifra("atrasado90")

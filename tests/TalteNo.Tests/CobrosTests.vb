@@ -136,6 +136,20 @@ Public Class CobrosTests
         ventana.Dispose()
     End Sub
 
+    ''' <summary>L6: the loan list's totals line and the window's title give Info Corriente's figures.</summary>
+    <Fact>
+    Public Sub LaLineaDeTotalesYElTituloCuentanElAbonoYLosCargos()
+        Dim ventana As frmPresTent = ventanaConPrestamo("COBROS34A")
+        ' 80 pays the charge (20), the fee (5) and 55 on account of installment 1: 275 is owed, 80 collected, 255 of capital left.
+        cobrar(ventana, 80)
+        Using New Mensajes
+            ventana.ManageLoan.readPrestamos()
+        End Using
+        Assert.Equal("1 Préstamo por un total de " & FormatCurrency(300, 0) & " para cobrar un total de " & FormatCurrency(275, 0) & " de los cuales se ha cobrado " & FormatCurrency(80, 0), ventana.ManageLoan.lnkDetallesDeImportes.Text)
+        Assert.EndsWith("Capital Pendiente " & FormatCurrency(255, 0), ventana.Text)
+        ventana.Dispose()
+    End Sub
+
     <Fact>
     Public Sub LaMoraCuentaLosDiasDeAtrasoPasadaLaGracia()
         Assert.Equal(0D, ProBase.loanDocuments.calcularMora(110, #1/10/2026#, #1/15/2026#, 10, 5))
