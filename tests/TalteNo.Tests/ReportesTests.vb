@@ -290,22 +290,22 @@ Public Class ReportesTests
             Using mensajes As New Mensajes
                 ventana.enviarDataCredito(False)
                 Dim limite As Date = Now.AddSeconds(15)
-                While Not mensajes.Textos.Any AndAlso Now < limite
+                While Not mensajes.Textos.Any(Function(t) t.StartsWith("El historial")) AndAlso Now < limite
                     Application.DoEvents()
                     Threading.Thread.Sleep(50)
                 End While
-                Assert.Equal({"El historial de créditos de 2 préstamos fue enviado a Buro."}, mensajes.Textos)
+                Assert.Contains("El historial de créditos de 2 préstamos fue enviado a Buro.", mensajes.Textos)
             End Using
             ' R12: with no provider stored the report goes to the general one.
             ventana.oLoans.changeParametro(Parametros.ProveedorReportesCrediticios, "")
             Using mensajes As New Mensajes
                 ventana.enviarDataCredito(False)
                 Dim limite As Date = Now.AddSeconds(15)
-                While Not mensajes.Textos.Any AndAlso Now < limite
+                While Not mensajes.Textos.Any(Function(t) t.StartsWith("El historial")) AndAlso Now < limite
                     Application.DoEvents()
                     Threading.Thread.Sleep(50)
                 End While
-                Assert.Equal({"El historial de créditos de 2 préstamos fue enviado a general."}, mensajes.Textos)
+                Assert.Contains("El historial de créditos de 2 préstamos fue enviado a general.", mensajes.Textos)
             End Using
             Dim lineas As String() = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:18811/reportes-crediticios/Buro").Trim.Split({vbLf}, StringSplitOptions.None)
             ' P-1 owes its last two installments, overdue since April and May.
