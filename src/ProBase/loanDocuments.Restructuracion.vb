@@ -25,10 +25,11 @@ Namespace Global.ProBase
         ''' capital among it (the abonos pay the interest first, as Cobros.aplicarPago takes them).
         ''' </summary>
         Public Function deudaPendiente(ByVal prestamoID As String) As Decimal()
-            Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM(Monto - COALESCE(Descuento, 0) - abonado), 0) AS total, " &
-                "COALESCE(SUM(Principal - GREATEST(abonado - Monto + Principal, 0)), 0) AS capital FROM (SELECT v.*, COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " &
-                loanBase.Cobros.abonosDeSQL & " AND a.Estado = @p3), 0) AS abonado FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.TipoDeCuota = @p4 AND v.Estado NOT IN (@p1, @p2)) v",
-                prestamoID, estados.Cancelado, estados.Inhabilitado, estados.Adelantada, TipoDeCobro.pagoACuota)
+            Dim q As New consulta
+            Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM" & restoDe("abonado") & ", 0) AS total, " &
+                "COALESCE(SUM(v.Principal - GREATEST(abonado - v.Monto + v.Principal, 0)), 0) AS capital FROM (SELECT v.*, " & recibidoAl(q, "FALSE") & " AS abonado " &
+                "FROM pagos_view v WHERE v.PrestamoID = " & q.p(prestamoID) & " AND v.TipoDeCuota = " & q.p(CInt(TipoDeCobro.pagoACuota)) &
+                " AND v.Estado NOT IN (" & q.p(estados.Cancelado) & ", " & q.p(estados.Inhabilitado) & ")) v", q.valores.ToArray)
             Return {CDec(sumas.Rows(0)("total")), CDec(sumas.Rows(0)("capital"))}
         End Function
 
