@@ -46,12 +46,12 @@ Namespace Global.DocPortes
                 Dim n As Integer = 0
                 For Each prestamo As prestamosDS.spPrestamosRow In curPrestamoTable.Rows
                     pTent.oLoans.actualizarCuota(prestamo, pTent.oLoans.currentDate)
+                    Dim envios As Integer = registrarEnvio(prestamo)
                     Dim datos As DataTable = accesoDatos.llenar(New DataTable,
                         "SELECT (SELECT c.Nombres || ' ' || c.Apellidos FROM clientes c WHERE c.ClienteID = @p1) AS Cliente, " &
                         "COALESCE((SELECT t.Numero FROM telefonia t WHERE t.EntidadID = @p1 AND t.EntidadTipo = @p2 ORDER BY t.TelefonoID LIMIT 1), (SELECT c.Telefono FROM clientes c WHERE c.ClienteID = @p1)) AS Telefono, " &
                         "(SELECT s.Fecha FROM seguimientos s WHERE s.PrestamoID = @p0 AND s.Estado = 0 LIMIT 1) AS Desde", prestamo.PrestamoID, prestamo.ClienteID, CInt(coreTypes.Entidades.Clientes))
                     Dim fila As DataRow = datos.Rows(0)
-                    Dim envios As Integer = registrarEnvio(prestamo)
                     html.AppendLine("<tr><td>" & h(prestamo.PrestamoID) & "</td><td>" & h(fila("Cliente")) & "</td><td>" & h(fila("Telefono")) & "</td><td align=""right"">" & dinero(prestamo.MontoVencido) &
                                     "</td><td align=""right"">" & dinero(prestamo.BalanceCorriente) & "</td><td>" & fecha(prestamo.ultimoPago) & "</td><td>" & fecha(fila("Desde")) & "</td><td>" & envios & "</td></tr>")
                     n += 1

@@ -10,20 +10,23 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' Sends the credit bureau the credit history of every client with loans: per loan what was
-        ''' lent, what is pending and overdue today and the longest delay, as semicolon-separated
-        ''' lines, to the maker's services (curConf.servidorDeServicios). Runs on its own thread and
-        ''' says how it went.
+        ''' lent, what is left of its installments (after what was forgiven and paid on account), pending
+        ''' and overdue today, and the longest delay, as semicolon-separated lines, to the maker's services
+        ''' (curConf.servidorDeServicios). Runs on its own thread and says how it went.
         ''' </summary>
         Public Sub processReporteCrediticio()
             Try
                 Dim larga As Boolean = CBool(If(versionLarga, False))
+                Dim q As New loanDocuments.consulta
+                Dim hoy As String = q.p(Date.Today)
+                Dim resto As String = loanDocuments.restoDe(loanDocuments.recibidoAl(q, "FALSE"))
                 Dim tabla As DataTable = accesoDatos.llenar(New DataTable,
                     "SELECT cl.Identificacion, TRIM(cl.Nombres || ' ' || cl.Apellidos) AS Cliente, p.PrestamoID, p.Fecha::date AS Fecha, COALESCE(p.MontoPrestamo, 0) AS Prestado, " &
-                    "COALESCE(SUM(CASE WHEN c.Estado NOT IN (1, 2) THEN c.Monto END), 0) AS Balance, COALESCE(SUM(CASE WHEN c.Estado NOT IN (1, 2) AND c.Fecha < @p0 THEN c.Monto END), 0) AS Vencido, " &
-                    "COALESCE(MAX(CASE WHEN c.Estado NOT IN (1, 2) AND c.Fecha < @p0 THEN CAST(@p0 AS date) - c.Fecha::date END), 0) AS DiasDeAtraso, p.Etapa, " &
-                    "cl.Telefono, cl.Direccion, COUNT(c.CuotaID) AS Cuotas, COUNT(CASE WHEN c.Estado = 1 THEN 1 END) AS Pagadas " &
-                    "FROM prestamos p JOIN clientes cl ON cl.ClienteID = p.ClienteID LEFT JOIN cuotas c ON c.PrestamoID = p.PrestamoID " &
-                    "GROUP BY p.PrestamoID, cl.ClienteID ORDER BY cl.Identificacion, p.PrestamoID", Date.Today)
+                    "COALESCE(SUM(CASE WHEN v.Estado NOT IN (1, 2) THEN " & resto & " END), 0) AS Balance, COALESCE(SUM(CASE WHEN v.Estado NOT IN (1, 2) AND v.Fecha < " & hoy & " THEN " & resto & " END), 0) AS Vencido, " &
+                    "COALESCE(MAX(CASE WHEN v.Estado NOT IN (1, 2) AND v.Fecha < " & hoy & " THEN CAST(" & hoy & " AS date) - v.Fecha::date END), 0) AS DiasDeAtraso, p.Etapa, " &
+                    "cl.Telefono, cl.Direccion, COUNT(v.PagoID) AS Cuotas, COUNT(CASE WHEN v.Estado = 1 THEN 1 END) AS Pagadas " &
+                    "FROM prestamos p JOIN clientes cl ON cl.ClienteID = p.ClienteID LEFT JOIN pagos_view v ON v.PrestamoID = p.PrestamoID AND v.TipoDeCuota = 12 " &
+                    "GROUP BY p.PrestamoID, cl.ClienteID ORDER BY cl.Identificacion, p.PrestamoID", q.valores.ToArray)
                 Dim columnas As Integer = If(larga, tabla.Columns.Count, tabla.Columns.Count - 4)
                 Dim texto As New Text.StringBuilder
                 For Each fila As DataRow In tabla.Rows

@@ -15,7 +15,7 @@ Namespace Global.ProBase
         Public Property oNotificaciones As New Notificaciones
 
         ''' <summary>The values of a query, numbered @p0, @p1 … in the order they are added.</summary>
-        Private Class consulta
+        Friend Class consulta
             Public ReadOnly valores As New List(Of Object)
             Public Function p(ByVal valor As Object) As String
                 valores.Add(valor)
@@ -79,13 +79,13 @@ Namespace Global.ProBase
         ''' What a charge (alias v) had received: when it stood paid (pagada) its amount less what was forgiven (Descuento),
         ''' else its payments on account up to the end of the day of the cut (all of them without one).
         ''' </summary>
-        Private Shared Function recibidoAl(ByVal q As consulta, ByVal pagada As String, Optional ByVal corte As Date? = Nothing) As String
+        Friend Shared Function recibidoAl(ByVal q As consulta, ByVal pagada As String, Optional ByVal corte As Date? = Nothing) As String
             Return "(CASE WHEN " & pagada & " THEN v.Monto - COALESCE(v.Descuento, 0) ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & loanBase.Cobros.abonosDeSQL &
                 " AND a.Estado <> " & q.p(CInt(estados.Inhabilitado)) & If(corte.HasValue, " AND a.FechaTransaccion < " & q.p(corte.Value.Date.AddDays(1)), "") & "), 0) END)"
         End Function
 
         ''' <summary>What is left of a charge (alias v) that received recibido: its amount less what was forgiven and received.</summary>
-        Private Shared Function restoDe(ByVal recibido As String) As String
+        Friend Shared Function restoDe(ByVal recibido As String) As String
             Return "(v.Monto - COALESCE(v.Descuento, 0) - " & recibido & ")"
         End Function
 

@@ -51,9 +51,12 @@ Namespace Global.ProBase
                                                 If(tipo = tipoDeRestructuracion.Refinanciamiento, estadoDePrestamo.Refinanciado, estadoDePrestamo.Renegociado))
             prestamo.Estado = estado
             prestamo.EstadoModificado = currentTime
-            If adicional <> 0 Then prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
-            accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, MontoAprobado = @p3 WHERE PrestamoID = @p0",
-                                 prestamoID, estado, prestamo.EstadoModificado, prestamo.MontoAprobado)
+            If adicional <> 0 Then
+                prestamo.MontoAprobado = CDec(If(prestamo.IsNull("MontoAprobado"), 0D, prestamo.MontoAprobado)) + adicional
+                prestamo.MontoPrestamo = CDec(If(prestamo.IsNull("MontoPrestamo"), 0D, prestamo.MontoPrestamo)) + adicional
+            End If
+            accesoDatos.ejecutar("UPDATE prestamos SET Estado = @p1, EstadoModificado = @p2, MontoAprobado = @p3, MontoPrestamo = @p4 WHERE PrestamoID = @p0",
+                                 prestamoID, estado, prestamo.EstadoModificado, prestamo.MontoAprobado, prestamo.MontoPrestamo)
             calcularInteres(prestamo, currentDate)
             Dim texto As String = "El Préstamo " & prestamoID & " ha sido " & Config.curConf.toPhrase(estado.ToString).ToLower & " en " & cuotas & " cuotas de " & FormatCurrency(monto, 2) &
                                   " a partir del " & primeraFecha.ToLongDateString & "."
@@ -69,10 +72,11 @@ Namespace Global.ProBase
         Private Function repartirCuotas(ByVal prestamo As prestamosDS.spPrestamosRow, ByVal cuotas As Integer, ByVal primeraFecha As Date, ByVal total As Decimal, ByVal capital As Decimal) As Decimal
             Dim prestamoID As String = CStr(prestamo.PrestamoID)
             ' The pending installments give way to the new ones; paid ones and other charges stay. One with payments on
-            ' account stays as what they paid (its capital part as calcularSaldo takes it), paid on the last one's date, so
-            ' that they stay collected with it.
-            accesoDatos.ejecutar("UPDATE cuotas c SET Monto = b.abonado, Principal = GREATEST(b.abonado - c.Monto + c.Principal, 0), Descuento = NULL, Estado = @p1, FechaSaldada = b.fecha " &
-                                 "FROM (SELECT v.PagoID, SUM(a.Abono) AS abonado, MAX(a.FechaTransaccion) AS fecha FROM pagos_view v JOIN abonos a ON " & loanBase.Cobros.abonosDeSQL &
+            ' account stays as what they paid (its capital part as calcularSaldo takes it), paid on the last one's date and
+            ' receipt, so that they stay collected with it and voiding that receipt makes it owed again.
+            accesoDatos.ejecutar("UPDATE cuotas c SET Monto = b.abonado, Principal = GREATEST(b.abonado - c.Monto + c.Principal, 0), Descuento = NULL, Estado = @p1, FechaSaldada = b.fecha, Recibo = b.recibo " &
+                                 "FROM (SELECT v.PagoID, SUM(a.Abono) AS abonado, MAX(a.FechaTransaccion) AS fecha, (ARRAY_AGG(a.Recibo ORDER BY a.FechaTransaccion DESC, a.AbonoID DESC))[1] AS recibo " &
+                                 "FROM pagos_view v JOIN abonos a ON " & loanBase.Cobros.abonosDeSQL &
                                  " WHERE v.PrestamoID = @p0 AND v.TipoDeCuota = @p4 AND v.Estado NOT IN (@p1, @p2) AND a.Estado = @p3 GROUP BY v.PagoID) b WHERE c.CuotaID = b.PagoID",
                                  prestamoID, estados.Cancelado, estados.Inhabilitado, estados.Adelantada, TipoDeCobro.pagoACuota)
             accesoDatos.ejecutar("DELETE FROM cuotas WHERE PrestamoID = @p0 AND Estado NOT IN (@p1, @p2)", prestamoID, estados.Cancelado, estados.Inhabilitado)

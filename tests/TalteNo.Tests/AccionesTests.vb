@@ -363,6 +363,33 @@ Public Class AccionesTests
     End Sub
 
     <Fact>
+    Public Sub ReacreditarSumaLoPrestadoYAnularElAbonoLoVuelveADeber()
+        Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES10B")
+        Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
+        Dim cobros As New loanBase.Cobros(ventana.oLoans.oLoans)
+        cobros.aplicarPago(fila, 30, Date.Today, "R1", 1)
+        Dim dialogo As New CoreBase.frmRefinanciar(ventana, fila, tipoDeRestructuracion.Revolver, ventana.ManageLoan.oCoreCredit())
+        dialogo.txtAdicional.Text = "100"
+        Using mensajes As New Mensajes
+            clic(dialogo, "cmdAceptar_Click")
+            ' Installment 2, closed at the 30 paid on account, shows R1 as its receipt, and a fee on it lands on its row.
+            accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, Numero, Fecha, Monto) VALUES ('P-1', 2, @p0, 5)", Date.Today)
+            ventana.ManageLoan.distributeCuotas(fila)
+            Assert.Single(mensajes.Textos)
+        End Using
+        Assert.Equal({"1", "2", "3", "4"}, ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(4).Text))
+        Assert.Equal("R1", ventana.ManageLoan.ListCuotas.Items(1).SubItems(ventana.ManageLoan.listRecibo.Index).Text)
+        ' What was lent again is lent and approved.
+        Assert.Equal({400D, 400D}, {CDec(prestamo("MontoPrestamo")), CDec(prestamo("MontoAprobado"))})
+        ' Voiding R1 makes the 30 owed again (20 of it capital) and leaves only installment 1 collected.
+        cobros.anularRecibo("R1")
+        ventana.oLoans.actualizarCuota(fila, Date.Today)
+        Assert.Equal({320D, 300D}, ventana.oLoans.deudaPendiente("P-1"))
+        Assert.Equal(110D, CDec(prestamo("MontoCobrado")))
+        ventana.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub RefinanciarYModificarPagosRehacenLasCuotasPendientes()
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES11")
         Dim cuotas = Function() accesoDatos.llenar(New DataTable, "SELECT Monto FROM cuotas WHERE PrestamoID = 'P-1' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(r) CDec(r(0))).ToArray

@@ -287,6 +287,7 @@ Public Class ReportesTests
             BaseDeDatosFixture.esperarPuerto(18811)
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18811/"
             ventana.oLoans.changeParametro(Parametros.ProveedorReportesCrediticios, "Buro")
+            Call New loanBase.Cobros(ventana.oLoans.oLoans).aplicarPago(accesoDatos.llenar(New prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos WHERE PrestamoID = 'P-1'")(0), 100, Date.Today, "R9", 1)
             Using mensajes As New Mensajes
                 ventana.enviarDataCredito(False)
                 Dim limite As Date = Now.AddSeconds(15)
@@ -308,8 +309,8 @@ Public Class ReportesTests
                 Assert.Contains("El historial de créditos de 2 préstamos fue enviado a general.", mensajes.Textos)
             End Using
             Dim lineas As String() = New Net.WebClient With {.Encoding = Text.Encoding.UTF8}.DownloadString("http://127.0.0.1:18811/reportes-crediticios/Buro").Trim.Split({vbLf}, StringSplitOptions.None)
-            ' P-1 owes its last two installments, overdue since April and May.
-            Assert.Equal("001;Ana Gómez;P-1;" & New Date(2026, 1, 5).ToShortDateString & ";" & n(1000) & ";" & n(600) & ";" & n(600), String.Join(";", lineas(0).Split(";"c).Take(7)))
+            ' P-1 owes its last two installments, overdue since April and May, less 100 paid on account.
+            Assert.Equal("001;Ana Gómez;P-1;" & New Date(2026, 1, 5).ToShortDateString & ";" & n(1000) & ";" & n(500) & ";" & n(500), String.Join(";", lineas(0).Split(";"c).Take(7)))
         Finally
             servicios.Kill()
         End Try

@@ -169,6 +169,8 @@ Public Class WebTests
         seguimientos.curPrestamoTable = CoreDB.accesoDatos.llenar(New CoreDB.prestamosDS.spPrestamosDataTable, "SELECT * FROM prestamos")
         seguimientos.procesarSeguimientosSeleccion()
         Assert.Contains("<td align=""right"">1,500.00</td><td align=""right"">1,500.00</td>", IO.File.ReadAllText(seguimientos.rutaDocumento))
+        ' Its first follow-up is opened with the document, which shows since when.
+        Assert.Contains("<td>" & Date.Today.ToString("dd/MM/yyyy") & "</td><td>1</td></tr>", IO.File.ReadAllText(seguimientos.rutaDocumento))
     End Sub
 
     <Fact>
