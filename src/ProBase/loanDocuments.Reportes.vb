@@ -89,6 +89,11 @@ Namespace Global.ProBase
             Return "(v.Monto - COALESCE(v.Descuento, 0) - " & recibido & ")"
         End Function
 
+        ''' <summary>What is left of the capital of an installment (alias v) that received recibido: its payments on account pay the interest first.</summary>
+        Private Shared Function capitalRestoDe(ByVal recibido As String) As String
+            Return "(v.Principal - GREATEST(" & recibido & " - v.Monto + v.Principal, 0))"
+        End Function
+
         ''' <summary>Set while a document is written to be sent by e-mail rather than opened.</summary>
         Private paraEnviar As Boolean
 
@@ -404,9 +409,8 @@ Namespace Global.ProBase
         Private Function perfiles(ByVal titulo As String, ByVal desde As Date, ByVal hasta As Date, ByVal cargo As Object, ByVal empleadoID As Object, ByVal conCapital As Boolean) As String
             Dim q As New consulta
             Dim recibido As String = recibidoAl(q, "FALSE")
-            ' What is left of an installment's capital: its payments on account pay the interest first.
-            Dim resto As String = "v.Principal - GREATEST(" & recibido & " - v.Monto + v.Principal, 0)"
-            Dim capital As String = If(conCapital, ", SUM(" & resto & ") AS ""Capital atrasado"", (SELECT COALESCE(SUM(" & resto & "), 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID " &
+            Dim resto As String = capitalRestoDe(recibido)
+            Dim capital As String = If(conCapital, ", SUM" & resto & " AS ""Capital atrasado"", (SELECT COALESCE(SUM" & resto & ", 0) FROM pagos_view v WHERE v.PrestamoID = p.PrestamoID " &
                                        "AND v.TipoDeCuota = 12 AND v.Estado NOT IN (1, 2)) AS ""Capital pendiente""", "")
             Dim sql As String = "SELECT " & clienteSQL & " AS ""Cliente"", cl.Identificacion AS ""Identificación"", cl.Telefono AS ""Teléfono"", p.PrestamoID AS ""Préstamo"", " &
                 "COUNT(*) AS ""Cuotas atrasadas"", SUM" & restoDe(recibido) & " AS ""Monto atrasado""" & capital & ", MAX(CAST(" & q.p(hasta.Date) & " AS date) - v.Fecha::date) AS ""Días de atraso"" " &

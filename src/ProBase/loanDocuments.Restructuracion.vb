@@ -27,7 +27,7 @@ Namespace Global.ProBase
         Public Function deudaPendiente(ByVal prestamoID As String) As Decimal()
             Dim q As New consulta
             Dim sumas As DataTable = accesoDatos.llenar(New DataTable, "SELECT COALESCE(SUM" & restoDe("abonado") & ", 0) AS total, " &
-                "COALESCE(SUM(v.Principal - GREATEST(abonado - v.Monto + v.Principal, 0)), 0) AS capital FROM (SELECT v.*, " & recibidoAl(q, "FALSE") & " AS abonado " &
+                "COALESCE(SUM" & capitalRestoDe("abonado") & ", 0) AS capital FROM (SELECT v.*, " & recibidoAl(q, "FALSE") & " AS abonado " &
                 "FROM pagos_view v WHERE v.PrestamoID = " & q.p(prestamoID) & " AND v.TipoDeCuota = " & q.p(CInt(TipoDeCobro.pagoACuota)) &
                 " AND v.Estado NOT IN (" & q.p(estados.Cancelado) & ", " & q.p(estados.Inhabilitado) & ")) v", q.valores.ToArray)
             Return {CDec(sumas.Rows(0)("total")), CDec(sumas.Rows(0)("capital"))}
