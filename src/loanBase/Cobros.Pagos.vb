@@ -21,6 +21,9 @@ Namespace Global.loanBase
         Friend Shared ReadOnly abonosDeSQL As String = "a.CuotaID = v.PagoID AND a.TipoDeAbono = CASE v.TipoDeCuota" &
             String.Concat(From t In tipoDeAbono Select " WHEN " & CInt(t.Key) & " THEN " & CInt(t.Value)) & " END"
 
+        ''' <summary>What is left of a charge of pagos_view (alias v) after its discount and its abonos that count (@p1 = estados.Adelantada).</summary>
+        Private Shared ReadOnly restoSQL As String = "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL & " AND a.Estado = @p1), 0)"
+
         ''' <summary>What each kind of charge is called on the payment form and the receipt.</summary>
         Private Shared ReadOnly nombreDeCargo As New Dictionary(Of TipoDeCobro, String) From {
             {TipoDeCobro.pagoACuota, "Cuota"}, {TipoDeCobro.PagoAMora, "Mora"}, {TipoDeCobro.pagoASeguro, "Seguro"},
@@ -44,7 +47,7 @@ Namespace Global.loanBase
         Public Function pendientes(ByVal prestamoID As String) As DataTable
             Return accesoDatos.llenar(New DataTable,
                 "SELECT v.PagoID, v.TipoDeCuota, v.Numero, v.Fecha, v.Monto, v.Principal, " &
-                "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL & " AND a.Estado = @p1), 0) AS resto " &
+                restoSQL & " AS resto " &
                 "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado NOT IN (@p2, @p3) " &
                 "ORDER BY v.Fecha, CASE v.TipoDeCuota WHEN 8 THEN 0 WHEN 13 THEN 1 WHEN 14 THEN 2 WHEN 15 THEN 3 ELSE 4 END, v.Numero, v.PagoID",
                 prestamoID, estados.Adelantada, estados.Cancelado, estados.Inhabilitado)
@@ -125,7 +128,7 @@ Namespace Global.loanBase
             accesoDatos.ejecutar("UPDATE abonos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Adelantada)
             Dim lineas As DataTable = accesoDatos.llenar(New DataTable,
                 "SELECT r.CuotaID, r.TipoDeCobro, r.Fecha, EXISTS (SELECT 1 FROM abonos a WHERE a.Recibo = r.Recibo AND " & abonosDeSQL & ") AS abono, " &
-                "CASE WHEN v.Estado NOT IN (@p2, @p3) THEN v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL & " AND a.Estado = @p1), 0) END AS resto " &
+                "CASE WHEN v.Estado NOT IN (@p2, @p3) THEN " & restoSQL & " END AS resto " &
                 "FROM recibos r LEFT JOIN pagos_view v ON v.PagoID = r.CuotaID AND v.TipoDeCuota = r.TipoDeCobro WHERE r.Recibo = @p0",
                 recibo, estados.Adelantada, estados.Cancelado, estados.Inhabilitado)
             For Each linea As DataRow In lineas.Rows
