@@ -97,6 +97,7 @@ Public Class WebTests
             Assert.Contains("El enlace para el formulario web de la solicitud fue enviado satisfactoriamente.", respuestas.Textos)
         End Using
         catcher.Kill()
+        catcher.WaitForExit()
         Dim correo As String = catcher.StandardOutput.ReadToEnd
         Assert.Contains("To: cliente@example.com", correo)
         Dim cuerpo As String = correo.Substring(correo.IndexOf(vbLf & vbLf)).Split({"-----"}, StringSplitOptions.None)(0).Replace(vbLf, "")
