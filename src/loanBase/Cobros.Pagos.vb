@@ -121,19 +121,22 @@ Namespace Global.loanBase
 
         ''' <summary>
         ''' Applies a receipt again as it was recorded: its lines and abonos count again, and each charge
-        ''' it paid in full (a line with no abono of the receipt, or a pending charge its abonos now cover,
-        ''' as one a restructuring closed at its payments on account) is paid with it, at the receipt's date.
+        ''' it paid in full that is still pending (a line with no abono of the receipt, or a charge its abonos
+        ''' now cover, as one a restructuring closed at its payments on account) is paid with it, at the
+        ''' receipt's date; a charge removed or paid by another receipt since is left alone. The lines are
+        ''' read before anything is written, pagos_view before recibos, the order in which the schema update
+        ''' (updateDBVersion, run at sign-in beside the re-processing) replaces the one and alters the other.
         ''' </summary>
         Public Function restablecerRecibo(ByVal recibo As String, ByVal estado As Integer) As Integer
-            accesoDatos.ejecutar("UPDATE abonos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Adelantada)
             Dim lineas As DataTable = accesoDatos.llenar(New DataTable,
                 "SELECT r.CuotaID, r.TipoDeCobro, r.Fecha, EXISTS (SELECT 1 FROM abonos a WHERE a.Recibo = r.Recibo AND " & abonosDeSQL & ") AS abono, " &
-                "CASE WHEN v.Estado NOT IN (@p2, @p3) THEN " & restoSQL & " END AS resto " &
-                "FROM recibos r LEFT JOIN pagos_view v ON v.PagoID = r.CuotaID AND v.TipoDeCuota = r.TipoDeCobro WHERE r.Recibo = @p0",
+                "CASE WHEN v.Estado NOT IN (@p2, @p3) THEN " & restoSQL & " - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE a.Recibo = r.Recibo AND " & abonosDeSQL & " AND a.Estado <> @p1), 0) END AS resto " &
+                "FROM pagos_view v RIGHT JOIN recibos r ON v.PagoID = r.CuotaID AND v.TipoDeCuota = r.TipoDeCobro WHERE r.Recibo = @p0",
                 recibo, estados.Adelantada, estados.Cancelado, estados.Inhabilitado)
+            accesoDatos.ejecutar("UPDATE abonos SET Estado = @p1 WHERE Recibo = @p0", recibo, estados.Adelantada)
             For Each linea As DataRow In lineas.Rows
                 Dim tipo As TipoDeCobro = CType(CInt(linea("TipoDeCobro")), TipoDeCobro)
-                If (Not CBool(linea("abono")) OrElse (Not IsDBNull(linea("resto")) AndAlso Convert.ToDecimal(linea("resto")) <= 0)) AndAlso tablaDeCargo.ContainsKey(tipo) Then
+                If Not IsDBNull(linea("resto")) AndAlso (Not CBool(linea("abono")) OrElse Convert.ToDecimal(linea("resto")) <= 0) AndAlso tablaDeCargo.ContainsKey(tipo) Then
                     accesoDatos.ejecutar("UPDATE " & tablaDeCargo(tipo)(0) & " SET Estado = @p1, FechaSaldada = @p2, Recibo = @p3 WHERE " & tablaDeCargo(tipo)(1) & " = @p0",
                                          linea("CuotaID"), estados.Cancelado, linea("Fecha"), recibo)
                 End If

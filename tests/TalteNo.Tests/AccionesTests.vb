@@ -367,9 +367,10 @@ Public Class AccionesTests
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES10B")
         Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
         Dim cobros As New loanBase.Cobros(ventana.oLoans.oLoans)
-        ' R1 pays a fee whose id is installment 2's in full, then 30 on account of installment 2.
-        accesoDatos.ejecutar("INSERT INTO moras (MoraID, PrestamoID, Numero, Fecha, Monto) VALUES (2, 'P-1', 2, @p0, 5)", Date.Today.AddDays(-40))
-        cobros.aplicarPago(fila, 35, Date.Today, "R1", 1)
+        ' R1 pays in full a fee whose id is installment 2's and another fee of installment 2, then 30 on account of installment 2.
+        Dim cuota2 As Long = CLng(accesoDatos.escalar("SELECT CuotaID FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2"))
+        accesoDatos.ejecutar("INSERT INTO moras (MoraID, PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES (2, 'P-1', NULL, 2, @p0, 5), (3, 'P-1', @p1, 2, @p0, 5)", Date.Today.AddDays(-40), cuota2)
+        cobros.aplicarPago(fila, 40, Date.Today, "R1", 1)
         Dim dialogo As New CoreBase.frmRefinanciar(ventana, fila, tipoDeRestructuracion.Revolver, ventana.ManageLoan.oCoreCredit())
         dialogo.txtAdicional.Text = "100"
         Using mensajes As New Mensajes
@@ -388,13 +389,15 @@ Public Class AccionesTests
         ventana.oLoans.actualizarCuota(fila, Date.Today)
         Assert.Equal({320D, 300D}, ventana.oLoans.deudaPendiente("P-1"))
         Assert.Equal(110D, CDec(prestamo("MontoCobrado")))
-        ' Reacreditar Cuota restores R1: installment 2 is closed again at the 30 with R1 and its date, and the fee is paid again.
+        ' Reacreditar Cuota restores R1: installment 2 is closed again at the 30 with R1 and its date, and the fee is paid
+        ' again; the other fee, removed (Eliminar Mora) after the void, stays removed.
+        ventana.oLoans.anularMora(cuota2, "P-1")
         Dim mensaje As String = Nothing
-        ventana.oLoans.reacreditarCuota(CLng(accesoDatos.escalar("SELECT CuotaID FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2")), fila, 1, mensaje)
+        ventana.oLoans.reacreditarCuota(cuota2, fila, 1, mensaje)
         Dim cuota As DataRow = accesoDatos.llenar(New DataTable, "SELECT Estado, Recibo, FechaSaldada FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2").Rows(0)
         Assert.Equal(New Object() {CInt(estados.Cancelado), "R1", Date.Today}, {CInt(cuota("Estado")), cuota("Recibo"), CDate(cuota("FechaSaldada"))})
         Assert.Equal(140D, CDec(prestamo("MontoCobrado")))
-        Assert.Equal(CInt(estados.Cancelado), CInt(accesoDatos.escalar("SELECT Estado FROM moras WHERE MoraID = 2")))
+        Assert.Equal({CInt(estados.Cancelado), CInt(estados.Anulado)}, accesoDatos.llenar(New DataTable, "SELECT Estado FROM moras WHERE MoraID IN (2, 3) ORDER BY MoraID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
         ventana.Dispose()
     End Sub
 

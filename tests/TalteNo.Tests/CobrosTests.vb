@@ -105,9 +105,21 @@ Public Class CobrosTests
         Assert.Contains(recibo, mensaje)
         Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
         Assert.Equal(5D, ventana.oLoans.spAbonosTA.spAbonosCuotaIDMonto(2, estados.Adelantada, tipoDeCuotas.PagoACuota, 4, 16))
-        ' The login's re-processing of Recibos.lst applies a receipt again the same way.
+        ' The login's re-processing of Recibos.lst applies a receipt again the same way, also while the sign-in's
+        ' schema update holds pagos_view (replaced) and goes on to alter recibos.
         ventana.oLoans.eliminarPago(1, 1)
-        Assert.Equal(4, ventana.oLoans.oLoans.restablecerPago(recibo & " ", estados.Cancelado))
+        Using cn As New Npgsql.NpgsqlConnection(accesoDatos.cadenaDeConexion)
+            cn.Open()
+            Dim esquema = cn.BeginTransaction()
+            Call New Npgsql.NpgsqlCommand("LOCK TABLE pagos_view IN ACCESS EXCLUSIVE MODE", cn, esquema).ExecuteNonQuery()
+            Dim restablecidos = Task.Run(Function() ventana.oLoans.oLoans.restablecerPago(recibo & " ", estados.Cancelado))
+            While Not restablecidos.IsCompleted AndAlso CLng(accesoDatos.escalar("SELECT count(*) FROM pg_stat_activity WHERE datname = current_database() AND wait_event_type = 'Lock'")) = 0
+                Threading.Thread.Sleep(50)
+            End While
+            Call New Npgsql.NpgsqlCommand("ALTER TABLE recibos ADD COLUMN IF NOT EXISTS Concepto text", cn, esquema).ExecuteNonQuery()
+            esquema.Commit()
+            Assert.Equal(4, restablecidos.Result)
+        End Using
         Assert.Equal(estados.Cancelado, estado("cuotas", "CuotaID", 1))
         ventana.Dispose()
     End Sub
