@@ -138,7 +138,8 @@ Namespace Global.ProBase
                 "WITH v AS (SELECT v.*, CASE WHEN v.Estado = @p1 THEN 0 ELSE COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & loanBase.Cobros.abonosDeSQL & " AND a.Estado = @p5), 0) END AS abonado " &
                 "FROM pagos_view v WHERE v.PrestamoID = ANY(@p0) AND v.Estado <> @p6), " &
                 "c AS (SELECT PrestamoID, TipoDeCuota, TipoDeCuota = @p7 AS cuota, Estado <> @p1 AS pendiente, Fecha, Monto - COALESCE(Descuento, 0) - abonado AS resto, " &
-                "Principal - GREATEST(abonado - Monto + Principal, 0) AS capital, CASE WHEN Estado = @p1 THEN Monto - COALESCE(Descuento, 0) ELSE abonado END AS pagado FROM v) " &
+                "Principal - GREATEST(abonado - Monto + Principal, 0) AS capital, CASE WHEN Estado = @p1 THEN Monto - COALESCE(Descuento, 0) ELSE abonado END AS pagado FROM v " &
+                "UNION ALL SELECT PrestamoID, TipoDeCuota, false, false, Fecha, 0, 0, Abono FROM (" & loanBase.Cobros.abonosDeMorasAnuladasSQL & ") r WHERE PrestamoID = ANY(@p0)) " &
                 "SELECT PrestamoID, " &
                 "SUM(CASE WHEN cuota AND pendiente THEN resto ELSE 0 END) AS pendiente, " &
                 "SUM(CASE WHEN cuota AND pendiente THEN capital ELSE 0 END) AS capitalPendiente, " &

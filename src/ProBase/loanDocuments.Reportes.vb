@@ -30,11 +30,12 @@ Namespace Global.ProBase
 
         ''' <summary>
         ''' What was collected: each payment on account on its date (of an installment the interest before the capital, as
-        ''' Cobros.aplicarPago takes them), and each paid charge on its date of payment, less what was forgiven and paid on account of it (one that brought nothing is left out).
+        ''' Cobros.aplicarPago takes them; also on a late fee removed since), and each paid charge on its date of payment, less what was forgiven and paid on account of it (one that brought nothing is left out).
         ''' </summary>
         Private Shared ReadOnly cobrosSQL As String = "WITH abonados AS (SELECT v.PrestamoID, v.PagoID, v.TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono, " &
             "GREATEST(SUM(a.Abono) OVER w - v.Monto + v.Principal, 0) - GREATEST(SUM(a.Abono) OVER w - a.Abono - v.Monto + v.Principal, 0) AS Capital FROM abonos a " &
-            "JOIN pagos_view v ON " & loanBase.Cobros.abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID)), " &
+            "JOIN pagos_view v ON " & loanBase.Cobros.abonosDeSQL & " WHERE a.Estado <> 2 WINDOW w AS (PARTITION BY v.TipoDeCuota, v.PagoID ORDER BY a.FechaTransaccion, a.AbonoID) " &
+            "UNION ALL SELECT PrestamoID, PagoID, TipoDeCuota, Recibo, FechaTransaccion, Abono, 0 FROM (" & loanBase.Cobros.abonosDeMorasAnuladasSQL & ") r), " &
             "cobros AS (SELECT PrestamoID, Recibo, FechaSaldada AS FechaCobro, TipoDeCuota, Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) AS Cobrado, " &
             "CASE WHEN TipoDeCuota = 12 THEN Principal - COALESCE(b.Capital, 0) ELSE 0 END AS Capital FROM pagos_view LEFT JOIN (SELECT TipoDeCuota, PagoID, " &
             "SUM(Abono) AS Abono, SUM(Capital) AS Capital FROM abonados GROUP BY 1, 2) b USING (TipoDeCuota, PagoID) WHERE Estado = 1 AND Monto - COALESCE(Descuento, 0) - COALESCE(b.Abono, 0) <> 0 " &

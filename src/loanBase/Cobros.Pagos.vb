@@ -21,6 +21,13 @@ Namespace Global.loanBase
         Friend Shared ReadOnly abonosDeSQL As String = "a.CuotaID = v.PagoID AND a.TipoDeAbono = CASE v.TipoDeCuota" &
             String.Concat(From t In tipoDeAbono Select " WHEN " & CInt(t.Key) & " THEN " & CInt(t.Value)) & " END"
 
+        ''' <summary>
+        ''' The abonos that count made on late fees removed since (Eliminar Mora, Estado 5), which pagos_view leaves out: what
+        ''' was paid on them stays collected, as a late fee (TipoDeCuota 13) of the fee's loan (PrestamoID, PagoID, Fecha).
+        ''' </summary>
+        Friend Shared ReadOnly abonosDeMorasAnuladasSQL As String = "SELECT m.PrestamoID, m.MoraID AS PagoID, m.Fecha, " & CInt(TipoDeCobro.PagoAMora) & " AS TipoDeCuota, a.Recibo, a.FechaTransaccion, a.Abono " &
+            "FROM abonos a JOIN moras m ON m.MoraID = a.CuotaID AND a.TipoDeAbono = " & CInt(tipoDeCuotas.PagoAMora) & " WHERE m.Estado = " & CInt(estados.Anulado) & " AND a.Estado = " & CInt(estados.Adelantada)
+
         ''' <summary>What is left of a charge of pagos_view (alias v) after its discount and its abonos that count (@p1 = estados.Adelantada).</summary>
         Private Shared ReadOnly restoSQL As String = "v.Monto - COALESCE(v.Descuento, 0) - COALESCE((SELECT SUM(a.Abono) FROM abonos a WHERE " & abonosDeSQL & " AND a.Estado = @p1), 0)"
 

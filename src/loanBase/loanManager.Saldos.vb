@@ -6,7 +6,7 @@ Namespace Global.loanBase
         ''' <summary>
         ''' Works out a loan's balances at a date into saldos from its installments and other charges (disabled ones, Inhabilitado, aside):
         ''' paid (Cancelado) ones, less what was forgiven of them (Descuento), and the abonos on the others
-        ''' are collected (on an installment the interest before the capital, as aplicarPago takes them),
+        ''' are collected (on an installment the interest before the capital, as aplicarPago takes them), as are those on a removed late fee,
         ''' what is left of unpaid ones due before the date is overdue. Returns the current debt: the
         ''' capital still owed plus the overdue interest and charges. With actualizar the loan's stored
         ''' balances take these figures: BalanceCorriente the current debt, MontoVencido what is overdue
@@ -19,7 +19,8 @@ Namespace Global.loanBase
                 "FROM pagos_view v WHERE v.PrestamoID = @p0 AND v.Estado <> @p4), " &
                 "c AS (SELECT TipoDeCuota, Estado = @p1 AS pagado, Estado <> @p1 AND Fecha < @p2 AS vencido, Fecha <= @p2 AS incurrido, 1 AS cantidad, " &
                 "Monto - COALESCE(Descuento, 0) - abonado AS monto, Principal - GREATEST(abonado - Monto + Principal, 0) AS capital FROM v UNION ALL " &
-                "SELECT TipoDeCuota, true, false, Fecha <= @p2, 0, abonado, GREATEST(abonado - Monto + Principal, 0) FROM v WHERE abonado > 0) " &
+                "SELECT TipoDeCuota, true, false, Fecha <= @p2, 0, abonado, GREATEST(abonado - Monto + Principal, 0) FROM v WHERE abonado > 0 UNION ALL " &
+                "SELECT TipoDeCuota, true, false, Fecha <= @p2, 0, Abono, 0 FROM (" & Cobros.abonosDeMorasAnuladasSQL & ") r WHERE PrestamoID = @p0) " &
                 "SELECT TipoDeCuota, pagado, vencido, incurrido, SUM(cantidad) AS cantidad, SUM(monto) AS monto, SUM(capital) AS capital FROM c GROUP BY 1, 2, 3, 4",
                 CStr(prestamo.PrestamoID), estados.Cancelado, fecha, estados.Adelantada, estados.Inhabilitado)
             Dim suma = Function(tipo As TipoDeCobro, condicion As Func(Of DataRow, Boolean), columna As String) _

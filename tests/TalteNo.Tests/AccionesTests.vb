@@ -367,10 +367,9 @@ Public Class AccionesTests
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES10B")
         Dim fila = ventana.ManageLoan.curPrestamosTable.FindByPrestamoID("P-1")
         Dim cobros As New loanBase.Cobros(ventana.oLoans.oLoans)
-        ' R1 pays in full a fee whose id is installment 2's and another fee of installment 2, then 30 on account of installment 2.
-        Dim cuota2 As Long = CLng(accesoDatos.escalar("SELECT CuotaID FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2"))
-        accesoDatos.ejecutar("INSERT INTO moras (MoraID, PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES (2, 'P-1', NULL, 2, @p0, 5), (3, 'P-1', @p1, 2, @p0, 5)", Date.Today.AddDays(-40), cuota2)
-        cobros.aplicarPago(fila, 40, Date.Today, "R1", 1)
+        ' R1 pays a fee whose id is installment 2's in full, then 30 on account of installment 2.
+        accesoDatos.ejecutar("INSERT INTO moras (MoraID, PrestamoID, Numero, Fecha, Monto) VALUES (2, 'P-1', 2, @p0, 5)", Date.Today.AddDays(-40))
+        cobros.aplicarPago(fila, 35, Date.Today, "R1", 1)
         Dim dialogo As New CoreBase.frmRefinanciar(ventana, fila, tipoDeRestructuracion.Revolver, ventana.ManageLoan.oCoreCredit())
         dialogo.txtAdicional.Text = "100"
         Using mensajes As New Mensajes
@@ -389,15 +388,29 @@ Public Class AccionesTests
         ventana.oLoans.actualizarCuota(fila, Date.Today)
         Assert.Equal({320D, 300D}, ventana.oLoans.deudaPendiente("P-1"))
         Assert.Equal(110D, CDec(prestamo("MontoCobrado")))
-        ' Reacreditar Cuota restores R1: installment 2 is closed again at the 30 with R1 and its date, and the fee is paid
-        ' again; the other fee, removed (Eliminar Mora) after the void, stays removed.
-        ventana.oLoans.anularMora(cuota2, "P-1")
+        ' Reacreditar Cuota restores R1: installment 2 is closed again at the 30 with R1 and its date, and the fee is paid again.
         Dim mensaje As String = Nothing
+        Dim cuota2 As Long = CLng(accesoDatos.escalar("SELECT CuotaID FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2"))
         ventana.oLoans.reacreditarCuota(cuota2, fila, 1, mensaje)
         Dim cuota As DataRow = accesoDatos.llenar(New DataTable, "SELECT Estado, Recibo, FechaSaldada FROM cuotas WHERE PrestamoID = 'P-1' AND Numero = 2").Rows(0)
         Assert.Equal(New Object() {CInt(estados.Cancelado), "R1", Date.Today}, {CInt(cuota("Estado")), cuota("Recibo"), CDate(cuota("FechaSaldada"))})
         Assert.Equal(140D, CDec(prestamo("MontoCobrado")))
-        Assert.Equal({CInt(estados.Cancelado), CInt(estados.Anulado)}, accesoDatos.llenar(New DataTable, "SELECT Estado FROM moras WHERE MoraID IN (2, 3) ORDER BY MoraID").Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
+        Assert.Equal(CInt(estados.Cancelado), CInt(accesoDatos.escalar("SELECT Estado FROM moras WHERE MoraID = 2")))
+        ' R2 pays 5 on account of a fee of 10 of installment 2; R2 is voided, the fee removed (Eliminar Mora) and R2 restored:
+        ' the fee stays removed and its 5 stays collected.
+        accesoDatos.ejecutar("INSERT INTO moras (MoraID, PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES (3, 'P-1', @p0, 3, @p1, 10)", cuota2, Date.Today)
+        cobros.aplicarPago(fila, 5, Date.Today, "R2", 1, 0, TipoDeCobro.PagoAMora, 3)
+        Dim cobrado = Function()
+                          Dim saldos As New loanBase.Saldos
+                          ventana.oLoans.calcularSaldo(fila, Date.Today, False, True, saldos, False)
+                          Return saldos.rTotalCobrado
+                      End Function
+        Dim antes As Decimal = cobrado()
+        cobros.anularRecibo("R2")
+        ventana.oLoans.anularMora(cuota2, "P-1")
+        ventana.oLoans.oLoans.restablecerPago("R2", estados.Cancelado)
+        Assert.Equal(CInt(estados.Anulado), CInt(accesoDatos.escalar("SELECT Estado FROM moras WHERE MoraID = 3")))
+        Assert.Equal(antes, cobrado())
         ventana.Dispose()
     End Sub
 

@@ -122,8 +122,13 @@ Public Class ReportesTests
         ' 120 on 5 April pays on account of P-1's third installment (its 50 of interest first), 180 on 20 April the rest.
         cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-1"), 120, New Date(2026, 4, 5), "R4", 1)
         cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-1"), 180, New Date(2026, 4, 20), "R5", 1)
-        Assert.Equal({"Total (1)", "", "", "", n(70), n(50), n(0), n(0), n(0), n(0), n(120)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 10))))
-        Assert.Equal({"Total (2)", "", "", "", n(250), n(50), n(0), n(0), n(0), n(0), n(300)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 30))))
+        ' 10 on 8 April on account of a fee of P-2 that is removed afterwards (Eliminar Mora) stays collected.
+        Dim cuota As Long = CLng(accesoDatos.escalar("SELECT CuotaID FROM cuotas WHERE PrestamoID = 'P-2' AND Numero = 2"))
+        accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES ('P-2', @p0, 9, '2026-04-01', 40)", cuota)
+        cobros.aplicarPago(ventana.oLoans.retrievePrestamoRow("P-2"), 10, New Date(2026, 4, 8), "R6", 1, 0, TipoDeCobro.PagoAMora, 9)
+        ventana.oLoans.anularMora(cuota, "P-2")
+        Assert.Equal({"Total (2)", "", "", "", n(70), n(50), n(10), n(0), n(0), n(0), n(130)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 10))))
+        Assert.Equal({"Total (3)", "", "", "", n(250), n(50), n(10), n(0), n(0), n(0), n(310)}, totales(porMenu(ventana, "GeneralToolStripMenuItem_Click", "", New Date(2026, 4, 1), New Date(2026, 4, 30))))
         cobros.anularRecibo("R5")
         cobros.anularRecibo("R4")
         Assert.Equal(n(300), totales(ventana.oLoans.DesgloseDeCobrosAnulados(New Date(2026, 4, 1), New Date(2026, 4, 30), RecursoRol.Administrador, 1)).Last)
