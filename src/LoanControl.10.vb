@@ -17,8 +17,9 @@ Partial Public Class LoanControl
     ''' logged and rethrown, so callers must handle the exception.
     ''' </summary>
     Private Sub elegirSegundoGarante(Optional garanteRow As CoreDB.ClientesDS.spClientesRow = Nothing)
+        Dim selectGarante As frmItemList = Nothing
         Try
-            Dim selectGarante As New frmItemList(PTent.oLoans.coreDataCopy, oConfig, 0)
+            selectGarante = New frmItemList(PTent.oLoans.coreDataCopy, oConfig, 0)
             Dim cantidadMaxima As Integer = 0
             Dim msgMaxD As String = Nothing
             ' Parameter 39 is the maximum number of active loans. A value of 0 or less turns off
@@ -120,8 +121,7 @@ Partial Public Class LoanControl
                     ' list is not filled and isGaranteSelected is not set here. No suspends the
                     ' loan and throws.
                     If MsgBox("Una identificación principal no se ha elegido. No le recomendamos que siga con la gestión del Préstamo, muy especialmetne si piensa automatizar un Préstamo de Préstamos.  Puede cambiar cualquier identificación del cliente  en la ventana de manejar identificaciones con sólo cambiarle el estado en el menú de acceso.  Si desea continuar con la gestión del Préstamo sin identificación principal elija Sí, de lo contrario, si desea comenzar de nuevo para asignar una identficación Principal elija No.", MsgBoxStyle.YesNo, "Identificación Principal") = MsgBoxResult.Yes Then
-                        GarantiaClienteBox.Text = "Garantías de: " & PTent.aContract.GaranteSegundoRow.Nombres & " " & PTent.aContract.GaranteSegundoRow.Apellidos
-                        prestamoBox.Text = curConf.curConsumidor & ": " & PTent.aContract.GaranteSegundoRow.Nombres & " " & PTent.aContract.GaranteSegundoRow.Apellidos
+                        GarantiaGaranteBox.Text = "Bienes en garantía de: " & PTent.aContract.GaranteSegundoRow.Nombres & " " & PTent.aContract.GaranteSegundoRow.Apellidos
                     Else
                         suspenderPrestamo()
                         Throw New Exception("La operación ha sido cancelada por falta de identificación Principal para " & PTent.aContract.GaranteSegundoRow.Nombres & " " & PTent.aContract.GaranteSegundoRow.Apellidos)
@@ -138,6 +138,8 @@ Partial Public Class LoanControl
         Catch ex As Exception
             debugg.debugLog(ex, curConf.displayMessages, Nothing)
             Throw ex
+        Finally
+            If selectGarante IsNot Nothing Then selectGarante.Dispose()
         End Try
     End Sub
 
