@@ -347,8 +347,9 @@ Partial Public Class LoanControl
     Private Sub cbxSucursal_DropDownClosed(sender As Object, e As System.EventArgs) Handles cbxSucursal.DropDownClosed
         Try
             Try
-                cbxPresRepresentante.DataSource = PTent.oLoans.retrieveEmpeladosPorSucursal(cbxSucursal.SelectedItem.SucursalID).Clone
-                If cbxPresRepresentante.DataSource Is Nothing Then cbxPresRepresentante.DataSource = PTent.oLoans.retrieveEmpleados(coreTypes.empleadoEstado.activo).Clone
+                Dim empleados As Object = PTent.oLoans.retrieveEmpeladosPorSucursal(cbxSucursal.SelectedItem.SucursalID)
+                If empleados Is Nothing Then empleados = PTent.oLoans.retrieveEmpleados(coreTypes.empleadoEstado.activo)
+                cbxPresRepresentante.DataSource = empleados.Clone
                 cbxPresRepresentante.SelectedIndex = 0
 
                 ' If no manager is selected at all, reading empleadoRow throws into the inner
