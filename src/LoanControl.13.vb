@@ -319,6 +319,11 @@ Partial Public Class LoanControl
                 Dim canceladoNotarioYTestigos As Boolean = curFrmItemList.operacionCancelada
                 'we'll set the curEmpleadoRow to the selected witness.
                 curEmpleadoRow = curFrmItemList.curEmpleadoRow
+                curFrmItemList.Dispose()
+                If canceladoNotarioYTestigos Then
+                    Debug.handleMessage("La operación ha sido cancelada.")
+                    Exit Sub
+                End If
                 PTent.Activate()
                 'this message will diplay to the user if he or she wants to chose a second witness.
                 If MsgBox("¿Desea elegir un segundo testigo?", MsgBoxStyle.YesNo, "Seleccionar Testigo") = MsgBoxResult.Yes Then
@@ -328,11 +333,13 @@ Partial Public Class LoanControl
                     curFrmItemList.ShowDialog()
                     'if the operation was cancelled by the user. The operation would be stoped.
                     If curFrmItemList.operacionCancelada Then
+                        curFrmItemList.Dispose()
                         Debug.handleMessage("La operación ha sido cancelada.")
                         Exit Sub
                     End If
                     'we'll set the SegEmpleadoRow to the selected witness.
                     segEmpleadoRow = curFrmItemList.curEmpleadoRow
+                    curFrmItemList.Dispose()
                     PTent.Activate()
                     'this message will diplay to the user if he or she selects the same person as the first and second witness.
                     If curEmpleadoRow.EmpleadoID = segEmpleadoRow.EmpleadoID Then
@@ -403,6 +410,11 @@ Partial Public Class LoanControl
                 Dim canceladoNotarioYTestigos As Boolean = curFrmItemList.operacionCancelada
                 'we'll set the EmpleadoRow to the selected witness.
                 EmpleadoRow = curFrmItemList.curEmpleadoRow
+                curFrmItemList.Dispose()
+                If canceladoNotarioYTestigos Then
+                    Debug.handleMessage("La operación ha sido cancelada.")
+                    Exit Sub
+                End If
                 PTent.Activate()
                 'this message will diplay to the user if he or she wants to chose a second witness.
                 If MsgBox("¿Desea elegir un segundo testigo?", MsgBoxStyle.YesNo, "Seleccionar Testigo") = MsgBoxResult.Yes Then
@@ -412,11 +424,13 @@ Partial Public Class LoanControl
                     curFrmItemList.ShowDialog()
                     'if the operation was cancelled by the user. The operation would be stoped.
                     If curFrmItemList.operacionCancelada Then
+                        curFrmItemList.Dispose()
                         Debug.handleMessage("La operación ha sido cancelada.")
                         Exit Sub
                     End If
                     'we'll set the SegEmpleadoRow to the selected witness.
                     segEmpleadoRow = curFrmItemList.curEmpleadoRow
+                    curFrmItemList.Dispose()
                     PTent.Activate()
                     'this message will diplay to the user if he or she selects the same person as the first and second witness.
                     If EmpleadoRow.EmpleadoID = segEmpleadoRow.EmpleadoID Then
@@ -744,6 +758,7 @@ Partial Public Class LoanControl
             ' The dialog's result must be copied to PTent before selectDoc, because the deed is
             ' requested with Nothing as the contract argument.
             PTent.oDacionEnPago = frmDacion.oDacionEnPago
+            frmDacion.Dispose()
             PTent.oLoans.selectDoc(coreTypes.tipoDeDocumento.DacionEnPagoNotarial, Nothing, 0D)
 
 #If Not developerFlag Then
