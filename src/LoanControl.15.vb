@@ -107,7 +107,7 @@ Inherits CoreBase.coreCredits
 
                             Case OpcionesEnLineaDeImportes.tituloDescripcionBreve
 
-                                lnkDetallesDeImportes.Text = FormatNumber(recordcount, 0) & " Préstamo " & FormatCurrency(saldo, 0) & " | Pendiente " & FormatCurrency(totalPendiente, 0) & " | Capital+Seguros+Gastos>90 días " & FormatCurrency(capitalAtrasado180, 0) & " | cobrado " & FormatCurrency(capitalGastosPendiente + moras + GastosPagados + CargosAlDia, 0)
+                                lnkDetallesDeImportes.Text = FormatNumber(recordcount, 0) & " Préstamo " & FormatCurrency(saldo, 0) & " | Pendiente " & FormatCurrency(totalPendiente, 0) & " | Capital+Seguros+Gastos>90 días " & FormatCurrency(capitalSegurosGAstos90, 0) & " | cobrado " & FormatCurrency(capitalGastosPendiente + moras + GastosPagados + CargosAlDia, 0)
                             Case OpcionesEnLineaDeImportes.capitalGastosAdmon
                                 lnkDetallesDeImportes.Text = FormatNumber(recordcount, 0) & " Préstamo " & FormatCurrency(saldo, 0) & " | Pendiente " & FormatCurrency(totalPendiente, 0) & " | Capital+Gastos " & FormatCurrency(capitalPendiente + GastosPendiente, 0) & " | cobrado " & FormatCurrency(capitalGastosPendiente + moras + GastosPagados + CargosAlDia, 0)
                         End Select
@@ -135,7 +135,9 @@ Inherits CoreBase.coreCredits
                                 ' recordcount is above zero here, so the average is defined. For
                                 ' example, a saldo of 150000 over 3 loans gives 50000.
                                 PTent.statusText.Text = "Promedio de los " & FormatNumber(recordcount, 0) & " Préstamos es igual a " & FormatCurrency(Decimal.Round(Decimal.Parse(CStr(saldo / recordcount)), 0), 0)
-                                PTent.statusText.Text &= ". Promedio = " & FormatCurrency(Decimal.Round(Decimal.Parse(CStr(PromedioDias / PDias)), 0), 0) & ". Total = " & FormatCurrency(PromedioDias, 0) & ". Efectividad=" & Decimal.Round(Decimal.Parse(CStr(PAlDiaCount / PPrestamosCount * 100.0)), 0) & "%"
+                                If PDias > 0 Then PTent.statusText.Text &= ". Promedio = " & FormatCurrency(Decimal.Round(Decimal.Parse(CStr(PromedioDias / PDias)), 0), 0)
+                                PTent.statusText.Text &= ". Total = " & FormatCurrency(PromedioDias, 0)
+                                If PPrestamosCount > 0 Then PTent.statusText.Text &= ". Efectividad=" & Decimal.Round(Decimal.Parse(CStr(PAlDiaCount / PPrestamosCount * 100.0)), 0) & "%"
 
                             End If
                         Else
