@@ -253,9 +253,9 @@ Partial Public Class LoanControl
                         ' Amortizacion_Plazos pays interest only (MontoPorPagos) on every row
                         ' except the last, which pays cuotaPrincipal and shows the whole
                         ' MontoPrestamo as principal. A partial row does not increment
-                        ' cuotasIncrementadas, so with CantidadDeCuotas raised by one the last
-                        ' regular row still matches.
-                        If cuotasIncrementadas = CantidadDeCuotas Then
+                        ' cuotasIncrementadas, so it is compared with the contract's own
+                        ' installment count to match the last regular row.
+                        If cuotasIncrementadas = curContract.PrestamoRow.CantidadDeCuotas Then
                             pagoTotal = curContract.cuotaPrincipal
                             montoPrincipal = curContract.PrestamoRow.MontoPrestamo
                             montoPrincipal = Decimal.Round(montoPrincipal, oConfig.decimalPlaces)
@@ -494,6 +494,7 @@ Partial Public Class LoanControl
                         If curContract.PrestamoRow.Incurrimiento = coreTypes.IncurrimientoDePago.positivo Then
                             montoImpuesto = (intereses * curContract.curPorcentajeImpuesto)
                             intereses = intereses - montoPrincipal
+                            cuotaGlobal = pagoTotal + montoImpuesto
                         ElseIf curContract.PrestamoRow.Incurrimiento = coreTypes.IncurrimientoDePago.interesSimple_con_plazo_fijo Or
                             curContract.PrestamoRow.Incurrimiento = coreTypes.IncurrimientoDePago.Interes_Global Then
                             ' For these types the tax on the running balance is divided by 12 and
@@ -586,6 +587,7 @@ Partial Public Class LoanControl
                         Else
                             montoImpuesto = (montoInteresPorCuota * curContract.curPorcentajeImpuesto) * 100
                             intereses = intereses - montoPrincipal
+                            cuotaGlobal = pagoTotal + montoImpuesto
                         End If
 
                         If montoImpuesto < 0.0 Then
@@ -805,9 +807,9 @@ Partial Public Class LoanControl
                 lisv.Items((ncuota - 1)).SubItems.Add(FormatCurrency((montoImpuesto), oConfig.decimalPlaces))
 
                 ' With CantidadDeAbonado, one interest row is produced and then an extra row
-                ' labelled 9999 carries the full principal on the same adjusted date. The loop
-                ' ends without advancing ncuota, so the row count shown later does not include the
-                ' 9999 row.
+                ' labelled 9999 carries the full principal on the same adjusted date. ncuota is
+                ' advanced past both rows before the loop ends, so the row count shown later
+                ' includes the 9999 row.
                 If curContract.PrestamoRow.Incurrimiento = coreTypes.IncurrimientoDePago.CantidadDeAbonado And curContract.cuotaPrincipal > 0.0 Then
                     totalidaddelprestamo = totalidaddelprestamo + curContract.PrestamoRow.MontoPrestamo
                     lisv.Items.Add(9999)
@@ -840,6 +842,7 @@ Partial Public Class LoanControl
                     generarDiasInteresParcial = False
                     lisv.Items(ncuota).SubItems.Add(FormatCurrency(0, oConfig.decimalPlaces))
                     lisv.Items(ncuota).SubItems.Add(FormatCurrency(0, oConfig.decimalPlaces))
+                    ncuota = ncuota + 2
                     Exit While
                 End If
 
@@ -862,7 +865,7 @@ Partial Public Class LoanControl
                 ' tax.
                 llevaGastos = oLoans.downloadParametro(coreTypes.Parametros.CostoEnDesembolsoConImpuestoIncluido, llevaGastos)
 
-                While ncuotagasto <= CantidadDeCuotas
+                While ncuotagasto <= curContract.PrestamoRow.CantidadDeCuotas
                     Dim lisv As System.Windows.Forms.ListView = listCuotasNuevas
                     Dim porciones As Decimal
                     lisv.Items.Add("CG-" & ncuotagasto)
