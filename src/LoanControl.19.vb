@@ -384,7 +384,7 @@ Partial Public Class LoanControl
                                     End If
 
                                 Else
-                                    ListCuotas.Items(itemIndex).SubItems.Item(listCuotaCobrado.Index).Text = "No Saldada"
+                                    ListCuotas.Items(itemIndex).SubItems.Add("No Saldada")
                                 End If
                             End If
                         End If
@@ -579,7 +579,7 @@ Partial Public Class LoanControl
                             'PagoID, TipoDePeriodo, TipoDeCobro, DescripcionDeCobro, CobradoPor
                             abonosACostos = CDec(PTent.oLoans.spAbonosTA.spAbonosCuotaIDMonto(PTent.oLoans.spPagosViewRow.PagoID, CoreBase.TipoDePeriodo.Abonos, CoreBase.TipoDeCobro.Mora, CoreBase.TipoDeCobro.Ninguna, CoreBase.TipoDeCobro.Ninguna))
                             montoCobrado = oConfig.toDecimal(ListCuotas.Items(PTent.oLoans.spPagosViewRow.Numero - 1).SubItems.Item(listCuotaCobrado.Index).Text, False, False)
-                            ListCuotas.Items(PTent.oLoans.spPagosViewRow.Numero - 1).SubItems.Item(listCuotaCobrado.Index).Text = FormatCurrency(montoCobrado, oConfig.decimalPlaces)
+                            ListCuotas.Items(PTent.oLoans.spPagosViewRow.Numero - 1).SubItems.Item(listCuotaCobrado.Index).Text = FormatCurrency(montoCobrado + abonosACostos, oConfig.decimalPlaces)
 
                             curMorasView.moraCuotaID = PTent.oLoans.spPagosViewRow.PagoID
                             curMorasView.cuotaAbono += abonosACostos
@@ -754,7 +754,7 @@ Partial Public Class LoanControl
                             ' The insurance amount and any partial payment are added to the
                             ' installment's total. Example: total 1000, insurance 40 and partial
                             ' 10 give 1050.
-                            montoCuotaTotal = montoCuotaTotal + (PTent.oLoans.spPagosViewRow.Monto + abonosACostos)
+                            montoCuotaTotal = montoCuotaTotal + PTent.oLoans.spPagosViewRow.Monto
 
                             abonadoGasto = abonadoGasto + abonosACostos
 
@@ -816,7 +816,7 @@ Partial Public Class LoanControl
                                     gastosItem.SubItems.Add(oConfig.shortFecha(PTent.oLoans.spPagosViewRow.FechaSaldada))
                                 End If
                             Else
-                                gastosItem.SubItems.Item(listCuotaCobrado.Index).Text = "No Saldada"
+                                gastosItem.SubItems.Add("No Saldada")
                             End If
 
                             ' A row due on or before currentDate that is neither active nor
