@@ -57,6 +57,7 @@ Partial Public Class LoanControl
 
             ' Cleared up front because later branches set the status text only in some cases.
             PTent.statusText.Text = ""
+            lblstatus.Text = ""
             cuotasBox.Text = "Cuotas"
 
             curPrestamosTable = PTent.oLoans.refilter(curPrestamosTable, etapaDePrestamo.Saldado, Global.coreTypes.apartaciones.CorrientesYaSaldados)
