@@ -307,8 +307,9 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub lnkFecha_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkFecha.LinkClicked
+        Dim elCalendar As frmCalendar = Nothing
         Try
-            Dim elCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            elCalendar = New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
 
             ' Only authorized staff can change the start date. Without authorization the calendar
             ' is created but never shown.
@@ -347,6 +348,10 @@ Partial Public Class LoanControl
             End If
         Catch ex As Exception
             Debug.debugg.handleMessage(ex, Config.curConf.developingMachine, True)
+        Finally
+            If elCalendar IsNot Nothing Then
+                elCalendar.Dispose()
+            End If
         End Try
     End Sub
 
