@@ -11,7 +11,7 @@ Partial Public Class LoanControl
 
     Private Sub expttest()
         Try
-            If IsNothing(ListCuotas) AndAlso ListCuotas.Items.Count > 0 Then
+            If Not IsNothing(ListCuotas) AndAlso ListCuotas.Items.Count > 0 Then
                 For Each ListItm As ListViewItem In ListCuotas.Items
                     Dim CuotaIDStrn As String = ListItm.SubItems(4).Text
                     Dim CuotaIDLng As String = ListItm.SubItems(5).Text
