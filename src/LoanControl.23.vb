@@ -300,7 +300,7 @@ Partial Public Class LoanControl
     Private Sub FechasEnCuotasToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FechasEnCuotasToolStripMenuItem.Click
         Try
 
-            ' The check is on SelectedItems, but the loan actually used below is FocusedItem.
+            ' The check is on SelectedItems, and the loan used below is the first selected item.
             If Me.ListPrestamos.SelectedItems.Count > 0 Then
                 Dim desde As New Date
                 ' If the calendar closes without a selected date, the default start is today's
@@ -310,6 +310,7 @@ Partial Public Class LoanControl
                 PTent.oConfig.calendarTopText = "Desde "
                 calendarForm.ShowDialog()
                 If calendarForm.operacionCancelada Then
+                    PTent.oConfig.calendarTopText = ""
                     debugg.handleMessage("La operación ha sido cancelada")
                 Else
                     If PTent.oConfig.selectedaDate Then
@@ -318,7 +319,7 @@ Partial Public Class LoanControl
                     PTent.oConfig.calendarTopText = ""
                     Me.Refresh()
 
-                    curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                    curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                     ' The list and instalments refresh only when refecharCuotas reports success,
                     ' so a False result leaves the display unchanged.
                     If PTent.oLoans.refecharCuotas(curPrestamoRow, desde, False, True, True, 0, Nothing, False, Nothing) Then
@@ -499,6 +500,7 @@ Partial Public Class LoanControl
             ' The note shows the email body with each "<br>" turned into a line break.
             notasForm.txtNotas.Text = emailText.Replace("<br>", vbCrLf)
             notasForm.ShowDialog()
+            notasForm.Dispose()
         Catch ex As Exception
             debugg.debugLog(ex, True)
         End Try
