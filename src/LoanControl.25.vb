@@ -70,6 +70,8 @@ Partial Public Class LoanControl
                 PTent.oLoans.spImpuestoPrestamosTable = PTent.oLoans.spImpuestoPrestamosTA.spImpuestoPID(curPrestamo.PrestamoID)
                 If PTent.oLoans.spImpuestoPrestamosTable.Count > 0 Then
                     PTent.oLoans.spImpuestoPrestamoRow = PTent.oLoans.spImpuestoPrestamosTable(0)
+                Else
+                    PTent.oLoans.spImpuestoPrestamoRow = Nothing
                 End If
 
                 If Not IsNothing(PTent.oLoans.spImpuestoPrestamoRow) Then
@@ -428,7 +430,9 @@ Partial Public Class LoanControl
 
             Me.PTent.oConfig.calendarTopText = "Fecha "
             newCalendar.ShowDialog()
-            If newCalendar.operacionCancelada Then
+            Dim calendarioCancelado As Boolean = newCalendar.operacionCancelada
+            newCalendar.Dispose()
+            If calendarioCancelado Then
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             Else
