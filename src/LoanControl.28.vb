@@ -168,6 +168,10 @@ Partial Public Class LoanControl
 
             debugg.debugLog(ex, True)
 
+        Finally
+
+            fCalendario.Dispose()
+
         End Try
 
     End Sub
@@ -192,12 +196,13 @@ Partial Public Class LoanControl
 
         Try
 
-            ' With more than one selected item, every loan in curPrestamosTable is processed, not
-            ' only the selected ones. The loop variable is the curPrestamoRow field, so afterwards
-            ' it holds the last loan.
+            ' With more than one selected item, each selected loan is processed. The
+            ' curPrestamoRow field is set for each one, so afterwards it holds the last loan.
             If ListPrestamos.SelectedItems.Count > 1 Then
 
-                For Each curPrestamoRow In curPrestamosTable
+                For Each itm As ListViewItem In ListPrestamos.SelectedItems
+
+                    curPrestamoRow = curPrestamosTable.FindByPrestamoID(itm.Text)
 
                     PTent.oLoans.spCuotasTable =
                     PTent.oLoans.spCuotasTA.spCuotasPrestamoID(curPrestamoRow.PrestamoID)
@@ -229,7 +234,7 @@ Partial Public Class LoanControl
                     PTent.statusText.Text = "La fecha inicial del préstamo " & curPrestamoRow.PrestamoID &
                                           " ha sido recalculada satisafactoriamente."
 
-                    ' One message is shown for each loan, so a large table produces many messages.
+                    ' One message is shown for each selected loan.
                     debugg.handleMessage(PTent.statusText.Text)
                     PTent.Refresh()
 
@@ -573,6 +578,8 @@ Partial Public Class LoanControl
 
         Catch ex As Exception
             debugg.debugLog(ex, True)
+        Finally
+            If fMonto IsNot Nothing Then fMonto.Dispose()
         End Try
 
     End Sub
