@@ -35,11 +35,15 @@ Partial Public Class LoanControl
 
         Catch ex As Exception
             debugLog(ex)
+            Try
+                PTent.statusProgressBar.Visible = False
+            Catch
+
+            End Try
         Finally
             ' Start returns at once, so this block runs right after the thread is launched, while
             ' the thread may still be working, not when it finishes.
             Try
-                PTent.statusProgressBar.Visible = False
                 PTent.oSeguimientos = Nothing
             Catch ex As Exception
 
@@ -290,7 +294,7 @@ Partial Public Class LoanControl
             ' The send runs only on a development machine. Other machines only get the notice. Any
             ' failure is swallowed without a message.
             If Config.curConf.developingMachine Then
-                Dim wc As Net.WebClient = New Net.WebClient
+                Using wc As Net.WebClient = New Net.WebClient
                 wc.Headers.Add(("user-agent"), "Mozilla/4.0 (compatible; MSIE 6.0; Windows NT 5.2; .NET CLR 1.0.3705;)")
                 wc.QueryString.Add("producttoken", "YOUR_PRODUCT_TOKEN")
                 wc.QueryString.Add("body", "Prueba para Cliente de Ejemplo")
@@ -298,11 +302,14 @@ Partial Public Class LoanControl
                 wc.QueryString.Add("from", "Remitente")
                 wc.QueryString.Add("reference", "your_reference")
                 Dim webAddr As String = Config.curConf.servidorDeServicios & "sms/gateway.ashx"
-                Dim requestStream As IO.Stream = wc.OpenRead(webAddr)
-                Dim responseReader As IO.StreamReader = New IO.StreamReader(requestStream)
+                Using requestStream As IO.Stream = wc.OpenRead(webAddr)
+                Using responseReader As IO.StreamReader = New IO.StreamReader(requestStream)
                 Dim responseFromServer As String = responseReader.ReadToEnd
                 requestStream.Close()
                 responseReader.Close()
+                End Using
+                End Using
+                End Using
                 MsgBox("Mensaje enviado")
             Else
                 handleMessage("Debe adquirir el servicio de SMS")
@@ -453,6 +460,8 @@ Partial Public Class LoanControl
 
         Catch ex As Exception
             debugLog(ex)
+        Finally
+            If inputMontoDlg IsNot Nothing Then inputMontoDlg.Dispose()
         End Try
     End Sub
 
