@@ -330,6 +330,8 @@ Partial Public Class LoanControl : Inherits coreCredits
             Return recursooAlguacil.estaElRecursoElegido
         Catch ex As Exception
             debugLog(ex, True)
+        Finally
+            recursooAlguacil.Dispose()
         End Try
     End Function
 
@@ -352,6 +354,8 @@ Partial Public Class LoanControl : Inherits coreCredits
             Return recursooAbogado.estaElRecursoElegido
         Catch ex As Exception
             debugLog(ex, True)
+        Finally
+            recursooAbogado.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -372,6 +376,8 @@ Partial Public Class LoanControl : Inherits coreCredits
             Return recursooNotario.estaElRecursoElegido
         Catch ex As Exception
             debugLog(ex, True)
+        Finally
+            recursooNotario.Dispose()
         End Try
     End Function
 
@@ -393,14 +399,17 @@ Partial Public Class LoanControl : Inherits coreCredits
         End Try
     End Sub
     Private Sub EmbargoEjecutivoToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles EmbargoEjecutivoToolStripMenuItem.Click
-        Dim oForm As New frmEmbargo(PTent, ListPrestamos.FocusedItem.Text)
+        Dim oForm As frmEmbargo = Nothing
         Try
+            oForm = New frmEmbargo(PTent, ListPrestamos.FocusedItem.Text)
             curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
             oForm.Owner = PTent : oForm.ShowDialog()
             ' The document is requested after frmEmbargo closes, however it was closed.
             PTent.oLoans.selectDoc(tipoDeDocumento.EmbargoEjecutivo, Nothing, 0)
         Catch ex As Exception
             debugLog(ex, True)
+        Finally
+            If oForm IsNot Nothing Then oForm.Dispose()
         End Try
     End Sub
     Private Sub OposicionATransferenciaToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles OposicionATransferenciaToolStripMenuItem.Click
@@ -418,6 +427,8 @@ Partial Public Class LoanControl : Inherits coreCredits
             End If
         Catch ex As Exception
             debugLog(ex, True)
+        Finally
+            oForm.Dispose()
         End Try
     End Sub
 #End Region
@@ -425,7 +436,7 @@ Partial Public Class LoanControl : Inherits coreCredits
     Private Sub RenegociarToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RenegociarToolStripMenuItem.Click
         Try
             Dim oForm As New frmRefinanciar(PTent, curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text), tipoDeRestructuracion.Refinanciación, oCoreCredit)
-            oForm.Owner = PTent : oForm.ShowDialog()
+            oForm.Owner = PTent : oForm.ShowDialog() : oForm.Dispose()
         Catch ex As Exception
             debugLog(ex, True)
         End Try
