@@ -123,10 +123,12 @@ Partial Public Class LoanControl
     ''' Records a legal cost for the focused loan: first the date, then the amount.
     ''' </summary>
     Private Sub RegisraciónDeActoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RegisraciónDeActoToolStripMenuItem.Click
+        Dim ointDate As frmCalendar = Nothing
+        Dim ointText As frmInput = Nothing
         Try
-            Dim ointDate As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            ointDate = New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
             Dim eventDate As Date = Nothing
-            Dim ointText As New frmInput
+            ointText = New frmInput
 
             ointDate.Top = PTent.getcurPoint.Y
             ointDate.Left = PTent.getcurPoint.X
@@ -161,6 +163,12 @@ Partial Public Class LoanControl
             PTent.oLoans.costosLegales(ListPrestamos.FocusedItem.Text, CDec(ointText.txtMonto.Text), eventDate, criterioDeApartacion.CostosLegales)
         Catch ex As Exception
             debugLog(ex, True, Nothing)
+        Finally
+            Try
+                If ointText IsNot Nothing Then ointText.destroy()
+                If ointDate IsNot Nothing Then ointDate.Dispose()
+            Catch ex As Exception
+            End Try
         End Try
     End Sub
     ''' <summary>
