@@ -178,6 +178,8 @@ Partial Public Class LoanControl
             PTent.statusText.Text = coleccionTar
         Catch ex As Exception
             debugg.debugLog(ex)
+        Finally
+            rolTar.Dispose()
         End Try
     End Sub
 
