@@ -138,7 +138,7 @@ Partial Public Class LoanControl
             oConfig.curMonedaNacional = oConfig.curMoneda
 
         Catch ex As Exception
-
+            Debug.debugg.debugLog(ex, True, Nothing)
         End Try
     End Sub
 
@@ -246,7 +246,7 @@ Partial Public Class LoanControl
     ''' </summary>
     Private Sub elegirGarante(Optional garanteRow As CoreDB.ClientesDS.spClientesRow = Nothing)
         Try
-            Dim oIcForm As New CoreBase.frmItemList(PTent.oLoans.coreDataCopy, oConfig,
+            Using oIcForm As New CoreBase.frmItemList(PTent.oLoans.coreDataCopy, oConfig,
                                                     coreTypes.loadingOption.ModoConClientes)
 
 
@@ -376,6 +376,7 @@ Partial Public Class LoanControl
                     fillGarantia(PTent.aContract.GaranteRow.ClienteID, garantiaListGarante, True, True)
                 End If
             End If
+            End Using
         Catch ex As Exception
             ' Logged here and then rethrown, so the caller also stops when the guarantor could not
             ' be set.
