@@ -193,11 +193,13 @@ Partial Public Class LoanControl
                         prestamosSelected = 0
                         prestamosSelected = PTent.oLoans.excluirDiasFestivos(selectedPresIDs, curPrestamosTable)
 
-                        ' Only the single-loan result refreshes its list entry, and it uses the
-                        ' focused row's text. With zero processed, no status text is shown.
+                        ' Only the single-loan result refreshes list entries, those of the
+                        ' selected rows. With zero processed, no status text is shown.
                         If prestamosSelected = 1 Then
-                            PTent.statusText.Text = "Al Préstamo " & ListPrestamos.FocusedItem.Text & " se le ha procesado los días festivos satisfactoriamente."
-                            updatePrestamoList(ListPrestamos.FocusedItem.Text)
+                            PTent.statusText.Text = If(selectedPresIDs.Length = 1, "Al Préstamo " & selectedPresIDs(0) & " se le ha", "A 1 Préstamo se le ha") & " procesado los días festivos satisfactoriamente."
+                            For Each presID As String In selectedPresIDs
+                                updatePrestamoList(presID)
+                            Next
                         ElseIf prestamosSelected > 1 Then
                             PTent.statusText.Text = "A " & CStr(prestamosSelected) & " Préstamos se le han procesado los días festivos satisfactoriamente."
                         End If
