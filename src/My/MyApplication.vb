@@ -16,9 +16,9 @@ Partial Friend Class MyApplication
             Else
                 curConf.closedProcessIDs = curConf.closedProcessIDs & "|" & cProc.Id.ToString()
             End If
-            ' The id is recorded first because Kill ends this process.
-            cProc.Kill()
+            ' The id and the flag are recorded first because Kill ends this process.
             curConf.closePresTent = True
+            cProc.Kill()
         Catch ex As Exception
             debugg.handleMessage(ex, curConf.developingMachine, True)
         End Try
