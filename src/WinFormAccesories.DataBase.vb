@@ -178,10 +178,11 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub MesToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles MesToolStripMenuItem1.Click
+        Dim calendario As CoreBase.frmCalendar = Nothing
         Try
             ' The calendar is given PTent.oConfig and reports its choice there. The handler reads
             ' selectedaDate and selectedDate from that config, not from the form.
-            Dim calendario As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            calendario = New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             calendario.Top = Me.PTent.getcurPoint.Y
             calendario.Left = Me.PTent.getcurPoint.X
             calendario.ShowDialog()
@@ -198,6 +199,7 @@ Partial Public Class LoanControl
             Debug.debugg.debugLog(ex)
         Finally
             Try
+                If calendario IsNot Nothing Then calendario.Dispose()
 
             Catch
 
@@ -332,8 +334,9 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub MesToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles MesToolStripMenuItem2.Click
+        Dim calendario As CoreBase.frmCalendar = Nothing
         Try
-            Dim calendario As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            calendario = New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             calendario.Top = Me.PTent.getcurPoint.Y
             calendario.Left = Me.PTent.getcurPoint.X
             calendario.ShowDialog()
@@ -349,6 +352,7 @@ Partial Public Class LoanControl
             Debug.debugg.debugLog(ex)
         Finally
             Try
+                If calendario IsNot Nothing Then calendario.Dispose()
 
             Catch
 
@@ -391,8 +395,9 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub FechaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FechaToolStripMenuItem.Click
+        Dim calendario As CoreBase.frmCalendar = Nothing
         Try
-            Dim calendario As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            calendario = New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             ' A Date set to Nothing is Date.MinValue. If the first pick ends without a selection,
             ' desde keeps that value and is still passed on.
             Dim desde As Date = Nothing
@@ -440,6 +445,7 @@ Partial Public Class LoanControl
             Debug.debugg.debugLog(ex)
         Finally
             Try
+                If calendario IsNot Nothing Then calendario.Dispose()
 
             Catch
 
@@ -448,8 +454,9 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub FechaToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FechaToolStripMenuItem1.Click
+        Dim calendario As CoreBase.frmCalendar = Nothing
         Try
-            Dim calendario As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            calendario = New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             Dim desde As Date = Nothing
             Dim hasta As Date = Nothing
             calendario.Top = Me.PTent.getcurPoint.Y
@@ -486,6 +493,7 @@ Partial Public Class LoanControl
             Debug.debugg.debugLog(ex)
         Finally
             Try
+                If calendario IsNot Nothing Then calendario.Dispose()
 
             Catch
 
@@ -494,8 +502,9 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub FechaActivosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FechaActivosToolStripMenuItem.Click
+        Dim calendario As CoreBase.frmCalendar = Nothing
         Try
-            Dim calendario As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            calendario = New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             Dim desde As Date = Nothing
             Dim hasta As Date = Nothing
             calendario.Top = Me.PTent.getcurPoint.Y
@@ -532,6 +541,7 @@ Partial Public Class LoanControl
             Debug.debugg.debugLog(ex)
         Finally
             Try
+                If calendario IsNot Nothing Then calendario.Dispose()
 
             Catch
 
