@@ -106,6 +106,9 @@ Partial Public Class frmLogin
                         ' the new settings.
                         configurarServidor(True)
                         authenticate()
+                    Else
+                        handleException("No se pudo localizar el servidor SQL." + _
+                                        "  Favor contactarnos para asistirle.")
                     End If
                 Else
                     If curConf.InstallationSystem = True Then
@@ -240,9 +243,13 @@ Partial Public Class frmLogin
 
     Public Sub destroy()
         Try
-            MyBase.Finalize()
+            Me.Dispose()
         Catch ex As Exception
-
+            If curConf.developingMachine Then
+                debugg.handleMessage(ex, curConf.developingMachine, curConf.developingMachine)
+            Else
+                handleException(ex.ToString)
+            End If
         End Try
 
     End Sub
