@@ -68,9 +68,9 @@ Partial Public Class frmLogin
                 Me.Activate()
                 Me.Refresh()
 
-                ' OkOnly can only return OK, so an open connection always takes this branch.
+                ' An open connection takes this branch only when the user answers Yes.
                 If Not oConn.State = ConnectionState.Open Then
-                ElseIf MsgBox("Se encontró un servidor SQL.  Desea utilizarlo como el servidor de datos para " & Config.curConf.curPresTentType.ToString & "?", MsgBoxStyle.OkOnly) Then
+                ElseIf MsgBox("Se encontró un servidor SQL.  Desea utilizarlo como el servidor de datos para " & Config.curConf.curPresTentType.ToString & "?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                     oConn.Close()
                     exitosa = True
                 Else
@@ -406,16 +406,23 @@ Partial Public Class frmLogin
 #Region "DataBase"
 
     ''' <summary>
-    ''' Runs on the worker thread started by OnPrepareConnections. It returns at once when there is
-    ''' no InstalacionID. Whatever happens, the Finally re-enables the login controls and closes the
-    ''' splash.
+    ''' Started on the worker thread by OnPrepareConnections and passed to the UI thread, where it
+    ''' runs. It returns at once when there is no InstalacionID. Whatever happens, the Finally
+    ''' re-enables the login controls and closes the splash.
     ''' </summary>
     Private Sub loadConnections()
+        If Me.InvokeRequired Then
+            Try
+                Me.Invoke(New MethodInvoker(AddressOf Me.loadConnections))
+            Catch ex As Exception
+                Debug.debugg.debugLog(ex, curConf.developingMachine, curConf.developingMachine)
+            End Try
+            Return
+        End If
         Try
             If oDataBase.oConfig.InstalacionID = Nothing Then Return
-            ' This Try catches every failure of the connection and update steps. The outer handler
-            ' therefore sees only failures from the InstalacionID check or from handleMessage
-            ' itself.
+            ' This Try reports every failure of the connection and update steps and passes it on
+            ' to the outer handler, which classifies it.
             Try
                 ' Replaces the DataBase object but keeps the configuration of the previous one, so
                 ' oDataBase must already exist here.
@@ -430,6 +437,7 @@ Partial Public Class frmLogin
                 Me.Focus()
             Catch ex As Exception
                 Debug.debugg.handleMessage(ex, curConf.developingMachine, curConf.developingMachine)
+                Throw
             End Try
         Catch ex As Exception
             Debug.debugg.debugLog(ex, curConf.developingMachine, curConf.developingMachine)
@@ -491,8 +499,8 @@ Partial Public Class frmLogin
                 Try
                     Debug.debugg.handleMessage(ex, curConf.developingMachine, True)
                 Catch : End Try
-                ' Rethrown after the message is shown. Nothing above loadConnections on its thread
-                ' catches it, and the Finally still runs first.
+                ' Rethrown after the message is shown, to the caller or, from the worker thread,
+                ' to its Invoke, which logs it. The Finally still runs first.
                 Throw ex
             End If
         Finally
