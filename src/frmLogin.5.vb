@@ -123,6 +123,14 @@ Partial Public Class frmLogin
     End Sub
 
     Private Sub procesarListaDeRecibos()
+        If Me.InvokeRequired Then
+            Try
+                Me.Invoke(New MethodInvoker(AddressOf procesarListaDeRecibos))
+            Catch ex As Exception
+                debugLog(ex, True, Nothing)
+            End Try
+            Exit Sub
+        End If
         Try
             btnProgressBar.Visible = True
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\Recibos.lst") Then
@@ -151,7 +159,7 @@ Partial Public Class frmLogin
                         btnProgressBar.Maximum = recibosArr.Length
                         For Each fullRecibos In recibosArr
                             If fullRecibos.Length < 31 Then
-                                If Not sRecibos.Contains(fullRecibos) Then
+                                If fullRecibos <> "" AndAlso Not sRecibos.Contains("|" & fullRecibos & "|") Then
                                     oLoans.restablecerPago(fullRecibos, 1)
                                     sRecibos &= fullRecibos & "|"
                                     restX += 1
@@ -196,6 +204,8 @@ Partial Public Class frmLogin
 
         Catch ex As Exception
             debugLog(ex, True, Nothing)
+        Finally
+            btnProgressBar.Visible = False
         End Try
     End Sub
     Private Sub updateRegs() Handles Me.doUpdateRegs
@@ -351,7 +361,11 @@ Partial Public Class frmLogin
 
             End If
         Catch ex As Exception
-
+            If curConf.developingMachine Then
+                handleMessage(ex, curConf.developingMachine, curConf.developingMachine)
+            Else
+                handleException(ex.ToString)
+            End If
         End Try
     End Sub
     Private Sub frmLogin_Enter(sender As Object, e As System.EventArgs) Handles Me.Enter
