@@ -330,6 +330,11 @@ Partial Public Class frmLogin
 
             Catch ex As Exception
                 debugLog(ex)
+                If developingMachine Then
+                    handleMessage(ex, developingMachine, developingMachine)
+                Else
+                    handleException(ex.ToString)
+                End If
             End Try
 
         Catch ex As Exception
@@ -479,7 +484,7 @@ Partial Public Class frmLogin
 
                             curRecibos &= Me.oDataBase.spRecibosRow.Recibo & "|"
 
-                            If countCuotas <= monedas Then
+                            If countCuotas < monedas Then
                                 countCuotas += 1
                                 lblStatus.Text = "Revisando Préstamo " & Me.oDataBase.spPrestamosRow.PrestamoID & " R=" & Me.oDataBase.spRecibosRow.Recibo & " C " & countCuotas
                                 refrheshing(Me.Text)
