@@ -45,7 +45,7 @@ Public Class frmManejarCredentials
 
     Public Sub destroy()
         Try
-            Me.Finalize()
+            Me.Dispose()
         Catch ex As Exception
             debugg.debugLog(ex, Config.curConf.displayMessages, Nothing)
         End Try
