@@ -39,7 +39,7 @@ Public Class frmModoInicial
             Dim ciudadYPais As String = frmdemo.txtPais.Text
             frmdemo.lblMonto.Text = "Email:"
             frmdemo.txtPais.AutoCompleteMode = AutoCompleteMode.None
-            While Not (email.Contains(".")) And Not (email.Contains("@"))
+            While Not (email.Contains(".")) Or Not (email.Contains("@"))
                 MsgBox("Favor ingresar su email y asegurarse de que esté completo.")
                 frmdemo.txtPais.Text = Nothing
                 frmdemo.ShowDialog()
@@ -126,10 +126,14 @@ Public Class frmModoInicial
             End If
             ciudadYPais = frmdemo.txtPais.Text
             frmdemo.txtPais.Text = Nothing
-            While Not (email.Contains(".")) And Not (email.Contains("@"))
+            While Not (email.Contains(".")) Or Not (email.Contains("@"))
                 MsgBox("Favor ingresar su email y asegurarse de que esté completo.")
                 frmdemo.lblMonto.Text = "Email:"
                 frmdemo.ShowDialog()
+                If frmdemo.operacioCancelada Then
+                    handleMessage("La operación ha sido cancelada por el usuario")
+                    Exit Sub
+                End If
                 email = frmdemo.txtPais.Text
                 If email = Nothing Then
                     email = "Nada"
@@ -230,7 +234,8 @@ Public Class frmModoInicial
             curLogIn.configurarServidor(False)
             Me.Close()
         Catch ex As Exception
-
+            curLogIn.curModoDeUso = modoDeUsos.ND
+            handleMessage(ex, curConf.developingMachine, True)
         End Try
 
     End Sub
@@ -264,7 +269,7 @@ Public Class frmModoInicial
             curLogIn.configurarServidor(False)
             Me.Close()
         Catch ex As Exception
-
+            handleMessage(ex, curConf.developingMachine, True)
         End Try
     End Sub
 
