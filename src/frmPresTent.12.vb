@@ -266,9 +266,8 @@ Partial Public Class frmPresTent
             End If
         Catch ex As Exception
             ' Unlike the date-only and branch handlers, this one logs under
-            ' curConf.displayMessages and rethrows, so the error leaves the Click handler.
+            ' curConf.displayMessages.
             debugLog(ex, curConf.displayMessages, Nothing)
-            Throw ex
         End Try
     End Sub
 
@@ -313,7 +312,6 @@ Partial Public Class frmPresTent
             End If
         Catch ex As Exception
             debugLog(ex, curConf.displayMessages, Nothing)
-            Throw ex
         End Try
     End Sub
 
@@ -449,7 +447,6 @@ Partial Public Class frmPresTent
             End If
         Catch ex As Exception
             debugLog(ex, curConf.displayMessages, Nothing)
-            Throw ex
         End Try
     End Sub
 
