@@ -384,7 +384,6 @@ Partial Public Class frmPresTent
             oLoans.InformeDeCuotasVencidas()
         Catch ex As Exception
             debugg.debugLog(ex, curConf.displayMessages)
-            Throw ex
         End Try
 
     End Sub
@@ -428,7 +427,11 @@ Partial Public Class frmPresTent
                     Dim myProgress As New Action(Of FluentFTP.FtpProgress)(AddressOf oLoans.DownloadProgress)
                     ftpconnect = New FluentFTP.FtpClient(New Uri(Config.curConf.servidorFTP).Host, "FTP_USER_PLACEHOLDER", "FTP_PASSWORD_PLACEHOLDER", New Uri(Config.curConf.servidorFTP).Port)
                     ftpconnect.Connect()
-                    ftpconnect.DownloadFile(archivoAescribir, "SistemaParche.exe", Nothing, Nothing, myProgress)
+                    Try
+                        ftpconnect.DownloadFile(archivoAescribir, "SistemaParche.exe", Nothing, Nothing, myProgress)
+                    Finally
+                        ftpconnect.Dispose()
+                    End Try
 
                     Shell("Explorer.exe " & Config.curConf.EvrifenParcheDir, AppWinStyle.NormalFocus)
                     Process.Start(archivoAescribir)
