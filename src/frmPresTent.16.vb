@@ -38,7 +38,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "Cuotas.xls"
             Call File.WriteAllBytes(fileName, FileResources.Cuotas)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -114,7 +114,7 @@ Partial Public Class frmPresTent
             ' The arrears template follows the same overwrite rule.
             fileName = path & "\" & "Moras.xls"
             Call File.WriteAllBytes(fileName, FileResources.Moras)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -180,7 +180,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "Costos.xls"
             Call File.WriteAllBytes(fileName, FileResources.Costos)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -245,7 +245,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "Seguros.xls"
             Call File.WriteAllBytes(fileName, FileResources.Seguros)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -309,7 +309,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "Pagos.xls"
             Call File.WriteAllBytes(fileName, FileResources.Pagos)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -360,7 +360,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "Nominas.xls"
             Call File.WriteAllBytes(fileName, FileResources.Nominas)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -388,9 +388,12 @@ Partial Public Class frmPresTent
 
             ' A cancelled calendar ends the action before any file dialog opens.
             If loCurLoandsFrm.operacionCancelada = True Then
+                oConfig.calendarTopText = ""
+                loCurLoandsFrm.Dispose()
                 Call handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            loCurLoandsFrm.Dispose()
 
             If oConfig.selectedaDate = True Then myFecha = oConfig.selectedDate
 
@@ -435,7 +438,7 @@ Partial Public Class frmPresTent
             End If
             fileName = path & "\" & "PagosEnDesglose.xls"
             Call File.WriteAllBytes(fileName, FileResources.PagosEnDesglose)
-            Call Shell("Explorer.exe " & fileName, vbNormalFocus)
+            Call Shell("Explorer.exe """ & fileName & """", vbNormalFocus)
         Catch ex As Exception
             Call debugLog(ex)
         End Try
@@ -503,6 +506,7 @@ Partial Public Class frmPresTent
             }
 
             loCurLoandsFrm.ShowDialog()
+            loCurLoandsFrm.Dispose()
 
         Catch ex As Exception
             Call debugLog(ex)
