@@ -292,7 +292,7 @@ Partial Public Class frmPresTent
     End Sub
     Private Sub cmdTipoDeProductos_Click(sender As Object, e As EventArgs) Handles cmdTipoDeProductos.Click
         ' Declared before the Try so the Finally can reach it. destroy runs after the dialog
-        ' closes and also after a logged error.
+        ' closes and also after a logged error, when the form was created.
         Dim eForm As frmGarantiaTipo = Nothing
         Try
             eForm = New frmGarantiaTipo(Me, False, Nothing)
@@ -303,7 +303,7 @@ Partial Public Class frmPresTent
         Catch ex As Exception
             debugLog(ex, displayMessages)
         Finally
-            eForm.destroy()
+            If eForm IsNot Nothing Then eForm.destroy()
         End Try
 
     End Sub
