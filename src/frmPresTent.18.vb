@@ -79,7 +79,7 @@ Partial Public Class frmPresTent
             ' This is the fallback date. If the calendar closes without a date being chosen, the
             ' report runs up to today.
             Dim [cDate] As Date = oLoans.currentDate.Date
-            Dim builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint.Y,
                 .Left = getcurPoint.X
             }
@@ -102,6 +102,7 @@ Partial Public Class frmPresTent
             Refresh()
             ' The balance, results and portfolio reports all pass the same trailing 0 and 251.
             oLoans.ReporteDeCuentaConBalance([cDate], oConfig.curEmpleadoCargo, oConfig.curEmpleadoID, 0, 251)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex)
         End Try
@@ -110,7 +111,7 @@ Partial Public Class frmPresTent
     Private Sub EstadoDeResultadosHastaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EstadoDeResultadosHastaToolStripMenuItem.Click
         Try
             Dim [cDate] As Date = oLoans.currentDate.Date
-            Dim builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint.Y,
                 .Left = getcurPoint.X
             }
@@ -128,6 +129,7 @@ Partial Public Class frmPresTent
             oConfig.calendarTopText = ""
             Refresh()
             oLoans.ReporteEstadoDeResultadoHasta([cDate], oConfig.curEmpleadoCargo, oConfig.curEmpleadoID, 0, 251)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex)
         End Try
@@ -136,7 +138,7 @@ Partial Public Class frmPresTent
     Private Sub reporteDeCartera_Click(sender As Object, e As EventArgs) Handles reporteDeCartera.Click
         Try
             Dim [cDate] As Date = oLoans.currentDate.Date
-            Dim builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using builtCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint.Y,
                 .Left = getcurPoint.X
             }
@@ -154,6 +156,7 @@ Partial Public Class frmPresTent
             oConfig.calendarTopText = ""
             Refresh()
             oLoans.ReporteDeCarteraHasta([cDate], oConfig.curEmpleadoCargo, oConfig.curEmpleadoID, 0, 251)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex)
         End Try
@@ -167,7 +170,7 @@ Partial Public Class frmPresTent
         Try
             Dim [cDate] As Date = oLoans.currentDate.Date
             Dim dDate As Date = oLoans.currentDate.Date
-            Dim builtCalendar As New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using builtCalendar As New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint.Y,
                 .Left = getcurPoint.X
             }
@@ -195,6 +198,7 @@ Partial Public Class frmPresTent
             oConfig.calendarTopText = ""
             Refresh()
             oLoans.ReportesDeEntradasScript([cDate], dDate, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex)
         End Try
@@ -227,7 +231,7 @@ Partial Public Class frmPresTent
         Try
             Dim [cDate] As Date = oLoans.currentDate.Date
             Dim dDate As Date = oLoans.currentDate.Date
-            Dim builtCalendar As New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using builtCalendar As New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint.Y,
                 .Left = getcurPoint.X
             }
@@ -255,6 +259,7 @@ Partial Public Class frmPresTent
             oConfig.calendarTopText = ""
             Refresh()
             oLoans.DesgloseDeCobrosExcel([cDate], dDate)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex)
         End Try
@@ -308,7 +313,7 @@ Partial Public Class frmPresTent
             Debug.debugLog(ex)
         Finally
             Try
-                statusProgressBar.Visible = False
+                If seguimientosThread Is Nothing OrElse Not seguimientosThread.IsAlive Then statusProgressBar.Visible = False
                 oSeguimientos = Nothing
             Catch ex As Exception
 
