@@ -323,9 +323,9 @@ Partial Public Class frmPresTent
                 Return Date.Parse("01/01/1950")
             End If
             ' The typed text must be exactly dd/mm/yyyy. Day and month are swapped into
-            ' month/day/year before Date.TryParse, so "25/12/2024" is parsed as "12/25/2024" under
-            ' the current culture. The characters at positions 2 and 5 are not checked.
-            If Date.TryParse(inDate.Substring(3, 2) & "/" & inDate.Substring(0, 2) & "/" & inDate.Substring(6, 4), oDate) Then
+            ' month/day/year before parsing, so "25/12/2024" is parsed as "12/25/2024" in the fixed
+            ' MM/dd/yyyy pattern. The characters at positions 2 and 5 are not checked.
+            If Date.TryParseExact(inDate.Substring(3, 2) & "/" & inDate.Substring(0, 2) & "/" & inDate.Substring(6, 4), "MM/dd/yyyy", System.Globalization.CultureInfo.InvariantCulture, System.Globalization.DateTimeStyles.None, oDate) Then
                 Return oDate
             Else
                 statusText.Text = "Favor de entrar la fecha en este formato: dd/mm/aaaa por ejemplo ==>" & Strings.Format(oLoans.currentDate, "dd/MM/yyyy") & " para la fecha de hoy."
