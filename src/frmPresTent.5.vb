@@ -108,11 +108,11 @@ Partial Public Class frmPresTent
                     Else
                         Try
                             ' If listViewIndex + 1 is past the end of the array, GetValue throws
-                            ' and the exception is swallowed. curCuotaView then keeps the value
-                            ' set before this branch.
+                            ' and the exception is swallowed. curCuotaView is then cleared, so no
+                            ' abonos are listed for this branch.
                             ManageLoan.curCuotaView = CType(ManageLoan.oCuotaViews.GetValue(listViewIndex + 1), cuotasView)
                         Catch ex As Exception
-
+                            ManageLoan.curCuotaView = Nothing
                         End Try
                         '-- en caso de que no exista la curCuotaView, procedemos con la de listViewIndex + 1
 
