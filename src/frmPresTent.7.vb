@@ -244,7 +244,7 @@ Partial Public Class frmPresTent
                 Case Destinatario.Deudor
                     ClienteID = prestamo.ClienteID
                 Case Destinatario.CoDeudor
-                    If prestamo.GaranteID <> 0 Then
+                    If prestamo.IsGaranteIDNull OrElse prestamo.GaranteID <> 0 Then
                         If Not prestamo.IsGaranteIDNull Then
                             ClienteID = prestamo.GaranteID
                         Else
