@@ -221,7 +221,7 @@ Partial Public Class frmPresTent
             ' The record is still Nothing if retrieveEmpleado failed. The inner Try keeps any
             ' cleanup error from escaping the handler.
             Try
-                nextRecord.destroy()
+                If nextRecord IsNot Nothing Then nextRecord.destroy()
                 nextForm.destroy()
             Catch ex As Exception
             End Try
