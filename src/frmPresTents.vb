@@ -46,7 +46,7 @@ Partial Public Class frmPresTent
             IO.File.WriteAllBytes(ajxFileLocation, FileResources.Garantias)
             ' Explorer opens the file with whatever program is associated with .xls. Shell returns
             ' at once because Wait is False.
-            Shell("Explorer.exe " & ajxFileLocation, AppWinStyle.NormalFocus, False, -1)
+            Shell("Explorer.exe """ & ajxFileLocation & """", AppWinStyle.NormalFocus, False, -1)
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
         End Try
@@ -324,6 +324,7 @@ Partial Public Class frmPresTent
 
 #Region "Seguimientos"
     Public Sub seguimientosPorWhatsApp()
+        Dim started As Boolean = False
         Try
             ' Closes the Informes menu first so it does not stay drawn during the loan query and
             ' thread start-up.
@@ -348,6 +349,7 @@ Partial Public Class frmPresTent
                 ' alive once the main window closes.
                 seguimientosThread.IsBackground = True
                 seguimientosThread.Start()
+                started = True
             End If
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
@@ -355,7 +357,7 @@ Partial Public Class frmPresTent
             ' Errors while cleaning up are swallowed, so they cannot replace an exception already
             ' logged above.
             Try
-                statusProgressBar.Visible = False
+                If Not started Then statusProgressBar.Visible = False
                 oSeguimientos = Nothing
             Catch exf As Exception
 
