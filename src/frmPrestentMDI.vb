@@ -29,7 +29,7 @@ Public Class frmPrestentMDI
             ' with the product name.
             Text = System.Windows.Forms.Application.ProductName & " Encapsulado"
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 End Class
