@@ -302,9 +302,8 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub FijaciónDeEdictoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FijaciónDeEdictoToolStripMenuItem.Click
-        Dim ofrmEdicto As New frmEdicto(PTent, ListPrestamos.FocusedItem.Text)
-
         Try
+            Dim ofrmEdicto As New frmEdicto(PTent, ListPrestamos.FocusedItem.Text)
             curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
 
             ofrmEdicto.Owner = PTent
@@ -318,9 +317,8 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub VentaPorSubastaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VentaPorSubastaToolStripMenuItem.Click
-        Dim ofrmSubasta As New frmSubasta(PTent, ListPrestamos.FocusedItem.Text)
-
         Try
+            Dim ofrmSubasta As New frmSubasta(PTent, ListPrestamos.FocusedItem.Text)
             ' Set before the form opens, as in the other document handlers, so curPrestamoRow is
             ' the focused loan when selectDoc runs.
             curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
@@ -335,9 +333,8 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub SolicitudDeFurezaPúblicaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SolicitudDeFurezaPúblicaToolStripMenuItem.Click
-        Dim ofrmFuerzaPublica As New frmFuerzaPublica(PTent, ListPrestamos.FocusedItem.Text)
-
         Try
+            Dim ofrmFuerzaPublica As New frmFuerzaPublica(PTent, ListPrestamos.FocusedItem.Text)
             curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
 
             ofrmFuerzaPublica.Owner = PTent
