@@ -144,12 +144,14 @@ Partial Public Class LoanControl
 
                     If counter = 1 Then
 
-                        ' With exactly one loan rescheduled, the message and the list refresh use
-                        ' the focused item's ID.
-                        PTent.statusText.Text = "Al Préstamo " & ListPrestamos.FocusedItem.Text &
-                        " se le ha reorganizado las fechas satisfactoriamente."
+                        ' With exactly one loan rescheduled, the message names it when only one
+                        ' was chosen, and the chosen loans' list entries are refreshed.
+                        PTent.statusText.Text = If(PrestamoIDs.Length = 1, "Al Préstamo " & PrestamoIDs(0) & " se le ha", "A 1 Préstamo se le ha") &
+                        " reorganizado las fechas satisfactoriamente."
 
-                        updatePrestamoList(ListPrestamos.FocusedItem.Text)
+                        For Each presID As String In PrestamoIDs
+                            updatePrestamoList(presID)
+                        Next
 
                     ElseIf counter > 1 Then
 
