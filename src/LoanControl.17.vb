@@ -451,7 +451,7 @@ Partial Public Class LoanControl
                                     ListCuotas.Items(listedCuotas).SubItems.Add(oConfig.shortFecha(PTent.oLoans.spPagosViewRow.FechaSaldada))
                                     listCuotaSaldada.Text = "Saldada El"
                                 End If
-                            Else : ListCuotas.Items(listedCuotas).SubItems(listCuotaCobrado.Index).Text = "No Saldada"
+                            Else : ListCuotas.Items(listedCuotas).SubItems.Add("No Saldada")
                             End If
                         End If
                         ListCuotas.Items(listedCuotas).SubItems.Add(FormatCurrency(0, oConfig.decimalPlaces))
@@ -807,7 +807,7 @@ Partial Public Class LoanControl
 
                                 End If
                             End If
-                            totalCuota += PTent.oLoans.spPagosViewRow.Monto + paidSegurosAControl
+                            totalCuota += PTent.oLoans.spPagosViewRow.Monto
                             costoPagosParciales += paidSegurosAControl
                             ' The seguro cell shows this row's Monto and replaces any earlier
                             ' value in that cell.
@@ -862,7 +862,7 @@ Partial Public Class LoanControl
                                     Else
                                         dataRowCuota.SubItems.Add(oConfig.shortFecha(PTent.oLoans.spPagosViewRow.FechaSaldada))
                                     End If
-                                Else : dataRowCuota.SubItems(listCuotaCobrado.Index).Text = "No Saldada"
+                                Else : dataRowCuota.SubItems.Add("No Saldada")
                                 End If
                             End If
 
