@@ -60,6 +60,7 @@ Partial Public Class LoanControl
             ListPrestamos.Items.Clear()
             ListCuotas.Items.Clear()
             PTent.statusText.Text = ""
+            lblstatus.Text = ""
             cuotasBox.Text = "Cuotas"
             ' The filtered table replaces curPrestamosTable. Every menu handler later looks loans
             ' up in it by the list item text, so the list and this table must come from the same
