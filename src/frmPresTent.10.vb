@@ -162,7 +162,6 @@ Partial Public Class frmPresTent
             End If
         Catch ex As Exception
             debugLog(ex, curConf.displayMessages)
-            Throw ex
         End Try
     End Sub
 

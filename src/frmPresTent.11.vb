@@ -471,8 +471,6 @@ Partial Public Class frmPresTent
 
         Catch ex As Exception
             debugLog(ex, displayMessages)
-            ' After logging, the exception propagates out of the click handler.
-            Throw ex
         End Try
     End Sub
 
@@ -608,8 +606,6 @@ Partial Public Class frmPresTent
 
         Catch ex As Exception
             debugLog(ex, displayMessages)
-            ' After logging, the exception propagates out of the click handler.
-            Throw ex
         End Try
     End Sub
 

@@ -518,8 +518,6 @@ Partial Public Class frmPresTent
             End If
         Catch ex As Exception
             debugLog(ex, curConf.displayMessages, Nothing)
-            ' Unlike the other handlers, this one passes the exception on after logging it.
-            Throw ex
         End Try
     End Sub
 

@@ -181,9 +181,6 @@ Partial Public Class frmPresTent
 
         Catch ex As Exception
             debugg.debugLog(ex, Config.curConf.displayMessages, Nothing)
-            ' After logging, the exception leaves this handler, unlike most handlers here, which
-            ' only log.
-            Throw ex
         End Try
     End Sub
 #End Region
@@ -318,7 +315,6 @@ Partial Public Class frmPresTent
             debugg.handleMessage("informeDeCobrosHasta " & desdeDate.ToShortDateString, "informeDeCobrosHasta", Config.curConf.developingMachine, Config.curConf.developingMachine)
         Catch ex As Exception
             debugg.debugLog(ex, Config.curConf.displayMessages, Nothing)
-            Throw ex
         End Try
     End Sub
 
