@@ -433,7 +433,7 @@ Partial Public Class frmPresTent
                         ftpconnect.Dispose()
                     End Try
 
-                    Shell("Explorer.exe " & Config.curConf.EvrifenParcheDir, AppWinStyle.NormalFocus)
+                    Shell("Explorer.exe """ & Config.curConf.EvrifenParcheDir & """", AppWinStyle.NormalFocus)
                     Process.Start(archivoAescribir)
                 End If
 
