@@ -184,7 +184,7 @@ Partial Public Class frmLogin
                         btnProgressBar.Maximum = oLoans.spRecibosTable.Count
 
                         For Each oLoans.spRecibosRow In oLoans.spRecibosTable
-                            If Not sRecibos.Contains(oLoans.spRecibosRow.Recibo) Then
+                            If Not sRecibos.Contains("|" & oLoans.spRecibosRow.Recibo & "|") Then
                                 oLoans.restablecerPago(oLoans.spRecibosRow.Recibo, 1)
                                 sRecibos &= oLoans.spRecibosRow.Recibo & "|"
                                 restX += 1

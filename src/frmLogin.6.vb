@@ -480,7 +480,7 @@ Partial Public Class frmLogin
 
                     For Each Me.oDataBase.spRecibosRow In Me.oDataBase.spRecibosTable
 
-                        If curRecibos.Contains(Me.oDataBase.spRecibosRow.Recibo) = False Then
+                        If curRecibos.Contains("|" & Me.oDataBase.spRecibosRow.Recibo & "|") = False Then
 
                             curRecibos &= Me.oDataBase.spRecibosRow.Recibo & "|"
 
