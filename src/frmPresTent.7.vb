@@ -403,8 +403,7 @@ Partial Public Class frmPresTent
                 hasta = oConfig.selectedDate
             End If
 
-            ' A cancel exits before this line, leaving calendarTopText set to "Desde " or "Hasta
-            ' ".
+            ' A cancel exits before this line; the calendar has cleared the caption then.
             oConfig.calendarTopText = ""
 
             frmSucursalID.lblMonto.Text = "Sucursal #"

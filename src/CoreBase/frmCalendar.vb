@@ -45,5 +45,10 @@ Namespace Global.CoreBase
         Private Sub cmdCancelar_Click(sender As Object, e As EventArgs) Handles cmdCancelar.Click
             Close()
         End Sub
+
+        ''' <summary>A cancelled pick clears the caption, as the callers do after a chosen date.</summary>
+        Private Sub frmCalendar_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+            If operacionCancelada Then oConfig.calendarTopText = ""
+        End Sub
     End Class
 End Namespace
