@@ -167,6 +167,15 @@ Public Class AccionesTests
             Assert.Equal({"La operación ha sido cancelada."}, mensajes.Textos)
         End Using
         Assert.Equal(CInt(estadoDePrestamo.EmbargoEnCurso), CInt(prestamo("Estado")))
+
+        ' With no loan in the list, each act's menu item tells of the error and the program goes on.
+        ventana.ManageLoan.ListPrestamos.Items.Clear()
+        Using mensajes As New Mensajes
+            For Each acto In {"EmbargoEjecutivoToolStripMenuItem_Click", "FijaciónDeEdictoToolStripMenuItem_Click", "VentaPorSubastaToolStripMenuItem_Click", "SolicitudDeFurezaPúblicaToolStripMenuItem_Click"}
+                clic(ventana.ManageLoan, acto)
+            Next
+            Assert.Equal(4, mensajes.Textos.Count)
+        End Using
         ventana.Dispose()
     End Sub
 

@@ -159,6 +159,12 @@ Public Class CobrosTests
         End Using
         Assert.Equal("1 Préstamo por un total de " & FormatCurrency(300, 0) & " para cobrar un total de " & FormatCurrency(275, 0) & " de los cuales se ha cobrado " & FormatCurrency(80, 0), ventana.ManageLoan.lnkDetallesDeImportes.Text)
         Assert.EndsWith("Capital Pendiente " & FormatCurrency(255, 0), ventana.Text)
+        ' Installment 1 100 days late: the brief style's ">90 días" is what is left of its capital.
+        accesoDatos.ejecutar("UPDATE cuotas SET Fecha = Fecha - interval '60 days' WHERE Numero = 1")
+        Using New Mensajes
+            GetType(LoanControl).GetMethod("PrestadoVencidoCapital90Costos90Seguros90CobradoToolStripMenuItem_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ventana.ManageLoan, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.Contains(" | Capital+Seguros+Gastos>90 días " & FormatCurrency(55, 0) & " | ", ventana.ManageLoan.lnkDetallesDeImportes.Text)
         ventana.Dispose()
     End Sub
 

@@ -247,9 +247,15 @@ Public Class GestionDePrestamosTests
         Dim ventana As frmPresTent = ventanaConCliente("GESTION3")
         Dim pantalla As LoanControl = ventana.ManageLoan
         Using New Mensajes
+            ' A loan with 18 % tax is revised first: the next one, with none, takes no tax of it.
+            Dim conImpuesto As String = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "500", "2%", "3")
+            accesoDatos.ejecutar("INSERT INTO impuestos_prestamos (PrestamoID, TipoDeImpuesto, ImpuestoPorcentaje) VALUES (@p0, 0, 0.18)", conImpuesto)
             Dim codigo As String = guardarPrestamo(ventana, Incurrimiento.AMORTIZADO, FrecuenciaDePagos.Mensual, "1000", "2%", "12")
-            pantalla.ListPrestamos.Items(0).Focused = True
-            llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            For Each prestamoID In {conImpuesto, codigo}
+                pantalla.ListPrestamos.Items.Cast(Of ListViewItem).First(Function(i) i.Text = prestamoID).Focused = True
+                llamar(pantalla, "EditarToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(prestamoID = conImpuesto, pantalla.chkIVA.Checked)
+            Next
             Assert.Equal(1000D, ventana.oConfig.toDecimal(pantalla.txtMontoAprobado.Text))
             pantalla.txtCuotas.Text = "6"
             llamar(pantalla, "SaveToolStripButton_Click", Nothing, EventArgs.Empty)

@@ -130,6 +130,10 @@ Public Class RespaldosTests
             CoreDB.accesoDatos.ejecutar("INSERT INTO recibos (Recibo, PrestamoID, CuotaID, CuotaNumero, Monto, TipoDeCobro, Fecha) VALUES ('R9', 'P-1', @p0, 1, 100, 0, now())", cuota)
         Next
         CoreDB.accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, Numero, Fecha, Recibo) VALUES ('P-1', 1, now(), 'R9')")
+        ' P-2: receipt R20 pays installment 1 and R21 only 40 on account of installment 2; the 140 received pay one installment.
+        CoreDB.accesoDatos.ejecutar("INSERT INTO prestamos (PrestamoID, OficinaID, Etapa, MontoPorPagos) VALUES ('P-2', 1, 5, 100)")
+        CoreDB.accesoDatos.ejecutar("INSERT INTO cuotas (PrestamoID, Numero, Fecha, Monto, Principal, Estado) VALUES ('P-2', 1, now(), 100, 80, 0), ('P-2', 2, now(), 100, 80, @p0)", estados.Cancelado)
+        CoreDB.accesoDatos.ejecutar("INSERT INTO recibos (Recibo, PrestamoID, CuotaNumero, Monto, TipoDeCobro, CobradoPorEID, Fecha) VALUES ('R20', 'P-2', 1, 100, 0, 1, now()), ('R21', 'P-2', 2, 40, 0, 1, now() + interval '1 day')")
 
         Dim login As New frmLogin
         Using mensajes As New Mensajes
@@ -143,6 +147,7 @@ Public Class RespaldosTests
         Assert.Equal(1, recibos.Rows(0)("OficinaID"))
         Assert.Equal("R0000002", CoreDB.accesoDatos.escalar("SELECT Recibo FROM cuotas WHERE CuotaID = @p0", cuota))
         Assert.Equal("R0000002", CoreDB.accesoDatos.escalar("SELECT Recibo FROM moras"))
+        Assert.Equal({"R20", Nothing}, CoreDB.accesoDatos.llenar(New DataTable, "SELECT Recibo FROM cuotas WHERE PrestamoID = 'P-2' ORDER BY Numero").Rows.Cast(Of DataRow).Select(Function(f) If(IsDBNull(f(0)), Nothing, CStr(f(0)))))
         login.Dispose()
     End Sub
 End Class

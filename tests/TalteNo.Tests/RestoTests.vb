@@ -164,6 +164,10 @@ Public Class RestoTests
         Dim ventana As frmPresTent = ventanaConPrestamo("RESTO4")
         ventana.llamarDeudor("R-1", LLamadas.Trabajo, Destinatario.Deudor)
         Assert.Equal("Ana Gómez no tiene número de Trabajo en nuestros archivos.", ventana.statusText.Text)
+        Using New Mensajes
+            ventana.llamarDeudor("R-1", LLamadas.Celular, Destinatario.CoDeudor)
+        End Using
+        Assert.Equal("El préstamo R-1 no tiene co-deudor.", ventana.statusText.Text)
         ventana.statusText.Text = ""
         ventana.llamarDeudor("R-1", LLamadas.Celular, Destinatario.Deudor)
         Assert.Equal("", ventana.statusText.Text)
