@@ -355,7 +355,7 @@ CREATE TABLE IF NOT EXISTS indices (
     PRIMARY KEY (IndiceID, Ambito)
 );
 
--- Web, e-mail, SMS, WhatsApp and follow-ups (issue 14).
+-- Web, e-mail, SMS, WhatsApp and follow-ups.
 -- Follow-ups of loans with amounts overdue: DataBase.updateSeguimientos opens and closes them,
 -- DocPortes.Seguimientos reports the pending ones and records each one sent.
 CREATE TABLE IF NOT EXISTS seguimientos (
@@ -369,7 +369,7 @@ CREATE TABLE IF NOT EXISTS seguimientos (
     Estado integer NOT NULL DEFAULT 0
 );
 
--- Reportes (issue 11): the tables the reports read that other areas fill, as those areas define
+-- Reportes: the tables the reports read that other areas fill, as those areas define
 -- them (loans placed in portfolios, currency exchanges, accounting entries).
 CREATE TABLE IF NOT EXISTS carteras_prestamos (
     CarteraID integer NOT NULL REFERENCES carteras,
@@ -571,7 +571,7 @@ CREATE TABLE IF NOT EXISTS intereses_variables (
 INSERT INTO parametros (ParametroID, Valor) VALUES (131, 'False'), (132, 'False'), (39, '1')
     ON CONFLICT (ParametroID) DO NOTHING;
 
--- Data imports (issue 12): contribution accounts of clients and their transactions (Importar Datos ›
+-- Data imports: contribution accounts of clients and their transactions (Importar Datos ›
 -- De Cuentas de Aportes / De Transacciones de Aportes). Monto: a contribution, or a withdrawal when negative.
 CREATE TABLE IF NOT EXISTS cuentas_aportes (
     Cuenta text PRIMARY KEY,
@@ -588,7 +588,7 @@ CREATE TABLE IF NOT EXISTS transacciones_aportes (
     Recibo text
 );
 
--- seguimientos y llamadas (issue 14 leftovers): the calls made to debtors (registrarLLamada).
+-- seguimientos y llamadas: the calls made to debtors (registrarLLamada).
 CREATE TABLE IF NOT EXISTS llamadas (
     LlamadaID bigint PRIMARY KEY,
     FechaIniciada timestamp NOT NULL,

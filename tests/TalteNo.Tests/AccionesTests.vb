@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>L26, L31, L33–L36, C2, C7: the actions of the loan list's context menu on a loan.</summary>
+''' <summary>The actions of the loan list's context menu on a loan.</summary>
 <Collection("BaseDeDatos")>
 Public Class AccionesTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -92,7 +92,7 @@ Public Class AccionesTests
         Dim ventana As frmPresTent = ventanaConPrestamo("ACCIONES1")
         ventana.oLoans.changeParametro(Parametros.ContratoPersonalizado1, "Contrato de Arrendamiento")
         ventana.oLoans.changeParametro(Parametros.DocumentoPersonalizado2, "Carta de Cobro Amistosa")
-        ' R20: the shipped contract model, edited in Empresa › Documentos, is the one the contract is written from.
+        ' The shipped contract model, edited in Empresa › Documentos, is the one the contract is written from.
         Dim editor As New Documentos.frmDocuments(Nothing, Nothing, DocumentMode.Reserved, "Contrato")
         Dim contenido = DirectCast(editor.GetType().GetProperty("txtContenido", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(editor), TextBox)
         contenido.Text = contenido.Text.Replace("EL ACREEDOR", "LA PRESTAMISTA")

@@ -1,6 +1,6 @@
 Imports coreTypes
 
-''' <summary>S11: a forgotten password goes by e-mail, through the SMTP host of the settings, to the user's address.</summary>
+''' <summary>A forgotten password goes by e-mail, through the SMTP host of the settings, to the user's address.</summary>
 <Collection("BaseDeDatos")>
 Public Class ClaveTests
     Private ReadOnly fixture As BaseDeDatosFixture

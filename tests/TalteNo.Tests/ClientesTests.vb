@@ -3,7 +3,7 @@ Imports CoreDB
 Imports coreTypes
 Imports TalteNo
 
-''' <summary>C1, C3, C4, C5, C8, C9 and M3: the Clientes and Inicio tabs and the client dialogs, through the main window.</summary>
+''' <summary>The Clientes and Inicio tabs and the client dialogs, through the main window.</summary>
 <Collection("BaseDeDatos")>
 Public Class ClientesTests
     Private ReadOnly fixture As BaseDeDatosFixture

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>P1–P3, P8, P9, P11, R13: payments over a loan's charges, receipts, annulling and late fees.</summary>
+''' <summary>Payments over a loan's charges, receipts, annulling and late fees.</summary>
 <Collection("BaseDeDatos")>
 Public Class CobrosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -148,7 +148,7 @@ Public Class CobrosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L6: the loan list's totals line and the window's title give Info Corriente's figures.</summary>
+    ''' <summary>The loan list's totals line and the window's title give Info Corriente's figures.</summary>
     <Fact>
     Public Sub LaLineaDeTotalesYElTituloCuentanElAbonoYLosCargos()
         Dim ventana As frmPresTent = ventanaConPrestamo("COBROS34A")

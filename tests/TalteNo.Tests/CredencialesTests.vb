@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports coreTypes
 
-''' <summary>S14: the lock screen takes the user's password, and switching user reloads the window.</summary>
+''' <summary>The lock screen takes the user's password, and switching user reloads the window.</summary>
 <Collection("BaseDeDatos")>
 Public Class CredencialesTests
     Private ReadOnly fixture As BaseDeDatosFixture

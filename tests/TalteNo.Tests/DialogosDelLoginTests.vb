@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>S10/S17/M5: the login's company manager, database credentials and size dialogs keep what the user chose.</summary>
+''' <summary>The login's company manager, database credentials and size dialogs keep what the user chose.</summary>
 <Collection("BaseDeDatos")>
 Public Class DialogosDelLoginTests
     Private ReadOnly fixture As BaseDeDatosFixture

@@ -46,7 +46,7 @@ Public Class BaseDeDatosCollection
     Implements ICollectionFixture(Of BaseDeDatosFixture)
 End Class
 
-''' <summary>S5/S8 and S3: a new company can be signed into with the credential it was created with.</summary>
+''' <summary>A new company can be signed into with the credential it was created with.</summary>
 <Collection("BaseDeDatos")>
 Public Class EmpresaTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -100,7 +100,7 @@ Public Class EmpresaTests
     End Sub
 End Class
 
-''' <summary>S9 and S7: the connection file, or a backup, carries the company to another PC.</summary>
+''' <summary>The connection file, or a backup, carries the company to another PC.</summary>
 <Collection("BaseDeDatos")>
 Public Class ArchivoDeConexionTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -127,7 +127,7 @@ Public Class ArchivoDeConexionTests
         End Try
     End Sub
 
-    ''' <summary>S7: a backup made on one PC is imported, as the wizard does it, on a PC with no company yet, which then signs in with its data and installation.</summary>
+    ''' <summary>A backup made on one PC is imported, as the wizard does it, on a PC with no company yet, which then signs in with its data and installation.</summary>
     <Fact>
     Public Sub OtraPCSinEmpresaImportaUnRespaldo()
         Dim origen As DataBase = fixture.crearEmpresa("PRUEBA4")

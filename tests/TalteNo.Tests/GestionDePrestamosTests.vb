@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>L10–L25, C6: a loan is started for a client, its terms calculated, recorded with its installments and approved.</summary>
+''' <summary>A loan is started for a client, its terms calculated, recorded with its installments and approved.</summary>
 <Collection("BaseDeDatos")>
 Public Class GestionDePrestamosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -99,7 +99,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L16: each of these formula items ticks itself alone, fixes its installments and previews what is stored (20,000 at 3% a month, 8 asked); Subscripción locks the rate at 0.</summary>
+    ''' <summary>Each of these formula items ticks itself alone, fixes its installments and previews what is stored (20,000 at 3% a month, 8 asked); Subscripción locks the rate at 0.</summary>
     <Theory>
     <InlineData("InsolutoCapitalIgualInterésDescendienteToolStripMenuItem", 8, 3100)>
     <InlineData("CapitalPendienteToolStripMenuItem", 2, 600)>
@@ -128,7 +128,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L15: Calcular with no amount says what is missing.</summary>
+    ''' <summary>Calcular with no amount says what is missing.</summary>
     <Fact>
     Public Sub CalcularSinMontoDiceLoQueFalta()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION11")
@@ -143,7 +143,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L15: the loan's total at term is what its installments add up to (10,000 at 5% in 12: 11 of 1,128.25 and one of 1,128.33).</summary>
+    ''' <summary>The loan's total at term is what its installments add up to (10,000 at 5% in 12: 11 of 1,128.25 and one of 1,128.33).</summary>
     <Fact>
     Public Sub ElTotalAlTerminoEsLaSumaDeLasCuotas()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION12")
@@ -221,7 +221,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L2, L5: a request just saved is listed by Todos and En Gestión › Sometidos; once approved, by Aprobados and no longer by Sometidos.</summary>
+    ''' <summary>A request just saved is listed by Todos and En Gestión › Sometidos; once approved, by Aprobados and no longer by Sometidos.</summary>
     <Fact>
     Public Sub UnaSolicitudGuardadaSeListaEnGestionHastaAprobarse()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION9")
@@ -266,7 +266,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L11: a letter or custom document printed for a loan leaves it its act, with which the editor opens it.</summary>
+    ''' <summary>A letter or custom document printed for a loan leaves it its act, with which the editor opens it.</summary>
     <Fact>
     Public Sub UnaCartaODocumentoImpresoNoCambiaElActoDelPrestamo()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION13")
@@ -337,7 +337,7 @@ Public Class GestionDePrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L14/L20: a loan saved with its notary, witnesses, mode and disbursement type shows them again when reopened, and re-entering the tab keeps them.</summary>
+    ''' <summary>A loan saved with its notary, witnesses, mode and disbursement type shows them again when reopened, and re-entering the tab keeps them.</summary>
     <Fact>
     Public Sub UnPrestamoReabiertoMuestraSuNotarioModoYDesembolso()
         Dim ventana As frmPresTent = ventanaConCliente("GESTION8")

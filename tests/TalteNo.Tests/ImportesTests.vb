@@ -4,7 +4,7 @@ Imports coreTypes
 Imports CoreDB
 Imports NPOI.SS.UserModel
 
-''' <summary>X1–X7: the Excel templates, the imports behind the licence check, and the installment list in Excel.</summary>
+''' <summary>The Excel templates, the imports behind the licence check, and the installment list in Excel.</summary>
 <Collection("BaseDeDatos")>
 Public Class ImportesTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -130,7 +130,7 @@ Public Class ImportesTests
     Public Sub LosPagosSaldanLosCargosPendientesYAbonanElResto()
         Dim v As frmPresTent = ventana("IMPORTES4", True)
         Dim hoy As Date = Date.Today
-        ' X4: Pagos Excel and Pagos por Desglose Excel each write their own template.
+        ' Pagos Excel and Pagos por Desglose Excel each write their own template.
         For Each menu In {"ToolStripMenuItem40_Click", "ToolStripMenuItem46_Click"}
             v.GetType().GetMethod(menu, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(v, {Nothing, EventArgs.Empty})
         Next

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports TalteNo
 
-''' <summary>S1: the program starts through My.Application, which shows the splash and then the login window.</summary>
+''' <summary>The program starts through My.Application, which shows the splash and then the login window.</summary>
 Public Class InicioTests
     Private Shared Function llamar(app As Object, metodo As String) As Object
         app.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(app, Nothing)

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>S2/S3/S9: the login window follows the company state and refuses a wrong password.</summary>
+''' <summary>The login window follows the company state and refuses a wrong password.</summary>
 <Collection("BaseDeDatos")>
 Public Class LoginTests
     Private ReadOnly fixture As BaseDeDatosFixture

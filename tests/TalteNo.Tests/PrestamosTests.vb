@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>L1–L9: the loan screen lists loans by kind of list, with their totals, installments and balances.</summary>
+''' <summary>The loan screen lists loans by kind of list, with their totals, installments and balances.</summary>
 <Collection("BaseDeDatos")>
 Public Class PrestamosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -59,7 +59,7 @@ Public Class PrestamosTests
         Assert.Equal(FormatCurrency(110, 2), pantalla.lblAtrassadoCuotas.Text)
         Assert.Equal("1", pantalla.lblAtrassadoCantidadCuotas.Text)
 
-        ' L3: searching by loan code, then by a client's name, lists only their loans.
+        ' Searching by loan code, then by a client's name, lists only their loans.
         Dim buscar = Sub(campo As String, texto As String)
                          pantalla.busquedaComboBox.ComboBox.SelectedItem = campo
                          pantalla.txtBuscadoToolStrip.Text = texto
@@ -109,7 +109,7 @@ Public Class PrestamosTests
         ventana.Dispose()
     End Sub
 
-    ''' <summary>L6: Apartar Este › Año Gestionado lists the loans of the focused loan's year; Incumpliendo and Atrasado each list their state.</summary>
+    ''' <summary>Apartar Este › Año Gestionado lists the loans of the focused loan's year; Incumpliendo and Atrasado each list their state.</summary>
     <Fact>
     Public Sub ElAnoGestionadoYLosEstadosApartanSusPrestamos()
         Dim ventana As frmPresTent = ventanaConPrestamos("PRESTAMOS5")

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports coreTypes
 
-''' <summary>S16 and the H jobs: users, employees and offices, company settings, portfolios, insurance, accounting and inventory.</summary>
+''' <summary>Users, employees and offices, company settings, portfolios, insurance, accounting and inventory.</summary>
 <Collection("BaseDeDatos")>
 Public Class RecursosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -110,7 +110,7 @@ Public Class RecursosTests
             Assert.True(ventana.oLoans.estaAutorizado(Funciones.COBROS, RecursoRol.Gestor))
             Assert.False(ventana.oLoans.estaAutorizado(Funciones.systemOptions, RecursoRol.Gestor))
 
-            ' H4: Marta's team is headed by a manager of her office.
+            ' Marta's team is headed by a manager of her office.
             Dim encargados As New ProBase.frmEncargados(ventana)
             encargados.cbxEmpleado.SelectedItem = encargados.cbxEmpleado.Items.Cast(Of coreTech.Empleado).Single(Function(em) em.ToString = "Marta")
             encargados.cbxEncargado.SelectedIndex = 0
@@ -118,7 +118,7 @@ Public Class RecursosTests
             recursos.mostrarRecursos()
             Assert.Equal("Ana Pérez", recursos.lstRecursos.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(1).Text = "Marta").SubItems(5).Text)
         End Using
-        ' H1: after the company data changes, the title takes the new name.
+        ' After the company data changes, the title takes the new name.
         CoreDB.accesoDatos.ejecutar("UPDATE parametros SET Valor = 'Nueva Empresa' WHERE ParametroID = @p0", Parametros.NombreDeEmpresa)
         ventana.oLoans.createInstances()
         Assert.Contains("Nueva Empresa", ventana.Text)

@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 Imports coreTypes
 Imports CoreDB
 
-''' <summary>R1–R16: the reports of the Reportes and Informes menus write the figures of the loans into their files.</summary>
+''' <summary>The reports of the Reportes and Informes menus write the figures of the loans into their files.</summary>
 <Collection("BaseDeDatos")>
 Public Class ReportesTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -302,7 +302,7 @@ Public Class ReportesTests
                 End While
                 Assert.Contains("El historial de créditos de 2 préstamos fue enviado a Buro.", mensajes.Textos)
             End Using
-            ' R12: with no provider stored the report goes to the general one.
+            ' With no provider stored the report goes to the general one.
             ventana.oLoans.changeParametro(Parametros.ProveedorReportesCrediticios, "")
             Using mensajes As New Mensajes
                 ventana.enviarDataCredito(False)

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Reflection
 Imports coreTypes
 
-''' <summary>B1–B7: backups of the company data, their restore and lists, copies, remote backups and the data repair.</summary>
+''' <summary>Backups of the company data, their restore and lists, copies, remote backups and the data repair.</summary>
 <Collection("BaseDeDatos")>
 Public Class RespaldosTests
     Private ReadOnly fixture As BaseDeDatosFixture
@@ -52,20 +52,20 @@ Public Class RespaldosTests
             For Each servicio As String In {"soporte/", "hospedaje/"}
                 Call New WebClient().UploadString("http://127.0.0.1:18766/" & servicio & New Config.curConf().InstalacionID, "PUT", "30")
             Next
-            ' B2: the first tick of the timer, with support up to date, backs up to the folder the parameter names.
+            ' The first tick of the timer, with support up to date, backs up to the folder the parameter names.
             Dim asistencia As New CoreBase.frmAsistencia(New loanBase.loanManager, "Empresa RESP1", " ") With {.clienteAlDia = True}
             GetType(frmPresTent).GetProperty("oFrmAsistencia", Privado).SetValue(ventana, asistencia)
             GetType(frmPresTent).GetMethod("tmrBackup_Tick", Privado).Invoke(ventana, {Nothing, EventArgs.Empty})
             Dim archivo As String = Assert.Single(esperarArchivos(carpeta, "talteno_resp1_*.ptbk", 1))
             Assert.StartsWith("Respaldo creado", ventana.statusText.Text)
 
-            ' B4: Respaldos Creados lists it.
+            ' Respaldos Creados lists it.
             Using mensajes As New Mensajes
                 GetType(frmPresTent).GetMethod("RespaldosCreadosToolStripMenuItem_Click", Privado).Invoke(ventana, {Nothing, EventArgs.Empty})
                 Assert.Contains(mensajes.Textos, Function(t) t.Contains(IO.Path.GetFileName(archivo)))
             End Using
 
-            ' B3 (behind the licence check): the data changed after the backup comes back with the restore.
+            ' Behind the licence check, the data changed after the backup comes back with the restore.
             CoreDB.accesoDatos.ejecutar("UPDATE parametros SET Valor = 'Otra' WHERE ParametroID = @p0", Parametros.NombreDeEmpresa)
             Using mensajes As New Mensajes
                 Call New Respaldos.frmRestore("talteno_resp1", archivo).restoreBackup()
@@ -101,14 +101,14 @@ Public Class RespaldosTests
         Try
             BaseDeDatosFixture.esperarPuerto(18722)
             Config.curConf.servidorRespaldosFTP = "ftp://respaldos:clave@127.0.0.1:18722/respaldos/"
-            ' B6 with remote backups: every company database is copied to the folder and to the FTP server.
+            ' With remote backups, every company database is copied to the folder and to the FTP server.
             Dim empresas As Integer = CInt(CoreDB.accesoDatos.escalar("SELECT COUNT(*) FROM pg_database WHERE datname LIKE 'talteno\_%'"))
             ventana.k()
             Assert.Equal(empresas, IO.Directory.GetFiles(carpeta, "*.ptbk").Length)
             Assert.Contains(IO.Path.GetFileName(IO.Directory.GetFiles(carpeta, "talteno_resp2_*.ptbk").Single),
                             IO.Directory.GetFiles(IO.Path.Combine(remota, "respaldos")).Select(Function(a) IO.Path.GetFileName(a)))
 
-            ' B5: Archivos Guardados lists what the remote server keeps.
+            ' Archivos Guardados lists what the remote server keeps.
             Using mensajes As New Mensajes
                 GetType(frmPresTent).GetMethod("ArchivosGuardadosToolStripMenuItem_Click", Privado).Invoke(ventana, {Nothing, EventArgs.Empty})
                 Assert.Contains(mensajes.Textos, Function(t) t.Contains("talteno_resp2_"))
@@ -120,7 +120,7 @@ Public Class RespaldosTests
         End Try
     End Sub
 
-    ''' <summary>B7: an installment whose receipt recorded more than it is worth gets one receipt of its amount under a new number.</summary>
+    ''' <summary>An installment whose receipt recorded more than it is worth gets one receipt of its amount under a new number.</summary>
     <Fact>
     Public Sub LaReparacionDaUnReciboNuevoALaCuotaCobradaDeMas()
         fixture.crearEmpresa("RESP3")

@@ -4,8 +4,8 @@ Imports coreTypes
 Imports CoreDB
 
 ''' <summary>
-''' W9–W12 (follow-ups, statement and receipt by WhatsApp, notes, calls), L28's holidays and H7's
-''' voided insurance installment, on loan R-1 of Ana Gómez (WhatsApp 809-555-0041): two monthly
+''' Follow-ups, statement and receipt by WhatsApp, notes, calls, the holidays and the voided
+''' insurance installment, on loan R-1 of Ana Gómez (WhatsApp 809-555-0041): two monthly
 ''' installments of 110, the first overdue.
 ''' </summary>
 <Collection("BaseDeDatos")>

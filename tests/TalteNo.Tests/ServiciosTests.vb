@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Reflection
 
 ''' <summary>
-''' A1–A11, M6: licence, activation, registration and offer requests go to the maker's services
+''' Licence, activation, registration and offer requests go to the maker's services
 ''' (the stand-in in stubs/, which refuses every licence); each item answers as an unlicensed
 ''' install does.
 ''' </summary>
@@ -72,7 +72,7 @@ Public Class ServiciosTests
         Assert.True(activar.procesoIniciado)
         Assert.Equal(403, activar.procesado)
 
-        ' A7/A8: the service dialog takes the code; the activation the item calls is refused.
+        ' The service dialog takes the code; the activation the item calls is refused.
         Dim reloj As New Timer With {.Interval = 100}
         AddHandler reloj.Tick, Sub()
                                    For Each dialogo As CoreBase.frmActivar In Application.OpenForms.OfType(Of CoreBase.frmActivar).ToList
@@ -87,14 +87,14 @@ Public Class ServiciosTests
         Assert.Contains("/licencias/hospedaje\nLicencia: CODIGO-HOSPEDAJE", recibido().Replace("\\n", vbLf))
         Assert.Contains("CODIGO-LICENCIA", recibido())
 
-        ' A2/A10: the unlicensed install says so.
+        ' The unlicensed install says so.
         llamar(ventana, "PlanCorrienteToolStripMenuItem_Click", Nothing, EventArgs.Empty)
         Assert.Contains("Sin licencia", ventana.statusText.Text)
         Dim soporte As New CoreBase.frmSoporteInfo(ventana.oPlanControl.curLicenciaDeSistema, -3.5, "20240101", Date.Today, Nothing)
         Assert.Equal("Sin licencia activada.", soporte.lblLicencia.Text)
         Assert.Contains("vencido desde hace 4 días", soporte.lblSoporte.Text)
 
-        ' A9: without a licence the demo app is offered for purchase; removing devices clears the demo number.
+        ' Without a licence the demo app is offered for purchase; removing devices clears the demo number.
         Using mensajes As New Mensajes
             llamar(ventana, "ActivarAppDEMOToolStripMenuItem_Click", Nothing, EventArgs.Empty)
             Assert.Contains(mensajes.Textos, Function(t) t.StartsWith("Antes de proceder debe activar el demo"))
@@ -131,7 +131,7 @@ Public Class ServiciosTests
             Assert.Contains("La oferta de licencia gratis ya no puede ser acreditada.", mensajes.Textos)
         End Using
 
-        ' M6: without Office the form reports it, and the login asks for Office Interop.
+        ' Without Office the form reports it, and the login asks for Office Interop.
         Dim office As CoreBase.frmAutoOffice = DirectCast(login.GetType().GetField("_autoOffice", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(login), CoreBase.frmAutoOffice)
         Using mensajes As New Mensajes
             llamar(office, "frmAutoOffice_Shown", Nothing, EventArgs.Empty)

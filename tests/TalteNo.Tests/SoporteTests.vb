@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Reflection
 
 ''' <summary>
-''' Y3/A1/A3: support time and support requests go through the maker's services (the stand-in in
+''' Support time and support requests go through the maker's services (the stand-in in
 ''' stubs/), and a licence the service refuses is not kept.
 ''' </summary>
 <Collection("BaseDeDatos")>
@@ -35,7 +35,7 @@ Public Class SoporteTests
             End Using
             Assert.Contains("no imprime", IO.File.ReadAllText(IO.Path.Combine(datos, "servicios.json")))
 
-            ' A11: with support up to date, the login's patch item downloads the patch from the FTP server.
+            ' With support up to date, the login's patch item downloads the patch from the FTP server.
             Dim publicado As String = IO.Directory.CreateDirectory(IO.Path.Combine(datos, "ftp")).FullName
             IO.File.WriteAllText(IO.Path.Combine(publicado, "SistemaParche.exe"), "parche 2")
             Dim ftp As Process = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 18721 -d " & publicado & " -u <FTP_USER> -P <FTP_PASSWORD>") With {.UseShellExecute = False})

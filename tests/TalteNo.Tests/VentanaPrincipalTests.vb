@@ -1,6 +1,6 @@
 Imports coreTypes
 
-''' <summary>M1/M2: after sign-in the main window carries the company and user, and enables by role.</summary>
+''' <summary>After sign-in the main window carries the company and user, and enables by role.</summary>
 <Collection("BaseDeDatos")>
 Public Class VentanaPrincipalTests
     Private ReadOnly fixture As BaseDeDatosFixture

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports coreTypes
 
 ''' <summary>
-''' W1–W10: the web page, e-mail, SMS, WhatsApp and follow-ups reach the maker's stand-in
+''' The web page, e-mail, SMS, WhatsApp and follow-ups reach the maker's stand-in
 ''' (stubs/servicios.py), the local FTP server and the SMTP catcher.
 ''' </summary>
 <Collection("BaseDeDatos")>
@@ -101,7 +101,7 @@ Public Class WebTests
         Dim correo As String = catcher.StandardOutput.ReadToEnd
         Assert.Contains("To: cliente@example.com", correo)
         Dim cuerpo As String = correo.Substring(correo.IndexOf(vbLf & vbLf)).Split({"-----"}, StringSplitOptions.None)(0).Replace(vbLf, "")
-        ' W3: with parameter 181 empty the link shows the page's address.
+        ' With parameter 181 empty the link shows the page's address.
         Assert.Contains(servicios & "paginas/pagina0000000007.html</a>", Text.Encoding.UTF8.GetString(Convert.FromBase64String(cuerpo)))
     End Sub
 
@@ -192,7 +192,7 @@ Public Class WebTests
         Assert.Contains("P-WEB6", recibidos)
         Assert.Contains("1,500.00", recibidos)
 
-        ' W10: a statement or receipt goes as a document attached to the message.
+        ' A statement or receipt goes as a document attached to the message.
         Dim estado As String = IO.Path.Combine(datos, "Estado P-WEB6.png")
         IO.File.WriteAllBytes(estado, {137, 80, 78, 71})
         ventana.oLoans.enviarImageEnWhatsApp(ventana.oLoans.retrieveWhatsAPPphoneNumber(CInt(seguimientos.curPrestamoTable(0).ClienteID)), estado)
