@@ -192,7 +192,7 @@ Partial Public Class LoanControl
                 ' buscarCliente returns an array: element 0 is the match count, and element 1 is a
                 ' single client row when the count is 1 or a client table when it is more.
                 Dim resultado() As Object = New Object() {}
-                Dim calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+                Using calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
                 Dim clienteRow As ClientesDS.spClientesRow = Nothing
                 Dim itemListForm As New frmItemList(PTent.oLoans.coreDataCopy(), oConfig, coreTypes.loadingOption.Clientes)
                 ' Only the birth-date search is handled here. Every other choice just stores its
@@ -230,6 +230,7 @@ Partial Public Class LoanControl
                         End If
                     End If
                 End If
+                End Using
                 Config.curConf.defaultSearchTermIndex = busquedaComboBox.ComboBox.SelectedIndex
             End If
         Catch ex As Exception
@@ -306,7 +307,7 @@ Partial Public Class LoanControl
                 ' If the calendar closes without a selected date, the default start is today's
                 ' date.
                 desde = PTent.oLoans.currentDate.Date
-                Dim calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime) With {.Top = PTent.getcurPoint.Y, .Left = PTent.getcurPoint.X}
+                Using calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime) With {.Top = PTent.getcurPoint.Y, .Left = PTent.getcurPoint.X}
                 PTent.oConfig.calendarTopText = "Desde "
                 calendarForm.ShowDialog()
                 If calendarForm.operacionCancelada Then
@@ -330,6 +331,7 @@ Partial Public Class LoanControl
                     End If
 
                 End If
+                End Using
 
             Else
                 PTent.statusText.Text = "Debe seleccionar por lo menos un Préstamo."
@@ -453,7 +455,7 @@ Partial Public Class LoanControl
 
                 Case fechaDeDesembolsos.frmSelect
                     Dim desdeLoan As Date = PTent.oLoans.currentDate.Date
-                    Dim calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime) With {.Top = PTent.getcurPoint.Y, .Left = PTent.getcurPoint.X}
+                    Using calendarForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime) With {.Top = PTent.getcurPoint.Y, .Left = PTent.getcurPoint.X}
                     calendarForm.ShowDialog()
                     If calendarForm.operacionCancelada Then
                         debugg.handleMessage("La operación ha sido cancelada")
@@ -470,6 +472,7 @@ Partial Public Class LoanControl
                         curPrestamoRow.Fecha = Config.curConf.startDate(desdeLoan)
                         curPrestamoRow.FechaInicioDeIncurrimiento = curPrestamoRow.Fecha
                     End If
+                    End Using
 
                 ' For this option neither date is changed here; the row keeps whatever dates it
                 ' already had.

@@ -34,7 +34,7 @@ Partial Public Class LoanControl : Inherits coreCredits
                     curPrestamoRow.Fecha = PTent.oLoans.currentDate
                 Case fechaDeDesembolsos.FechaActual
                     Dim curDay As Date = PTent.oLoans.currentDate.Date
-                    Dim oForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+                    Using oForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
                     oForm.Top = PTent.getcurPoint.Y
                     oForm.Left = PTent.getcurPoint.X
                     oForm.ShowDialog()
@@ -47,6 +47,7 @@ Partial Public Class LoanControl : Inherits coreCredits
                     ElseIf PTent.oConfig.selectedaDate Then
                         curDay = PTent.oConfig.selectedDate
                     End If
+                    End Using
                     ' FechaInicioDeIncurrimiento takes the same value, so insurance
                     ' installments start from the disbursement date.
                     curPrestamoRow.Fecha = curConf.startDate(curDay)
@@ -159,7 +160,7 @@ Partial Public Class LoanControl : Inherits coreCredits
                         curPrestamoRow.Fecha = PTent.oLoans.currentDate
                     Case fechaDeDesembolsos.FechaActual
                         Dim curDay As Date = PTent.oLoans.currentDate.Date
-                        Dim oForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+                        Using oForm As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
                         oForm.Top = PTent.getcurPoint.Y
                         oForm.Left = PTent.getcurPoint.X
                         oForm.ShowDialog()
@@ -170,6 +171,7 @@ Partial Public Class LoanControl : Inherits coreCredits
                         ElseIf PTent.oConfig.selectedaDate Then
                             curDay = PTent.oConfig.selectedDate
                         End If
+                        End Using
                         curPrestamoRow.Fecha = curConf.startDate(curDay)
                         curPrestamoRow.FechaInicioDeIncurrimiento = curPrestamoRow.Fecha
                 End Select

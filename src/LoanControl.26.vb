@@ -279,7 +279,7 @@ Partial Public Class LoanControl
     End Sub
 
     Private Sub lnkCuotaInicial_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCuotaInicial.LinkClicked
-        Dim selCalendar As frmCalendar
+        Dim selCalendar As frmCalendar = Nothing
         Try
             selCalendar = New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
             ' The calendar is built before the permission check, but it is only shown to
@@ -310,6 +310,8 @@ Partial Public Class LoanControl
             End If
         Catch ex As Exception
             debugg.handleMessage(ex, curConf.developingMachine, True)
+        Finally
+            If selCalendar IsNot Nothing Then selCalendar.Dispose()
         End Try
     End Sub
 

@@ -36,7 +36,7 @@ Partial Public Class LoanControl
             ' the new state.
             curState = curConf.toPhrase([Enum].GetName(GetType(coreTypes.estadoDePrestamo), curPrestamoRow.Estado))
 
-            Dim curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            Using curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
 
             curCalendar.Top = PTent.getcurPoint.Y
             curCalendar.Left = PTent.getcurPoint.X
@@ -52,6 +52,7 @@ Partial Public Class LoanControl
                 Debug.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             ' When no date was picked, FechaSaldado keeps whatever value the row already had, and
             ' the message below reports that date.
@@ -321,7 +322,7 @@ Partial Public Class LoanControl
             ' picked date.
             dateSpecified = dateSpecified.Date
 
-            Dim curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            Using curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
 
             curCalendar.Top = PTent.getcurPoint.Y
             curCalendar.Left = PTent.getcurPoint.X
@@ -333,6 +334,7 @@ Partial Public Class LoanControl
                 Debug.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If PTent.oConfig.selectedaDate Then dateSpecified = PTent.oConfig.selectedDate
             estadoPrestamos = New prestamosDS.spPrestamosDataTable
@@ -373,7 +375,7 @@ Partial Public Class LoanControl
             dateSpecified = PTent.oLoans.currentDate
             dateSpecified = dateSpecified.Date
 
-            Dim curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            Using curCalendar As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
 
             curCalendar.Top = PTent.getcurPoint.Y
             curCalendar.Left = PTent.getcurPoint.X
@@ -385,6 +387,7 @@ Partial Public Class LoanControl
                 Debug.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If PTent.oConfig.selectedaDate Then dateSpecified = PTent.oConfig.selectedDate
             estadoPrestamos = New prestamosDS.spPrestamosDataTable

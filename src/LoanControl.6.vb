@@ -67,7 +67,7 @@ Partial Public Class LoanControl
     End Sub
     Private Sub oldEmbargoConfirmation()
         Try
-            Dim ointDate As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
+            Using ointDate As New frmCalendar(PTent.oConfig, PTent.oLoans.currentTime)
             Dim eventDate As Date = Nothing
             Dim ointText As New frmInput
 
@@ -101,6 +101,7 @@ Partial Public Class LoanControl
             curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
 
             PTent.oLoans.confirmarEmbargo(curPrestamoRow, eventDate, CDec(ointText.txtMonto.Text), PTent.oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             Debug.debugLog(ex, Config.curConf.displayMessages, Nothing)
         Finally

@@ -121,7 +121,7 @@ Partial Public Class frmPresTent
             ' report covers that single day.
             Dim DesDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim ofrmCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) : ofrmCalendar.Top = getcurPoint.Y : ofrmCalendar.Left = getcurPoint.X
+            Using ofrmCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime) : ofrmCalendar.Top = getcurPoint.Y : ofrmCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
             ofrmCalendar.ShowDialog()
             If ofrmCalendar.operacionCancelada Then
@@ -144,6 +144,7 @@ Partial Public Class frmPresTent
                     hastaDate = oConfig.selectedDate
                 End If
             End If
+            End Using
             ' Cleared so later calendar dialogs don't show the "Hasta" caption.
             oConfig.calendarTopText = ""
             Me.Refresh()

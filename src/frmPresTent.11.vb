@@ -327,7 +327,7 @@ Partial Public Class frmPresTent
             ' whenever its calendar returns no selected date.
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
 
             oFrm.Top = getcurPoint().Y
             oFrm.Left = getcurPoint().X
@@ -347,6 +347,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then myFechaHasta = oConfig.selectedDate
             ' The prompt text is cleared so that later calendar uses do not keep the "Hasta "
             ' prefix.
@@ -372,7 +373,7 @@ Partial Public Class frmPresTent
         Try
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             Dim oInput As New CoreBase.frmInput
             Dim mySucursal As Integer = 0
 
@@ -424,6 +425,7 @@ Partial Public Class frmPresTent
             ' The typed text is passed, not mySucursal, so leading zeros such as "007" reach the
             ' report unchanged.
             oLoans.DesgloseDeCobros(myFechaDesde, myFechaHasta, oInput.txtMonto.Text, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex)
         End Try
@@ -434,7 +436,7 @@ Partial Public Class frmPresTent
             Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig, coreTypes.loadingOption.empleados)
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
 
             oFrm.Top = getcurPoint().Y
             oFrm.Left = getcurPoint().X
@@ -452,6 +454,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then myFechaHasta = oConfig.selectedDate
             oConfig.calendarTopText = ""
 
@@ -478,7 +481,7 @@ Partial Public Class frmPresTent
         Try
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
 
             oFrm.Top = getcurPoint().Y
             oFrm.Left = getcurPoint().X
@@ -496,6 +499,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then myFechaHasta = oConfig.selectedDate
             oConfig.calendarTopText = ""
             Refresh()
@@ -511,7 +515,7 @@ Partial Public Class frmPresTent
         Try
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             Dim oInput As New CoreBase.frmInput
             Dim mySucursal As Integer = 0
 
@@ -559,6 +563,7 @@ Partial Public Class frmPresTent
             Refresh()
 
             oLoans.DesgloseDeCobrosPorPrestamos(myFechaDesde, myFechaHasta, oInput.txtMonto.Text, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex)
         End Try
@@ -569,7 +574,7 @@ Partial Public Class frmPresTent
             Dim oForm As New CoreBase.frmItemList(oLoans.coreDataCopy, oConfig, coreTypes.loadingOption.empleados)
             Dim myFechaDesde As Date = oLoans.currentDate().Date
             Dim myFechaHasta As Date = oLoans.currentDate().Date
-            Dim oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrm As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
 
             oFrm.Top = getcurPoint().Y
             oFrm.Left = getcurPoint().X
@@ -587,6 +592,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then myFechaHasta = oConfig.selectedDate
             oConfig.calendarTopText = ""
 

@@ -24,7 +24,7 @@ Partial Public Class frmPresTent
             ' Both bounds start at the loan module's current date with the time part removed.
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -45,6 +45,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = CDate(oConfig.selectedDate)
             ' The caption lives in the shared oConfig, so it is cleared once both dates are
             ' chosen.
@@ -67,7 +68,7 @@ Partial Public Class frmPresTent
         Try
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -84,6 +85,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = oConfig.selectedDate
             oConfig.calendarTopText = ""
             Me.Refresh()
@@ -103,7 +105,7 @@ Partial Public Class frmPresTent
         Try
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             Dim oInput As frmInput = New frmInput()
             Dim aidSucursal As Integer = 0
             curmyCalendar.Top = getcurPoint.Y
@@ -155,6 +157,7 @@ Partial Public Class frmPresTent
             ' zeros. aidSucursal only serves the check above.
             oLoans.DesgloseDePrestamosSucursal(dDate, hDate, oInput.txtMonto.Text,
                                       oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try
@@ -167,7 +170,7 @@ Partial Public Class frmPresTent
         Try
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             Dim oInput As frmInput = New frmInput()
             Dim aidSucursal As Integer = 0
             curmyCalendar.Top = getcurPoint.Y
@@ -211,6 +214,7 @@ Partial Public Class frmPresTent
             Me.Refresh()
             oLoans.DesgloseDePrestamosSaldadosSucursal(dDate, hDate, oInput.txtMonto.Text,
                                       oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try
@@ -227,7 +231,7 @@ Partial Public Class frmPresTent
             Dim oList As frmItemList = New frmItemList(oLoans.coreDataCopy, oConfig, loadingOption.Empleados)
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -244,6 +248,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = oConfig.selectedDate
             oConfig.calendarTopText = ""
             Me.Refresh()
@@ -279,7 +284,7 @@ Partial Public Class frmPresTent
             Dim oList As frmItemList = New frmItemList(oLoans.coreDataCopy, oConfig, loadingOption.Empleados)
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -296,6 +301,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = oConfig.selectedDate
             oConfig.calendarTopText = ""
             Me.Refresh()
@@ -322,7 +328,7 @@ Partial Public Class frmPresTent
         Try
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -339,6 +345,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = CDate(oConfig.selectedDate)
             oConfig.calendarTopText = ""
             Me.Refresh()
@@ -356,7 +363,7 @@ Partial Public Class frmPresTent
         Try
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             Dim oInput As frmInput = New frmInput()
             Dim aidSucursal As Integer = 0
             curmyCalendar.Top = getcurPoint.Y
@@ -400,6 +407,7 @@ Partial Public Class frmPresTent
             Me.Refresh()
             oLoans.DesgloseDePrestamosSucursalTodos(dDate, hDate, oInput.txtMonto.Text,
                                       oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex, True, Nothing)
         End Try
@@ -414,7 +422,7 @@ Partial Public Class frmPresTent
             Dim oList As frmItemList = New frmItemList(oLoans.coreDataCopy, oConfig, loadingOption.Empleados)
             Dim dDate As DateTime = CDate(oLoans.currentDate).Date
             Dim hDate As DateTime = CDate(oLoans.currentDate).Date
-            Dim curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using curmyCalendar As frmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             curmyCalendar.Top = getcurPoint.Y
             curmyCalendar.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -431,6 +439,7 @@ Partial Public Class frmPresTent
                 handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then hDate = oConfig.selectedDate
             oConfig.calendarTopText = ""
             Me.Refresh()

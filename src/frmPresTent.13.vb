@@ -218,7 +218,7 @@ Partial Public Class frmPresTent
             ' selection (selectedaDate False) keeps that default.
             Dim fechaAl As Date = oLoans.currentDate.Date
             Dim fechaHasta As Date = oLoans.currentDate.Date
-            Dim oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             oFrmCalendar.Top = (getcurPoint().Y)
             oFrmCalendar.Left = (getcurPoint().X)
             oConfig.calendarTopText = "Desde "
@@ -241,6 +241,7 @@ Partial Public Class frmPresTent
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then
                 fechaHasta = oConfig.selectedDate
             End If
@@ -261,7 +262,7 @@ Partial Public Class frmPresTent
         Try
             Dim fechaAl As Date = oLoans.currentDate.Date
             Dim fechaHasta As Date = oLoans.currentDate.Date
-            Dim oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             oFrmCalendar.Top = (getcurPoint().Y)
             oFrmCalendar.Left = (getcurPoint().X)
             oConfig.calendarTopText = "Desde "
@@ -281,6 +282,7 @@ Partial Public Class frmPresTent
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then
                 fechaHasta = oConfig.selectedDate
             End If
@@ -365,7 +367,7 @@ Partial Public Class frmPresTent
         Try
             Dim fechaAl As Date = oLoans.currentDate.Date
             Dim fechaHasta As Date = oLoans.currentDate.Date
-            Dim oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             oFrmCalendar.Top = (getcurPoint().Y)
             oFrmCalendar.Left = (getcurPoint().X)
 
@@ -380,6 +382,7 @@ Partial Public Class frmPresTent
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate Then
                 fechaHasta = oConfig.selectedDate
@@ -419,7 +422,7 @@ Partial Public Class frmPresTent
         Try
             Dim fechaAl As Date = oLoans.currentDate.Date
             Dim fechaHasta As Date = oLoans.currentDate.Date
-            Dim oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
+            Using oFrmCalendar = New frmCalendar(oConfig, oLoans.currentTime)
             oFrmCalendar.Top = (getcurPoint().Y)
             oFrmCalendar.Left = (getcurPoint().X)
             oConfig.calendarTopText = "Desde "
@@ -439,6 +442,7 @@ Partial Public Class frmPresTent
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             If oConfig.selectedaDate Then
                 fechaHasta = oConfig.selectedDate
             End If

@@ -14,7 +14,7 @@ Partial Public Class frmPresTent
         Try
             Dim Desde As Date = oLoans.currentDate.Date
             Dim Hasta As Date = oLoans.currentDate.Date
-            Dim precalendar As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendar As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendar.Top = getcurPoint().Y
             precalendar.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -23,6 +23,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Desde = oConfig.selectedDate
             End If
@@ -39,7 +40,7 @@ Partial Public Class frmPresTent
         Try
             Dim Desde As Date = oLoans.currentDate.Date
             Dim Hasta As Date = oLoans.currentDate.Date
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -58,6 +59,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Hasta = oConfig.selectedDate
             End If
@@ -74,7 +76,7 @@ Partial Public Class frmPresTent
         Try
             Dim Desde As Date = oLoans.currentDate.Date
             Dim Hasta As Date = oLoans.currentDate.Date
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Hasta "
@@ -84,6 +86,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Hasta = oConfig.selectedDate
             End If
@@ -176,7 +179,7 @@ Partial Public Class frmPresTent
         Try
             Dim Desde As Date = oLoans.currentDate.Date
             Dim Hasta As Date = oLoans.currentDate.Date
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -185,6 +188,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Desde = oConfig.selectedDate
             End If
@@ -202,7 +206,7 @@ Partial Public Class frmPresTent
         Try
             Dim Desde As Date = oLoans.currentDate.Date
             Dim Hasta As Date = oLoans.currentDate.Date
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -221,6 +225,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Hasta = oConfig.selectedDate
             End If
@@ -244,7 +249,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Hasta "
@@ -253,6 +258,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 Desde = oConfig.selectedDate
             End If
@@ -280,7 +286,7 @@ Partial Public Class frmPresTent
             If progLoaded And Not ManageLoan.updatingBoxes And ManageLoan.progLoaded Then
                 If nominasCarterasComboBox.ComboBox.SelectedItem IsNot Nothing Then
                     Dim Desde As Date = oLoans.currentDate.Date
-                    Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+                    Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
                     precalendarhasta.Top = getcurPoint().Y
                     precalendarhasta.Left = getcurPoint().X
 
@@ -290,6 +296,7 @@ Partial Public Class frmPresTent
                         debugg.handleMessage("La operación ha sido cancelada")
                         Return
                     End If
+                    End Using
                     If oConfig.selectedaDate = True Then
                         Desde = oConfig.selectedDate
                     End If
@@ -322,7 +329,7 @@ Partial Public Class frmPresTent
     Private Sub SaldosCorrientesHastaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaldosCorrientesHastaToolStripMenuItem.Click
         Try
             Dim hasta As Date = oLoans.currentDate.Date
-            Dim precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using precalendarhasta As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             precalendarhasta.Top = getcurPoint().Y
             precalendarhasta.Left = getcurPoint().X
             oConfig.calendarTopText = "Hasta "
@@ -332,6 +339,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Return
             End If
+            End Using
             If oConfig.selectedaDate = True Then
                 hasta = oConfig.selectedDate
             End If

@@ -108,7 +108,7 @@ Partial Public Class frmPresTent
         Try
             Dim start As Date = oLoans.currentDate.Date
             Dim endx As Date = oLoans.currentDate.Date
-            Dim pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
+            Using pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
             pickerDesde.Top = getcurPoint().Y
             pickerDesde.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -128,6 +128,7 @@ Partial Public Class frmPresTent
             Else
                 If oConfig.selectedaDate Then endx = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             ' Repaints the form after the calendar closes, before the report call occupies this
             ' thread.
@@ -145,7 +146,7 @@ Partial Public Class frmPresTent
         Try
             Dim start As Date = oLoans.currentDate.Date
             Dim endx As Date = oLoans.currentDate.Date
-            Dim pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
+            Using pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
             pickerDesde.Top = getcurPoint().Y
             pickerDesde.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -165,6 +166,7 @@ Partial Public Class frmPresTent
             Else
                 If oConfig.selectedaDate Then endx = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             oLoans.ReporteFiscalSAR(start, endx, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID, reportesDeCobros.sinReporte, TipoDeCuenta.Indefinido, Nothing, Nothing)
@@ -226,7 +228,7 @@ Partial Public Class frmPresTent
         Try
             Dim start As Date = oLoans.currentDate.Date
             Dim endx As Date = oLoans.currentDate.Date
-            Dim pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
+            Using pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
             pickerDesde.Top = getcurPoint().Y
             pickerDesde.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -246,6 +248,7 @@ Partial Public Class frmPresTent
             Else
                 If oConfig.selectedaDate Then endx = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             oLoans.ReportesContabilidadImpresionDeEntradas(start, endx, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
@@ -322,7 +325,7 @@ Partial Public Class frmPresTent
         Try
             Dim start As Date = oLoans.currentDate.Date
             Dim endx As Date = oLoans.currentDate.Date
-            Dim pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
+            Using pickerDesde As New frmCalendar(oConfig, oLoans.currentTime)
             pickerDesde.Top = getcurPoint().Y
             pickerDesde.Left = getcurPoint().X
             oConfig.calendarTopText = "Desde "
@@ -342,6 +345,7 @@ Partial Public Class frmPresTent
             Else
                 If oConfig.selectedaDate Then endx = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             oLoans.DesgloseDeCobrosAnulados(start, endx, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)

@@ -281,7 +281,7 @@ Partial Public Class frmPresTent
 
         Try
             saldo = Nothing
-            Dim isDateForm As New frmCalendar(oConfig, oLoans.currentTime)
+            Using isDateForm As New frmCalendar(oConfig, oLoans.currentTime)
             isDateForm.Top = MousePosition.Y
             isDateForm.Left = MousePosition.X
             isDateForm.ShowDialog()
@@ -303,6 +303,7 @@ Partial Public Class frmPresTent
                         & " es equivalente a " & FormatCurrency(saldo, oConfig.decimalPlaces)
                 End If
             End If
+            End Using
 
         Catch ex As Exception
             debugg.debugLog(ex, curConf.displayMessages, Nothing)

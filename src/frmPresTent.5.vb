@@ -407,7 +407,7 @@ Partial Public Class frmPresTent
             End If
             ' The calendar starts at oLoans.currentTime and opens at the point given by
             ' getcurPoint.
-            Dim calendarForm = New frmCalendar(oConfig, oLoans.currentTime)
+            Using calendarForm = New frmCalendar(oConfig, oLoans.currentTime)
             calendarForm.Top = Me.getcurPoint.Y
             calendarForm.Left = Me.getcurPoint.X
             ' The label text is stored on the shared oConfig before the calendar is shown.
@@ -418,6 +418,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             ' A date is taken from oConfig only when selectedaDate is set. Otherwise the default
             ' above stays.
             If oConfig.selectedaDate Then

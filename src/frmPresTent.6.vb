@@ -85,8 +85,7 @@ Partial Public Class frmPresTent
             ' a selected date, so closing without picking one gives a one-day range.
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
             ' calendarTopText lives on the shared oConfig and labels the calendar. The same
@@ -113,6 +112,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -136,8 +136,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
 
@@ -162,6 +161,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -182,8 +182,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
 
@@ -209,6 +208,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -228,8 +228,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
 
@@ -254,6 +253,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -272,8 +272,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
 
@@ -298,6 +297,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -322,8 +322,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date = oLoans.currentDate.Date
             Dim hastaDate As Date = oLoans.currentDate.Date
-            Dim frmCalen As CoreBase.frmCalendar
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmCalen.Top = getcurPoint.Y
             frmCalen.Left = getcurPoint.X
 
@@ -347,6 +346,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
 
             If oConfig.selectedaDate = True Then
                 hastaDate = oConfig.selectedDate
@@ -445,11 +445,10 @@ Partial Public Class frmPresTent
 
     Sub updateStatus(prestamoID As String)
         Try
-            Dim frmCalen As CoreBase.frmCalendar
             Dim frmIngresoMonto As CoreBase.frmInput
             Dim costoNotificacion As Decimal = 0
 
-            frmCalen = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As CoreBase.frmCalendar = New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
             frmIngresoMonto = New CoreBase.frmInput
 
             If MsgBox("Desea continuar con la confirmación de la notificación", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
@@ -498,6 +497,7 @@ Partial Public Class frmPresTent
 
                 ManageLoan.updatePrestamoList(oLoans.spPrestamosRow)
             End If
+            End Using
 
         Catch ex As Exception
             debugLog(ex, Config.curConf.displayMessages)
@@ -597,7 +597,7 @@ Partial Public Class frmPresTent
 #End Region
     Sub descontarMoras(prestamorow As CoreDB.prestamosDS.spPrestamosRow, Optional processDescuento As Boolean = True)
         Try
-            Dim frmCalen As New frmCalendar(oConfig, oLoans.currentTime)
+            Using frmCalen As New frmCalendar(oConfig, oLoans.currentTime)
             Dim frmInput As New frmInput
             Dim montoARecibir As Decimal = 0
 
@@ -636,6 +636,7 @@ Partial Public Class frmPresTent
 
                 End If
             End If
+            End Using
         Catch ex As Exception
             debugLog(ex, Config.curConf.displayMessages)
             Throw ex

@@ -375,7 +375,7 @@ Partial Public Class frmPresTent
         Try
             Dim desde As Date = oLoans.currentDate.Date
             Dim hasta As Date = oLoans.currentDate.Date
-            Dim cal As New frmCalendar(oConfig, oLoans.currentTime)
+            Using cal As New frmCalendar(oConfig, oLoans.currentTime)
             Dim frmSucursalID As New frmInput
             Dim sucursalID As Integer = 0
 
@@ -432,6 +432,7 @@ Partial Public Class frmPresTent
             ' Repaints the window before IngresosCobrados runs.
             Me.Refresh()
             oLoans.IngresosCobrados(desde, hasta, frmSucursalID.txtMonto.Text, oConfig.curEmpleadoCargo, oConfig.curEmpleadoID)
+            End Using
         Catch ex As Exception
             debugLog(ex, True)
         End Try

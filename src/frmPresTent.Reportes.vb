@@ -7,7 +7,7 @@ Partial Public Class frmPresTent
     Private Function pedirRango(ByRef desde As Date, ByRef hasta As Date, Optional ByVal soloHasta As Boolean = False) As Boolean
         desde = oLoans.currentDate.Date
         hasta = oLoans.currentDate.Date
-        Dim calendario As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
+        Using calendario As New CoreBase.frmCalendar(oConfig, oLoans.currentTime)
         calendario.Top = getcurPoint().Y
         calendario.Left = getcurPoint().X
         For Each texto As String In If(soloHasta, {"Hasta "}, {"Desde ", "Hasta "})
@@ -23,6 +23,7 @@ Partial Public Class frmPresTent
                 If texto = "Desde " Then desde = oConfig.selectedDate Else hasta = oConfig.selectedDate
             End If
         Next
+        End Using
         oConfig.calendarTopText = ""
         Return True
     End Function

@@ -163,7 +163,7 @@ Partial Public Class frmPresTent
             ' Calendar dialogs hand back their result through the shared oConfig, in selectedaDate
             ' and selectedDate, not through the form. calendarTopText must be set before
             ' ShowDialog so the dialog shows the right caption.
-            Dim calendario As New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario As New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Hasta "
@@ -174,6 +174,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 desdeDate = oConfig.selectedDate
             End If
+            End Using
             debugg.handleMessage("informeDeCobrosHasta " & desdeDate.ToShortDateString, "informeDeCobrosHasta", Config.curConf.developingMachine, Config.curConf.developingMachine)
             ' CShort is safe here because the three-character check limits the parsed value to at
             ' most 999.
@@ -207,7 +208,7 @@ Partial Public Class frmPresTent
             desdeDate = oLoans.currentDate.Date
             Dim hastaDate As Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario As New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario As New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -216,6 +217,7 @@ Partial Public Class frmPresTent
                 debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
+            End Using
             ' Only the start date is chosen. hastaDate stays at oLoans.currentDate.
             If oConfig.selectedaDate Then desdeDate = oConfig.selectedDate
             ' Resets the shared caption after use. The Refresh repaints the main window where the
@@ -298,7 +300,7 @@ Partial Public Class frmPresTent
         Try
             Dim desdeDate As Date
             desdeDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Hasta "
@@ -309,6 +311,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 desdeDate = oConfig.selectedDate
             End If
+            End Using
             ' The report runs before the log line, so a failing report is not logged as having
             ' run.
             oLoans.InformeDeCobrosPotenciales(desdeDate)
@@ -385,7 +388,7 @@ Partial Public Class frmPresTent
             Dim hastaDate As Date
             desdeDate = oLoans.currentDate.Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -407,6 +410,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 hastaDate = oConfig.selectedDate
             End If
+            End Using
             ' Clears the shared caption so the next calendar opened elsewhere does not inherit
             ' "Hasta ".
             oConfig.calendarTopText = ""
@@ -505,7 +509,7 @@ Partial Public Class frmPresTent
             Dim hastaDate As Date
             desdeDate = oLoans.currentDate.Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -525,6 +529,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 hastaDate = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             oLoans.DesgloseDeCambioDeMonedaGeneral(desdeDate, hastaDate)
@@ -543,7 +548,7 @@ Partial Public Class frmPresTent
             Dim hastaDate As Date
             desdeDate = oLoans.currentDate.Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             Dim sucursal As New frmInput
             Dim sucursalID As Integer = Nothing
             calendario.Top = getcurPoint.Y
@@ -586,6 +591,7 @@ Partial Public Class frmPresTent
             ' remnants while the report builds.
             Me.Refresh()
             oLoans.DesgloseDeCambioDeMonedaSucursal(desdeDate, hastaDate, CShort(sucursalID))
+            End Using
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
         End Try
@@ -597,7 +603,7 @@ Partial Public Class frmPresTent
             Dim hastaDate As Date
             desdeDate = oLoans.currentDate.Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -617,6 +623,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 hastaDate = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             ' The report covers only the employee signed in through oConfig.
@@ -631,7 +638,7 @@ Partial Public Class frmPresTent
             Dim hastaDate As Date
             desdeDate = oLoans.currentDate.Date
             hastaDate = oLoans.currentDate.Date
-            Dim calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
+            Using calendario = New frmCalendar(Me.oConfig, oLoans.currentTime)
             calendario.Top = getcurPoint.Y
             calendario.Left = getcurPoint.X
             oConfig.calendarTopText = "Desde "
@@ -651,6 +658,7 @@ Partial Public Class frmPresTent
             ElseIf oConfig.selectedaDate Then
                 hastaDate = oConfig.selectedDate
             End If
+            End Using
             oConfig.calendarTopText = ""
             Me.Refresh()
             ' The same start and end date selection feeds the spreadsheet export.
