@@ -311,7 +311,6 @@ Partial Public Class LoanControl
                 PTent.oConfig.calendarTopText = "Desde "
                 calendarForm.ShowDialog()
                 If calendarForm.operacionCancelada Then
-                    PTent.oConfig.calendarTopText = ""
                     debugg.handleMessage("La operación ha sido cancelada")
                 Else
                     If PTent.oConfig.selectedaDate Then

@@ -424,15 +424,13 @@ Partial Public Class LoanControl
             End If
             ' This stays today's date when the calendar closes without a date chosen.
             fechaNueva = Me.PTent.oLoans.currentDate.Date
-            Dim newCalendar As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
+            Using newCalendar As New CoreBase.frmCalendar(Me.PTent.oConfig, Me.PTent.oLoans.currentTime)
             newCalendar.Top = Me.PTent.getcurPoint.Y
             newCalendar.Left = Me.PTent.getcurPoint.X
 
             Me.PTent.oConfig.calendarTopText = "Fecha "
             newCalendar.ShowDialog()
-            Dim calendarioCancelado As Boolean = newCalendar.operacionCancelada
-            newCalendar.Dispose()
-            If calendarioCancelado Then
+            If newCalendar.operacionCancelada Then
                 Debug.debugg.handleMessage("La operación ha sido cancelada")
                 Exit Sub
             Else
@@ -440,6 +438,7 @@ Partial Public Class LoanControl
                     fechaNueva = PTent.oConfig.selectedDate
                 End If
             End If
+            End Using
 
             PTent.oConfig.calendarTopText = ""
             Me.Refresh()

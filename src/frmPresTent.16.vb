@@ -374,7 +374,7 @@ Partial Public Class frmPresTent
             ' The business date is the default. It is replaced only when the calendar reports that
             ' a date was selected.
             Dim myFecha As Date = Me.oLoans.currentDate.Date
-            Dim loCurLoandsFrm As New frmCalendar(oConfig, oLoans.currentTime) With {
+            Using loCurLoandsFrm As New frmCalendar(oConfig, oLoans.currentTime) With {
                 .Top = getcurPoint().Y,
                 .Left = getcurPoint().X
             }
@@ -388,12 +388,10 @@ Partial Public Class frmPresTent
 
             ' A cancelled calendar ends the action before any file dialog opens.
             If loCurLoandsFrm.operacionCancelada = True Then
-                oConfig.calendarTopText = ""
-                loCurLoandsFrm.Dispose()
                 Call handleMessage("La operación ha sido cancelada")
                 Exit Sub
             End If
-            loCurLoandsFrm.Dispose()
+            End Using
 
             If oConfig.selectedaDate = True Then myFecha = oConfig.selectedDate
 

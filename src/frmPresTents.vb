@@ -323,7 +323,6 @@ Partial Public Class frmPresTent
 
 #Region "Seguimientos"
     Public Sub seguimientosPorWhatsApp()
-        Dim started As Boolean = False
         Try
             ' Closes the Informes menu first so it does not stay drawn during the loan query and
             ' thread start-up.
@@ -348,7 +347,6 @@ Partial Public Class frmPresTent
                 ' alive once the main window closes.
                 seguimientosThread.IsBackground = True
                 seguimientosThread.Start()
-                started = True
             End If
         Catch ex As Exception
             debugg.debugLog(ex, True, Nothing)
@@ -356,7 +354,7 @@ Partial Public Class frmPresTent
             ' Errors while cleaning up are swallowed, so they cannot replace an exception already
             ' logged above.
             Try
-                If Not started Then statusProgressBar.Visible = False
+                If seguimientosThread Is Nothing OrElse Not seguimientosThread.IsAlive Then statusProgressBar.Visible = False
                 oSeguimientos = Nothing
             Catch exf As Exception
 
