@@ -107,8 +107,8 @@ Partial Public Class LoanControl
             curMorasView = Nothing
             curSegurosView = Nothing
 
-            ' Mora views are stored at the index equal to their Numero. This sizes the array
-            ' to CantidadDeCuotas + 5 slots, indices 0 to CantidadDeCuotas + 4.
+            ' Mora views are stored at the number of the installment they land on. This sizes
+            ' the array to CantidadDeCuotas + 5 slots, indices 0 to CantidadDeCuotas + 4.
             ReDim oMorasViews(curPrestamoCuotas.CantidadDeCuotas + 4)
             PTent.oLoans.spPagosViewTable = PTent.oLoans.spPagosViewTA.spPagosViewPrestamoIDNoEstado(curPrestamoCuotas.PrestamoID, 5)
 #Region "Sequence PagosAImpuestosACuotas"
@@ -356,6 +356,7 @@ Partial Public Class LoanControl
                         interesCobrado = 0
                         costoPagosParciales = 0
                         impuestosGasto = 0
+                        montoImpuesto = 0
 
                         If Not PTent.oLoans.spPagosViewRow.Estado = estados.Cancelado Then
                             ' In these two modes the last installment (Numero =
@@ -554,7 +555,7 @@ Partial Public Class LoanControl
                         If impuestosArray.Length > PTent.oLoans.spPagosViewRow.Numero - 1 Then
                             If impuestosIndex = tipoDeImpuesto.tipoDeMora Then
                                 montoImpuesto = Decimal.Parse(impuestosArray.GetValue(PTent.oLoans.spPagosViewRow.Numero - 1))
-                                ListCuotas.Items(listedCuotas).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
+                                ListCuotas.Items(PTent.oLoans.spPagosViewRow.Numero - 1).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
                             End If
                         End If
 #End Region
@@ -591,18 +592,19 @@ Partial Public Class LoanControl
                             descuentoMoratorio += PTent.oLoans.spPagosViewRow.Descuento
                         End If
 
-                        ' There is one curMorasView per mora Numero. When the Numero changes,
-                        ' the finished view is stored at oMorasViews(previous Numero) and a
-                        ' new view starts. Moras with the same Numero must arrive together,
-                        ' because a later group with that Numero overwrites the earlier view
+                        ' There is one curMorasView per installment the moras land on (a
+                        ' Numero of 9999 is the last installment's). When that number changes,
+                        ' the finished view is stored at oMorasViews(previous number) and a
+                        ' new view starts. Moras of the same installment must arrive together,
+                        ' because a later group with that number overwrites the earlier view
                         ' at that index.
-                        If moraSaldadaNumero = -1 Then moraSaldadaNumero = PTent.oLoans.spPagosViewRow.Numero
-                        If Not moraSaldadaNumero = PTent.oLoans.spPagosViewRow.Numero Then
+                        If moraSaldadaNumero = -1 Then moraSaldadaNumero = cuotaIDModificada + 1
+                        If Not moraSaldadaNumero = cuotaIDModificada + 1 Then
                             If Not IsNothing(curMorasView) Then
                                 oMorasViews.SetValue(curMorasView, moraSaldadaNumero)
                                 curMorasView = New cuotasView
                             End If
-                            moraSaldadaNumero = PTent.oLoans.spPagosViewRow.Numero
+                            moraSaldadaNumero = cuotaIDModificada + 1
                         End If
                         If IsNothing(curMorasView) Then curMorasView = New cuotasView
                         ' For a cancelled mora, the collected cell of the installment grows by
@@ -723,7 +725,7 @@ Partial Public Class LoanControl
                             If impuestosArray.Length > (segurosIndex) Then
                                 If impuestosIndex = tipoDeImpuesto.tipoDeSeguro Then
                                     montoImpuesto = Decimal.Parse(impuestosArray.GetValue(segurosIndex))
-                                    ListCuotas.Items(listedCuotas).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
+                                    ListCuotas.Items(segurosIndex).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
                                 End If
                             End If
 

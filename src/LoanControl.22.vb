@@ -180,13 +180,13 @@ Partial Public Class LoanControl
 
     ''' <summary>
     ''' Like every document handler below, this needs exactly one selected loan. With no selection
-    ''' it does nothing and shows no message, and with more than one it only warns. The loan is read
-    ''' from FocusedItem.
+    ''' it does nothing and shows no message, and with more than one it only warns. The loan is the
+    ''' selected one, wherever the focus rests.
     ''' </summary>
     Private Sub AgregarCopiaDeDocumentoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AgregarCopiaDeDocumentoToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' Stored against the borrower as a CartaAprobacion file and linked to this loan's
                 ' PrestamoID.
                 PTent.oLoans.cargarDigitalCopiaDeDocumento(curPrestamoRow.ClienteID, DigitalFilesTypes.CartaAprobacion, PTent.oConfig.curEmpleadoID, curPrestamoRow.PrestamoID)
@@ -202,7 +202,7 @@ Partial Public Class LoanControl
     Private Sub VerCopiasDeDocumentosToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles VerCopiasDeDocumentosToolStripMenuItem1.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' The folder is built as "<client name>\<PrestamoID>", so copies are grouped per
                 ' loan under the borrower.
                 PTent.oLoans.descargarDigitalCopia(curPrestamoRow.PrestamoID, _
@@ -219,7 +219,7 @@ Partial Public Class LoanControl
     Private Sub AgregarCopiaDeContratoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AgregarCopiaDeContratoToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' The contract is filed under the Prestamos entity with the loan ID, unlike the
                 ' client-level documents further down.
                 PTent.oLoans.cargarDigitalCopia(curPrestamoRow.ClienteID,
@@ -240,7 +240,7 @@ Partial Public Class LoanControl
     Private Sub VerCopiasDeContratosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerCopiasDeContratosToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 PTent.oLoans.descargarDigitalCopia(curPrestamoRow.PrestamoID, _
                                                    (CType(PTent.oLoans, CoreDB.coreData)).spClientesTA.spClienteRetrieveNombre(curPrestamoRow.ClienteID) & "\" & curPrestamoRow.PrestamoID, _
                                                    DigitalFilesTypes.Contrato)
@@ -255,7 +255,7 @@ Partial Public Class LoanControl
     Private Sub AgregarDocumentosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AgregarDocumentosToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' No loan ID is passed, so the document belongs to the borrower as a client and is
                 ' not tied to this loan.
                 PTent.oLoans.cargarDigitalCopia(curPrestamoRow.ClienteID, DigitalFilesTypes.otros, Entidades.Clientes, PTent.oConfig.curEmpleadoID)
@@ -271,7 +271,7 @@ Partial Public Class LoanControl
     Private Sub VerCopiasDeDocumentosToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerCopiasDeDocumentosToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' This client-level lookup passes the client name alone as the folder, with no
                 ' loan subfolder.
                 PTent.oLoans.descargarDigitalCopia(curPrestamoRow.ClienteID, _
@@ -290,11 +290,11 @@ Partial Public Class LoanControl
     Private Sub AgregarDocumentoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AgregarDocumentoToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' Typed DataSet accessors throw when the column is DBNull. GaranteID is read only
                 ' after this check, and a loan without a co-debtor just gets a message.
                 If curPrestamoRow.IsGaranteIDNull Then
-                    debugg.handleMessage("El Préstamo " & ListPrestamos.FocusedItem.Text & " no tiene Co-Deudor.")
+                    debugg.handleMessage("El Préstamo " & ListPrestamos.SelectedItems(0).Text & " no tiene Co-Deudor.")
                 Else
                     PTent.oLoans.cargarDigitalCopia(curPrestamoRow.GaranteID, DigitalFilesTypes.otros, Entidades.Clientes, PTent.oConfig.curEmpleadoID)
                     debugg.handleMessage("Copia de documento ha sido agregado satisfactoriamente.")
@@ -310,9 +310,9 @@ Partial Public Class LoanControl
     Private Sub VerCopiaDeDocumentoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerCopiaDeDocumentoToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 If curPrestamoRow.IsGaranteIDNull Then
-                    debugg.handleMessage("El Préstamo " & ListPrestamos.FocusedItem.Text & " no tiene Co-Deudor.")
+                    debugg.handleMessage("El Préstamo " & ListPrestamos.SelectedItems(0).Text & " no tiene Co-Deudor.")
                 Else
                     PTent.oLoans.descargarDigitalCopia(curPrestamoRow.GaranteID, _
                                                    (CType(PTent.oLoans, CoreDB.coreData)).spClientesTA.spClienteRetrieveNombre(curPrestamoRow.GaranteID), _
@@ -331,7 +331,7 @@ Partial Public Class LoanControl
     Private Sub VerDocumentosDeGarantíasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerDocumentosDeGarantíasToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' Collateral documents and collateral photos share the "<client name>\Garantías"
                 ' folder. Only the DigitalFilesTypes value separates them.
                 PTent.oLoans.descargarDigitalCopia(curPrestamoRow.ClienteID, _
@@ -350,11 +350,11 @@ Partial Public Class LoanControl
     Private Sub VerDocumentosDeGarantíasToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles VerDocumentosDeGarantíasToolStripMenuItem1.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 ' The co-debtor's collateral is looked up under the co-debtor's own name and ID,
                 ' not the borrower's.
                 If curPrestamoRow.IsGaranteIDNull Then
-                    debugg.handleMessage("El Préstamo " & ListPrestamos.FocusedItem.Text & " no tiene Co-Deudor.")
+                    debugg.handleMessage("El Préstamo " & ListPrestamos.SelectedItems(0).Text & " no tiene Co-Deudor.")
                 Else
                     PTent.oLoans.descargarDigitalCopia(curPrestamoRow.GaranteID, _
                                                            PTent.oLoans.spClientesTA.spClienteRetrieveNombre(curPrestamoRow.GaranteID) & "\Garantías", _
@@ -373,7 +373,7 @@ Partial Public Class LoanControl
     Private Sub VerImágenesDeGarantíaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles VerImágenesDeGarantíaToolStripMenuItem.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 PTent.oLoans.descargarDigitalCopia(curPrestamoRow.ClienteID, _
                                                                       PTent.oLoans.spClientesTA.spClienteRetrieveNombre(curPrestamoRow.ClienteID) & "\Garantías", _
                                                                       Entidades.Clientes, _
@@ -390,9 +390,9 @@ Partial Public Class LoanControl
     Private Sub VerImágenesDeGarantíaToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles VerImágenesDeGarantíaToolStripMenuItem1.Click
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
-                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.FocusedItem.Text)
+                curPrestamoRow = curPrestamosTable.FindByPrestamoID(ListPrestamos.SelectedItems(0).Text)
                 If curPrestamoRow.IsGaranteIDNull Then
-                    debugg.handleMessage("El Préstamo " & ListPrestamos.FocusedItem.Text & " no tiene Co-Deudor.")
+                    debugg.handleMessage("El Préstamo " & ListPrestamos.SelectedItems(0).Text & " no tiene Co-Deudor.")
                 Else
                     PTent.oLoans.descargarDigitalCopia(curPrestamoRow.GaranteID, _
                                                                        PTent.oLoans.spClientesTA.spClienteRetrieveNombre(curPrestamoRow.GaranteID) & "\Garantías", _

@@ -42,8 +42,8 @@ Partial Public Class LoanControl
         Try
             If ListPrestamos.SelectedItems.Count = 1 Then
 
-                ' With exactly one item selected, the focused item is used as the loan to message.
-                str = ListPrestamos.FocusedItem.Text
+                ' With exactly one item selected, that item is the loan to message.
+                str = ListPrestamos.SelectedItems(0).Text
 
                 curPrestamoRow = curPrestamosTable.FindByPrestamoID(str)
 

@@ -267,8 +267,16 @@ Public Class AccionesTests
         Dim archivo As String = IO.Path.GetTempFileName()
         IO.File.WriteAllText(archivo, "carta")
         ventana.oLoans.guardarCopia("P-1", DigitalFilesTypes.CartaAprobacion, Entidades.Prestamos, 1, archivo)
-        clic(ventana.ManageLoan, "VerCopiasDeDocumentosToolStripMenuItem1_Click")
+        ' With P-1 and P-3 listed, the copies are those of the selected P-1 while the focus rests on P-3.
+        ventana.ManageLoan.downloadPrestamos(Nothing, apartaciones.Todas, 0, True)
+        enfocar(ventana.ManageLoan, "P-1")
+        ventana.ManageLoan.ListPrestamos.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "P-3").Focused = True
+        Using mensajes As New Mensajes
+            clic(ventana.ManageLoan, "VerCopiasDeDocumentosToolStripMenuItem1_Click")
+            Assert.Empty(mensajes.Textos)
+        End Using
         Assert.Equal("carta", IO.File.ReadAllText(IO.Path.Combine(ProBase.loanDocuments.carpetaDeDocumentos("Ana Gómez/P-1"), IO.Path.GetFileName(archivo))))
+        enfocar(ventana.ManageLoan, "P-1")
 
         ' Segundo Co-Deudor › Mostrar Préstamo lists the second co-debtor's own loans.
         Using mensajes As New Mensajes
@@ -330,8 +338,13 @@ Public Class AccionesTests
             Config.curConf.servidorDeServicios = "http://127.0.0.1:18808/"
             Config.curConf.servidorSMTP = "127.0.0.1"
             Config.curConf.puertoSMTP = 18825
+            ' With P-1 and P-3 listed, the reminder goes to the selected P-1 while the focus rests on P-3.
+            ventana.ManageLoan.downloadPrestamos(Nothing, apartaciones.Todas, 0, True)
+            enfocar(ventana.ManageLoan, "P-1")
+            ventana.ManageLoan.ListPrestamos.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "P-3").Focused = True
             Using mensajes As New Mensajes
                 clic(ventana.ManageLoan, "PagoAtrasadoToolStripMenuItem_Click")
+                enfocar(ventana.ManageLoan, "P-1")
                 clic(ventana.ManageLoan, "mnuNotificacionPorEmail_Click")
                 Assert.Equal({"La Notificación de Cobro ha sido enviada a ana@correo.com."}, mensajes.Textos)
             End Using
