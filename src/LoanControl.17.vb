@@ -174,8 +174,9 @@ Partial Public Class LoanControl
                 ' Every case reads the row through the shared PTent.oLoans.spPagosViewRow, so
                 ' it is set before anything else in the iteration.
                 PTent.oLoans.spPagosViewRow = PTent.oLoans.spPagosViewTable.Item(flashIndex)
-                ' flashIndex is the position in the whole table, not among tax rows. Past the
-                ' end of the tax arrays, impuestosIndex keeps its previous value.
+                ' flashIndex is the position in the whole table, not among tax rows, so the
+                ' mora and seguro cases read the type of the tax they show at that tax's own
+                ' position. Past the end of the tax arrays, impuestosIndex keeps its previous value.
                 If impuestosArray.Length > (flashIndex) Then
                     impuestosIndex = Integer.Parse(impuestosTypeArray.GetValue(flashIndex))
                 End If
@@ -553,7 +554,7 @@ Partial Public Class LoanControl
                         Debug.debugg.handleMessage("curTipoDeCuota TipoDeCobro.PagoAMora" & vbNewLine, "distributeCuotasTipoDeCuota", Config.curConf.developingMachine, Config.curConf.developingMachine)
 #Region "Impuestos Mora"
                         If impuestosArray.Length > PTent.oLoans.spPagosViewRow.Numero - 1 Then
-                            If impuestosIndex = tipoDeImpuesto.tipoDeMora Then
+                            If impuestosTypeArray(PTent.oLoans.spPagosViewRow.Numero - 1) = tipoDeImpuesto.tipoDeMora Then
                                 montoImpuesto = Decimal.Parse(impuestosArray.GetValue(PTent.oLoans.spPagosViewRow.Numero - 1))
                                 ListCuotas.Items(PTent.oLoans.spPagosViewRow.Numero - 1).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
                             End If
@@ -723,7 +724,7 @@ Partial Public Class LoanControl
                                 segurosIndex = PTent.oLoans.spPagosViewRow.Numero - 1 + prima
                             End If
                             If impuestosArray.Length > (segurosIndex) Then
-                                If impuestosIndex = tipoDeImpuesto.tipoDeSeguro Then
+                                If impuestosTypeArray(segurosIndex) = tipoDeImpuesto.tipoDeSeguro Then
                                     montoImpuesto = Decimal.Parse(impuestosArray.GetValue(segurosIndex))
                                     ListCuotas.Items(segurosIndex).SubItems.Add(FormatCurrency(montoImpuesto, oConfig.decimalPlaces))
                                 End If

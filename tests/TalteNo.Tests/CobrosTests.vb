@@ -290,11 +290,11 @@ Public Class CobrosTests
         Assert.Equal(FormatCurrency(110, ventana.oConfig.decimalPlaces), filaDeCuota(ventana, 1).SubItems(10).Text)
         ' The charge's row shows its 20 under Cobrado too.
         Assert.Equal(FormatCurrency(20, ventana.oConfig.decimalPlaces), ventana.ManageLoan.ListCuotas.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(4).Text = "GC-1").SubItems(10).Text)
-        ' A fee numbered 9999 lands on the last installment; a tax of 16 stays on installment 2, and taxes of the
-        ' late-fee and insurance kinds (on 3), read when installment 1's fee and insurance are listed, do not stop the list.
+        ' A fee numbered 9999 lands on the last installment; a tax of 16 stays on installment 2, and the taxes of the
+        ' late-fee kind (on 1) and insurance kind (on 3) are added to the rows of installment 1's fee and 3's insurance.
         accesoDatos.ejecutar("INSERT INTO moras (PrestamoID, CuotaID, Numero, Fecha, Monto) VALUES ('C-1', 3, 9999, @p0, 7)", Date.Today)
-        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('C-1', 1, @p0, 5)", Date.Today)
-        accesoDatos.ejecutar("INSERT INTO impuestos (PrestamoID, Numero, Tipo, Fecha, Monto) VALUES ('C-1', 2, @p1, @p0, 16), ('C-1', 3, @p2, @p0, 4), ('C-1', 3, @p3, @p0, 2)",
+        accesoDatos.ejecutar("INSERT INTO seguros_pagos (PrestamoID, Numero, Fecha, Monto) VALUES ('C-1', 3, @p0, 5)", Date.Today)
+        accesoDatos.ejecutar("INSERT INTO impuestos (PrestamoID, Numero, Tipo, Fecha, Monto) VALUES ('C-1', 1, @p2, @p0, 4), ('C-1', 2, @p1, @p0, 16), ('C-1', 3, @p3, @p0, 2)",
                              Date.Today, tipoDeImpuesto.Porcentual, tipoDeImpuesto.tipoDeMora, tipoDeImpuesto.tipoDeSeguro)
         Using mensajes As New Mensajes
             ventana.ManageLoan.distributeCuotas(prestamo(ventana))
@@ -303,6 +303,7 @@ Public Class CobrosTests
         Assert.Equal({126D, 112D, 7D}, {ventana.oConfig.toDecimal(filaDeCuota(ventana, 2).SubItems(5).Text, False, False),
                                         ventana.oConfig.toDecimal(filaDeCuota(ventana, 3).SubItems(5).Text, False, False),
                                         ventana.oConfig.toDecimal(filaDeCuota(ventana, 3).SubItems(8).Text, False, False)})
+        Assert.Equal({FormatCurrency(4, ventana.oConfig.decimalPlaces), FormatCurrency(2, ventana.oConfig.decimalPlaces)}, {filaDeCuota(ventana, 1).SubItems(16).Text, filaDeCuota(ventana, 3).SubItems(16).Text})
         Assert.Contains("Moras= " & FormatCurrency(7, ventana.oConfig.decimalPlaces), ventana.ManageLoan.cuotasBox.Text)
         ventana.Dispose()
     End Sub
