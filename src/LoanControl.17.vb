@@ -137,7 +137,6 @@ Partial Public Class LoanControl
             Dim curdataRowSpPagosViewsIndex As Short = 0
             ' Position of the next tax to hand to an expense row.
             Dim impuestosTypeGastosIndex As Short = 0
-            Dim impuestosIndex As Integer = 0
             Dim impuestosPagados(-1) As Decimal
 
             'Cargar Impuestos generales a partir del Monto
@@ -174,12 +173,6 @@ Partial Public Class LoanControl
                 ' Every case reads the row through the shared PTent.oLoans.spPagosViewRow, so
                 ' it is set before anything else in the iteration.
                 PTent.oLoans.spPagosViewRow = PTent.oLoans.spPagosViewTable.Item(flashIndex)
-                ' flashIndex is the position in the whole table, not among tax rows, so the
-                ' mora and seguro cases read the type of the tax they show at that tax's own
-                ' position. Past the end of the tax arrays, impuestosIndex keeps its previous value.
-                If impuestosArray.Length > (flashIndex) Then
-                    impuestosIndex = Integer.Parse(impuestosTypeArray.GetValue(flashIndex))
-                End If
                 curTipoDeCuota = PTent.oLoans.spPagosViewRow.TipoDeCuota
                 If Config.curConf.developingMachine Then Debug.debugg.handleMessage(PTent.oLoans.spPagosViewRow.PagoID & " Tipo de Cobro " & System.Enum.GetName(GetType(TipoDeCobro), PTent.oLoans.spPagosViewRow.TipoDeCuota) & " Tipo de impuesto " & System.Enum.GetName(GetType(tipoDeImpuesto), PTent.oLoans.spPagosViewRow.Tipo) & " número " & PTent.oLoans.spPagosViewRow.Numero & " Monto " & PTent.oLoans.spPagosViewRow.Monto, "distributeCuotasspPagosViewRow", True, True)
 
